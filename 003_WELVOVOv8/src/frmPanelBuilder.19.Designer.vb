@@ -1,0 +1,5 @@
+Imports System.Windows.Forms
+Partial Class frmPanelBuilder
+    Inherits System.Windows.Forms.Form
+
+End Class

@@ -1,0 +1,4 @@
+Partial Class frmPanelBuilder
+    Inherits System.Windows.Forms.Form
+
+End Class

@@ -1,0 +1,3 @@
+Partial Class frmPanelBuilder
+    Inherits System.Windows.Forms.Form
+End Class

@@ -1,0 +1,55 @@
+Partial Class frmPanelBuilder
+    Inherits System.Windows.Forms.Form
+
+    Protected WithEvents MnuToolBar As System.Windows.Forms.ToolStrip
+    Friend WithEvents ToolStripButton1 As System.Windows.Forms.ToolStripButton
+    Friend WithEvents btOpen As System.Windows.Forms.ToolStripButton
+    Friend WithEvents btSave As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripButton4 As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripSeparator3 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents btPrintpreview As System.Windows.Forms.ToolStripButton
+    Friend WithEvents btPrint As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripSeparator19 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents btPN As System.Windows.Forms.ToolStripButton
+    Friend WithEvents btGraphic As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripSeparator20 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents btCatalogView As System.Windows.Forms.ToolStripButton
+    Friend WithEvents btOnTop As System.Windows.Forms.ToolStripButton
+    Friend WithEvents btStatus As System.Windows.Forms.ToolStripButton
+    Friend WithEvents btToolTip As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripSeparator21 As System.Windows.Forms.ToolStripSeparator
+    Public WithEvents btHelp As System.Windows.Forms.ToolStripButton
+    Friend WithEvents btExit As System.Windows.Forms.ToolStripButton
+    Friend WithEvents StatusBar As System.Windows.Forms.StatusStrip
+    Friend WithEvents ToolStripStatusLabel1 As System.Windows.Forms.ToolStripStatusLabel
+    Friend WithEvents ToolStripStatusLabel2 As System.Windows.Forms.ToolStripStatusLabel
+    Friend WithEvents ToolStripStatusLabel3 As System.Windows.Forms.ToolStripStatusLabel
+    Friend WithEvents stbFormate As System.Windows.Forms.ToolStripStatusLabel
+    Friend WithEvents picStatusBarColor As System.Windows.Forms.ToolStripStatusLabel
+    Protected WithEvents mnuMain As System.Windows.Forms.MenuStrip
+    Public WithEvents mnuFile As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuNew As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuOpen As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuSave As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuSaveAs As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents mnuPrintPreview As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuPrint As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator2 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents mnuClose As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuImports As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuImport_Express As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuImport_SIF As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuImport_Project As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuView As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuPN As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator18 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents mnuGraphic As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuStatusbar As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuOnTop As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuPath As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuShowTip As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuOptions As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuSIFOptions As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuSIFTag5SideLevel As System.Windows.Forms.ToolStripMenuItem
+End Class

@@ -1,0 +1,54 @@
+Partial Class frmPanelBuilder
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents lblAddOnSGNumber1 As System.Windows.Forms.Label
+    Friend WithEvents lblAddOnSGNumber0 As System.Windows.Forms.Label
+    Friend WithEvents Label58 As System.Windows.Forms.Label
+    Friend WithEvents Label57 As System.Windows.Forms.Label
+    Friend WithEvents Label48 As System.Windows.Forms.Label
+    Friend WithEvents Label47 As System.Windows.Forms.Label
+    Friend WithEvents Label81 As System.Windows.Forms.Label
+    Friend WithEvents Label107 As System.Windows.Forms.Label
+    Friend WithEvents Ex_AddOnWinSgl_5 As System.Windows.Forms.PictureBox
+    Friend WithEvents Ex_AddOnWinSgl_4 As System.Windows.Forms.PictureBox
+    Friend WithEvents Ex_AddOnWinSgl_3 As System.Windows.Forms.PictureBox
+    Friend WithEvents Ex_AddOnWinSgl_2 As System.Windows.Forms.PictureBox
+    Friend WithEvents Ex_AddOnWinSgl_1 As System.Windows.Forms.PictureBox
+    Friend WithEvents Ex_AddOnWinSgl_0 As System.Windows.Forms.PictureBox
+    Friend WithEvents Label116 As System.Windows.Forms.Label
+    Friend WithEvents lblAddonSep2 As System.Windows.Forms.Label
+    Friend WithEvents lblAddOnSep1 As System.Windows.Forms.Label
+    Friend WithEvents TabPage5 As System.Windows.Forms.TabPage
+    Friend WithEvents lblAddOnDGNumber5 As System.Windows.Forms.Label
+    Friend WithEvents Label117 As System.Windows.Forms.Label
+    Friend WithEvents lblAddOnDGNumber4 As System.Windows.Forms.Label
+    Friend WithEvents lblAddOnDGNumber3 As System.Windows.Forms.Label
+    Friend WithEvents lblAddOnDGNumber2 As System.Windows.Forms.Label
+    Friend WithEvents lblAddOnDGNumber1 As System.Windows.Forms.Label
+    Friend WithEvents lblAddOnDGNumber0 As System.Windows.Forms.Label
+    Friend WithEvents Label119 As System.Windows.Forms.Label
+    Friend WithEvents Label126 As System.Windows.Forms.Label
+    Friend WithEvents Label128 As System.Windows.Forms.Label
+    Friend WithEvents Label129 As System.Windows.Forms.Label
+    Friend WithEvents Label130 As System.Windows.Forms.Label
+    Friend WithEvents Label131 As System.Windows.Forms.Label
+    Friend WithEvents Ex_AddOnWinDbl_5 As System.Windows.Forms.PictureBox
+    Friend WithEvents Ex_AddOnWinDbl_4 As System.Windows.Forms.PictureBox
+    Friend WithEvents Ex_AddOnWinDbl_3 As System.Windows.Forms.PictureBox
+    Friend WithEvents Ex_AddOnWinDbl_2 As System.Windows.Forms.PictureBox
+    Friend WithEvents Ex_AddOnWinDbl_1 As System.Windows.Forms.PictureBox
+    Friend WithEvents Ex_AddOnWinDbl_0 As System.Windows.Forms.PictureBox
+    Friend WithEvents Label132 As System.Windows.Forms.Label
+    Friend WithEvents Label133 As System.Windows.Forms.Label
+    Friend WithEvents Label134 As System.Windows.Forms.Label
+    Friend WithEvents Tab_Page0 As System.Windows.Forms.TabControl
+    Friend WithEvents TabPage2 As System.Windows.Forms.TabPage
+    Friend WithEvents Ex_Solid9 As TDIPAD
+    Friend WithEvents Ex_Solid8 As TDIPAD
+    Friend WithEvents Ex_Solid7 As TDIPAD
+    Friend WithEvents Ex_Solid6 As TDIPAD
+    Friend WithEvents Ex_Solid5 As TDIPAD
+    Friend WithEvents Ex_Solid4 As TDIPAD
+    Friend WithEvents Ex_Solid3 As TDIPAD
+    Friend WithEvents Ex_Solid2 As TDIPAD
+End Class

@@ -1,0 +1,57 @@
+Partial Class frmPanelBuilder
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents Ex_TackPowerA35 As TALVELIO.v8.TDIPAD
+    Friend WithEvents Ex_TackPowerA28 As TALVELIO.v8.TDIPAD
+    Friend WithEvents Ex_TackPowerA21 As TALVELIO.v8.TDIPAD
+    Friend WithEvents TabPage33 As System.Windows.Forms.TabPage
+    Friend WithEvents Label261 As System.Windows.Forms.Label
+    Friend WithEvents TabPage36 As System.Windows.Forms.TabPage
+    Friend WithEvents lblPanelType As System.Windows.Forms.Label
+    Friend WithEvents lblOutsidePanelBar As System.Windows.Forms.Label
+    Friend WithEvents lblInsidePanelBar As System.Windows.Forms.Label
+    Friend WithEvents TabPage39 As System.Windows.Forms.TabPage
+    Friend WithEvents Label5 As System.Windows.Forms.Label
+    Friend WithEvents Ex_MBaseFeedA0 As TALVELIO.v8.TDIPAD
+    Friend WithEvents TabControl2 As System.Windows.Forms.TabControl
+    Friend WithEvents TabPage42 As System.Windows.Forms.TabPage
+    Friend WithEvents TabPage43 As System.Windows.Forms.TabPage
+    Friend WithEvents TabControl1 As System.Windows.Forms.TabControl
+    Friend WithEvents TabPage40 As System.Windows.Forms.TabPage
+    Friend WithEvents TabPage41 As System.Windows.Forms.TabPage
+    Friend WithEvents TabControl7 As System.Windows.Forms.TabControl
+    Friend WithEvents TabPage49 As System.Windows.Forms.TabPage
+    Friend WithEvents TabPage48 As System.Windows.Forms.TabPage
+    Friend WithEvents TabControl6 As System.Windows.Forms.TabControl
+    Friend WithEvents TabPage8 As System.Windows.Forms.TabPage
+    Friend WithEvents TabPage31 As System.Windows.Forms.TabPage
+    Friend WithEvents TabControl3 As System.Windows.Forms.TabControl
+    Friend WithEvents TabPage11 As System.Windows.Forms.TabPage
+    Friend WithEvents TabPage29 As System.Windows.Forms.TabPage
+    Friend WithEvents TabControl4 As System.Windows.Forms.TabControl
+    Friend WithEvents TabPage45 As System.Windows.Forms.TabPage
+    Friend WithEvents TabPage44 As System.Windows.Forms.TabPage
+    Friend WithEvents Tab_Page14 As System.Windows.Forms.TabControl
+    Friend WithEvents tbUNPFR As System.Windows.Forms.TabPage
+    Friend WithEvents tbUNPER As System.Windows.Forms.TabPage
+    Friend WithEvents tbUNPC As System.Windows.Forms.TabPage
+    Friend WithEvents Tab_Page15 As System.Windows.Forms.TabControl
+    Friend WithEvents tbUAFFR As System.Windows.Forms.TabPage
+    Friend WithEvents tbUAFER As System.Windows.Forms.TabPage
+    Friend WithEvents tbUAFCR As System.Windows.Forms.TabPage
+    Friend WithEvents tbUYPCR As System.Windows.Forms.TabPage
+    Friend WithEvents TabG_15 As System.Windows.Forms.RadioButton
+    Friend WithEvents tbUYPFR As System.Windows.Forms.TabPage
+    Public WithEvents Label19 As System.Windows.Forms.Label
+    Friend WithEvents tbUYPER As System.Windows.Forms.TabPage
+    Public WithEvents Label26 As System.Windows.Forms.Label
+    Friend WithEvents Ex_ConvertibleGlassInset_Panel2 As System.Windows.Forms.PictureBox
+    Public WithEvents Label33 As System.Windows.Forms.Label
+    Public WithEvents Label34 As System.Windows.Forms.Label
+    Friend WithEvents Ex_ConvertibleGlassInset_Panel1 As System.Windows.Forms.PictureBox
+    Friend WithEvents Ex_ConvertibleGlassInset_Panel0 As System.Windows.Forms.PictureBox
+    Public WithEvents Label36 As System.Windows.Forms.Label
+    Public WithEvents Label38 As System.Windows.Forms.Label
+    Friend WithEvents TabG_9 As System.Windows.Forms.RadioButton
+    Public WithEvents Label9 As System.Windows.Forms.Label
+End Class
