@@ -1,0 +1,28 @@
+#!/usr/bin/env bash
+# Builds every part (Parts.sln), then runs the C# and VB xunit tests under Mono (Xvfb for the forms).
+# Its last line is "N passed, N failed"; it exits non-zero when the build or a test fails.
+set -u
+cd "$(dirname "$0")"
+export MONO_IOMAP=all
+if ! dotnet build Parts.sln -nologo -v:q -clp:ErrorsOnly -m:4; then
+  echo "build failed"; echo "0 passed, 1 failed"; exit 1
+fi
+if [ -z "${DISPLAY:-}" ]; then
+  Xvfb :99 -screen 0 1280x1024x24 >/dev/null 2>&1 & xvfb=$!
+  export DISPLAY=:99; trap 'kill $xvfb 2>/dev/null' EXIT; sleep 1
+fi
+runner=$(ls "$(dotnet nuget locals global-packages -l | sed 's/^global-packages: //')"/xunit.runner.console/2.9.3/tools/net48/xunit.console.exe)
+rm -f bin/results-*.xml; status=0
+for t in CSharpTests VBTests; do
+  [ -f bin/$t.dll ] || continue
+  timeout 1800 mono "$runner" bin/$t.dll -noshadow -parallel none -xml bin/results-$t.xml || status=1
+done
+python3 - bin/results-*.xml <<'PY'
+import sys, xml.etree.ElementTree as ET
+p = f = 0
+for path in sys.argv[1:]:
+    for a in ET.parse(path).getroot().iter("assembly"):
+        p += int(a.get("passed", 0)); f += int(a.get("failed", 0)) + int(a.get("errors", 0))
+print(f"{p} passed, {f} failed")
+PY
+exit $status
