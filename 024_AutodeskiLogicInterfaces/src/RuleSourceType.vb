@@ -6,4 +6,7 @@ Public Enum RuleSourceType
 	Main = 0
 	ExternalFile = 1
 	OtherVbRule = 2
+	MAIN_RULE_SOURCE = Main
+	EXTERNAL_SOURCE = ExternalFile
+	EXTERNAL_RULE = OtherVbRule
 End Enum

@@ -7,4 +7,9 @@ Public Enum SheetCorner
 	TopRight = 2
 	BottomLeft = 3
 	BottomRight = 4
+	[Default] = Automatic
+	UpperLeftCorner = TopLeft
+	UpperRightCorner = TopRight
+	LowerLeftCorner = BottomLeft
+	LowerRightCorner = BottomRight
 End Enum
