@@ -207,9 +207,7 @@ namespace Fenvalor
                             writer.WriteStartElement("Code");
                             writer.WriteString(filteredCatalogList[i].Code);
                             writer.WriteEndElement();
-                            // Written as Vendor, but GetCatalogList reads VendorCode, so this
-                            // value is lost on the next read.
-                            writer.WriteStartElement("Vendor");
+                            writer.WriteStartElement("VendorCode");
                             writer.WriteString(filteredCatalogList[i].VendorCode);
                             writer.WriteEndElement();
                             writer.WriteStartElement("VendorName");
