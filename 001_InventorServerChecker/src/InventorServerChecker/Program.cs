@@ -298,6 +298,8 @@ namespace InventorServerChecker
                 return null;
             }
 
+            // No install folder means no engine: there is no server to load.
+            if (path == null) return null;
             var server = InventorUtilities.LoadInventorServer(
                 "Autodesk Inventor iTestBridge",
                 path,
@@ -318,6 +320,8 @@ namespace InventorServerChecker
                 return null;
             }
 
+            // No install folder means no engine: there is no server to load.
+            if (path == null) return null;
             var server = InventorUtilities.LoadInventorServer(
                 "Autodesk Inventor iTestBridge",
                 path,
