@@ -7,7 +7,7 @@ Imports Microsoft.Extensions.Logging
 ''' Centralizes all diagnostic logging to the Configura Library Platform directory.
 ''' </summary>
 Friend Class ToolpakFileLogger
-    Implements ILogger
+    Implements ILogger, Velopack.Logging.IVelopackLogger
 
     ''' <summary>
     ''' The log lives in a fixed folder under the user's temp directory and is shared by every
@@ -51,6 +51,13 @@ Friend Class ToolpakFileLogger
 
             File.AppendAllText(LogFilePath, logLine & Environment.NewLine)
         End SyncLock
+    End Sub
+
+    ''' <summary>
+    ''' Velopack's own log lines go to the same file; its levels share the values of LogLevel.
+    ''' </summary>
+    Public Sub Log(logLevel As Velopack.Logging.VelopackLogLevel, message As String, ex As Exception) Implements Velopack.Logging.IVelopackLogger.Log
+        Log(CType(logLevel, LogLevel), New EventId(), message, ex, Function(s, e) s)
     End Sub
 
     ''' <summary>

@@ -1,7 +1,7 @@
 Imports System.IO
 Imports System.Diagnostics
 Imports Microsoft.Extensions.Logging
-Imports NuGet.Versioning
+Imports Velopack
 Imports System.Reflection
 Imports System.Windows.Forms
 

@@ -89,7 +89,7 @@ Public Module ToolpakUpdateService
                 Return ToolpakUpdateResult.NoUpdate
             End If
 
-            Dim updateManager As New UpdateManager(squirrelUrl, Nothing, New ToolpakFileLogger())
+            Dim updateManager As New UpdateManager(squirrelUrl, Nothing, Locators.VelopackLocator.CreateDefaultForPlatform(Nothing, New ToolpakFileLogger()))
             ' Running outside a Velopack install skips updates.
             If Not updateManager.IsInstalled Then
                 ToolpakFileLogger.LogRepair("Skipping update check because app is not installed.")

@@ -46,9 +46,9 @@ namespace AlneVo.My
             var ctx = global::ToolpakSetup.Shared.ToolpakSetupContext.CreateSelrilia();
 
             global::Velopack.VelopackApp.Build()
-                .WithFirstRun(v => global::ToolpakSetup.Shared.ToolpakSetupRunner.OnVelopackInstall(ctx, v))
-                .WithRestarted(v => global::ToolpakSetup.Shared.ToolpakSetupRunner.OnVelopackInstall(ctx, v))
-                .WithBeforeUninstallFastCallback(v => global::ToolpakSetup.Shared.ToolpakSetupRunner.OnUninstall(ctx, v))
+                .OnFirstRun(v => global::ToolpakSetup.Shared.ToolpakSetupRunner.OnVelopackInstall(ctx, v))
+                .OnRestarted(v => global::ToolpakSetup.Shared.ToolpakSetupRunner.OnVelopackInstall(ctx, v))
+                .OnBeforeUninstallFastCallback(v => global::ToolpakSetup.Shared.ToolpakSetupRunner.OnUninstall(ctx, v))
                 .Run();
 
             // Quick update-check mode (launched with /checkupdates)
