@@ -201,11 +201,12 @@ namespace FlexGridX
                     int start = Convert.ToInt32(values[0]);
                     int end = Convert.ToInt32(values[1]);
                     bool isAdding = Convert.ToBoolean(values[2]);
-                    // Inclusive at both ends.
+                    // Inclusive at both ends. Each removal takes the column at start, since the
+                    // ones after it move up by one.
                     for (int index = start; index <= end; index++)
                     {
                         if (isAdding) { Cols.Insert(index); }
-                        else { Cols.Remove(index); }
+                        else { Cols.Remove(start); }
                     }
                 };
                 ReversibleCommand column = ReversibleCommand.CreateCommand(command, command, oldValues, newValues, ReversibleCommandTypeEnum.Layout,
