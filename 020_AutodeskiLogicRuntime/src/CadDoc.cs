@@ -319,7 +319,7 @@ namespace Autodesk.iLogic.Runtime
             {
                 // Only an InventorServer is passed on; a null or other server object arrives as
                 // null.
-                ModelStateOperations.SetActiveModelStateName(this.m_doc, value, this.m_server as InventorServer, ModelStateCaller);
+                ModelStateOperations.SetActiveModelStateName(this.m_doc, value, this.InventorServerObject as InventorServer, ModelStateCaller);
             }
         }
     }

@@ -17,8 +17,8 @@ namespace Autodesk.iLogic.Runtime
         // Sizes of sheet defined in Inventor
         private static Dictionary<DrawingSheetSizeEnum, string> SizeNameTable = new Dictionary<DrawingSheetSizeEnum, string>()
         {
-            { DrawingSheetSizeEnum.kDefaultDrawingSheetSize, "Custom" },
             { DrawingSheetSizeEnum.kCustomDrawingSheetSize, "Custom" },
+            { DrawingSheetSizeEnum.kDefaultDrawingSheetSize, "Custom" },
             { DrawingSheetSizeEnum.kADrawingSheetSize, "A" },
             { DrawingSheetSizeEnum.kBDrawingSheetSize, "B" },
             { DrawingSheetSizeEnum.kCDrawingSheetSize, "C" },

@@ -25,7 +25,7 @@ namespace Autodesk.iLogic.Common.Utility
         public static int CompareToLogical(this string s, string value)
         {
             if (s == null) throw new ArgumentNullException("s");
-            return SafeNativeMethods.StrCmpLogicalW(s, value);
+            return NaturalStringCompare.StrCmpLogicalW(s, value);
         }
 
         /// <summary>
