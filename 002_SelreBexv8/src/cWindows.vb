@@ -163,3 +163,11 @@ As Boolean
         Return bm
     End Function
 End Class
+
+Public Class cWindows
+    Public Shared ReadOnly Property Is64BitOperatingSystem As Boolean
+        Get
+            Return Environment.Is64BitOperatingSystem
+        End Get
+    End Property
+End Class

@@ -11,6 +11,24 @@ Public Class PBDragButton
             Place_Default
             Place_NotOK
             Place_OK
+            None
+            NotPlaceable
+            Unplaced
+            Horizontal
+            PassVertical
+            both
+            NORMAL_COLOR = Place_Default
+            pbdDisabled = Place_Default
+            All = Place_Default
+            RED = Place_NotOK
+            No_Placement = Place_NotOK
+            pbNoPlacement = Place_NotOK
+            NonPlaceable = Place_NotOK
+            Unplaceable = Place_NotOK
+            GREEN = Place_OK
+            Yes_Placement = Place_OK
+            pbCanPlace = Place_OK
+            PanelInside = Place_OK
         End Enum
 
     'programmatically defined/dynamic variables [Not in Properties Window]
