@@ -36,5 +36,6 @@ Public Class Part011_ToolpakSetupSharedTests
         Assert.Equal(acad.Id, found.Id)
         Assert.True(ToolpakAcadProcess.ForceKillAcad(5000))
         Assert.False(ToolpakAcadProcess.IsAcadRunning(found))
+        Directory.Delete(Path.GetDirectoryName(acadExe), True)
     End Sub
 End Class
