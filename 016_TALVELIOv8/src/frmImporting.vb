@@ -6,7 +6,7 @@ Public Class frmImporting
         mDeclare.ImportPanelTypeIndex = -1
         ' ImportPanelTypeIndex at -1 means cancelled until Import or Cancel changes it, so closing
         ' with the title-bar button also sets mDeclare.Cancel in FormClosed.
-        If mImport.ImportPanelType = mImport.ImportPanelTypes.DPO Then
+        If mImport.ImportPanelType = mImport.ImportInfo.Xpress Then
             ' The arrays must be Nothing before the fill below. ReDim Preserve can only change the
             ' last bound of an existing array, so refilling one with a different column count
             ' would throw.

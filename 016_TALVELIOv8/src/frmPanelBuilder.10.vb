@@ -174,7 +174,7 @@ Partial Public Class frmPanelBuilder
                             Select Case cTile(intTileInside(x)).Type
                                 ' These inside tiles write no 3D component and take no component
                                 ' number.
-                                Case TDIPAD.TileTypes.NONE, TDIPAD.TileTypes.SingleGlazed_BK, TDIPAD.TileTypes.DoubleGlazed_BK
+                                Case TDIPAD.TileTypes.None_PT, TDIPAD.TileTypes.SingleGlazed_BK, TDIPAD.TileTypes.DoubleGlazed_BK
                                 Case Else
                                     intComp = intComp + 1
                                     WriteSymbol(intComp, StInc, ST & "In_Tile_" & intComp, Symbol3DName(intTileInside(x), CStr(PW_final), False, False), LC_3D, TileInsertionPoint_3D(PW_final, "0", Element_Z_InsertPoint(intTileInside(x))), AT)

@@ -2,7 +2,7 @@ Option Strict Off
 Option Explicit On
 Imports VB = Microsoft.VisualBasic
 Imports System.IO
-Imports TDIPAD
+Imports TALVELIO.v8.TDIPAD
 Imports System.Runtime.InteropServices
 
 Partial Public Class frmPanelBuilder
@@ -185,13 +185,13 @@ Partial Public Class frmPanelBuilder
         ' Any other panel height leaves LevelCount at 0, so no level rows are written and only the
         ' add-on row can be added.
         Select Case cPanel(0).pHeight
-            Case cBELROLIOPanel.PanelHeights.PH_29
+            Case cTDIPanel.PanelHeights.PH_29
                 LevelCount = 2
-            Case cBELROLIOPanel.PanelHeights.PH_42
+            Case cTDIPanel.PanelHeights.PH_42
                 LevelCount = 4
-            Case cBELROLIOPanel.PanelHeights.PH_51
+            Case cTDIPanel.PanelHeights.PH_51
                 LevelCount = 5
-            Case cBELROLIOPanel.PanelHeights.PH_66
+            Case cTDIPanel.PanelHeights.PH_66
                 LevelCount = 6
         End Select
         For i = 1 To LevelCount
@@ -218,11 +218,11 @@ Partial Public Class frmPanelBuilder
                         ' For these four types each empty level gets a "~" null row at position i
                         ' - 1. For other types level 1 gets no null row and later levels sit one
                         ' lower, at i - 2.
-                        If cPanel(0).Type = cBELROLIOPanel.PanelTypes.Flush_Panel_Wall Or cPanel(0).Type = cBELROLIOPanel.PanelTypes.Convertible_Panel_Wall Or cPanel(0).Type = cBELROLIOPanel.PanelTypes.Convertible_Panel_GlassInset Or cPanel(0).Type = cBELROLIOPanel.PanelTypes.Flush_Panel_GlassInset Then
+                        If cPanel(0).Type = cTDIPanel.PanelTypes.Flush_Panel_Wall Or cPanel(0).Type = cTDIPanel.PanelTypes.Convertible_Panel_Wall Or cPanel(0).Type = cTDIPanel.PanelTypes.Convertible_Panel_GlassInset Or cPanel(0).Type = cTDIPanel.PanelTypes.Flush_Panel_GlassInset Then
                             typeItem.LoadItemType(intTileInside(i), "~", "None", i - 1, 1, ConvertTileHeight_TH_STR(TheLevelHeight(i)), True, False, False)
                         End If
                     Else
-                        If cPanel(0).Type = cBELROLIOPanel.PanelTypes.Flush_Panel_Wall Or cPanel(0).Type = cBELROLIOPanel.PanelTypes.Convertible_Panel_Wall Or cPanel(0).Type = cBELROLIOPanel.PanelTypes.Convertible_Panel_GlassInset Or cPanel(0).Type = cBELROLIOPanel.PanelTypes.Flush_Panel_GlassInset Then
+                        If cPanel(0).Type = cTDIPanel.PanelTypes.Flush_Panel_Wall Or cPanel(0).Type = cTDIPanel.PanelTypes.Convertible_Panel_Wall Or cPanel(0).Type = cTDIPanel.PanelTypes.Convertible_Panel_GlassInset Or cPanel(0).Type = cTDIPanel.PanelTypes.Flush_Panel_GlassInset Then
                             typeItem.LoadItemType(intTileInside(i), "~", "None", i - 1, 1, ConvertTileHeight_TH_STR(TheLevelHeight(i)), True, False, False)
                         Else
                             typeItem.LoadItemType(intTileInside(i), "~", "None", i - 2, 1, ConvertTileHeight_TH_STR(TheLevelHeight(i)), True, False, False)
@@ -242,11 +242,11 @@ Partial Public Class frmPanelBuilder
                 Else
                     'Load Nulls
                     If i = 1 Then
-                        If cPanel(0).Type = cBELROLIOPanel.PanelTypes.Flush_Panel_Wall Or cPanel(0).Type = cBELROLIOPanel.PanelTypes.Convertible_Panel_Wall Or cPanel(0).Type = cBELROLIOPanel.PanelTypes.Convertible_Panel_GlassInset Or cPanel(0).Type = cBELROLIOPanel.PanelTypes.Flush_Panel_GlassInset Then
+                        If cPanel(0).Type = cTDIPanel.PanelTypes.Flush_Panel_Wall Or cPanel(0).Type = cTDIPanel.PanelTypes.Convertible_Panel_Wall Or cPanel(0).Type = cTDIPanel.PanelTypes.Convertible_Panel_GlassInset Or cPanel(0).Type = cTDIPanel.PanelTypes.Flush_Panel_GlassInset Then
                             typeItem.LoadItemType(intTileOutside(i), "~", "None", i - 1, 0, ConvertTileHeight_TH_STR(TheLevelHeight(i)), True, False, False)
                         End If
                     Else
-                        If cPanel(0).Type = cBELROLIOPanel.PanelTypes.Flush_Panel_Wall Or cPanel(0).Type = cBELROLIOPanel.PanelTypes.Convertible_Panel_Wall Or cPanel(0).Type = cBELROLIOPanel.PanelTypes.Convertible_Panel_GlassInset Or cPanel(0).Type = cBELROLIOPanel.PanelTypes.Flush_Panel_GlassInset Then
+                        If cPanel(0).Type = cTDIPanel.PanelTypes.Flush_Panel_Wall Or cPanel(0).Type = cTDIPanel.PanelTypes.Convertible_Panel_Wall Or cPanel(0).Type = cTDIPanel.PanelTypes.Convertible_Panel_GlassInset Or cPanel(0).Type = cTDIPanel.PanelTypes.Flush_Panel_GlassInset Then
                             typeItem.LoadItemType(intTileOutside(i), "~", "None", i - 1, 0, ConvertTileHeight_TH_STR(TheLevelHeight(i)), True, False, False)
                         Else
                             typeItem.LoadItemType(intTileOutside(i), "~", "None", i - 2, 0, ConvertTileHeight_TH_STR(TheLevelHeight(i)), True, False, False)
@@ -263,18 +263,18 @@ Partial Public Class frmPanelBuilder
     End Sub
     Private Function FindTheTopLevel() As Integer
         Select Case cPanel(0).pHeight
-            Case cBELROLIOPanel.PanelHeights.PH_29
+            Case cTDIPanel.PanelHeights.PH_29
                 FindTheTopLevel = 1
-            Case cBELROLIOPanel.PanelHeights.PH_42
+            Case cTDIPanel.PanelHeights.PH_42
                 FindTheTopLevel = 3
-            Case cBELROLIOPanel.PanelHeights.PH_51
+            Case cTDIPanel.PanelHeights.PH_51
                 FindTheTopLevel = 4
-            Case cBELROLIOPanel.PanelHeights.PH_66
+            Case cTDIPanel.PanelHeights.PH_66
                 FindTheTopLevel = 5
         End Select
         ' Flush and convertible panels sit one level higher. For example, a 42 height flush panel
         ' gives 4 and an elevated one gives 3. An unlisted height still gets the added one.
-        If Not cPanel(0).Type = cBELROLIOPanel.PanelTypes.Elevated_Panel_Wall And Not cPanel(0).Type = cBELROLIOPanel.PanelTypes.Elevated_Panel_GlassInset Then
+        If Not cPanel(0).Type = cTDIPanel.PanelTypes.Elevated_Panel_Wall And Not cPanel(0).Type = cTDIPanel.PanelTypes.Elevated_Panel_GlassInset Then
             'Add one..........because of the 1 inch floor drop........
             FindTheTopLevel += 1
         End If

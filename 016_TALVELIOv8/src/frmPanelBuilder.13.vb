@@ -77,7 +77,7 @@ Partial Public Class frmPanelBuilder
                     End If
                     ibottom += 1
                 End If
-                If cTile(i).PanelLocation = TDIPAD.PanelLocations.TwoSidedPanel Then
+                If cTile(i).PanelLocation = TDIPAD.PanelLocations.Panel2sides Then
                     strTopColorText(itop) = FindTileColorLabel(cTile(i).ButtonColor, i)
                     If strTopText = "" Then
                         strTopText = strTopColorText(itop)
@@ -241,7 +241,7 @@ Partial Public Class frmPanelBuilder
             ' stale cancel.
             If Cancel Then
                 IncompleteOptions(False, 0)
-                If cPanel(0).TopTrim = Topt.NoTrim Then
+                If cPanel(0).TopTrim = cTDIPanel.TopTrims.None Then
                     picTopTrimOption.Image = Nothing
                 Else
                     picTopTrimOption.Image = My.Resources.Incomplete
@@ -256,7 +256,7 @@ Partial Public Class frmPanelBuilder
 
         ' With no trim, the counters and level are cleared before AssignToptrimPartnumber runs, so
         ' the label then shows "None".
-        If cPanel(0).TopTrim = Topt.NoTrim Then
+        If cPanel(0).TopTrim = cTDIPanel.TopTrims.None Then
             With cPanel(0)
                 .TopTrimON_Counter = 0
                 .TopTrim_Gtable_Counter = 0
@@ -447,7 +447,7 @@ Partial Public Class frmPanelBuilder
         AssignToptrimPartnumber()
     End Sub
     Private Sub AssignToptrimPartnumber()
-        If cPanel(0).TopTrim <> Topt.NoTrim Then
+        If cPanel(0).TopTrim <> cTDIPanel.TopTrims.None Then
             If boolViewPartNumber Then
                 ' Special top trims are shown in red only when part numbers are displayed. The
                 ' description view is always black.
@@ -569,7 +569,7 @@ Partial Public Class frmPanelBuilder
     End Function
     Private Function IsConvertiblePanelFrame() As Boolean
         'only want this constraint for the frame inset panel 
-        If cPanel(0).Type = cBELROLIOPanel.PanelTypes.Convertible_Panel_Wall Or cPanel(0).Type = cBELROLIOPanel.PanelTypes.Convertible_Panel_GlassInset Then
+        If cPanel(0).Type = cTDIPanel.PanelTypes.Convertible_Panel_Wall Or cPanel(0).Type = cTDIPanel.PanelTypes.Convertible_Panel_GlassInset Then
             Return True
         End If
         Return False
@@ -588,7 +588,7 @@ Partial Public Class frmPanelBuilder
         ' A Boolean set to Nothing is False. Panel or tile types outside the lists below return
         ' False without any level check.
         CheckBaseFeedFascia = Nothing
-        If cPanel(0).Type = cBELROLIOPanel.PanelTypes.Flush_Panel_Wall Or cPanel(0).Type = cBELROLIOPanel.PanelTypes.Convertible_Panel_Wall Or cPanel(0).Type = cBELROLIOPanel.PanelTypes.Convertible_Panel_GlassInset Or cPanel(0).Type = cBELROLIOPanel.PanelTypes.Flush_Panel_GlassInset Then
+        If cPanel(0).Type = cTDIPanel.PanelTypes.Flush_Panel_Wall Or cPanel(0).Type = cTDIPanel.PanelTypes.Convertible_Panel_Wall Or cPanel(0).Type = cTDIPanel.PanelTypes.Convertible_Panel_GlassInset Or cPanel(0).Type = cTDIPanel.PanelTypes.Flush_Panel_GlassInset Then
             If cTile(index).Type = TDIPAD.TileTypes.FabricBaseFeed_UNELFB Or cTile(index).Type = TDIPAD.TileTypes.MetalBaseFeed_UNELMB Or cTile(index).Type = TDIPAD.TileTypes.FabricBaseFeed_UAELFB Or cTile(index).Type = TDIPAD.TileTypes.MetalBaseFeed_UAELMB Then
                 ' True only within 3 px of Tile_Level1 on either side. For example, if Tile_Level1
                 ' were 200, a Top from 197 to 203 would pass.

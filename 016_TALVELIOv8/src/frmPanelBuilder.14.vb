@@ -182,8 +182,8 @@ Partial Public Class frmPanelBuilder
                     Select Case cTile(I).Type
                         ' Base-feed 6-inch tiles skip the level rules below; CheckBaseFeedFascia
                         ' alone decides them.
-                        Case TDIPAD.TileTypes.FabricBaseFeed_UAELFB, TDIPAD.TileTypes.FabricBaseFeed_UAERFB, _
-                            TDIPAD.TileTypes.FabricBaseFeed_UAELFB, TDIPAD.TileTypes.MetalBaseFeed_UAERMB, TDIPAD.TileTypes.FabricBaseFeed_UAELFB, TDIPAD.TileTypes.MetalBaseFeed_UAELMB
+                        Case TDIPAD.TileTypes.FabricBaseFeed_UAELFB, TDIPAD.TileTypes.FabricBaseFeed_UNELFB, _
+                            TDIPAD.TileTypes.FabricBaseFeed_UAELFB, TDIPAD.TileTypes.MetalBaseFeed_UNELMB, TDIPAD.TileTypes.FabricBaseFeed_UAELFB, TDIPAD.TileTypes.MetalBaseFeed_UAELMB
                             Return CheckBaseFeedFascia(cTile(I).Top, I)
                         Case Else
                             'Check for the proper level.

@@ -2,9 +2,9 @@ Option Explicit On
 Imports DragButtonLib.v8.PBDragButton
 Imports System.Windows.Forms.ToolTip
 Imports SelreBex.v8.cComm
-Imports TDIPAD
-Imports TDIPAD.TileTypes
-Imports TDIPAD.StrecthSides
+Imports TALVELIO.v8.TDIPAD
+Imports TALVELIO.v8.TDIPAD.TileTypes
+Imports TALVELIO.v8.TDIPAD.StrecthSides
 
 Partial Public Class frmPanelBuilder
     Inherits System.Windows.Forms.Form
@@ -181,7 +181,7 @@ Partial Public Class frmPanelBuilder
                 .Index = PadIndex
                 .TileHeight = cTile(Index).TileHeight
                 .Level = cTile(Index).Level
-                .PanelLocation = PanelLocations.PanelInside
+                .PanelLocation = TDIPAD.PanelLocations.PanelInside
                 .Caption = cTile(Index).Caption
                 .VeritcalPosition = cTile(Index).VeritcalPosition
                 .StackOnLevel = cTile(Index).StackOnLevel
@@ -436,7 +436,7 @@ Partial Public Class frmPanelBuilder
                 End If
             Else
                 ' With Ctrl held, the cursor comes from InsertStatus instead of the option cursor.
-                Cursor = InsertStatus()
+                Cursor = InsertStatus(False)
             End If
         End If
     End Sub

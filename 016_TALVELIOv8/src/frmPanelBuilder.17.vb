@@ -513,7 +513,7 @@ Partial Public Class frmPanelBuilder
             lblToptrim.ContextMenuStrip = mnuPopupPanel
             picTopTrimOption.ContextMenuStrip = mnuPopupPanel
             ' Catalog view for the panel is available only when panel 0 has a top trim.
-            If cPanel(0).TopTrim = TDIPAD.TopTrimLevel.NoTopTrim Then
+            If cPanel(0).TopTrim = cTDIPanel.TopTrims.None Then
                 mnuCatalogView_Panel.Enabled = False
             Else
                 mnuCatalogView_Panel.Enabled = True

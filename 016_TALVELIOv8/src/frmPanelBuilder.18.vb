@@ -2,7 +2,7 @@ Option Explicit On
 
 Imports System.IO
 Imports SelreBex.v8
-Imports TALVELIO.v8.cBELROLIOPanel
+Imports TALVELIO.v8.cTDIPanel
 
 Partial Public Class frmPanelBuilder
     Inherits System.Windows.Forms.Form
@@ -447,7 +447,7 @@ Partial Public Class frmPanelBuilder
         If CatalogView = True Then
             If TopTrimOption = True Then
                 ' For a top trim of ToptrimNoColor the icon is left unchanged.
-                If cPanel(0).TopTrim <> cBELROLIOPanel.ToptrimTypes.ToptrimNoColor Then
+                If cPanel(0).TopTrim <> cTDIPanel.TopTrims.None Then
                     If cPanel(0).TopTrimON_Counter > 0 Then
                         If cPanel(0).TopTrimOptionComplete = True Then
                             picTopTrimOption.Image = My.Resources.Complete

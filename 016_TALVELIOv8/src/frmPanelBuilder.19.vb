@@ -546,7 +546,7 @@ Partial Public Class frmPanelBuilder
         ' Special items are offered only for the top trim menu and only when a trim is fitted.
         ' Remove is enabled only when the trim is already special.
         If TopTrimOption = True Then
-            If cPanel(0).TopTrim = TrimTypes.None Then
+            If cPanel(0).TopTrim = cTDIPanel.TopTrims.None Then
                 mnuCSpecial.Enabled = False
                 mnuCRemoveSpecial.Enabled = False
             Else

@@ -294,7 +294,7 @@ Partial Public Class frmPanelBuilder
             End While
             sw.Close() 'Close the File
 
-            If .TopTrim <> TopTrimTypes.none Then
+            If .TopTrim <> cTDIPanel.TopTrims.None Then
                 .TopTrimPartNumber = FindPartNumber_TopTrim(.TopTrim, "xx")
                 .TopTrimON_Counter = ONCount
                 .TopTrim_Gtable_Counter = gCount

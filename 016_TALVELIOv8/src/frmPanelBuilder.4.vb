@@ -1,7 +1,7 @@
 Imports C1.Win.C1Command
 Imports TALVELIO.v8.SharedEnumerations
 Imports TALVELIO.v8.TDI
-Imports TDIPAD
+Imports TALVELIO.v8.TDIPAD
 Imports TEKDB
 
 Partial Public Class frmPanelBuilder

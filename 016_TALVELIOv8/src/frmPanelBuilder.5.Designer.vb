@@ -736,35 +736,35 @@ Partial Class frmPanelBuilder
         Ex_Solid9.Complete = False
         Ex_Solid9.Imported = False
         Ex_Solid9.Index = CType(0, Short)
-        Ex_Solid9.InternationalPowerCutOut = LANBELIA.InternationalPowerCutOuts.None
+        Ex_Solid9.InternationalPowerCutOut = TDIPAD.InternationalPowerCutOuts.None
         Ex_Solid9.Level = CType(0, Short)
         Ex_Solid9.Location = New System.Drawing.Point(356, 46)
         Ex_Solid9.Margin = New System.Windows.Forms.Padding(5)
         Ex_Solid9.Name = "Ex_Solid9"
-        Ex_Solid9.PanelLocation = LANBELIA.PanelLocations.PanelOutside
+        Ex_Solid9.PanelLocation = TDIPAD.PanelLocations.PanelOutside
         Ex_Solid9.PartNumber = Nothing
         Ex_Solid9.Picture = Nothing
-        Ex_Solid9.Place_Type = LANBELIA.TileTypes.None_PT
+        Ex_Solid9.Place_Type = TDIPAD.TileTypes.None_PT
         Ex_Solid9.Placeable = DragButtonLib.v8.PBDragButton.PlacementConstants.None
         Ex_Solid9.Placed = False
         Ex_Solid9.PlacedLeft = 0
         Ex_Solid9.PlacedLevel = CType(0, Short)
-        Ex_Solid9.PlacedLocation = LANBELIA.PanelLocations.PanelOutside
+        Ex_Solid9.PlacedLocation = TDIPAD.PanelLocations.PanelOutside
         Ex_Solid9.PlacedTop = 0
-        Ex_Solid9.PowerCommHrOrientation = LANBELIA.PowerCommOrientations.N
-        Ex_Solid9.PowerCommOrientationFD = LANBELIA.PowerCommOrientationsFD.N
-        Ex_Solid9.PowerOutletConfiguration = LANBELIA.PowerOutletConfigurations.None
+        Ex_Solid9.PowerCommHrOrientation = TDIPAD.PowerCommOrientations.N
+        Ex_Solid9.PowerCommOrientationFD = TDIPAD.PowerCommOrientationsFD.N
+        Ex_Solid9.PowerOutletConfiguration = TDIPAD.PowerOutletConfigurations.None
         Ex_Solid9.Size = New System.Drawing.Size(154, 111)
         Ex_Solid9.StackOnLevel = CType(0, Short)
-        Ex_Solid9.StretchSide = LANBELIA.StrecthSides.N
+        Ex_Solid9.StretchSide = TDIPAD.StrecthSides.N
         Ex_Solid9.TabIndex = 140
         Ex_Solid9.Tag = "37"
         Ex_Solid9.TileBottom = 0
-        Ex_Solid9.TileHeight = LANBELIA.TileHeights.TH_37
-        Ex_Solid9.Type = LANBELIA.TileTypes.None_PT
+        Ex_Solid9.TileHeight = TDIPAD.TileHeights.TH_37
+        Ex_Solid9.Type = TDIPAD.TileTypes.None_PT
         Ex_Solid9.VeritcalPosition = 0
-        Ex_Solid9.VertPowerCommOrientation = LANBELIA.VertPowerCommOrientations.N
-        Ex_Solid9.WhiteboardTrayOption = LANBELIA.WhiteboardTrayOptions.N
+        Ex_Solid9.VertPowerCommOrientation = TDIPAD.VertPowerCommOrientations.N
+        Ex_Solid9.WhiteboardTrayOption = TDIPAD.WhiteboardTrayOptions.N
         '
         'Ex_Solid8
         '

@@ -80,7 +80,7 @@ Partial Public Class frmPanelBuilder
 
             ' The glass option is only read for this top trim, and a missing value falls back to
             ' "2".
-            If .TopTrim = cBELROLIOPanel.TopTrims.UYTT Then
+            If .TopTrim = cTDIPanel.TopTrims.UYTT Then
                 Dim zzString As String
                 zzString = cmm.INI_Read("Panels", "pTopTrimGlass", FilePath, "")
                 If zzString = "" Then
@@ -190,27 +190,27 @@ Partial Public Class frmPanelBuilder
                     ' type not listed here leaves the tabs unchanged.
                     Select Case cPanel(0).Type
 
-                        Case cBELROLIOPanel.PanelTypes.Elevated_Panel_Wall
+                        Case cTDIPanel.PanelTypes.Elevated_Panel_Wall
                             TABG_14.Checked = True
                             Tab_Page14.SelectedTab = tbUNPER
 
-                        Case cBELROLIOPanel.PanelTypes.Convertible_Panel_Wall
+                        Case cTDIPanel.PanelTypes.Convertible_Panel_Wall
                             TABG_14.Checked = True
                             Tab_Page14.SelectedTab = tbUNPC
 
-                        Case cBELROLIOPanel.PanelTypes.Flush_Panel_Wall
+                        Case cTDIPanel.PanelTypes.Flush_Panel_Wall
                             TABG_14.Checked = True
                             Tab_Page14.SelectedTab = tbUNPFR
 
-                        Case cBELROLIOPanel.PanelTypes.Convertible_Panel_GlassInset
+                        Case cTDIPanel.PanelTypes.Convertible_Panel_GlassInset
                             TabG_9.Checked = True
                             Tab_Page9.SelectedTab = tbUYPCR
 
-                        Case cBELROLIOPanel.PanelTypes.Elevated_Panel_GlassInset
+                        Case cTDIPanel.PanelTypes.Elevated_Panel_GlassInset
                             TabG_9.Checked = True
                             Tab_Page9.SelectedTab = tbUYPER
 
-                        Case cBELROLIOPanel.PanelTypes.Flush_Panel_GlassInset
+                        Case cTDIPanel.PanelTypes.Flush_Panel_GlassInset
                             TabG_9.Checked = True
                             Tab_Page9.SelectedTab = tbUYPFR
                     End Select
@@ -225,17 +225,17 @@ Partial Public Class frmPanelBuilder
                     ' Each supported add-on height maps to a fixed slot, 0 to 5. Any other height
                     ' gets no add-on info.
                     Select Case cPanel(pCount).pHeight
-                        Case cBELROLIOPanel.PanelHeights.PH_9
+                        Case cTDIPanel.PanelHeights.PH_9
                             Call SetAddOnInfo(0, pCount)
-                        Case cBELROLIOPanel.PanelHeights.PH_13
+                        Case cTDIPanel.PanelHeights.PH_13
                             Call SetAddOnInfo(1, pCount)
-                        Case cBELROLIOPanel.PanelHeights.PH_15
+                        Case cTDIPanel.PanelHeights.PH_15
                             Call SetAddOnInfo(2, pCount)
-                        Case cBELROLIOPanel.PanelHeights.PH_22
+                        Case cTDIPanel.PanelHeights.PH_22
                             Call SetAddOnInfo(3, pCount)
-                        Case cBELROLIOPanel.PanelHeights.PH_24
+                        Case cTDIPanel.PanelHeights.PH_24
                             Call SetAddOnInfo(4, pCount)
-                        Case cBELROLIOPanel.PanelHeights.PH_37
+                        Case cTDIPanel.PanelHeights.PH_37
                             Call SetAddOnInfo(5, pCount)
                     End Select
 

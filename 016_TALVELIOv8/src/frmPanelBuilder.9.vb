@@ -231,7 +231,7 @@ Partial Public Class frmPanelBuilder
                 If .Placed Then
                     ' Tiles of type NoGlass, SingleGlazed_BK or DoubleGlazed_BK are placed but add
                     ' no 3D component.
-                    If .Type <> TDIPAD.TileTypes.NoGlass And .Type <> TDIPAD.TileTypes.SingleGlazed_BK And .Type <> TDIPAD.TileTypes.DoubleGlazed_BK Then
+                    If .Type <> TDIPAD.TileTypes.None_PT And .Type <> TDIPAD.TileTypes.SingleGlazed_BK And .Type <> TDIPAD.TileTypes.DoubleGlazed_BK Then
                         MK_Count = MK_Count + 1                         '---If the Tile is actually Placed then Add 1 to the Master Count of Components
                     End If
                 End If
@@ -554,7 +554,7 @@ Partial Public Class frmPanelBuilder
         strType4 = ""
 
         ' Tags for attributes 11 to 14 stay empty when panel 0 has no type.
-        If mDeclare.cPanel(0).Type <> cTDIPanel.PanelTypesNew.NoType Then
+        If mDeclare.cPanel(0).Type <> cTDIPanel.PanelTypes.PT_None Then
             strType1 = "TDI1"
             strType2 = "TDI2"
             strType3 = "TDI3"

@@ -98,7 +98,7 @@ Partial Public Class frmPanelBuilder
             With cPanel(0)
                 ' The top trim item always follows the type items so it sits on top of the stack.
                 ' An extra level is added when StackOnCount is above zero.
-                If Not .TopTrim = TDIPanel.TopTrimTypes.none Then
+                If Not .TopTrim = cTDIPanel.TopTrims.None Then
 
                     PrintLine(fileNumber, "IT=ITEM")
                     PrintLine(fileNumber, "ITP=" & FindPartNumber_Full(.TopTrimPartNumber, CStr(theWidth)))
@@ -247,7 +247,7 @@ Partial Public Class frmPanelBuilder
 
     Private Sub SaveTopTrimSif(theWidth As Double, fileNumber As Integer, tag4 As String)
         With cPanel(0)
-            If Not .TopTrim = TDIPanel.TopTrimTypes.none Then
+            If Not .TopTrim = cTDIPanel.TopTrims.None Then
                 Dim tempPartnumber As String = FindPartNumber_Full(.TopTrimPartNumber, CStr(theWidth))
                 Cursor = Cursors.WaitCursor
                 If .SpecialTopTrim.special Then

@@ -19,7 +19,7 @@ Module mDeclare
     Public Tile_Level5 As Integer
     Public Tile_Level6 As Integer
 
-    Public cPanel() As cBELROLIOPanel
+    Public cPanel() As cTDIPanel
     ''' <summary>
     ''' cTile is Nothing until it is sized with ReDim, so the tile dialogs fail if they open before
     ''' that.
