@@ -1,5 +1,6 @@
 Option Explicit On
 Option Strict Off
+Imports PBComm = SelreBex
 
 ''' <summary>
 ''' The bitmap is looked up as an embedded resource named relative to PBProject's namespace.
@@ -237,7 +238,7 @@ Public Class PBProject
 
         Try
             Call MkDir(ProjectPath) ' create directory project
-            Call MkDir(ProjectPath + "\3DSYM ") ' create subdirectory 3dsym
+            Call MkDir(ProjectPath + "\3DSYM") ' create subdirectory 3dsym
             Call MkDir(ProjectPath + "\DRAWINGS") ' create subdirectory drawing
             Call MkDir(ProjectPath + "\SIFFILES") ' create subdirectory 
 
@@ -484,7 +485,7 @@ Public Class PBProject
 
             If CheckTheProjectFolders(strProjectPath) Then
 
-                intPosition = InStrRev(strProjectPath, "\")
+                intPosition = InStrRev(strProjectPath, IO.Path.DirectorySeparatorChar)
                 strProjectName = Mid(strProjectPath, intPosition + 1)
                 ' InStrRev is 1-based, so Substring(0, intPosition - 1) keeps everything before
                 ' the last backslash. For example, "C:\Jobs\A.prj" gives position 8, name "A.prj"

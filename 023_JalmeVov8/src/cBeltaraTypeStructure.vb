@@ -75,3 +75,12 @@ Public Class cBeltaraTypeStructure
 	Sub New(SL As Integer, SL_T As Integer, SL_A As Integer)
 	End Sub
 End Class
+''' <summary>
+''' The panel builders name the type structure cTekTypeStructure.
+''' </summary>
+Public Class cTekTypeStructure
+	Inherits cBeltaraTypeStructure
+	Sub New(SL As Integer, SL_T As Integer, SL_A As Integer)
+		MyBase.New(SL, SL_T, SL_A)
+	End Sub
+End Class

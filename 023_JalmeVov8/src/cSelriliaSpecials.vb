@@ -6,6 +6,14 @@ Public Class cSelriliaSpecials
 		TopTrim
 		AltosFramePackage
 	End Enum
+	Enum TekSpecialItems
+		None
+		tsi_Tile
+		Panel
+		Panel_TopTrim
+		tsi_PanelHeight = Panel
+		tsi_TopTrim = Panel_TopTrim
+	End Enum
 	Structure BeltaraSpecials
 		Dim special As Boolean
 		Dim sWidth As String
@@ -30,6 +38,10 @@ Public Class cSelriliaSpecials
 		' Overwrites the shared catalog on every call; leaving PBCat out sets it to an empty
 		' string.
 		Catalog = PBCat
+		' The dialog starts from the caller's values, so Cancel hands them back unchanged and the
+		' width prompt compares against the width passed in.
+		specialSpecial = sp : specialWidth = sw : specialListPrice = slist : specialPartDescription = sPD
+		specialSIFNote = sSif : specialReportNote = sReport : specialPartnumber = sPn
 		Dim beltaraSPForm = New frmSpecials
         ' IsNumeric rejects Nothing and text like "abc", so either opens the dialog with width 0.
         beltaraSPForm.txtWidth.Text = IIf(Not IsNumeric(sw), "0", sw)

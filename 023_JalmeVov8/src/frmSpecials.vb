@@ -66,18 +66,6 @@ Public Class frmSpecials
         cSelriliaSpecials.specialSpecial = True
     End Sub
 
-    Private Sub frmSpecials_Load(sender As Object, e As System.EventArgs) Handles Me.Load
-        ' The shared special values are cleared on every load, so a closed form leaves either
-        ' fresh entries or empty ones.
-        cSelriliaSpecials.specialWidth = vbNullString
-        cSelriliaSpecials.specialPartnumber = vbNullString
-        cSelriliaSpecials.specialListPrice = vbNullString
-        cSelriliaSpecials.specialPartDescription = vbNullString
-        cSelriliaSpecials.specialSIFNote = vbNullString
-        cSelriliaSpecials.specialReportNote = vbNullString
-        cSelriliaSpecials.specialSpecial = False
-    End Sub
-
     Private Sub txtWidth_KeyPress(sender As Object, e As System.Windows.Forms.KeyPressEventArgs) _
                                   Handles txtWidth.KeyPress, txtListPrice.KeyPress
         ' Chr(8) is backspace and is let through so typed digits can still be erased.
