@@ -107,6 +107,7 @@ namespace RceBrokerUtils
             // text before the percentage or the whole line.
             var progress = e.UserState.ToString();
             Progress = progress;
+#if WPF
             if (RceBroker.ProgressBarExists && System.Windows.Application.Current.Dispatcher != null)
             {
                 // The label update is marshalled to the UI thread; it reads Progress at that
@@ -119,6 +120,7 @@ namespace RceBrokerUtils
                     }
                 }));
             }
+#endif
         }
         public BrokerResult Result
         {

@@ -59,7 +59,7 @@ namespace RceBrokerUtils
         }
         private string[] _commandLine;
 
-        protected BrokerProcess(string[] commandLine)
+        protected BrokerProcess(params string[] commandLine)
         {
             CommandLine = commandLine;
         }
@@ -118,6 +118,7 @@ namespace RceBrokerUtils
         /// </summary>
         public override BrokerResult OnExit(ErrorCollection errors)
         {
+#if WPF
             if (!RceBroker.ProgressBarExists || RceBroker.RCEProgressBar == null)
             {
                 return BrokerResult.Empty;
@@ -130,6 +131,7 @@ namespace RceBrokerUtils
                        RceBroker.RCEProgressBar.Hide();
                    }));
             }
+#endif
 
             return BrokerResult.Empty;
         }

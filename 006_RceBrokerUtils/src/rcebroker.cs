@@ -11,11 +11,13 @@ namespace RceBrokerUtils
 {
     public static partial class RceBroker
     {
+#if WPF
         /// <summary>
         /// Created lazily by RCEProgressBar and set back to null by CloseProgressBar.
         /// ProgressBarExists tests it without creating a window.
         /// </summary>
         private static RceBrokerProgressBar _progressBar;
+#endif
         /// <summary>
         /// Set once by ExtractRevitVersions. It stays null, and is retried, while no version file
         /// has been produced.
@@ -305,6 +307,7 @@ namespace RceBrokerUtils
         }
         public static bool ProgressBarVisible { get; set; }
         public static bool CloseProgressBarForBrokerTaskComplete { get; set; }
+#if WPF
         /// <summary>
         /// Creates the window on first access, so reading this property always yields a window.
         /// </summary>
@@ -348,9 +351,11 @@ namespace RceBrokerUtils
 
             return ret;
         }
+#endif
 
         public static bool IsCancelled { get; set; }
 
+#if WPF
         public static void CloseProgressBar()
         {
             if (_progressBar != null)
@@ -430,6 +435,7 @@ namespace RceBrokerUtils
 
             }
         }
+#endif
 
         /// <summary>
         /// The job is started before the progress bar is shown. On the UI thread,
@@ -442,6 +448,7 @@ namespace RceBrokerUtils
             listBroker.Add(new BrokerInitProcess());
             listBroker.Add(new BrokerTranslateProcess(fileName, atfFile, viewId));
 
+#if WPF
             if (System.Windows.Application.Current.Dispatcher != null)
             {
                 System.Windows.Application.Current.Dispatcher.BeginInvoke(new Action(() =>
@@ -450,11 +457,14 @@ namespace RceBrokerUtils
                     RCEProgressBar.WorkLabel = fileName;
                 }));
             }
+#endif
 
             BackgroundBroker broker = new BackgroundBroker(listBroker);
             broker.RunWorkerAsync();
 
+#if WPF
             RceBroker.DisplayProgressBar(RceBroker.ProgressBarVisible);
+#endif
 
             if (!blocking)
                 return null;
@@ -471,6 +481,7 @@ namespace RceBrokerUtils
             listBroker.Add(new BrokerInitProcess());
             listBroker.Add(new BrokerUpdateProcess(fileName, atfFile, snapshotFile, viewId));
 
+#if WPF
             if (System.Windows.Application.Current.Dispatcher != null)
             {
                 System.Windows.Application.Current.Dispatcher.BeginInvoke(new Action(() =>
@@ -479,11 +490,14 @@ namespace RceBrokerUtils
                     RCEProgressBar.WorkLabel = fileName;
                 }));
             }
+#endif
 
             BackgroundBroker broker = new BackgroundBroker(listBroker);
             broker.RunWorkerAsync();
 
+#if WPF
             RceBroker.DisplayProgressBar(RceBroker.ProgressBarVisible);
+#endif
 
             if (!blocking)
                 return null;
