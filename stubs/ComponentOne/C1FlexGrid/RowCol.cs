@@ -26,11 +26,7 @@ namespace C1.Win.C1FlexGrid
         /// <summary>Cell values of the row, kept by column so that they follow column moves.</summary>
         internal readonly Dictionary<Column, object> Values = new Dictionary<Column, object>();
 
-        public object this[string colName]
-        {
-            get { return Owner.Grid.GetData(Index, colName); }
-            set { Owner.Grid.SetData(Index, Owner.Grid.Cols[colName].Index, value); }
-        }
+        public object this[string colName] => Owner.Grid.GetData(Index, colName);
     }
 
     public class Column : RowCol
