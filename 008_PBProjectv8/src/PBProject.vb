@@ -578,16 +578,15 @@ Public Class PBProject
                 Dim strImageName As String = Me.SIFFiles_Dir & "\" & strFileName & ".Jpeg"
                 Dim bmp2 As Image
                 If IO.File.Exists(strImageName) Then
-                    bmp2 = Image.FromFile(strImageName)
+                    bmp2 = Image.FromStream(New IO.MemoryStream(IO.File.ReadAllBytes(strImageName)))
                 Else
                     bmp2 = Nothing
                 End If
                 If bmp2 Is Nothing Then
                     Me.bmpPanelType = Nothing
                 Else
-                    ' Image.FromFile keeps the file open until the image is disposed, so it is
-                    ' copied into a new Bitmap and the source disposed at once, letting the .Jpeg
-                    ' file be replaced while it is being previewed.
+                    ' The image is read from the file's bytes (a path with "\" reaches GDI+ only
+                    ' through .NET's file calls), copied into a new Bitmap and the source disposed.
                     Me.bmpPanelType = New Bitmap(bmp2.Width, bmp2.Height)
                     Dim g2 As Graphics = Graphics.FromImage(bmpPanelType)
                     g2.SmoothingMode = Drawing2D.SmoothingMode.None
