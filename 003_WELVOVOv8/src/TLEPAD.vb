@@ -183,6 +183,15 @@ Partial Public Class TLEPAD
         [Monolithic_Acoustic_Power] = 63
         [Monolithic_Acoustic_Power_CW] = 64
         [Whiteboard_CW] = 71
+        [NA] = 72
+        [ImageOnly] = 73
+        [Acoustic_GeneralNote] = 74
+        [Acoustic_KeyNote] = 75
+        [ClothHanger_SG] = 76
+        [StickyNote_CW] = 77
+    End Enum
+    Public Enum TileOutsideTypes
+        Acoustic = TileTypes.Acoustic
     End Enum
     Public Enum TilePatterns
         SquareSolo = 201 '1 Element  '1 pattern: 1 element

@@ -16,6 +16,7 @@ Public Class cTLEPanel
         U = 2
         E = 3
         X = 5
+        D = 4
         None = 0
     End Enum
     ''' <summary>
@@ -44,6 +45,7 @@ Public Class cTLEPanel
         PH_81 = 225
         PH_90 = 252
         PH_96 = 270
+        PHA_60 = 180
     End Enum
 
     ''' <summary>
@@ -58,6 +60,11 @@ Public Class cTLEPanel
         Door = 4
         Non_Symmetric = 5
         Symmetric = 6
+        None = PT_None
+        Raceway = 7
+        AddOn = 8
+        SymmetricRail = 31
+        NON_SymmetricRail = 32
     End Enum
     Public Enum DoorHandles
         Ball = 1

@@ -166,7 +166,7 @@ Partial Public Class frmPanelBuilder
                 iTakeCount = iTakeCount + 1
             End If
         Next i
-        If cPanel(0).TopTrim <> TLEPAD.TopTrims.NoTrim Then
+        If cPanel(0).TopTrim <> cTLEPanel.PanelTopTrim.N Then
             iTakeCount = iTakeCount + 1
         End If
         Component2D = iTakeCount
@@ -189,7 +189,7 @@ Partial Public Class frmPanelBuilder
                 j = j + .StackOnCount
             End If
             'toptrim
-            If cPanel(0).TopTrim <> TLEPAD.TopTrims.NoTrim Then
+            If cPanel(0).TopTrim <> cTLEPanel.PanelTopTrim.N Then
                 j = j + 1
             End If
         End With

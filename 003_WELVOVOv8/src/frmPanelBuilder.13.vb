@@ -147,7 +147,7 @@ Partial Public Class frmPanelBuilder
         Next
 
         'TOP TRIM
-        If cPanel(0).TopTrim <> TLEPAD.TopTrims.TopTrim_None Then
+        If cPanel(0).TopTrim <> cTLEPanel.PanelTopTrim.N Then
             i = i + 1
             s = s + 1
             PrintLine(1, "")

@@ -533,7 +533,6 @@ Partial Class frmPanelBuilder
         Me.c1dtpProperties.Text = "Properties"
         Me.PanelPropertyGrid.BackColor = System.Drawing.Color.LightSteelBlue
         Me.PanelPropertyGrid.CommandsDisabledLinkColor = System.Drawing.Color.FromArgb(CType(CType(128, Byte), Integer), CType(CType(128, Byte), Integer), CType(CType(255, Byte), Integer))
-        Me.PanelPropertyGrid.DisabledItemForeColor = System.Drawing.Color.FromArgb(CType(CType(127, Byte), Integer), CType(CType(0, Byte), Integer), CType(CType(0, Byte), Integer), CType(CType(1, Byte), Integer))
         Me.PanelPropertyGrid.Dock = System.Windows.Forms.DockStyle.Fill
         Me.PanelPropertyGrid.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.PanelPropertyGrid.LineColor = System.Drawing.SystemColors.ButtonFace
@@ -546,7 +545,6 @@ Partial Class frmPanelBuilder
         Me.PanelPropertyGrid.ViewForeColor = System.Drawing.Color.FromArgb(CType(CType(0, Byte), Integer), CType(CType(0, Byte), Integer), CType(CType(1, Byte), Integer))
         Me.ElementPropertyGrid.BackColor = System.Drawing.Color.LightSteelBlue
         Me.ElementPropertyGrid.CommandsDisabledLinkColor = System.Drawing.Color.FromArgb(CType(CType(128, Byte), Integer), CType(CType(128, Byte), Integer), CType(CType(255, Byte), Integer))
-        Me.ElementPropertyGrid.DisabledItemForeColor = System.Drawing.Color.FromArgb(CType(CType(127, Byte), Integer), CType(CType(0, Byte), Integer), CType(CType(0, Byte), Integer), CType(CType(1, Byte), Integer))
         Me.ElementPropertyGrid.Dock = System.Windows.Forms.DockStyle.Fill
         Me.ElementPropertyGrid.Font = New System.Drawing.Font("Arial", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.ElementPropertyGrid.LineColor = System.Drawing.SystemColors.ButtonFace
@@ -559,7 +557,6 @@ Partial Class frmPanelBuilder
         Me.ElementPropertyGrid.ViewForeColor = System.Drawing.Color.FromArgb(CType(CType(0, Byte), Integer), CType(CType(0, Byte), Integer), CType(CType(1, Byte), Integer))
         Me.ToptrimPropertyGrid.BackColor = System.Drawing.Color.LightSteelBlue
         Me.ToptrimPropertyGrid.CommandsDisabledLinkColor = System.Drawing.Color.FromArgb(CType(CType(128, Byte), Integer), CType(CType(128, Byte), Integer), CType(CType(255, Byte), Integer))
-        Me.ToptrimPropertyGrid.DisabledItemForeColor = System.Drawing.Color.FromArgb(CType(CType(127, Byte), Integer), CType(CType(0, Byte), Integer), CType(CType(0, Byte), Integer), CType(CType(1, Byte), Integer))
         Me.ToptrimPropertyGrid.Dock = System.Windows.Forms.DockStyle.Fill
         Me.ToptrimPropertyGrid.Font = New System.Drawing.Font("Arial", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.ToptrimPropertyGrid.LineColor = System.Drawing.SystemColors.ButtonFace

@@ -40,7 +40,7 @@ Partial Public Class frmPanelBuilder
             If Outsidepanel(0).Visible = False Then Exit Sub
         Else
             'To create new toptrim to panels when panel is added.
-            If cPanel(0).TopTrim = PanelTopTrim.TT_NONE Then
+            If cPanel(0).TopTrim = PanelTopTrim.N Then
                 ' A newly added panel without a top trim gets top trim P by default.
                 cPanel(0).TopTrim = PanelTopTrim.P
             End If
@@ -102,7 +102,7 @@ Partial Public Class frmPanelBuilder
         ' The top trim part number is recomputed after the dialog because the dialog may have
         ' changed the top trim.
         cPanel(0).TopTrimPartNumber = FindPartNumber_TopTrim(cPanel(0).TopTrim, cPanel(0).SpecialTopTrim.sWidth)
-        If cPanel(0).TopTrim = PanelTopTrim.TT_NONE Then
+        If cPanel(0).TopTrim = PanelTopTrim.N Then
             ClearTopTrimSpecials()
         End If
         cPanel(0).TFR = LN_Value_TFR(0)
@@ -148,7 +148,7 @@ Partial Public Class frmPanelBuilder
 
             If frame = False Then
 
-                If cPanel(0).TopTrim = PanelTopTrim.TT_NONE Then
+                If cPanel(0).TopTrim = PanelTopTrim.N Then
                     ClearFrameOptions(True, False)
                     picTopTrimOption.Image = Nothing
                 Else
@@ -430,9 +430,9 @@ Partial Public Class frmPanelBuilder
     End Sub
 
 
-    Public Sub SnapTileIntoPlace(ByVal Index As Integer, ByVal TileLocation As PanelLocations)
+    Public Sub SnapTileIntoPlace(ByVal Index As Integer, ByVal TileLocation As TLEPAD.PanelLocations)
         With cTile(Index)
-            If TileLocation = PanelLocations.PanelInside Then
+            If TileLocation = TLEPAD.PanelLocations.PanelInside Then
                 Select Case .Level
                     Case 0
                         If .Type = BaseBoard Or .Type = BaseBoard_Corridor Then
@@ -464,7 +464,7 @@ Partial Public Class frmPanelBuilder
                         .Top = Tile_Level6
                     Case Else
                 End Select
-            ElseIf TileLocation = PanelLocations.PanelOutside Then
+            ElseIf TileLocation = TLEPAD.PanelLocations.PanelOutside Then
 
                 Select Case .Level
                     Case 0
@@ -537,7 +537,7 @@ Partial Public Class frmPanelBuilder
     Private Sub CanNotPlace(ByVal Index As Integer)
         ' A tile that cannot be placed is reset to level 0 on both sides of the panel.
         cTile(Index).Placeable = PlacementConstants.No_Placement
-        cTile(Index).PanelLocation = PanelLocations.Panel2sides
+        cTile(Index).PanelLocation = TLEPAD.PanelLocations.Panel2sides
         cTile(Index).Level = 0
         With StatusBar
             .Items(2).Text = ""

@@ -1,3 +1,4 @@
+Imports WELVOVO.v8.cTLEPanel
 Imports WELVOVO.v8.Manager
 Imports WELVOVO.v8.TLEPAD
 

@@ -1,4 +1,4 @@
-Imports TLEPAD
+Imports WELVOVO.v8.TLEPAD
 
 Partial Public Class frmPanelBuilder
     Inherits System.Windows.Forms.Form

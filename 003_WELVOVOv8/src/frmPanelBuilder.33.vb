@@ -297,7 +297,7 @@ Partial Public Class frmPanelBuilder
                                 If cPanel(0).TopTrimON_Counter = 0 Then
                                     ' Top trim is flagged incomplete only when the panel has a top
                                     ' trim.
-                                    If Not cPanel(0).TopTrim = TopTrimTypes.None Then
+                                    If Not cPanel(0).TopTrim = cTLEPanel.PanelTopTrim.N Then
                                         IncompleteOptions(False, 0)
                                     End If
                                 End If

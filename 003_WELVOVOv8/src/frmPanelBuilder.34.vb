@@ -368,7 +368,7 @@ Partial Public Class frmPanelBuilder
 
 
                 ' With no top trim, the counters are left as they were and the picture is cleared.
-                If cPanel(0).TopTrim <> eTopTrim.NONE_ Then
+                If cPanel(0).TopTrim <> cTLEPanel.PanelTopTrim.N Then
                     cPanel(0).TopTrimPartNumber = FindPartNumber_TopTrim(cPanel(0).TopTrim, "xx")
                     cPanel(0).TopTrimON_Counter = TopTrimONCount
                     cPanel(0).TopTrim_Gtable_Counter = TopTrimGCount

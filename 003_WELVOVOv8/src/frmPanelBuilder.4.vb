@@ -15,7 +15,7 @@ Partial Public Class frmPanelBuilder
 
             Me.Text = "ProjectPanel for Selrilia " & strmacro & " Leverage - Panel Builder [" & strTheProjectName & " - " & strPanelTypeName & ".pty]"
 
-            If cPanel(0).TopTrim = TopTrimTypes.NoTrim Then picTopTrimOption.Image = Nothing
+            If cPanel(0).TopTrim = cTLEPanel.PanelTopTrim.N Then picTopTrimOption.Image = Nothing
             If PrintPreview = True Then
                 ' The print window reports closing through this INI key, and the form is shown
                 ' again when it does.
@@ -225,7 +225,7 @@ Partial Public Class frmPanelBuilder
             Dim cT As TLEPAD
 
             Index = -1
-            If cPanel(0).TopTrimON_Counter > 0 And cPanel(0).TopTrim <> TopTrimTypes.NoTrim Then
+            If cPanel(0).TopTrimON_Counter > 0 And cPanel(0).TopTrim <> cTLEPanel.PanelTopTrim.N Then
                 Index = Index + 1
                 ' ReDim Preserve resizes the array to exactly m+1 entries, so any entry above m is
                 ' dropped. The six inner arrays are grown together so their indexes stay aligned.

@@ -1,3 +1,4 @@
+Imports SelreBex.v8.cComm
 Imports System.IO
 Imports System.Configuration
 Imports DragButtonLib.v8

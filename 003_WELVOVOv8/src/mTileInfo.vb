@@ -398,10 +398,10 @@ Module mTileInfo
         TileOptionDescriptionToolTip = PartDescription
     End Function
 
-    Public Function ConvertTileLocation_Str(ByVal tl As PanelLocations) As String
+    Public Function ConvertTileLocation_Str(ByVal tl As TLEPAD.PanelLocations) As String
 
         ' Every location other than PanelInside, including Panel2sides, reports "Out".
-        If tl = PanelLocations.PanelInside Then
+        If tl = TLEPAD.PanelLocations.PanelInside Then
             ConvertTileLocation_Str = "In"
         Else
             ConvertTileLocation_Str = "Out"
@@ -614,14 +614,14 @@ Module mTileInfo
             .Left = 32000
             .Top = 32000
             .Level = -1
-            .PanelLocation = PanelLocations.Panel2sides
+            .PanelLocation = TLEPAD.PanelLocations.Panel2sides
             .PartNumber = ""
             .Picture = Nothing
             .PlacedLeft = 32000
             .PlacedTop = 32000
             .PlacedLevel = -1
 
-            .PlacedLocation = PanelLocations.Panel2sides
+            .PlacedLocation = TLEPAD.PanelLocations.Panel2sides
             .Place_Type = TileTypes.None_PT
 
             .Placeable = PlacementConstants.pbdDisabled
