@@ -217,6 +217,11 @@ namespace Autodesk.AutoCAD.DatabaseServices
             if (v is float fl) { sb.Append(fl.ToString("R", CultureInfo.InvariantCulture)); return; }
             if (t.IsPrimitive || t.IsEnum || v is decimal) { sb.Append(Convert.ToString(t.IsEnum ? Convert.ChangeType(v, Enum.GetUnderlyingType(t)) : v, CultureInfo.InvariantCulture)); return; }
             if (v is DBObject dbo && dbo.Db != null && dbo.H != 0) { sb.Append('@').Append(dbo.H); return; }
+            if (v is IDictionary dict && t.IsGenericType)
+            {
+                var ga = t.GetGenericArguments();
+                sb.Append("%["); foreach (DictionaryEntry e in dict) { Write(sb, e.Key, ga[0]); sb.Append(' '); Write(sb, e.Value, ga[1]); sb.Append(' '); } sb.Append(']'); return;
+            }
             if (v is IList list && (t.IsArray || t.IsGenericType))
             {
                 var et = t.IsArray ? t.GetElementType() : t.GetGenericArguments()[0];
@@ -258,6 +263,16 @@ namespace Autodesk.AutoCAD.DatabaseServices
                 long h = long.Parse(s.Substring(st, i - st)); var db = owner as Database ?? (owner as DBObject)?.Db;
                 pending.Add(() => later?.Invoke(((owner as DBObject)?.Db ?? owner as Database).Resolve(h)));
                 return null;
+            }
+            if (c == '%')
+            {
+                i += 2; var ga = type.GetGenericArguments(); var dict = (IDictionary)Activator.CreateInstance(type);
+                while (true)
+                {
+                    Skip(s, ref i); if (s[i] == ']') { i++; break; }
+                    var k = Parse(s, ref i, ga[0], owner, pending, null); var v = Parse(s, ref i, ga[1], owner, pending, null); dict[k] = v;
+                }
+                return dict;
             }
             if (c == '[')
             {

@@ -509,8 +509,13 @@ namespace Autodesk.AutoCAD.EditorInput
                 double d;
                 if (angle) { try { d = Converter.StringToAngle(s); } catch { d = double.NaN; } }
                 else { try { d = Converter.StringToDistance(s); } catch { d = double.NaN; } }
-                if (double.IsNaN(d) && basePoint.HasValue && TryPoint(s, basePoint.Value, out var p))
-                    d = angle ? (p - basePoint.Value).AngleOnPlane(new Plane()) : basePoint.Value.DistanceTo(p);
+                if (double.IsNaN(d) && TryPoint(s, LastPoint, out var p))
+                {
+                    // a point without a base point: the answer is measured from it to a second point
+                    var from = basePoint ?? p;
+                    if (!basePoint.HasValue) { var s2 = Ask("Specify second point: "); if (!TryPoint(s2, p, out p)) return new PromptDoubleResult(PromptStatus.Cancel, "", 0); }
+                    d = angle ? (p - from).AngleOnPlane(new Plane()) : from.DistanceTo(p);
+                }
                 if (double.IsNaN(d)) { if (o.AllowArbitraryInput) return new PromptDoubleResult(PromptStatus.Keyword, s, 0); Session.Write("Requires numeric value.\n"); continue; }
                 if (!o.AllowZero && d == 0) { Session.Write("Value must be nonzero.\n"); continue; }
                 if (!o.AllowNegative && d < 0) { Session.Write("Value must be positive.\n"); continue; }
@@ -518,9 +523,9 @@ namespace Autodesk.AutoCAD.EditorInput
             }
         }
         public PromptDoubleResult GetDistance(string message) => GetDistance(new PromptDistanceOptions(message));
-        public PromptDoubleResult GetDistance(PromptDistanceOptions o) => Number(o, o.UseBasePoint ? o.BasePoint : (Point3d?)LastPoint, false, o.DefaultValue, o.UseDefaultValue);
+        public PromptDoubleResult GetDistance(PromptDistanceOptions o) => Number(o, o.UseBasePoint ? o.BasePoint : (Point3d?)null, false, o.DefaultValue, o.UseDefaultValue);
         public PromptDoubleResult GetAngle(string message) => GetAngle(new PromptAngleOptions(message));
-        public PromptDoubleResult GetAngle(PromptAngleOptions o) => Number(o, o.UseBasePoint ? o.BasePoint : (Point3d?)LastPoint, true, o.DefaultValue, o.UseDefaultValue);
+        public PromptDoubleResult GetAngle(PromptAngleOptions o) => Number(o, o.UseBasePoint ? o.BasePoint : (Point3d?)null, true, o.DefaultValue, o.UseDefaultValue);
         public PromptDoubleResult GetDouble(string message) => GetDouble(new PromptDoubleOptions(message));
         public PromptDoubleResult GetDouble(PromptDoubleOptions o) => Number(o, null, false, o.DefaultValue, o.UseDefaultValue);
         public PromptIntegerResult GetInteger(string message) => GetInteger(new PromptIntegerOptions(message));

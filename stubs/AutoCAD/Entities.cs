@@ -204,29 +204,51 @@ namespace Autodesk.AutoCAD.DatabaseServices
         public void IntersectWith(Entity other, Intersect type, Plane plane, Point3dCollection points, IntPtr thisGsMarker, IntPtr otherGsMarker)
         {
             bool extThis = type == Intersect.ExtendThis || type == Intersect.ExtendBoth, extOther = type == Intersect.ExtendArgument || type == Intersect.ExtendBoth;
-            foreach (var p in Intersections(this.Pieces(extThis), other.Pieces(extOther)))
-                if (!points.Cast<Point3d>().Any(q => q.DistanceTo(p) < 1e-8)) points.Add(p);
-        }
-        internal List<LineSegment3d> Pieces(bool extend)
-        {
-            var segs = Segs().ToList();
-            var res = new List<LineSegment3d>();
-            foreach (var s in segs) { var pts = s.Sample().ToList(); for (int i = 1; i < pts.Count; i++) res.Add(new LineSegment3d(pts[i - 1], pts[i])); }
-            if (extend && this is Line && res.Count == 1) { var d = res[0].Direction.GetNormal() * 1e7; res[0] = new LineSegment3d(res[0].StartPoint - d, res[0].EndPoint + d); }
-            return res;
-        }
-        static IEnumerable<Point3d> Intersections(List<LineSegment3d> a, List<LineSegment3d> b)
-        {
+            var a = Segs().ToList(); var b = other.Segs().ToList();
             foreach (var x in a)
                 foreach (var y in b)
-                {
-                    var p = new LineSegment2d(new Point2d(x.StartPoint.X, x.StartPoint.Y), new Point2d(x.EndPoint.X, x.EndPoint.Y))
-                        .IntersectWith(new LineSegment2d(new Point2d(y.StartPoint.X, y.StartPoint.Y), new Point2d(y.EndPoint.X, y.EndPoint.Y)));
-                    if (p == null) continue;
-                    double t = x.Length == 0 ? 0 : new Point3d(p[0].X, p[0].Y, x.StartPoint.Z).DistanceTo(new Point3d(x.StartPoint.X, x.StartPoint.Y, x.StartPoint.Z)) / Math.Max(1e-12, new Vector2d(x.Direction.X, x.Direction.Y).Length);
-                    yield return new Point3d(p[0].X, p[0].Y, x.StartPoint.Z + x.Direction.Z * Math.Min(1, t));
-                }
+                    foreach (var p in Cross(x, y, extThis && a.Count == 1 && this is Line, extOther && b.Count == 1 && other is Line))
+                        if (!points.Cast<Point3d>().Any(q => q.DistanceTo(p) < 1e-8)) points.Add(p);
         }
+        /// <summary>Where two pieces cross in plan (XY); a line may be taken as unbounded; Z is taken from the first piece.</summary>
+        static IEnumerable<Point3d> Cross(Seg x, Seg y, bool extX, bool extY)
+        {
+            if (!x.Arc && !y.Arc)
+            {
+                var r = new Vector2d(x.B.X - x.A.X, x.B.Y - x.A.Y); var s = new Vector2d(y.B.X - y.A.X, y.B.Y - y.A.Y);
+                double d = r.X * s.Y - r.Y * s.X; if (Math.Abs(d) < 1e-12) yield break;
+                double wx = y.A.X - x.A.X, wy = y.A.Y - x.A.Y, t = (wx * s.Y - wy * s.X) / d, u = (wx * r.Y - wy * r.X) / d;
+                if ((extX || (t >= -1e-10 && t <= 1 + 1e-10)) && (extY || (u >= -1e-10 && u <= 1 + 1e-10))) yield return x.A + (x.B - x.A) * t;
+                yield break;
+            }
+            if (x.Arc && !y.Arc) { foreach (var p in Cross(y, x, extY, extX)) yield return new Point3d(p.X, p.Y, x.At(x.Closest(p)).Z); yield break; }
+            if (!x.Arc)
+            {   // line and circle: solve |A + t(B-A) - C| = R in plan
+                double dx = x.B.X - x.A.X, dy = x.B.Y - x.A.Y, fx = x.A.X - y.C.X, fy = x.A.Y - y.C.Y;
+                double qa = dx * dx + dy * dy, qb = 2 * (fx * dx + fy * dy), qc = fx * fx + fy * fy - y.R * y.R, disc = qb * qb - 4 * qa * qc;
+                if (qa == 0 || disc < -1e-12) yield break;
+                disc = Math.Sqrt(Math.Max(0, disc));
+                foreach (var t in disc == 0 ? new[] { -qb / (2 * qa) } : new[] { (-qb - disc) / (2 * qa), (-qb + disc) / (2 * qa) })
+                {
+                    if (!extX && (t < -1e-10 || t > 1 + 1e-10)) continue;
+                    var p = x.A + (x.B - x.A) * t;
+                    if (OnArc(y, p)) yield return p;
+                }
+                yield break;
+            }
+            {   // two circles
+                double dx = y.C.X - x.C.X, dy = y.C.Y - x.C.Y, d = Math.Sqrt(dx * dx + dy * dy);
+                if (d == 0 || d > x.R + y.R + 1e-10 || d < Math.Abs(x.R - y.R) - 1e-10) yield break;
+                double a = (x.R * x.R - y.R * y.R + d * d) / (2 * d), h = Math.Sqrt(Math.Max(0, x.R * x.R - a * a));
+                double mx = x.C.X + a * dx / d, my = x.C.Y + a * dy / d;
+                foreach (var sg in h == 0 ? new[] { 0 } : new[] { -1, 1 })
+                {
+                    var p = new Point3d(mx + sg * h * dy / d, my - sg * h * dx / d, x.C.Z);
+                    if (OnArc(x, p) && OnArc(y, p)) yield return p;
+                }
+            }
+        }
+        static bool OnArc(Seg s, Point3d p) { var q = new Point3d(p.X, p.Y, s.C.Z); var c = s.At(s.Closest(q)); return new Point2d(c.X, c.Y).GetDistanceTo(new Point2d(p.X, p.Y)) < 1e-8; }
     }
 
     public struct FullSubentityPath

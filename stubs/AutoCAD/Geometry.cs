@@ -90,6 +90,7 @@ namespace Autodesk.AutoCAD.Geometry
         public double LengthSqrd => X * X + Y * Y + Z * Z;
         public bool IsZeroLength() => Length < 1e-12;
         public Vector3d GetNormal() { double l = Length; return l == 0 ? this : new Vector3d(X / l, Y / l, Z / l); }
+        public Vector3d GetNormal(Tolerance t) { double l = Length; return l <= t.EqualVector ? this : new Vector3d(X / l, Y / l, Z / l); }
         public Vector3d Negate() => new Vector3d(-X, -Y, -Z);
         public Vector3d MultiplyBy(double s) => new Vector3d(X * s, Y * s, Z * s);
         public Vector3d DivideBy(double s) => new Vector3d(X / s, Y / s, Z / s);
@@ -222,7 +223,7 @@ namespace Autodesk.AutoCAD.Geometry
             var r = new Matrix3d(new double[] { 1-2*n.X*n.X, -2*n.X*n.Y, -2*n.X*n.Z, 0, -2*n.X*n.Y, 1-2*n.Y*n.Y, -2*n.Y*n.Z, 0, -2*n.X*n.Z, -2*n.Y*n.Z, 1-2*n.Z*n.Z, 0, 0, 0, 0, 1 });
             return Displacement(o) * r * Displacement(-o);
         }
-        public static Matrix3d Mirroring(Line3d l) => Rotation(Math.PI, l.Direction, l.PointOnLine);
+        public static Matrix3d Mirroring(LinearEntity3d l) => Rotation(Math.PI, l.Direction, l.PointOnLine);
         public static Matrix3d Mirroring(Point3d p) => Scaling(-1, p);
         public static Matrix3d AlignCoordinateSystem(Point3d fo, Vector3d fx, Vector3d fy, Vector3d fz, Point3d to, Vector3d tx, Vector3d ty, Vector3d tz)
             => CoordinateSystem(to, tx, ty, tz) * CoordinateSystem(fo, fx, fy, fz).Inverse();
@@ -315,19 +316,16 @@ namespace Autodesk.AutoCAD.Geometry
         public bool IsOn(Point3d p, Tolerance t) => GetClosestPointTo(p).DistanceTo(p) <= t.EqualPoint;
     }
 
-    public class Line3d : Curve3d
+    public abstract class LinearEntity3d : Curve3d
     {
-        public Line3d() { }
-        public Line3d(Point3d a, Point3d b) { PointOnLine = a; Direction = b - a; }
-        public Line3d(Point3d a, Vector3d dir) { PointOnLine = a; Direction = dir; }
         public Point3d PointOnLine { get; protected set; }
         public Vector3d Direction { get; protected set; }
+        public virtual bool Bounded => false;
         public override Point3d StartPoint => PointOnLine;
         public override Point3d EndPoint => PointOnLine + Direction;
-        public virtual bool Bounded => false;
         public double ParamOf(Point3d p) { double l = Direction.LengthSqrd; return l == 0 ? 0 : (p - PointOnLine).DotProduct(Direction) / l; }
         public override Point3d GetClosestPointTo(Point3d p) { double t = ParamOf(p); if (Bounded) t = Math.Max(0, Math.Min(1, t)); return PointOnLine + Direction * t; }
-        public Point3d[] IntersectWith(Line3d o)
+        public Point3d[] IntersectWith(LinearEntity3d o)
         {
             var d1 = Direction; var d2 = o.Direction; var n = d1.CrossProduct(d2);
             if (n.Length < 1e-12) return null;
@@ -340,10 +338,17 @@ namespace Autodesk.AutoCAD.Geometry
         }
     }
 
-    public class LineSegment3d : Line3d
+    public class Line3d : LinearEntity3d
+    {
+        public Line3d() { }
+        public Line3d(Point3d a, Point3d b) { PointOnLine = a; Direction = b - a; }
+        public Line3d(Point3d a, Vector3d dir) { PointOnLine = a; Direction = dir; }
+    }
+
+    public class LineSegment3d : LinearEntity3d
     {
         public LineSegment3d() { }
-        public LineSegment3d(Point3d a, Point3d b) : base(a, b) { }
+        public LineSegment3d(Point3d a, Point3d b) { PointOnLine = a; Direction = b - a; }
         public override bool Bounded => true;
         public double Length => Direction.Length;
         public Point3d MidPoint => PointOnLine + Direction * 0.5;
@@ -427,16 +432,6 @@ namespace Autodesk.AutoCAD.Geometry
         public double EndAngle { get; set; }
         public override Point3d StartPoint => start ?? new Plane(Center, Normal).PointOn(Radius * Math.Cos(StartAngle), Radius * Math.Sin(StartAngle));
         public override Point3d EndPoint => end ?? new Plane(Center, Normal).PointOn(Radius * Math.Cos(EndAngle), Radius * Math.Sin(EndAngle));
-    }
-
-    public class Triangle3d
-    {
-        public Triangle3d(Point3d a, Point3d b, Point3d c) { Vertices = new[] { a, b, c }; }
-        public Point3d[] Vertices { get; }
-        public Point3d this[int i] => Vertices[i];
-        public Vector3d Normal => (Vertices[1] - Vertices[0]).CrossProduct(Vertices[2] - Vertices[0]).GetNormal();
-        public Plane GetPlane() => new Plane(Vertices[0], Normal);
-        public Point3d Centroid => new Point3d((Vertices[0].X + Vertices[1].X + Vertices[2].X) / 3, (Vertices[0].Y + Vertices[1].Y + Vertices[2].Y) / 3, (Vertices[0].Z + Vertices[1].Z + Vertices[2].Z) / 3);
     }
 
     public class Point3dCollection : System.Collections.ObjectModel.Collection<Point3d>

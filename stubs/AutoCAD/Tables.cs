@@ -48,7 +48,8 @@ namespace Autodesk.AutoCAD.DatabaseServices
             nod.SetAt("ACAD_GROUP", new DBDictionary());
             var layouts = new DBDictionary(); nod.SetAt("ACAD_LAYOUT", layouts);
             nod.SetAt("ACAD_MATERIAL", new DBDictionary());
-            nod.SetAt("ACAD_VISUALSTYLE", new DBDictionary());
+            var styles = new DBDictionary(); nod.SetAt("ACAD_VISUALSTYLE", styles);
+            foreach (var vs in new[] { "2dWireframe", "Wireframe", "Hidden", "Realistic", "Conceptual", "Shaded" }) styles.SetAt(vs, new DBVisualStyle { Description = vs });
             var model = new Layout { LayoutName = "Model", TabOrder = 0 }; layouts.SetAt("Model", model); model.BlockTableRecordH = ms.H; ms.LayoutH = model.H;
             var l1 = new Layout { LayoutName = "Layout1", TabOrder = 1 }; layouts.SetAt("Layout1", l1); l1.BlockTableRecordH = ps.H; ps.LayoutH = l1.H;
         }
@@ -421,9 +422,32 @@ namespace Autodesk.AutoCAD.DatabaseServices
         public void Remove(ObjectId id) { int i = Entries.FindIndex(e => e.Value == id.H); if (i < 0) throw new AcEx(ErrorStatus.KeyNotFound); Entries.RemoveAt(i); }
         public bool SetName(string oldName, string newName) { int i = Index(oldName); if (i < 0) return false; Entries[i] = new KeyValuePair<string, long>(newName, Entries[i].Value); return true; }
         void IOwner.Forget(long h) => Entries.RemoveAll(e => e.Value == h);
-        public IEnumerator<DBDictionaryEntry> GetEnumerator() => Entries.Where(e => Db.Objects.TryGetValue(e.Value, out var o) && !o.IsErased).Select(e => new DBDictionaryEntry(e.Key, Db.Id(e.Value))).ToList().GetEnumerator();
+        public DbDictionaryEnumerator GetEnumerator() => new DbDictionaryEnumerator(Entries.Where(e => Db.Objects.TryGetValue(e.Value, out var o) && !o.IsErased).Select(e => new DBDictionaryEntry(e.Key, Db.Id(e.Value))).ToList());
+        IEnumerator<DBDictionaryEntry> IEnumerable<DBDictionaryEntry>.GetEnumerator() => GetEnumerator();
         IEnumerator IEnumerable.GetEnumerator() => GetEnumerator();
         internal override IEnumerable<long> OwnedHandles() => base.OwnedHandles().Concat(Entries.Select(e => e.Value));
+    }
+
+    public class DbDictionaryEnumerator : IEnumerator<DBDictionaryEntry>, IDictionaryEnumerator
+    {
+        readonly List<DBDictionaryEntry> items; int i = -1;
+        internal DbDictionaryEnumerator(List<DBDictionaryEntry> items) { this.items = items; }
+        public DBDictionaryEntry Current => items[i];
+        object IEnumerator.Current => Current;
+        public string Key => Current.Key;
+        public ObjectId Value => Current.Value;
+        object IDictionaryEnumerator.Key => Key;
+        object IDictionaryEnumerator.Value => Value;
+        public DictionaryEntry Entry => new DictionaryEntry(Key, Value);
+        public bool MoveNext() => ++i < items.Count;
+        public void Reset() => i = -1;
+        public void Dispose() { }
+    }
+
+    /// <summary>A visual style named in the visual style dictionary.</summary>
+    public class DBVisualStyle : DBObject
+    {
+        public string Description { get; set; } = "";
     }
 
     public class Xrecord : DBObject
