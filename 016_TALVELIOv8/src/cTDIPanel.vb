@@ -1,23 +1,26 @@
 ''' <summary>
 ''' Panel record (the code also names it cBELROLIOPanel and TDIPanel). cPanel(0) is the base panel;
-''' AddOn_Add fills cPanel(1) and cPanel(2) as add-ons.
+''' AddOn_Add fills cPanel(1) as the add-on.
 ''' </summary>
 Public Class cTDIPanel
     Inherits SelreBex.v8.cPanelInfo
+    ''' <summary>
+    ''' Each value is the frame's pixel height, three pixels per inch (PH_29 = 87), as TileHeights.
+    ''' </summary>
     Public Enum PanelHeights
         PH_0
-        PH_6 = 6
-        PH_9 = 9
-        PH_13 = 13
-        PH_15 = 15
-        PH_22 = 22
-        PH_23 = 23
-        PH_24 = 24
-        PH_29 = 29
-        PH_37 = 37
-        PH_42 = 42
-        PH_51 = 51
-        PH_66 = 66
+        PH_6 = 18
+        PH_9 = 27
+        PH_13 = 39
+        PH_15 = 45
+        PH_22 = 66
+        PH_23 = 69
+        PH_24 = 72
+        PH_29 = 87
+        PH_37 = 111
+        PH_42 = 126
+        PH_51 = 153
+        PH_66 = 198
     End Enum
     ''' <summary>
     ''' The number is what a .pty file stores under _pType.

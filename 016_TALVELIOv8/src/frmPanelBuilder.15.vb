@@ -508,7 +508,7 @@ Partial Public Class frmPanelBuilder
     End Sub
 
     Private Sub Ex_SolidPowerD_MouseDown(sender As Object, e As MouseEventArgs) _
-        Handles Ex_SolidPowerD4.MouseDown, Ex_SolidPowerD3.MouseDown, Ex_SolidPowerD2.MouseDown, Ex_SolidPowerD1.MouseDown, Ex_SolidPowerD0.MouseDown, Ex_SolidPowerD27.MouseDown, Ex_SolidPowerD35.MouseDown, Ex_SolidPowerD41.MouseDown
+        Handles Ex_SolidPowerD4.MouseDown, Ex_SolidPowerD3.MouseDown, Ex_SolidPowerD2.MouseDown, Ex_SolidPowerD1.MouseDown, Ex_SolidPowerD0.MouseDown, Ex_SolidPowerD27.MouseDown, Ex_SolidPowerD35.MouseDown, Ex_SolidPowerD41.MouseDown, Ex_SolidPowerD21.MouseDown
         If e.Button = System.Windows.Forms.MouseButtons.Left And Not runcatalog Then
             Dim Index As Integer
             Index = cmm.ConvertStrToInt(CType(sender, UserControl).Tag.ToString)

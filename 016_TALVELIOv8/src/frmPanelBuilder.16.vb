@@ -397,7 +397,7 @@ Partial Public Class frmPanelBuilder
         Ex_StretchSolid28.MouseUp, Ex_StretchSolid22.MouseUp, Ex_StretchSolid6.MouseUp, Ex_StretchSolidA35.MouseUp, Ex_StretchSolidA41.MouseUp, _
         Ex_StretchSolidA22.MouseUp, Ex_StretchSolidA28.MouseUp, Ex_StretchSolidA21.MouseUp, Ex_StretchSolidA27.MouseUp, Ex_StretchSolidA6.MouseUp, _
         Ex_SolidPowerD35.MouseUp, Ex_TackPowerL35.MouseUp, Ex_TackPowerL41.MouseUp, Ex_MetalPowerL35.MouseUp, Ex_SolidPowerD41.MouseUp, _
-        Ex_Metal35.MouseUp, Ex_TackL35.MouseUp, Ex_TackL41.MouseUp
+        Ex_Metal35.MouseUp, Ex_TackL35.MouseUp, Ex_TackL41.MouseUp, Ex_TackPowerL27.MouseUp, Ex_SingleGlazedL4_1.MouseUp
 
         ' MouseUp completes a drag only if one is in progress. A plain click on a catalogue tile
         ' does nothing here.

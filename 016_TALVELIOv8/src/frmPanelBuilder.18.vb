@@ -116,7 +116,6 @@ Partial Public Class frmPanelBuilder
             End If
         End If
         penBlue.Dispose()
-        g.Dispose()
     End Sub
     Private Sub picTopTrimOption_MouseHover(sender As Object, e As System.EventArgs) Handles picTopTrimOption.MouseHover
         ' Without any top trim options switched on, the tooltip is cleared and no color option is

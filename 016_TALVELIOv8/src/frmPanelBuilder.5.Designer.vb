@@ -637,7 +637,6 @@ Partial Class frmPanelBuilder
             Or System.Windows.Forms.AnchorStyles.Left), System.Windows.Forms.AnchorStyles)
         PanelPropertyGrid.BackColor = System.Drawing.Color.LightSteelBlue
         PanelPropertyGrid.CommandsDisabledLinkColor = System.Drawing.Color.FromArgb(CType(CType(128, Byte), Integer), CType(CType(128, Byte), Integer), CType(CType(255, Byte), Integer))
-        PanelPropertyGrid.DisabledItemForeColor = System.Drawing.Color.FromArgb(CType(CType(127, Byte), Integer), CType(CType(0, Byte), Integer), CType(CType(0, Byte), Integer), CType(CType(1, Byte), Integer))
         PanelPropertyGrid.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         PanelPropertyGrid.LineColor = System.Drawing.SystemColors.ButtonFace
         PanelPropertyGrid.Location = New System.Drawing.Point(0, 25)
@@ -654,7 +653,6 @@ Partial Class frmPanelBuilder
             Or System.Windows.Forms.AnchorStyles.Left), System.Windows.Forms.AnchorStyles)
         ToptrimPropertyGrid.BackColor = System.Drawing.Color.LightSteelBlue
         ToptrimPropertyGrid.CommandsDisabledLinkColor = System.Drawing.Color.FromArgb(CType(CType(128, Byte), Integer), CType(CType(128, Byte), Integer), CType(CType(255, Byte), Integer))
-        ToptrimPropertyGrid.DisabledItemForeColor = System.Drawing.Color.FromArgb(CType(CType(127, Byte), Integer), CType(CType(0, Byte), Integer), CType(CType(0, Byte), Integer), CType(CType(1, Byte), Integer))
         ToptrimPropertyGrid.Font = New System.Drawing.Font("Arial", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         ToptrimPropertyGrid.LineColor = System.Drawing.SystemColors.ButtonFace
         ToptrimPropertyGrid.Location = New System.Drawing.Point(0, 25)
@@ -671,7 +669,6 @@ Partial Class frmPanelBuilder
             Or System.Windows.Forms.AnchorStyles.Left), System.Windows.Forms.AnchorStyles)
         ElementPropertyGrid.BackColor = System.Drawing.Color.LightSteelBlue
         ElementPropertyGrid.CommandsDisabledLinkColor = System.Drawing.Color.FromArgb(CType(CType(128, Byte), Integer), CType(CType(128, Byte), Integer), CType(CType(255, Byte), Integer))
-        ElementPropertyGrid.DisabledItemForeColor = System.Drawing.Color.FromArgb(CType(CType(127, Byte), Integer), CType(CType(0, Byte), Integer), CType(CType(0, Byte), Integer), CType(CType(1, Byte), Integer))
         ElementPropertyGrid.Font = New System.Drawing.Font("Arial", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         ElementPropertyGrid.LineColor = System.Drawing.SystemColors.ButtonFace
         ElementPropertyGrid.Location = New System.Drawing.Point(0, 25)

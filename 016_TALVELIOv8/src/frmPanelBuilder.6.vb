@@ -386,31 +386,31 @@ Partial Public Class frmPanelBuilder
 
 #Region "PANELS-MOUSE-MOVE"
 
-    Private Sub Ex_ElevatedDblWindow_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+    Private Sub Ex_ElevatedDblWindow_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Ex_ElevatedDblWindow0.MouseMove, Ex_ElevatedDblWindow1.MouseMove, Ex_ElevatedDblWindow2.MouseMove, Ex_ElevatedDblWindow3.MouseMove
         CType(sender, Control).Cursor = System.Windows.Forms.Cursors.Hand
         Status_Text_Icon("Click to select a base frame.", Nothing)
     End Sub
 
-    Private Sub Ex_ElevatedSglWindow_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+    Private Sub Ex_ElevatedSglWindow_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Ex_ElevatedWindow0.MouseMove, Ex_ElevatedWindow1.MouseMove, Ex_ElevatedWindow2.MouseMove, Ex_ElevatedWindow3.MouseMove
         CType(sender, Control).Cursor = System.Windows.Forms.Cursors.Hand
         Status_Text_Icon("Click to select a base frame.", Nothing)
     End Sub
 
-    Private Sub Ex_FlushDblWindow_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+    Private Sub Ex_FlushDblWindow_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Ex_FlushDblWindow0.MouseMove, Ex_FlushDblWindow1.MouseMove, Ex_FlushDblWindow2.MouseMove, Ex_FlushDblWindow3.MouseMove
         CType(sender, Control).Cursor = System.Windows.Forms.Cursors.Hand
         Status_Text_Icon("Click to select a base frame.", Nothing)
     End Sub
 
-    Private Sub Ex_FlushSglWindow_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+    Private Sub Ex_FlushSglWindow_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Ex_FlushSglWindow0.MouseMove, Ex_FlushSglWindow1.MouseMove, Ex_FlushSglWindow2.MouseMove, Ex_FlushSglWindow3.MouseMove
         CType(sender, Control).Cursor = System.Windows.Forms.Cursors.Hand
         Status_Text_Icon("Click to select a base frame.", Nothing)
     End Sub
 
-    Private Sub Ex_AddOnWinSgl_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub Ex_AddOnWinSgl_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles Ex_AddOnWinSgl_0.MouseLeave, Ex_AddOnWinSgl_1.MouseLeave, Ex_AddOnWinSgl_2.MouseLeave, Ex_AddOnWinSgl_3.MouseLeave, Ex_AddOnWinSgl_4.MouseLeave, Ex_AddOnWinSgl_5.MouseLeave
         Status_Text_Icon("", Nothing)
     End Sub
 
-    Private Sub Ex_AddOnWinSgl_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+    Private Sub Ex_AddOnWinSgl_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Ex_AddOnWinSgl_0.MouseMove, Ex_AddOnWinSgl_1.MouseMove, Ex_AddOnWinSgl_2.MouseMove, Ex_AddOnWinSgl_3.MouseMove, Ex_AddOnWinSgl_4.MouseMove, Ex_AddOnWinSgl_5.MouseMove, Ex_AddOnWinDbl_0.MouseMove, Ex_AddOnWinDbl_1.MouseMove, Ex_AddOnWinDbl_2.MouseMove, Ex_AddOnWinDbl_3.MouseMove, Ex_AddOnWinDbl_4.MouseMove, Ex_AddOnWinDbl_5.MouseMove
 
         ' Stack_Ok is set only here and read by both add-on Click handlers. A click acts on the
         ' result of the last mouse move over the thumbnail.
@@ -441,7 +441,7 @@ Partial Public Class frmPanelBuilder
 
     End Sub
 
-    Private Sub Ex_AdOnWinSGL_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub Ex_AdOnWinSGL_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Ex_AddOnWinSgl_0.Click, Ex_AddOnWinSgl_1.Click, Ex_AddOnWinSgl_2.Click, Ex_AddOnWinSgl_3.Click, Ex_AddOnWinSgl_4.Click, Ex_AddOnWinSgl_5.Click
 
         Dim i As Integer
 
@@ -501,7 +501,7 @@ Partial Public Class frmPanelBuilder
 
     End Sub
 
-    Private Sub Ex_AdOnWindbL_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub Ex_AdOnWindbL_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Ex_AddOnWinDbl_0.Click, Ex_AddOnWinDbl_1.Click, Ex_AddOnWinDbl_2.Click, Ex_AddOnWinDbl_3.Click, Ex_AddOnWinDbl_4.Click, Ex_AddOnWinDbl_5.Click
 
         Dim i As Integer
 

@@ -10,11 +10,11 @@ Partial Public Class frmPanelBuilder
     ''' <summary>
     ''' Leaving the preview clears any placement hint it showed.
     ''' </summary>
-    Private Sub Ex_AdOnWinDbl_MouseLeave(sender As Object, e As EventArgs)
+    Private Sub Ex_AdOnWinDbl_MouseLeave(sender As Object, e As EventArgs) Handles Ex_AddOnWinDbl_0.MouseLeave, Ex_AddOnWinDbl_1.MouseLeave, Ex_AddOnWinDbl_2.MouseLeave, Ex_AddOnWinDbl_3.MouseLeave, Ex_AddOnWinDbl_4.MouseLeave, Ex_AddOnWinDbl_5.MouseLeave
         Status_Text_Icon("", Nothing)
     End Sub
 
-    Private Sub Ex_AdOnWinDbl_MouseMove(sender As Object, e As System.Windows.Forms.MouseEventArgs)
+    Private Sub Ex_AdOnWinDbl_MouseMove(sender As Object, e As System.Windows.Forms.MouseEventArgs) Handles Ex_AddOnWinDbl_0.MouseMove, Ex_AddOnWinDbl_1.MouseMove, Ex_AddOnWinDbl_2.MouseMove, Ex_AddOnWinDbl_3.MouseMove, Ex_AddOnWinDbl_4.MouseMove, Ex_AddOnWinDbl_5.MouseMove
         If Wait Then Exit Sub
         ' A visible base frame means a base exists, so the hint is left as it is.
         If Me.Outsidepanel(0).Visible = True Then
