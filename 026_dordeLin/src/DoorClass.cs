@@ -451,12 +451,12 @@ namespace dordeLin
                     openingLine01.Layer = wallLayer.Name;
                     addEntityToBlockDefinition(trans, btr, openingLine01);
 
-                    Wall.applyWallXData(Wall.xDataWallOpeningJamb, openingLine02.Handle.ToString(), wallHeight, openingLine01.ObjectId);
-
                     openingLine02.Layer = wallLayer.Name;
                     addEntityToBlockDefinition(trans, btr, openingLine02);
 
-                    Wall.applyWallXData(Wall.xDataWallOpeningJamb, openingLine01.Handle.ToString(), wallHeight, openingLine02.ObjectId);
+                    Wall2.applyWallXData(Wall2.xDataWallOpeningJamb, openingLine02.Handle.ToString(), wallHeight, doorHeight, openingLine01.ObjectId);
+
+                    Wall2.applyWallXData(Wall2.xDataWallOpeningJamb, openingLine01.Handle.ToString(), wallHeight, doorHeight, openingLine02.ObjectId);
                 }
                 // Without this commit the whole block definition is discarded when the using block
                 // ends.

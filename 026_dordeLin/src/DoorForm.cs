@@ -12,7 +12,7 @@ namespace dordeLin
         /// values and choices.
         /// </summary>
         public static string regFolder = string.Format(@"Software\{0}\{1}",
-            Methods.companyName, Commands.psDrawDoorsSoftwareName);
+            psCommon.Methods.companyName, Commands.psDrawDoorsSoftwareName);
 
         /// <summary>
         /// This stays false unless Apply passes validation. FormClosed reads it to tell a confirmed

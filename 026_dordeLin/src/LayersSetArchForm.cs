@@ -621,7 +621,7 @@ namespace dordeLin
                 Autodesk.AutoCAD.ApplicationServices.Document mdiActiveDocument = Autodesk.AutoCAD.ApplicationServices.Core.Application.DocumentManager.MdiActiveDocument;
                 // The document is locked because the write happens from a dialog, not from inside
                 // a command.
-                Autodesk.AutoCAD.ApplicationServices.Core.Application.DocumentManager.MdiActiveDocument.LockDocument();
+                using (Autodesk.AutoCAD.ApplicationServices.Core.Application.DocumentManager.MdiActiveDocument.LockDocument())
                 using (Autodesk.AutoCAD.DatabaseServices.Transaction transaction = mdiActiveDocument.TransactionManager.StartTransaction())
                 {
                     LayerTableRecord layerTableRecord2 = (LayerTableRecord)transaction.GetObject(layerTableRecord.ObjectId, OpenMode.ForWrite);

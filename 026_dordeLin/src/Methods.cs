@@ -833,7 +833,7 @@ namespace dordeLin
             {
                 ResultBuffer rb = dictionaryTools.Methods.GetXData(id, Commands.psDrawWallsSoftwareName);
 
-                if (rb != null && rb.AsArray()[1].Value.ToString() == Wall.xDataEndCap)
+                if (rb != null && rb.AsArray()[1].Value.ToString() == Wall2.xDataEndCap)
                 {
                     return true;
                 }
@@ -877,7 +877,7 @@ namespace dordeLin
             {
                 ResultBuffer rb = dictionaryTools.Methods.GetXData(id, Commands.psDrawWallsSoftwareName);
 
-                if (rb != null && rb.AsArray()[1].Value.ToString() == Wall.xDataWallOpeningJamb)
+                if (rb != null && rb.AsArray()[1].Value.ToString() == Wall2.xDataWallOpeningJamb)
                 {
                     return true;
                 }
@@ -898,7 +898,7 @@ namespace dordeLin
             {
                 ResultBuffer rb = dictionaryTools.Methods.GetXData(id, Commands.psDrawWallsSoftwareName);
 
-                if (rb != null && rb.AsArray()[1].Value.ToString() == Wall.xDataWallSeg)
+                if (rb != null && rb.AsArray()[1].Value.ToString() == Wall2.xDataWallSeg)
                 {
                     return true;
                 }
@@ -1225,7 +1225,7 @@ namespace dordeLin
 
             for (int j = 0; j < lastFiveDouble.Length; j++)
             {
-                if (Wall.defaultWallHeights.Contains(lastFiveDouble[j])
+                if (Wall2.defaultWallHeights.Contains(lastFiveDouble[j])
                     && !combinedWallHeights.Contains(lastFiveDouble[j]))
                 {
                     combinedWallHeights = (double[])Common.Methods.ResizeArray(combinedWallHeights, combinedWallHeights.Length + 1);
@@ -1233,12 +1233,12 @@ namespace dordeLin
                 }
             }
 
-            for (int j = 0; j < Wall.defaultWallHeights.Length; j++)
+            for (int j = 0; j < Wall2.defaultWallHeights.Length; j++)
             {
-                if (!combinedWallHeights.Contains(Wall.defaultWallHeights[j]))
+                if (!combinedWallHeights.Contains(Wall2.defaultWallHeights[j]))
                 {
                     combinedWallHeights = (double[])Common.Methods.ResizeArray(combinedWallHeights, combinedWallHeights.Length + 1);
-                    combinedWallHeights[combinedWallHeights.Length - 1] = Wall.defaultWallHeights[j];
+                    combinedWallHeights[combinedWallHeights.Length - 1] = Wall2.defaultWallHeights[j];
                 }
             }
 
@@ -1319,8 +1319,8 @@ namespace dordeLin
                             if (selectedWall != null && otherWall != null
                                 && wallHeight > 0)
                             {
-                                Wall.applyWallXData(Wall.xDataWallSeg, selectedWall.Handle.ToString(), wallHeight, otherWall.ObjectId);
-                                Wall.applyWallXData(Wall.xDataWallSeg, otherWall.Handle.ToString(), wallHeight, selectedWall.ObjectId);
+                                Wall2.applyWallXData(Wall2.xDataWallSeg, selectedWall.Handle.ToString(), wallHeight, otherWall.ObjectId);
+                                Wall2.applyWallXData(Wall2.xDataWallSeg, otherWall.Handle.ToString(), wallHeight, selectedWall.ObjectId);
                                 selectedWall.Unhighlight();
                                 tr.Commit();
                                 return true;
@@ -1625,8 +1625,8 @@ namespace dordeLin
         }
 
         /// <summary>
-        /// Saves heights under Wall.regFolder, not the regFolder argument. It also sets
-        /// Wall.wallHeight when the typed height is positive. Listed defaults are kept too, and the
+        /// Saves heights under Wall2.regFolder, not the regFolder argument. It also sets
+        /// Wall2.wallHeight when the typed height is positive. Listed defaults are kept too, and the
         /// load path filters them again.
         /// </summary>
         public static double saveWallHeights(string regFolder, ComboBox cmbbxHeight)
@@ -1638,7 +1638,7 @@ namespace dordeLin
             returnWallHeightCurrent = parseFeetAndInchesReturn;
             if (parseFeetAndInchesReturn > 0)
             {
-                Wall.wallHeight = parseFeetAndInchesReturn;
+                Wall2.wallHeight = parseFeetAndInchesReturn;
                 combinedWallHeights = (double[])Common.Methods.ResizeArray(combinedWallHeights, combinedWallHeights.Length + 1);
                 combinedWallHeights[combinedWallHeights.Length - 1] = parseFeetAndInchesReturn;
             }
@@ -1661,7 +1661,7 @@ namespace dordeLin
 
             if (combinedWallHeightsStrings != null && combinedWallHeightsStrings.Count() > 0)
             {
-                Common.Methods.saveLast05(Wall.regFolder, "cmbbxHeight", combinedWallHeightsStrings[0], combinedWallHeightsStrings);
+                Common.Methods.saveLast05(Wall2.regFolder, "cmbbxHeight", combinedWallHeightsStrings[0], combinedWallHeightsStrings);
             }
 
             return returnWallHeightCurrent;
@@ -1742,7 +1742,7 @@ namespace dordeLin
 
                 acSpace.AppendEntity(wallLine); //Actual drawing of the line onto the model/paper space
                 acTrans.AddNewlyCreatedDBObject(wallLine, true);
-                Wall.applyWallXData(Wall.xDataWallSeg, getOtherWallLineHandle(otherWallLine.ObjectId), getWallHeight(otherWallLine.ObjectId), wallLine.ObjectId);
+                Wall2.applyWallXData(Wall2.xDataWallSeg, getOtherWallLineHandle(otherWallLine.ObjectId), getWallHeight(otherWallLine.ObjectId), wallLine.ObjectId);
             }
         }
 
@@ -2005,8 +2005,7 @@ namespace dordeLin
         }
 
         /// <summary>
-        /// The sill is the third real number, but the guard tests the second. More than three real
-        /// numbers throws.
+        /// The sill is the third real number. More than three real numbers throws.
         /// </summary>
         public static double getWindowSillHeightFromWallOpeningLine(ObjectId id)
         {
@@ -2025,7 +2024,7 @@ namespace dordeLin
                         i++;
                     }
                 }
-                if (data != null && data[1] > 0)
+                if (data != null && data[2] > 0)
                 {
                     return data[2];
                 }

@@ -238,10 +238,7 @@ namespace dordeLin
 
                                                 if (openingType.ToLower() == "door")
                                                 {
-                                                    // Inside the door branch this condition is always
-                                                    // false, so jamb widths are never added for doors; a
-                                                    // 36 wide double door gives an openingWidth of 72.
-                                                    if (!(openingType.ToLower() == "door") && drawJambs)
+                                                    if (drawJambs)
                                                     {
                                                         openingWidth =
                                                             (drawDoubleDoors ? doorWidth * 2 : doorWidth) + (jambWidth * 2);
@@ -738,8 +735,8 @@ namespace dordeLin
                                                                 // LINK THE SEGMENTED WALL LINES
                                                                 if (newOpeningJambLine != null && newOtherOpeningJambLine != null)
                                                                 {
-                                                                    Wall.applyWallXData(Wall.xDataWallSeg, newOpeningJambLine.Handle.ToString(), wallHeight0, newOtherOpeningJambLine.ObjectId);
-                                                                    Wall.applyWallXData(Wall.xDataWallSeg, newOtherOpeningJambLine.Handle.ToString(), wallHeight0, newOpeningJambLine.ObjectId);
+                                                                    Wall2.applyWallXData(Wall2.xDataWallSeg, newOpeningJambLine.Handle.ToString(), wallHeight0, newOtherOpeningJambLine.ObjectId);
+                                                                    Wall2.applyWallXData(Wall2.xDataWallSeg, newOtherOpeningJambLine.Handle.ToString(), wallHeight0, newOpeningJambLine.ObjectId);
                                                                 }
                                                             }
                                                         }

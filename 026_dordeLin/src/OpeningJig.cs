@@ -34,8 +34,8 @@ namespace dordeLin
         private Document acActiveDoc;
         private Editor acActiveDocEd;
         private string insertionPointKeyword = "\nInsertion point";
-        private string swingKeyword = "Swing (Spacebar)";
-        private string cornerKeyword = "Change corner (Tab key)";
+        private string swingKeyword = "Swing(Spacebar)";
+        private string cornerKeyword = "ChangeCorner(TabKey)";
 
         private double openingWidth;        //width of the block window or door
         private double wallWidth;           //wall width
@@ -44,7 +44,7 @@ namespace dordeLin
         private Line otherWallLine;                 //the other wall under the opening
         /// <summary>
         /// Four offset vectors, one per block corner; the constructor moves them into the current
-        /// UCS and MoveOffsetIndex steps through them two at a time.
+        /// UCS and MoveOffsetIndex steps through them one at a time.
         /// </summary>
         private Vector3d[] cornerVectors;           //jig offset vectors
         private bool allowSwingChange;              //whether a door can rotate swing between walls
@@ -305,7 +305,7 @@ namespace dordeLin
         {
             // Reads the picked entities and the active snap mask, but neither value has any effect
             // on the jig.
-            PickPointDescriptor[] picks = e.Context.GetPickedEntities();
+            FullSubentityPath[] picks = e.Context.GetPickedEntities();
 
             //find out which object snap is in effect
             ObjectSnapMasks snapMask = e.Context.ObjectSnapMask;
@@ -327,10 +327,7 @@ namespace dordeLin
         //function to iterate offset vector index
         public void MoveOffsetIndex()
         {
-            // Adds 2 modulo the vector count. With 4 vectors this cycles through 0, 2, 0, 2
-            // starting from 0, and through 2, 0 starting from 2, so only every other corner is
-            // reached.
-            cornerVectorsIndex = (cornerVectorsIndex + 2) % cornerVectors.Count();
+            cornerVectorsIndex = (cornerVectorsIndex + 1) % cornerVectors.Count();
         }
 
         //function for iterating the door swing counter which is used in the hide/unhide routine

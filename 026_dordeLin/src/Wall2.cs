@@ -176,9 +176,6 @@ namespace dordeLin
                     // Convert.ToInt16 throws on a non-numeric stored value; the outer catch then
                     // ends the whole command rather than falling back to the default.
                     wallJustification = Convert.ToInt16(sJustify);
-                    // The check called here tests wallEndCap, not wallJustification, so at this
-                    // point it compares the end-cap value still held from the previous run or its
-                    // initial 0.
                     if (!isValidWallJustificationValue()) { wallJustification = defaultWallJustificationValue(); }
                 }
                 else
@@ -192,8 +189,6 @@ namespace dordeLin
                 string sEndCap = Common.Methods.readLast(regFolder, "rdBtnEndCaps");
                 if (sEndCap != null)
                 {
-                    // The check called next tests wallJustification, which was already loaded
-                    // above, so the end-cap value itself is not range-checked here.
                     wallEndCap = Convert.ToInt16(sEndCap);
                     if (!isValidWallEndCapValue()) { wallEndCap = defaultWallEndCapValue(); }
                 }
@@ -213,8 +208,6 @@ namespace dordeLin
                     if (sWallIntersectionsBreak == "1")
                     { wallIntersections = true; }
                     else { wallIntersections = false; }
-                    // This check tests wallEndCap, which was loaded just above, so a stored end
-                    // cap outside 0 to 4 also resets intersection breaking to its default.
                     if (!isValidWallJustificationValue()) { wallIntersections = defaultWallIntersectionValue(); }
                 }
                 else
@@ -229,9 +222,8 @@ namespace dordeLin
                 if (sPickSize != null)
                 {
                     wallPickSize = Convert.ToInt16(sPickSize);
-                    // The range check called here tests wallJustification, and both fallbacks use
-                    // the end-cap default, so the pick size falls back to 2 when justification is
-                    // out of range or nothing is stored.
+                    // The range check called here tests the end cap, and both fallbacks use the
+                    // end-cap default, so the pick size falls back to 2 when nothing is stored.
                     if (!isValidWallEndCapValue()) { wallPickSize = defaultWallEndCapValue(); }
                 }
                 else
@@ -265,7 +257,7 @@ namespace dordeLin
                 // Keywords are matched against these exact strings later, so the settings and
                 // justification keywords must be built by the same methods used in the comparisons
                 // below.
-                startPtPointOpts.Keywords.Add(settingsString());
+                startPtPointOpts.Keywords.Add(sSettings, sSettings, settingsString());
                 startPtPointOpts.Keywords.Add(justificationString());
                 startPtPointOpts.Keywords.Add("Corners");
                 startPtPointOpts.Keywords.Add("From");
@@ -1116,13 +1108,13 @@ namespace dordeLin
 
         public static bool isValidWallEndCapValue()
         {
-            if (wallJustification < 0 || wallJustification > 2) { return false; }
+            if (wallEndCap < 0 || wallEndCap > 4) { return false; }
             return true;
         }
 
         public static bool isValidWallJustificationValue()
         {
-            if (wallEndCap < 0 || wallEndCap > 4) { return false; }
+            if (wallJustification < 0 || wallJustification > 2) { return false; }
             return true;
         }
 

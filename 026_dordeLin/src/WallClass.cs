@@ -1,7 +1,7 @@
 using Autodesk.AutoCAD.DatabaseServices;
 using Autodesk.AutoCAD.Geometry;
 using Common;
-using static dordeLin.Wall;
+using static dordeLin.Wall2;
 
 namespace dordeLin
 {

@@ -24,7 +24,7 @@ namespace dordeLin
         private void WallForm_Load(object sender, EventArgs e)
         {
             loadWallWidths();
-            Methods.loadWallHeights(Wall.regFolder, cmbbxHeight, null);
+            Methods.loadWallHeights(Wall2.regFolder, cmbbxHeight, null);
             loadWallJusification();
             loadWallEndCaps();
             loadBreakAtIntersections();
@@ -57,8 +57,8 @@ namespace dordeLin
             if( apply == false )
             {
                 Close();
-                Wall.wallWidth = 0;
-                Wall.wallHeight = 0;
+                Wall2.wallWidth = 0;
+                Wall2.wallHeight = 0;
             }
         }
 
@@ -67,8 +67,8 @@ namespace dordeLin
             // Clearing width and height here as well gives the same result as a close without
             // Apply.
             Close();
-            Wall.wallWidth = 0;
-            Wall.wallHeight = 0;
+            Wall2.wallWidth = 0;
+            Wall2.wallHeight = 0;
         }
 
         private void btnApply_Click( object sender, EventArgs e )
@@ -79,15 +79,16 @@ namespace dordeLin
                 apply = true;
                 #region save settings
 
-                // Saving also sets Wall.wallWidth and the other Wall fields. This must happen
+                // Saving also sets Wall2.wallWidth and the other Wall fields. This must happen
                 // before Close, because FormClosed checks apply.
                 saveWallWidths();
-                Methods.saveWallHeights(Wall.regFolder, cmbbxHeight);
+                Methods.saveWallHeights(Wall2.regFolder, cmbbxHeight);
                 saveWallJusification();
                 saveWallEndCaps();
                 saveBreakAtIntersections();
 
                 #endregion
+                DialogResult = DialogResult.OK;
                 Close();
             }
         }
@@ -98,7 +99,7 @@ namespace dordeLin
         /// </summary>
         private void loadWallWidths()
         {
-            String[] s = Common.Methods.readLast05(Wall.regFolder, "cmbbxWidth");
+            String[] s = Common.Methods.readLast05(Wall2.regFolder, "cmbbxWidth");
             double[] cmbbxWidths = new double[s.Length];
 
             for (int i = 0; i < s.Length; i++)
@@ -120,16 +121,16 @@ namespace dordeLin
             }
 
             // Update missing values from Default Values.
-            for (int i = 0; i < Wall.defaultWallWidths.Length; i++)
+            for (int i = 0; i < Wall2.defaultWallWidths.Length; i++)
             {
                 // If the width is not in the widths array.
-                if (cmbbxWidthValues.Contains(Wall.defaultWallWidths[i]) == false)
+                if (cmbbxWidthValues.Contains(Wall2.defaultWallWidths[i]) == false)
                 {
                     // Resize the array.
                     cmbbxWidthValues = (double[])Common.Methods.ResizeArray(
                          cmbbxWidthValues, cmbbxWidthValues.Length + 1);
                     // Update the Last Value.
-                    cmbbxWidthValues[cmbbxWidthValues.Length - 1] = Wall.defaultWallWidths[i];
+                    cmbbxWidthValues[cmbbxWidthValues.Length - 1] = Wall2.defaultWallWidths[i];
                 }
             }
 
@@ -141,25 +142,25 @@ namespace dordeLin
                 // must strip these same labels when the text is read back.
                 String str = aCommon.Methods.ToDistance(cmbbxWidthValues[i]);
 
-                if (Wall.halfInchDrywall.Contains(cmbbxWidthValues[i]))
+                if (Wall2.halfInchDrywall.Contains(cmbbxWidthValues[i]))
                 {
-                    str = str + Wall.halfInchDrywallLabel;
+                    str = str + Wall2.halfInchDrywallLabel;
                 }
-                else if (Wall.fiveEighthDrywall.Contains(cmbbxWidthValues[i]))
+                else if (Wall2.fiveEighthDrywall.Contains(cmbbxWidthValues[i]))
                 {
-                    str = str + Wall.fiveEighthDrywallLabel;
+                    str = str + Wall2.fiveEighthDrywallLabel;
                 }
-                else if (Wall.fourInchBlock.Contains(cmbbxWidthValues[i]))
+                else if (Wall2.fourInchBlock.Contains(cmbbxWidthValues[i]))
                 {
-                    str = str + Wall.fourInchBlockLabel;
+                    str = str + Wall2.fourInchBlockLabel;
                 }
-                else if (Wall.sixInchBlock.Contains(cmbbxWidthValues[i]))
+                else if (Wall2.sixInchBlock.Contains(cmbbxWidthValues[i]))
                 {
-                    str = str + Wall.sixInchBlockLabel;
+                    str = str + Wall2.sixInchBlockLabel;
                 }
-                else if (Wall.eightInchBlock.Contains(cmbbxWidthValues[i]))
+                else if (Wall2.eightInchBlock.Contains(cmbbxWidthValues[i]))
                 {
-                    str = str + Wall.eightInchBlockLabel;
+                    str = str + Wall2.eightInchBlockLabel;
                 }
                 strWidths[i] = str;
             }
@@ -172,7 +173,7 @@ namespace dordeLin
 
         private void loadWallJusification()
         {
-            RegistryKey tsk = Registry.CurrentUser.OpenSubKey(Wall.regFolder);
+            RegistryKey tsk = Registry.CurrentUser.OpenSubKey(Wall2.regFolder);
 
             if (tsk != null)
             {
@@ -211,7 +212,7 @@ namespace dordeLin
 
         private void loadWallEndCaps()
         {
-            RegistryKey tsk = Registry.CurrentUser.OpenSubKey(Wall.regFolder);
+            RegistryKey tsk = Registry.CurrentUser.OpenSubKey(Wall2.regFolder);
            
             if (tsk != null)
             {
@@ -260,7 +261,7 @@ namespace dordeLin
 
         private void loadBreakAtIntersections()
         {
-            RegistryKey tsk = Registry.CurrentUser.OpenSubKey(Wall.regFolder);
+            RegistryKey tsk = Registry.CurrentUser.OpenSubKey(Wall2.regFolder);
 
             if (tsk != null)
             {
@@ -293,7 +294,7 @@ namespace dordeLin
         /// <summary>
         /// Builds the list to persist: the typed width goes first, so saveLast05 receives it as the
         /// current value, followed by the custom widths already in the combo box. Preset widths are
-        /// skipped here, because loadWallWidths adds them back from Wall.defaultWallWidths.
+        /// skipped here, because loadWallWidths adds them back from Wall2.defaultWallWidths.
         /// </summary>
         private void saveWallWidths()
         {
@@ -305,13 +306,13 @@ namespace dordeLin
             // Get the combobox text, strip its the text of any units, and convert to a number.
             string cmbbxWallThickness = cmbbxWidth.Text;
             cmbbxWallThickness = removeWallWidthSuffix(cmbbxWallThickness);
-            // A value of 0 or less is not stored and leaves Wall.wallWidth unchanged.
+            // A value of 0 or less is not stored and leaves Wall2.wallWidth unchanged.
             cmbbxValue = aCommon.Methods.DistanceStringTo(cmbbxWallThickness);
 
             // If the width is a number, set the wall width.
             if (cmbbxValue > 0)
             {
-                Wall.wallWidth = cmbbxValue;
+                Wall2.wallWidth = cmbbxValue;
 
                 // Resize the array.
                 wallWidths = (double[])Common.Methods.ResizeArray(
@@ -348,32 +349,32 @@ namespace dordeLin
             // There must be at least one item in the list.
             if (strWidths != null && strWidths.Count() > 0)
             {
-                Common.Methods.saveLast05(Wall.regFolder, "cmbbxWidth", strWidths[0], strWidths);
+                Common.Methods.saveLast05(Wall2.regFolder, "cmbbxWidth", strWidths[0], strWidths);
             }
         }
 
         //If user inputs value with known suffix, remove suffix from value.
         public static String removeWallWidthSuffix(String cmbbxText)
         {
-            if (cmbbxText.EndsWith(Wall.halfInchDrywallLabel))
+            if (cmbbxText.EndsWith(Wall2.halfInchDrywallLabel))
             {
-                cmbbxText = cmbbxText.Substring(0, cmbbxText.Length - Wall.halfInchDrywallLabel.Length);
+                cmbbxText = cmbbxText.Substring(0, cmbbxText.Length - Wall2.halfInchDrywallLabel.Length);
             }
-            else if (cmbbxText.EndsWith(Wall.fiveEighthDrywallLabel))
+            else if (cmbbxText.EndsWith(Wall2.fiveEighthDrywallLabel))
             {
-                cmbbxText = cmbbxText.Substring(0, cmbbxText.Length - Wall.fiveEighthDrywallLabel.Length);
+                cmbbxText = cmbbxText.Substring(0, cmbbxText.Length - Wall2.fiveEighthDrywallLabel.Length);
             }
-            else if (cmbbxText.EndsWith(Wall.fourInchBlockLabel))
+            else if (cmbbxText.EndsWith(Wall2.fourInchBlockLabel))
             {
-                cmbbxText = cmbbxText.Substring(0, cmbbxText.Length - Wall.fourInchBlockLabel.Length);
+                cmbbxText = cmbbxText.Substring(0, cmbbxText.Length - Wall2.fourInchBlockLabel.Length);
             }
-            else if (cmbbxText.EndsWith(Wall.sixInchBlockLabel))
+            else if (cmbbxText.EndsWith(Wall2.sixInchBlockLabel))
             {
-                cmbbxText = cmbbxText.Substring(0, cmbbxText.Length - Wall.sixInchBlockLabel.Length);
+                cmbbxText = cmbbxText.Substring(0, cmbbxText.Length - Wall2.sixInchBlockLabel.Length);
             }
-            else if (cmbbxText.EndsWith(Wall.eightInchBlockLabel))
+            else if (cmbbxText.EndsWith(Wall2.eightInchBlockLabel))
             {
-                cmbbxText = cmbbxText.Substring(0, cmbbxText.Length - Wall.eightInchBlockLabel.Length);
+                cmbbxText = cmbbxText.Substring(0, cmbbxText.Length - Wall2.eightInchBlockLabel.Length);
             }
 
             return cmbbxText;
@@ -389,11 +390,11 @@ namespace dordeLin
 
             double cmbbxValue = aCommon.Methods.DistanceStringTo(cmbbxText);
             // Only widths that are not one of the labelled presets are returned.
-            if( !Wall.halfInchDrywall.Contains(cmbbxValue) && 
-                !Wall.fiveEighthDrywall.Contains(cmbbxValue) &&
-                !Wall.fourInchBlock.Contains(cmbbxValue) &&
-                !Wall.sixInchBlock.Contains(cmbbxValue) &&
-                !Wall.eightInchBlock.Contains(cmbbxValue))
+            if( !Wall2.halfInchDrywall.Contains(cmbbxValue) && 
+                !Wall2.fiveEighthDrywall.Contains(cmbbxValue) &&
+                !Wall2.fourInchBlock.Contains(cmbbxValue) &&
+                !Wall2.sixInchBlock.Contains(cmbbxValue) &&
+                !Wall2.eightInchBlock.Contains(cmbbxValue))
             {
                 return cmbbxValue;
             }
@@ -403,8 +404,8 @@ namespace dordeLin
         private void saveWallJusification()
         {
             // Opened for writing. If the key does not exist, nothing is saved and
-            // Wall.wallJustification is not set.
-            RegistryKey tsk = Registry.CurrentUser.OpenSubKey(Wall.regFolder, true);
+            // Wall2.wallJustification is not set.
+            RegistryKey tsk = Registry.CurrentUser.OpenSubKey(Wall2.regFolder, true);
 
             if (tsk != null)
             {
@@ -425,7 +426,7 @@ namespace dordeLin
                 // Stays -1 only when no radio button is checked, and then nothing is written.
                 if (i >= 0)
                 {
-                    Wall.wallJustification = i;
+                    Wall2.wallJustification = i;
                     tsk.SetValue("rdBtnJustify", i.ToString());
                 }
             }
@@ -433,7 +434,7 @@ namespace dordeLin
 
         private void saveWallEndCaps()
         {
-            RegistryKey tsk = Registry.CurrentUser.OpenSubKey(Wall.regFolder, true);
+            RegistryKey tsk = Registry.CurrentUser.OpenSubKey(Wall2.regFolder, true);
 
             if (tsk != null)
             {
@@ -461,7 +462,7 @@ namespace dordeLin
 
                 if (i >= 0)
                 {
-                    Wall.wallEndCap = i;
+                    Wall2.wallEndCap = i;
                     tsk.SetValue("rdBtnEndCaps", i.ToString());
                 }
             }
@@ -471,9 +472,9 @@ namespace dordeLin
         {
             // Set before the registry check, so these fields are updated even when the settings
             // key is missing.
-            Wall.wallIntersections = chkbxBreak.Checked;
-            Wall.wallPickSize = trkBrPickSize.Value;
-            RegistryKey tsk = Registry.CurrentUser.OpenSubKey(Wall.regFolder, true);
+            Wall2.wallIntersections = chkbxBreak.Checked;
+            Wall2.wallPickSize = trkBrPickSize.Value;
+            RegistryKey tsk = Registry.CurrentUser.OpenSubKey(Wall2.regFolder, true);
 
             if (tsk != null)
             {

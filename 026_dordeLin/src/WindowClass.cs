@@ -310,14 +310,13 @@ namespace dordeLin
                 {
                     east.Layer = wallLayer.Name;
                     addEntityToBlockDefinition(acTrans, acBlkTblRec, east);
+                    west.Layer = wallLayer.Name;
+                    addEntityToBlockDefinition(acTrans, acBlkTblRec, west);
                     // Each opening edge records the other's handle, so the second line must
                     // already exist when the first is tagged; both lines are created before either
                     // is tagged.
-                    Wall.applyWallXData(Wall.xDataWallOpeningJamb, west.Handle.ToString(), wallHeight, east.ObjectId);
-
-                    west.Layer = wallLayer.Name;
-                    addEntityToBlockDefinition(acTrans, acBlkTblRec, west);
-                    Wall.applyWallXData(Wall.xDataWallOpeningJamb, east.Handle.ToString(), wallHeight, west.ObjectId);
+                    Wall2.applyWallXData(Wall2.xDataWallWindowJamb, west.Handle.ToString(), wallHeight, headerHeight, headerHeight - windowHeight, east.ObjectId);
+                    Wall2.applyWallXData(Wall2.xDataWallWindowJamb, east.Handle.ToString(), wallHeight, headerHeight, headerHeight - windowHeight, west.ObjectId);
                 }
                 // Commit the changes and dispose of the transaction
                 acTrans.Commit();

@@ -220,7 +220,7 @@ namespace dordeLin {
                             draw.Geometry.Draw( lineTen );
                             acadDatabase.MText dimensions = new acadDatabase.MText();
                             dimensions.SetDatabaseDefaults();
-                            dimensions.TextHeight = Methods.screenAspectRatio10();
+                            dimensions.TextHeight = aCommon.Methods.screenAspectRatio10();
                             dimensions.TextStyleId = textTools.Methods.getTextStyleId("Standard");
                             dimensions.Attachment = Autodesk.AutoCAD.DatabaseServices.AttachmentPoint.MiddleCenter;
                             // Justification 0 labels outer face lengths, 1 labels centre-line
@@ -228,20 +228,20 @@ namespace dordeLin {
                             switch(Wall2.wallJustification) {
                                 case 0:
                                     dimensions.Contents = string.Format( "{0} x {1}\nOutside to Outside", 
-                                    Methods.ToDistance(lineRight.Length), 
-                                    Methods.ToDistance(lineSix.Length ) );
+                                    aCommon.Methods.ToDistance(lineRight.Length), 
+                                    aCommon.Methods.ToDistance(lineSix.Length ) );
                                     break;
                                 case 1:
                                     double xDistance = northWest.DistanceTo(northEast);
                                     double yDistance = northEast.DistanceTo(southEast);
                                     dimensions.Contents = string.Format( "{0} x {1}\nCenter to Center",
-                                        Methods.ToDistance( xDistance ),
-                                        Methods.ToDistance( yDistance ) );
+                                        aCommon.Methods.ToDistance( xDistance ),
+                                        aCommon.Methods.ToDistance( yDistance ) );
                                     break;
                                 default:
                                     dimensions.Contents = string.Format( "{0} x {1}\nInside to Inside", 
-                                        Methods.ToDistance(lineLeft.Length ), 
-                                        Methods.ToDistance(lineFive.Length ) );
+                                        aCommon.Methods.ToDistance(lineLeft.Length ), 
+                                        aCommon.Methods.ToDistance(lineFive.Length ) );
                                     break;
                             }
                             // The label sits at the midpoint of the diagonal, which is the centre
@@ -265,13 +265,13 @@ namespace dordeLin {
                         if ( cutAngle > wallAngle && cutAngle < wallAngle + Angles.radians180 ) { 
                             acadGeometry.Point3d endAlphaOriginal = GeomExt.Polar(rightEndPoint, Wall2.endWallLineAngle + Angles.radians090 , 1 );
                             acadGeometry.Point3d intersectionAlphaOriginal = GeomExt.Polar(basePoint, Wall2.endWallLineAngle + Angles.radians180, 1);
-                            intersectionPoint = Methods.inters(rightEndPoint, endAlphaOriginal, basePoint, intersectionAlphaOriginal, false);
+                            intersectionPoint = aCommon.Methods.inters(rightEndPoint, endAlphaOriginal, basePoint, intersectionAlphaOriginal, false);
                         } else {
                             acadGeometry.Point3d endAlphaOriginal = GeomExt.Polar(rightEndPoint, Wall2.endWallLineAngle, 1);
                             acadGeometry.Point3d intersectionAlphaOriginal = GeomExt.Polar(basePoint, Wall2.endWallLineAngle + Angles.radians090, 1);
-                            intersectionPoint = Methods.inters(rightEndPoint, endAlphaOriginal, basePoint, intersectionAlphaOriginal, false);
+                            intersectionPoint = aCommon.Methods.inters(rightEndPoint, endAlphaOriginal, basePoint, intersectionAlphaOriginal, false);
                         }
-                        // When Methods.inters finds no intersection, the preview draws nothing.
+                        // When aCommon.Methods.inters finds no intersection, the preview draws nothing.
                         if ( intersectionPoint != null && intersectionPoint.Length != 0 ) { 
                             linePoints = getPoints(Wall2.wallJustification, basePoint, intersectionPoint[0], rightEndPoint, Wall2.halfWallWidth());
                             // The three-point overload yields exactly 8 points, which make four
@@ -298,13 +298,13 @@ namespace dordeLin {
                             lineLeft = new acadDatabase.Line(trimLines[0], trimLines[1]);
                             lineRight = new acadDatabase.Line(trimLines[2], trimLines[3]);
                             acadDatabase.DBText dimensions = new acadDatabase.DBText();
-                            dimensions.Height = Methods.screenAspectRatio10();
+                            dimensions.Height = aCommon.Methods.screenAspectRatio10();
                             dimensions.SetDatabaseDefaults();
                             dimensions.Justify = acadDatabase.AttachmentPoint.MiddleCenter;
                             // The text is turned 180 degrees from the offset angle so it runs
                             // along the wall.
                             dimensions.Rotation = angleXaxis + Angles.Degrees_Radians_Conversion( 180 );
-                            dimensions.TextString = Methods.ToDistance(lineLeft.Length);
+                            dimensions.TextString = aCommon.Methods.ToDistance(lineLeft.Length);
                             // Points 0 and 3 are opposite corners of the wall band, so their
                             // midpoint is the centre of the wall.
                             acadGeometry.Point3d midPointNine_Ten = GeomExt.midPoint(trimLines[0],trimLines[3]);
