@@ -15,6 +15,8 @@ namespace Autodesk.AutoCAD.ApplicationServices
     internal static class Session
     {
         internal static readonly Queue<string> Input = new Queue<string>();
+        /// <summary>What SendStringToExecute queued: it runs when the current command has ended, before the rest of the script.</summary>
+        internal static readonly List<string> Pending = new List<string>();
         internal static Action<string> Output = s => Console.Write(s);
         internal static Func<string, bool> RunCommand = name => false;
         internal static string Next() => Input.Count == 0 ? null : Input.Dequeue();
@@ -177,7 +179,8 @@ namespace Autodesk.AutoCAD.ApplicationServices
         {
             // a queued command runs after the current one: its words go to the end of the script, one a line
             foreach (var part in command.Replace("\r", "").Split(new[] { '\n' }, StringSplitOptions.None))
-                foreach (var w in part.TrimEnd().Split(' ')) Session.Input.Enqueue(w);
+                foreach (System.Text.RegularExpressions.Match w in System.Text.RegularExpressions.Regex.Matches(part.TrimEnd(), "\"[^\"]*\"|[^ ]+"))
+                    Session.Pending.Add(w.Value);
         }
         public void CloseAndDiscard() { Core.Application.DocumentManager.Close(this); }
         public void CloseAndSave(string fileName) { Database.SaveAs(fileName, DwgVersion.Current); Core.Application.DocumentManager.Close(this); }

@@ -114,6 +114,13 @@ namespace Autodesk.AutoCAD.DatabaseServices
         public IEnumerator<TypedValue> GetEnumerator() => Items.GetEnumerator();
         IEnumerator IEnumerable.GetEnumerator() => Items.GetEnumerator();
         internal ResultBuffer Copy() => new ResultBuffer(Items.ToArray());
+        System.Runtime.InteropServices.GCHandle handle;
+        /// <summary>A handle the native stand-in hands back (acedCmd), freed on Dispose.</summary>
+        public override IntPtr UnmanagedObject
+        {
+            get { if (!handle.IsAllocated) handle = System.Runtime.InteropServices.GCHandle.Alloc(this); return System.Runtime.InteropServices.GCHandle.ToIntPtr(handle); }
+        }
+        public override void Dispose() { if (handle.IsAllocated) handle.Free(); base.Dispose(); }
         public override string ToString() => string.Join("", Items);
     }
 

@@ -453,7 +453,7 @@ namespace Autodesk.AutoCAD.EditorInput
             Session.Write((line ?? "*Cancel*") + "\n");
             return line;
         }
-        static bool IsCancel(string s) => s == null || s == "^C" || s.Equals("*Cancel*", StringComparison.OrdinalIgnoreCase);
+        static bool IsCancel(string s) => s == null || s == "^C" || s == "(command)" || s.Equals("*Cancel*", StringComparison.OrdinalIgnoreCase) || (s.Length > 0 && s.All(c => c == '\u0003'));
         internal static bool TryPoint(string s, Point3d last, out Point3d p)
         {
             p = Point3d.Origin; if (s == null) return false;

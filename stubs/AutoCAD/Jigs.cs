@@ -121,6 +121,31 @@ namespace Autodesk.AutoCAD.EditorInput
         protected virtual void ViewportDraw(ViewportDraw draw) { }
     }
 
+    /// <summary>The native acedCmd stand-in (libaccore.so) calls back here with the result buffer it was given.</summary>
+    internal static class Native
+    {
+        internal delegate int CommandCallback(IntPtr resbuf);
+        static CommandCallback callback;
+        [System.Runtime.InteropServices.DllImport("accore", EntryPoint = "acstandin_set_command_callback")]
+        static extern void SetCommandCallback(CommandCallback callback);
+        internal static void Hook()
+        {
+            if (callback != null) return;
+            callback = OnCommand;
+            try { SetCommandCallback(callback); }
+            catch (DllNotFoundException) { Session.Write("; libaccore.so not found: acedCmd calls will fail\n"); }
+            catch (EntryPointNotFoundException) { }
+        }
+        static int OnCommand(IntPtr resbuf)
+        {
+            var rb = (ResultBuffer)System.Runtime.InteropServices.GCHandle.FromIntPtr(resbuf).Target;
+            var doc = Autodesk.AutoCAD.ApplicationServices.Core.Application.DocumentManager.MdiActiveDocument;
+            if (doc == null) return -5001;
+            Commands.Run(doc, rb.AsArray().Select(t => t.Value).ToArray());
+            return 5100;
+        }
+    }
+
     /// <summary>Editor.Command: runs a registered command or a few built-in ones with the given answers first in the queue.</summary>
     internal static class Commands
     {

@@ -84,7 +84,7 @@ namespace Autodesk.AutoCAD.Runtime
     public class DisposableWrapper : IDisposable
     {
         public bool IsDisposed { get; protected set; }
-        public IntPtr UnmanagedObject => IntPtr.Zero;
+        public virtual IntPtr UnmanagedObject => IntPtr.Zero;
         public virtual void Dispose() { IsDisposed = true; }
     }
 
