@@ -17,7 +17,7 @@ namespace Common
 
     /// <summary>
     /// An INI file of [section] headers and key=value lines; names compare without case.
-    /// Writing keeps the other lines of the file.
+    /// Writing keeps the other lines of the file, and makes the file and its folder when missing.
     /// </summary>
     public class IniFile
     {
@@ -59,6 +59,8 @@ namespace Common
 
         public void WriteString(string section, string key, string value)
         {
+            // The file's folder is made when missing (the path may use either separator).
+            Directory.CreateDirectory(Path.GetDirectoryName(path.Replace('\\', Path.DirectorySeparatorChar)));
             List<string> lines = File.Exists(path) ? new List<string>(File.ReadAllLines(path)) : new List<string>();
             int sectionAt = -1, insertAt = -1;
             for (int i = 0; i < lines.Count; i++)

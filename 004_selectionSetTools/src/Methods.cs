@@ -78,8 +78,8 @@ namespace selectionSetTools
             // DXF class names are upper case, so the input is upper-cased to match "line,arc" as
             // well as "LINE,ARC".
             dxfNames = dxfNames.ToUpper();
-            // Empty entries from ",," or a trailing comma are dropped. Names are compared exactly,
-            // so wildcards such as "*LINE" match nothing here.
+            // Empty entries from ",," or a trailing comma are dropped. Each name may hold the
+            // wildcards * and ?, as in "*LINE".
             List<string> dxfList = new List<string>(dxfNames.Split(new char[] { ',' }, System.StringSplitOptions.RemoveEmptyEntries));
 
             Database db = Application.DocumentManager.MdiActiveDocument.Database;
@@ -102,7 +102,7 @@ namespace selectionSetTools
                     {
                         // ObjectClass is read from the id without opening the entity, which keeps
                         // the scan cheap on large drawings.
-                        if (dxfList.Contains(oId.ObjectClass.DxfName))
+                        if (dxfList.Any(dxfName => Microsoft.VisualBasic.CompilerServices.LikeOperator.LikeString(oId.ObjectClass.DxfName, dxfName, Microsoft.VisualBasic.CompareMethod.Binary)))
                         {
                             oIdColl.Add(oId);
                         }

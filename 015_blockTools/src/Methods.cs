@@ -495,7 +495,8 @@ namespace blockTools
                             {
                                 // use this to insert blocktables from both the current document,
                                 // and from the block file
-                                Application.DocumentManager.MdiActiveDocument.Database.Insert(blockName, blkDb, false);
+                                if (Database != Application.DocumentManager.MdiActiveDocument.Database)
+                                    Application.DocumentManager.MdiActiveDocument.Database.Insert(blockName, blkDb, false);
 
                                 Database.Insert(blockName, blkDb, false);
                             }
@@ -595,12 +596,10 @@ namespace blockTools
                         BlockTable blockTable = (BlockTable)Transaction.GetObject(Database.BlockTableId, OpenMode.ForRead);
                         // A missing name throws inside the try, and the transaction is aborted, so
                         // nothing is renamed.
-                        BlockTableRecord blockTableRecord = Transaction.GetObject(blockTable[blockName], OpenMode.ForRead) as BlockTableRecord;
+                        BlockTableRecord blockTableRecord = Transaction.GetObject(blockTable[blockName], OpenMode.ForWrite) as BlockTableRecord;
 
                         if (blockTableRecord != null)
                         {
-                            // Setting Name on a record opened for read is allowed to throw and
-                            // roll back through the same catch.
                             blockTableRecord.Name = newBlockNameToUse;
                         }
 

@@ -17,6 +17,8 @@ namespace layerTools
 {
     public class Methods
     {
+        public static LayerTableRecord[] getAllLayers() { return getAllLayers(null); }
+
         public static LayerTableRecord[] getAllLayers(Database db)
         {
             // A null database means the active document's database.
@@ -50,6 +52,8 @@ namespace layerTools
         /// <param name="sorted">boolean value.  If true it returns layer names in alphabetical order.  False returns in undetermined order.</param>
         /// <param name="db">Database object.  Use null param to specify current drawing.</param>
         /// <returns>returns string array of all layer names in current drawing</returns>
+        public static string[] allLayerNames() { return allLayerNames(false, null); }
+
         public static string[] allLayerNames(bool sorted, Database db)
         {
             if (db == null)
@@ -1251,6 +1255,9 @@ namespace layerTools
                         str = str.Substring(str.IndexOf(",") + 1);
                         idx++;
                     } while (str.Contains(","));
+                    // The piece after the last comma.
+                    arr = (string[])Common.Methods.ResizeArray(arr, (arr.Length + 1));
+                    arr[idx] = str;
                 }
                 else
                 {

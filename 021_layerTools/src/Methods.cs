@@ -133,7 +133,7 @@ namespace layerTools
         public static void testAllLayers()                                      // List all of the layers
         {
             // Every layer name is written on its own line.
-            List<string> allLayers = allLayerNames(true);        
+            string[] allLayers = allLayerNames(true, null);        
          
             foreach (string layer in allLayers)
             {
@@ -145,7 +145,7 @@ namespace layerTools
         public static void testAllBlocksWithLayer()                             // List all blocks that use layer "0"
         {
             // Layer "0" exists in every drawing, so this test always has a layer to look for.
-            List<string> allBlocksWithLayer = listBlocksWithThisLayer("0");            
+            string[] allBlocksWithLayer = listBlocksWithThisLayer("0");            
 
             foreach (string layer in allBlocksWithLayer)
             {

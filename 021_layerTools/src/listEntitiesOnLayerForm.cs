@@ -443,7 +443,7 @@ namespace layerTools
                 Common.Methods.saveLast(ListEntitiesOnLayer.regFolder, "rdBtnHighlight", "1");
                 Common.Methods.saveLast(ListEntitiesOnLayer.regFolder, "rdBtnNothing", "0");
             }
-            else
+            else if (this.rdBtnErase.Checked)
             {
                 Common.Methods.saveLast(ListEntitiesOnLayer.regFolder, "rdBtnErase", "1");
                 Common.Methods.saveLast(ListEntitiesOnLayer.regFolder, "rdBtnHighlight", "0");

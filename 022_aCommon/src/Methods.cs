@@ -367,7 +367,7 @@ namespace aCommon {
 		/// </summary>
 		public static bool areSameAngle(double angle0, double angle1) {
 			if (Comparer.Equals(angle0, angle1)
-				|| Comparer.Equals(angle0, angle0 > Common.Angles.radians360
+				|| Comparer.Equals(angle1, angle0 > Common.Angles.radians360
 				? angle0 - Common.Angles.radians180 : angle0 + Common.Angles.radians180)) {
 				return true;
 			}

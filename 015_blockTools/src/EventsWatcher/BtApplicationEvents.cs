@@ -1,7 +1,6 @@
 using System;
 
 using Autodesk.AutoCAD.ApplicationServices;
-using aCommon = Common;
 using Common;
 
 namespace EventsWatcher {
@@ -26,7 +25,7 @@ namespace EventsWatcher {
       try {
         Application.SystemVariableChanged += callback_SystemVariableChanged;
       } catch (System.Exception e) {
-        aCommon.Methods.Message(e);
+        Common.Methods.Message(e);
       }
     }
 

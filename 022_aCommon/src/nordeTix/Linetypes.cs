@@ -11,7 +11,7 @@ using Autodesk.AutoCAD.EditorInput;
 using Autodesk.AutoCAD.Windows;
 using Common;
 
-namespace nordeTix
+namespace aCommon
 {
 	public class Linetypes
 	{
@@ -200,7 +200,7 @@ namespace nordeTix
 					{
 						// Grows the array by one per record, so n records cost n copies; on
 						// failure the records read so far are returned.
-						ltrArr = (LinetypeTableRecord[])Methods.ResizeArray(ltrArr, ltrArr.Length + 1);
+						ltrArr = (LinetypeTableRecord[])Common.Methods.ResizeArray(ltrArr, ltrArr.Length + 1);
 						ltrArr[ltrArr.Length - 1] = (LinetypeTableRecord)tr.GetObject(objId, OpenMode.ForRead);
 					}
 					tr.Commit();
