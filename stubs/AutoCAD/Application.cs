@@ -20,6 +20,7 @@ namespace Autodesk.AutoCAD.ApplicationServices
         internal static Action<string> Output = s => Console.Write(s);
         internal static Func<string, bool> RunCommand = name => false;
         internal static string Next() => Input.Count == 0 ? null : Input.Dequeue();
+        internal static int Unanswered;
         internal static void Write(string s) => Output(s);
     }
 

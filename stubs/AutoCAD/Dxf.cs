@@ -82,12 +82,7 @@ namespace Autodesk.AutoCAD.DatabaseServices
                     if (c == null || v == null) break;
                     pairs.Add(new KeyValuePair<int, string>(int.Parse(c.Trim(), CultureInfo.InvariantCulture), v.Trim()));
                 }
-            var fresh = new Database(true, true);
-            Objects.Clear();
-            foreach (var o in fresh.Objects.Values) { o.Db = this; Objects[o.H] = o; }
-            NextHandle = fresh.NextHandle;
-            foreach (var f in typeof(Database).GetFields(System.Reflection.BindingFlags.Instance | System.Reflection.BindingFlags.NonPublic).Where(f => f.FieldType == typeof(long) && f.Name.EndsWith("H")))
-                f.SetValue(this, f.GetValue(fresh));
+            Reset();
             var bt = Get<BlockTable>(BlockTableH); var ms = Get<BlockTableRecord>(bt[BlockTableRecord.ModelSpace].H);
             string section = null; BlockTableRecord block = null; int i = 0;
             var pendingInserts = new List<KeyValuePair<BlockReference, string>>();
@@ -139,6 +134,16 @@ namespace Autodesk.AutoCAD.DatabaseServices
             }
             foreach (var kv in pendingInserts) if (bt.Has(kv.Value)) kv.Key.BlockTableRecordH = bt[kv.Value].H;
             if (logFileName != null) try { File.WriteAllText(logFileName, "DXF IN " + fileName + "\n"); } catch { }
+        }
+        /// <summary>Makes this drawing a new default drawing (its objects replaced, the Database object kept).</summary>
+        internal void Reset()
+        {
+            var fresh = new Database(true, true);
+            Objects.Clear();
+            foreach (var o in fresh.Objects.Values) { o.Db = this; Objects[o.H] = o; }
+            NextHandle = fresh.NextHandle; Filename = "";
+            foreach (var f in typeof(Database).GetFields(System.Reflection.BindingFlags.Instance | System.Reflection.BindingFlags.NonPublic).Where(f => f.FieldType == typeof(long) && f.Name.EndsWith("H")))
+                f.SetValue(this, f.GetValue(fresh));
         }
         static double D(string s) => double.Parse(s, CultureInfo.InvariantCulture);
         static Point3d P(Func<int, string, string> g, int code) => new Point3d(D(g(code, "0")), D(g(code + 10, "0")), D(g(code + 20, "0")));

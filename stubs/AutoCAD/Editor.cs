@@ -450,6 +450,9 @@ namespace Autodesk.AutoCAD.EditorInput
         {
             Session.Write(prompt ?? "");
             var line = Session.Next();
+            // a command that keeps asking after the script has ended is stopped, as a user would stop it
+            if (line != null) Session.Unanswered = 0;
+            else if (++Session.Unanswered > 20) { Session.Unanswered = 0; throw new Runtime.Exception(ErrorStatus.UserBreak, "the script ended while the command was still asking"); }
             Session.Write((line ?? "*Cancel*") + "\n");
             return line;
         }

@@ -185,6 +185,7 @@ namespace Autodesk.AutoCAD.Geometry
         public double Y { get; }
         public double Z { get; }
         public double this[int i] => i == 0 ? X : i == 1 ? Y : Z;
+        public bool IsProportional() => Math.Abs(X - Y) < 1e-10 && Math.Abs(Y - Z) < 1e-10;
         public static Scale3d operator *(Scale3d a, double s) => new Scale3d(a.X * s, a.Y * s, a.Z * s);
         public override string ToString() => $"({X},{Y},{Z})";
     }
