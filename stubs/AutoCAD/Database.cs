@@ -111,8 +111,9 @@ namespace Autodesk.AutoCAD.DatabaseServices
         public void Add(TypedValue v) => Items.Add(v);
         public void Add(object v) => Items.Add((TypedValue)v);
         public TypedValue[] AsArray() => Items.ToArray();
-        public IEnumerator<TypedValue> GetEnumerator() => Items.GetEnumerator();
-        IEnumerator IEnumerable.GetEnumerator() => Items.GetEnumerator();
+        public ResultBufferEnumerator GetEnumerator() => new ResultBufferEnumerator(Items.ToList());
+        IEnumerator<TypedValue> IEnumerable<TypedValue>.GetEnumerator() => GetEnumerator();
+        IEnumerator IEnumerable.GetEnumerator() => GetEnumerator();
         internal ResultBuffer Copy() => new ResultBuffer(Items.ToArray());
         System.Runtime.InteropServices.GCHandle handle;
         /// <summary>A handle the native stand-in hands back (acedCmd), freed on Dispose.</summary>
@@ -122,6 +123,17 @@ namespace Autodesk.AutoCAD.DatabaseServices
         }
         public override void Dispose() { if (handle.IsAllocated) handle.Free(); base.Dispose(); }
         public override string ToString() => string.Join("", Items);
+    }
+
+    public class ResultBufferEnumerator : IEnumerator<TypedValue>
+    {
+        readonly List<TypedValue> items; int i = -1;
+        internal ResultBufferEnumerator(List<TypedValue> items) { this.items = items; }
+        public TypedValue Current => items[i];
+        object IEnumerator.Current => Current;
+        public bool MoveNext() => ++i < items.Count;
+        public void Reset() => i = -1;
+        public void Dispose() { }
     }
 
     public class IdPair
