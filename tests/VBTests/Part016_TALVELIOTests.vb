@@ -1,0 +1,103 @@
+Imports System.Reflection
+Imports DragButtonLib.v8
+
+''' <summary>
+''' Runs the builder through its launcher on a project folder of its own (the INI TALVELIO beside
+''' the assembly points at it while a test runs): a 29" flush frame, a 22" fabric fascia dragged
+''' onto the outside face at level 2, saved as T1.
+''' </summary>
+Public Class Part016_TALVELIOTests
+    Private Const Flags As BindingFlags = BindingFlags.NonPublic Or BindingFlags.Instance
+
+    ''' <summary>
+    ''' Raises a mouse or key event on c as Windows would, so every handler joined to it runs.
+    ''' </summary>
+    Private Shared Sub Raise(c As Control, name As String, e As EventArgs)
+        If TypeOf c Is PBDragButton Then
+            CType(GetType(PBDragButton).GetField(name & "Event", Flags).GetValue(c), [Delegate]).DynamicInvoke(c, e)
+        Else
+            GetType(Control).GetMethod("On" & name, Flags).Invoke(c, {e})
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Launches the builder and runs steps on it once its Shown handler has written PrintClosed=False.
+    ''' </summary>
+    Private Shared Sub Launch(builder As Action(Of Form), ParamArray more() As Func(Of Form, Action))
+        Dim ini As String = SelreBex.v8.cComm.iniPath("TALVELIO")
+        SelreBex.v8.cComm.INI_Write("Print", "PrintClosed", "", ini)
+        Answer(Sub() Call New TALVELIO.v8.cPBTDI().LaunchPanelBuilder(True, "8"),
+               New Func(Of Form, Action)() {Function(f) Upon(f.Name = "frmPanelBuilder" AndAlso SelreBex.v8.cComm.INI_Read("Print", "PrintClosed", ini, "") = "False", Sub() builder(f))}.Concat(more).ToArray())
+    End Sub
+
+    Private Shared Function Declared(name As String) As Object
+        Return GetType(TALVELIO.v8.cPBTDI).Assembly.GetType("TALVELIO.v8.mDeclare").GetField(name).GetValue(Nothing)
+    End Function
+
+    ''' <summary>
+    ''' The drag follows the pointer and judges the spot where the previous move left the fascia, so
+    ''' the pointer steps onto the spot where its top left must land.
+    ''' </summary>
+    Private Shared Sub BuildAndSave(f As Form)
+        Dim press As New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0)
+        Raise(Field(f, "Ex_Flush_Wall0"), "MouseDown", press)
+        Dim left As Integer = f.PointToClient(Field(f, "OutsidePanel_0").PointToScreen(Point.Empty)).X + 2
+        Dim source As Control = Field(f, "Ex_TackD3")
+        Raise(source, "MouseDown", press)
+        For Each dx As Integer In {2, 1, 0}
+            Cursor.Position = f.PointToScreen(New Point(left + dx - 2, CInt(Declared("Tile_Level2")) - 2))
+            Raise(source, "MouseMove", press)
+        Next
+        Raise(source, "MouseUp", press)
+        Field(f, "cboTypes").Text = "T1"
+        Raise(Field(f, "cboTypes"), "KeyUp", New KeyEventArgs(Keys.Enter))
+        f.Close()
+    End Sub
+
+    Private Shared Sub InProject(test As Action(Of String))
+        Dim prj As String = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString(), "Sample.prj")
+        Directory.CreateDirectory(Path.Combine(prj, "3DSYM"))
+        Directory.CreateDirectory(Path.Combine(prj, "SIFFILES"))
+        Dim ini As String = SelreBex.v8.cComm.iniPath("TALVELIO")
+        Dim shipped As String = File.ReadAllText(ini)
+        Try
+            File.WriteAllText(ini, "[TALVELIO]" & vbCrLf & "Project Path=" & prj & vbCrLf & "3DSym Path=" & prj & "\3DSYM" & vbCrLf & "SIF Path=" & prj & "\SIFFILES" & vbCrLf)
+            Launch(AddressOf BuildAndSave, Function(f) Upon(TypeOf f Is TALVELIO.v8.frmOptionsPanel, Sub() Press(f, "OK")))
+            test(prj)
+        Finally
+            File.WriteAllText(ini, shipped)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub SavedType_OpensAgainOnTheNextStart()
+        InProject(Sub(prj)
+                      Assert.True(File.Exists(Path.Combine(prj, "T1.pty")))
+                      Dim name As String = Nothing, height As String = Nothing, tile As TALVELIO.v8.TDIPAD = Nothing
+                      Launch(Sub(f)
+                                 name = Field(f, "cboTypes").Text
+                                 height = Field(f, "lblTotalHeight").Text
+                                 tile = CType(Declared("cTile"), TALVELIO.v8.TDIPAD())(0)
+                                 f.Close()
+                             End Sub)
+                      Assert.Equal("T1", name)
+                      Assert.Equal("29", height)
+                      Assert.True(tile.Placed)
+                      Assert.Equal(TALVELIO.v8.TDIPAD.TileTypes.Tackable_UNEUTR, tile.Type)
+                      Assert.Equal(2, CInt(tile.Level))
+                  End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub Save_WritesASifPerWidthWithFrameAndFascia()
+        InProject(Sub(prj)
+                      Dim sifs As String() = Directory.GetFiles(Path.Combine(prj, "SIFFILES"), "*.sif")
+                      Assert.Equal(13, sifs.Length)
+                      Dim lines As String() = File.ReadAllLines(Path.Combine(prj, "SIFFILES", "48T1.sif"))
+                      Assert.Contains("PN=UNPFR2948", lines)
+                      Assert.Contains("PN=UNEUTR2248", lines)
+                      Assert.Equal("T5=Flush Panel Wall - UNPFR", lines(Array.IndexOf(lines, "PN=UNPFR2948") + 3))
+                      Assert.Equal("TL=0", lines.Last())
+                  End Sub)
+    End Sub
+End Class
