@@ -1,0 +1,140 @@
+using System;
+using System.IO;
+using System.Linq;
+using Autodesk.iLogic.Interfaces;
+using Autodesk.iLogic.Runtime;
+using Inventor;
+using Xunit;
+
+namespace CSharpTests
+{
+    /// <summary>
+    /// ThisDoc and ThisDrawing as a rule sees them, over a drawing of the Inventor stand-in: one A3 sheet
+    /// (420 x 297 mm) with the view VIEW1 of an assembly of a plate and a bolt.
+    /// </summary>
+    public class Part020_AutodeskiLogicRuntimeTests
+    {
+        readonly InventorServerStandIn m_server = new InventorServerStandIn(AppDomain.CurrentDomain.BaseDirectory, "en-US");
+        readonly DrawingDocument m_drawing;
+        readonly DrawingView m_view;
+        readonly ComponentOccurrence m_plate, m_bolt;
+
+        public Part020_AutodeskiLogicRuntimeTests()
+        {
+            var plate = (PartDocument)m_server.Documents.Add(DocumentTypeEnum.kPartDocumentObject);
+            var bolt = (PartDocument)m_server.Documents.Add(DocumentTypeEnum.kPartDocumentObject);
+            var assembly = (AssemblyDocument)m_server.Documents.Add(DocumentTypeEnum.kAssemblyDocumentObject);
+            assembly.ComponentDefinition.Occurrences.Add(m_plate = new ComponentOccurrence("Plate:1", plate.ComponentDefinition, null));
+            assembly.ComponentDefinition.Occurrences.Add(m_bolt = new ComponentOccurrence("Bolt:1", bolt.ComponentDefinition, null));
+            m_drawing = (DrawingDocument)m_server.Documents.Add(DocumentTypeEnum.kDrawingDocumentObject);
+            m_view = new DrawingView("VIEW1", assembly, new Point2d(10, 10), 20, 12, 1);
+            m_view.DrawingCurves.Add(new DrawingCurve(new Point2d(5, 5), new Point2d(15, 5), new EdgeProxy(m_plate)));
+            m_view.DrawingCurves.Add(new DrawingCurve(new Point2d(8, 8), new Point2d(8, 12), new EdgeProxy(m_bolt)));
+            m_drawing.ActiveSheet.DrawingViews.Add(m_view);
+        }
+
+        ICadDrawingSheet Sheet => new CadDrawing(m_drawing, m_server).ActiveSheet;
+
+        [Fact]
+        public void ThisDocGivesNamesAndPathsOfTheSavedDocument()
+        {
+            ICadDoc doc = new CadDoc(m_drawing, m_server);
+            Assert.Equal("", doc.get_FileName(true));
+            string folder = Path.Combine(Path.GetTempPath(), "Part020_" + Guid.NewGuid().ToString("N"));
+            Directory.CreateDirectory(folder);
+            m_drawing.SaveAs(Path.Combine(folder, "Bracket.idw"), false);
+            Assert.Equal("Bracket", doc.get_FileName());
+            Assert.Equal("Bracket.idw", doc.get_FileName(true));
+            Assert.Equal(folder, doc.Path);
+            Assert.Equal(Path.Combine(folder, "Bracket"), doc.get_PathAndFileName());
+            Assert.Equal(Path.Combine(folder, "Bracket.pdf"), doc.ChangeExtension(".pdf"));
+            Assert.Same(m_view.ReferencedDocumentDescriptor.ReferencedDocument, doc.ModelDocument);
+        }
+
+        [Fact]
+        public void ActiveModelStateSwitchesWithTheServerOfTheDocument()
+        {
+            var part = (PartDocument)m_server.Documents.Add(DocumentTypeEnum.kPartDocumentObject);
+            part.ComponentDefinition.ModelStates.Add("Long");
+            ICadDoc doc = new CadDoc(part);
+            Assert.Equal("Long", doc.ActiveModelState);
+            doc.ActiveModelState = "[Primary]";
+            Assert.Equal("Primary", part.ComponentDefinition.ModelStates.ActiveModelState.Name);
+            var ex = Assert.Throws<ArgumentException>(() => doc.ActiveModelState = "Short");
+            Assert.Contains("Short", ex.Message);
+            Assert.Throws<InvalidOperationException>(() => new CadDoc(m_drawing).ActiveModelState = "Long");
+        }
+
+        [Fact]
+        public void ChangeSizeTakesStandardCustomAndGivenSizes()
+        {
+            ICadDrawingSheet sheet = Sheet;
+            Assert.Equal("A3", sheet.Size);
+            sheet.ChangeSize("a2", false);
+            Assert.Equal("A2", sheet.Size);
+            Assert.Equal(594, sheet.Width, 6);
+            Assert.Equal(420, sheet.Height, 6);
+            sheet.ChangeSize("Custom", false);
+            Assert.Equal(DrawingSheetSizeEnum.kCustomDrawingSheetSize, sheet.Sheet.Size);
+            Assert.Equal(594, sheet.Width, 6);
+            sheet.ChangeSize(300, 500, false);
+            Assert.Equal(50, sheet.Sheet.Width, 6);
+            Assert.Equal(30, sheet.Sheet.Height, 6);
+            Assert.Equal(PageOrientationTypeEnum.kLandscapePageOrientation, sheet.Sheet.Orientation);
+            var ex = Assert.Throws<ArgumentException>(() => sheet.ChangeSize("Z9", false));
+            Assert.Contains("Z9", ex.Message);
+        }
+
+        [Fact]
+        public void ViewCentreScaleAndSpacingAreInDocumentUnits()
+        {
+            ICadDrawingView view = Sheet.get_View("VIEW1");
+            view.SetCenter(200, 150);
+            Assert.Equal(20, m_view.Center.X, 6);
+            Assert.Equal(15, m_view.Center.Y, 6);
+            Assert.Equal(200, view.Center.X, 6);
+            view.Scale = 0.5;
+            Assert.Equal("1:2", view.ScaleString);
+            Assert.Equal(100, view.Width, 6);
+            view.SetSpacingToCorner(10, 20, SheetCorner.UpperLeftCorner);
+            // the border runs 10 mm inside the sheet edges; the view is 100 x 60 mm
+            Assert.Equal(10 + 10 + 50, view.Center.X, 6);
+            Assert.Equal(287 - 20 - 30, view.Center.Y, 6);
+            Assert.Throws<ArgumentException>(() => Sheet.get_View("VIEW9"));
+        }
+
+        [Fact]
+        public void ReattachConnectsLooseBalloonsToTheNearestComponentNotYetBallooned()
+        {
+            Layer layer = m_drawing.StylesManager.Layers["Balloon"];
+            var first = new Balloon(m_view, new Point2d(14, 4), layer, new Point2d(14, 4), new Point2d(14, 5.2));
+            var second = new Balloon(m_view, new Point2d(11, 2), layer, new Point2d(11, 2), new Point2d(11, 5.8));
+            m_drawing.ActiveSheet.Balloons.Add(first);
+            m_drawing.ActiveSheet.Balloons.Add(second);
+            Sheet.get_View("VIEW1").Balloons.Reattach();
+            Assert.True(first.Attached);
+            Assert.True(second.Attached);
+            Assert.Same(m_plate.Definition, Component(first));
+            Assert.Same(m_bolt.Definition, Component(second));
+        }
+
+        static object Component(Balloon balloon) =>
+            balloon.BalloonValueSets.Cast<BalloonValueSet>().Single().ReferencedRow.BOMRow.ComponentDefinitions.Cast<object>().Single();
+
+        [Fact]
+        public void FractionsAndRoundingToFractions()
+        {
+            Assert.Equal("2 3/8", MathString.FormatAsFraction(2.375));
+            Assert.Equal("-1/2", MathString.FormatAsFraction(-0.5));
+            Assert.Equal("3", MathString.FormatAsFraction(2.99999999));
+            Assert.Equal(Convert.ToString(0.3), MathString.FormatAsFraction(0.3));
+            Assert.Equal("1/2", MathString.RoundToFraction(0.375, 0.25, RoundingMethod.Round));
+            Assert.Equal("1/4", MathString.RoundToFraction(0.3, 0.25, RoundingMethod.RoundDown));
+            Assert.Equal("1 1/8", MathString.RoundToFraction(1.1, 0.125, RoundingMethod.RoundUp));
+            var ex = Assert.Throws<ArgumentException>(() => MathString.RoundToFraction(1, 0.3, RoundingMethod.Round));
+            Assert.Contains("0.3", ex.Message.Replace(',', '.'));
+            Assert.Equal(1.5, MathString.CDblAny("1,5"));
+            Assert.Equal(3, LmiMath.MaxOfMany(1, 3, 2));
+        }
+    }
+}
