@@ -35,9 +35,16 @@ namespace Autodesk.AutoCAD.ApplicationServices
             if (line.Equals("ok", StringComparison.OrdinalIgnoreCase)) { form.DialogResult = DialogResult.OK; return; }
             if (line.Equals("cancel", StringComparison.OrdinalIgnoreCase)) { form.DialogResult = DialogResult.Cancel; return; }
             if (line.StartsWith("click ", StringComparison.OrdinalIgnoreCase)) { (Find(form, line.Substring(6).Trim()) as Button)?.PerformClick(); return; }
-            if (line.StartsWith("shot ", StringComparison.OrdinalIgnoreCase)) { using (var b = new Bitmap(form.Width, form.Height)) { form.DrawToBitmap(b, new Rectangle(0, 0, form.Width, form.Height)); b.Save(line.Substring(5).Trim()); } return; }
+            if (line.StartsWith("shot ", StringComparison.OrdinalIgnoreCase)) { Shot(line.Substring(5).Trim()); return; }
             int eq = line.IndexOf('=');
             if (eq > 0) Set(Find(form, line.Substring(0, eq).Trim()), line.Substring(eq + 1));
+        }
+        /// <summary>A screenshot of the display (ImageMagick's import) into the file.</summary>
+        internal static void Shot(string file)
+        {
+            System.Windows.Forms.Application.DoEvents();
+            try { using (var p = System.Diagnostics.Process.Start(new System.Diagnostics.ProcessStartInfo("import", "-window root \"" + file + "\"") { UseShellExecute = false })) p.WaitForExit(); }
+            catch (System.ComponentModel.Win32Exception) { Session.Write("no screenshot: import not found\n"); }
         }
         internal static Control Find(Control root, string name) => root.Controls.Find(name, true).FirstOrDefault();
         static void Set(Control c, string value)
