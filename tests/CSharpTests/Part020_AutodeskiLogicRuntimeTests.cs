@@ -118,6 +118,32 @@ namespace CSharpTests
             Assert.Same(m_bolt.Definition, Component(second));
         }
 
+        [Fact]
+        public void GeometryWorksInDocumentUnitsAndFindsNamedUcs()
+        {
+            var part = (PartDocument)m_server.Documents.Add(DocumentTypeEnum.kPartDocumentObject);
+            var ucs = new Matrix();
+            ucs.SetTranslation(new Vector(1, 2, 3));
+            part.ComponentDefinition.UserCoordinateSystems.Add(new UserCoordinateSystem("UCS1", ucs));
+            IGeometry geometry = new CadDoc(part, m_server).Geometry;
+
+            Point point = geometry.Point(10, 20, 30).InDatabaseUnits;
+            Assert.Equal(new[] { 1.0, 2.0, 3.0 }, new[] { point.X, point.Y, point.Z });
+            Assert.Equal(2, geometry.Matrix("UCS1").InDatabaseUnits.get_Cell(2, 4), 9);
+            var ex = Assert.Throws<ArgumentException>(() => geometry.Matrix("UCS9"));
+            Assert.Contains("UCS9", ex.Message);
+
+            Matrix frame = geometry.Matrix(geometry.Point(10, 0, 0), geometry.Vector(0, 2, 0), geometry.Vector(-1, 0, 0)).InDatabaseUnits;
+            Assert.Equal(new[] { 0.0, 1.0, 0.0, 1.0 }, new[] { frame.get_Cell(1, 1), frame.get_Cell(2, 1), frame.get_Cell(3, 1), frame.get_Cell(1, 4) });
+            Assert.Equal(-1, frame.get_Cell(1, 2), 9);
+            Assert.Equal(1, frame.get_Cell(3, 3), 9);
+
+            Matrix turned = geometry.Matrix(geometry.Point(0, 50, 0), geometry.Vector(1, 0, 0), geometry.Vector(0, 0, 1), Math.PI / 2).InDatabaseUnits;
+            Assert.Equal(1, turned.get_Cell(2, 1), 9);
+            Assert.Equal(5, turned.get_Cell(2, 4), 9);
+            Assert.Equal(3, geometry.Matrix(1, 0, 0, 30, 0, 1, 0, 0, 0, 0, 1, 0, 0, 0, 0, 1).InDatabaseUnits.get_Cell(1, 4), 9);
+        }
+
         static object Component(Balloon balloon) =>
             balloon.BalloonValueSets.Cast<BalloonValueSet>().Single().ReferencedRow.BOMRow.ComponentDefinitions.Cast<object>().Single();
 
