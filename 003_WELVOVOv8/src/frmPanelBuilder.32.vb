@@ -245,7 +245,6 @@ Partial Public Class frmPanelBuilder
                 End If
             Next
             pn.Dispose()
-            pnG.Dispose()
         End If
     End Sub
 

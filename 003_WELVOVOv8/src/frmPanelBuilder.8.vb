@@ -23,6 +23,8 @@ Partial Public Class frmPanelBuilder
                 ShowWindow = ShowOptionWindow
                 ShowOptionWindow = False
             End If
+            ' Paths are joined with "\"; the file calls below need the platform's separator.
+            FilePath = FilePath.Replace("\"c, IO.Path.DirectorySeparatorChar)
             If FilePath = "" Then MsgBox("No file path specified to load from.", 48, "  No Load Path Specified") : Return False
             If Not System.IO.File.Exists(FilePath) Then MsgBox(FilePath & vbCr & "This file could not be located to load.", 48, "  File Not Found") : Return False
             ' Only this exact product name is accepted. Any other value rejects the file before
