@@ -13,6 +13,8 @@ if [ -z "${DISPLAY:-}" ]; then
 fi
 runner=$(ls "$(dotnet nuget locals global-packages -l | sed 's/^global-packages: //')"/xunit.runner.console/2.9.3/tools/net48/xunit.console.exe)
 rm -f bin/results-*.xml; status=0
+# each run gets a home of its own: Mono keeps its registry emulation there (~/.mono/registry)
+export HOME=$(mktemp -d)
 for t in CSharpTests VBTests; do
   [ -f bin/$t.dll ] || continue
   timeout 1800 mono "$runner" bin/$t.dll -noshadow -parallel none -xml bin/results-$t.xml || status=1
