@@ -582,7 +582,7 @@ namespace dordeLin
                                                                     // The first jamb line found becomes line1 and the
                                                                     // last becomes line2; a third jamb line would
                                                                     // overwrite line2.
-                                                                    if (Methods.isWallOpeningJamb(objID))
+                                                                    if (Methods.isWallOpeningJamb(objID) || Methods.isWallWindowJamb(objID))
                                                                     {
                                                                         if (line1 == null)
                                                                         {

@@ -1,0 +1,129 @@
+using System.Linq;
+using System.Text.RegularExpressions;
+using Xunit;
+
+namespace CSharpTests
+{
+    /// <summary>
+    /// 026_dordeLin's commands, run in the AutoCAD stand-in's host from a script; the drawing is read
+    /// back from the host's listing.
+    /// </summary>
+    public class Part026_dordeLinTests
+    {
+        static string Run(params string[] script) => AcadHost.Host.Run(new[] { typeof(dordeLin.Commands).Assembly }, script);
+
+        /// <summary>The wall dialog answered: 6 wide, 96 high, right justified, no end caps.</summary>
+        static readonly string[] settings = { "psDrawWall", "dlg:cmbbxWidth=6", "dlg:cmbbxHeight=96", "dlg:rdBtnJustifyRight=1", "dlg:rdBtnEndCapNone=1", "dlg:click btnApply" };
+
+        /// <summary>A wall from 0,0 to 240,0: lines at y=0 and y=6.</summary>
+        static readonly string[] wall = settings.Concat(new[] { "0,0", "240,0", "" }).ToArray();
+
+        static string[] Script(params string[][] parts) => parts.SelectMany(p => p).ToArray();
+
+        static string[] Segments(string output) => output.Split('\n').Where(l => l.StartsWith("  LINE") && l.Contains("(1000 wallSegment)")).ToArray();
+
+        static void HasSegment(string output, string from, string to) => Assert.Contains(Segments(output), l => l.Contains("from=(" + from + ",0) to=(" + to + ",0)"));
+
+        [Fact]
+        public void WallIsDrawnThroughPickedPointsAsPairedLines()
+        {
+            string output = Run(Script(settings, new[] { "0,0", "240,0", "240,120", "" }));
+            string[] segments = Segments(output);
+            Assert.Equal(4, segments.Length);
+            HasSegment(output, "0,0", "240,0");
+            HasSegment(output, "0,6", "234,6");
+            HasSegment(output, "234,6", "234,120");
+            HasSegment(output, "240,0", "240,120");
+            Assert.All(segments, l => Assert.Contains("(1040 96)", l));
+            // each line names its partner
+            string handle = Regex.Match(segments[0], @"LINE #(\w+)").Groups[1].Value;
+            Assert.Single(segments, l => l.Contains("(1005 " + handle + ")"));
+        }
+
+        [Fact]
+        public void DoorCutsTheWallAndIsDrawnInTheOpening()
+        {
+            string output = Run(Script(wall, new[] { "psDrawDoor", "dlg:optbtnDrawDoor=1", "dlg:cmbbxWidth=36", "dlg:cmbbxHeight=80", "dlg:chkbxDrawDoubleDoors=0", "dlg:chkbxDrawJambs=1", "dlg:cmbbxJambWidth=1", "dlg:click btnApply", "120,0", "100,0" }));
+            HasSegment(output, "0,0", "100,0");
+            HasSegment(output, "138,6", "240,6");
+            string[] jambs = output.Split('\n').Where(l => l.Contains("(1000 wallOpeningJamb)")).ToArray();
+            Assert.Equal(2, jambs.Length);
+            Assert.All(jambs, l => Assert.Contains("(1040 96)(1040 80)", l));
+            Assert.Equal(2, Regex.Matches(output, @"\(1000 DoorJamb\)").Count);
+            Assert.Matches(@"\(1000 Door(LL|LR|UL|UR)\)", output);
+        }
+
+        [Fact]
+        public void WindowCutsTheWallAndDrawsGlassSillsAndJambs()
+        {
+            string output = Run(Script(wall, new[] { "psDrawWindow", "dlg:cmbbxHeader=80", "dlg:cmbbxWidth=36", "dlg:cmbbxHeight=48", "dlg:chkbxOnePane=1", "dlg:chkbxDrawJambs=1", "dlg:cmbbxJambWidth=1", "dlg:click btnApply", "120,0", "150,0" }));
+            HasSegment(output, "0,0", "150,0");
+            HasSegment(output, "186,6", "240,6");
+            string[] jambs = output.Split('\n').Where(l => l.Contains("(1000 wallWindowJamb)")).ToArray();
+            Assert.Equal(2, jambs.Length);
+            Assert.All(jambs, l => Assert.Contains("(1040 96)(1040 80)(1040 32)", l));
+            Assert.Single(Regex.Matches(output, @"\(1000 WindowGlass\)").Cast<Match>());
+            Assert.Equal(2, Regex.Matches(output, @"\(1000 WindowSill\)").Count);
+        }
+
+        [Fact]
+        public void WallTrimsJoinTheirLines()
+        {
+            string[] tee = Script(wall, settings, new[] { "120,100", "120,-2", "" });
+            string openT = Run(Script(tee, new[] { "wallTrimOpenT", "50,6", "120,50", "126,50", "" }));
+            HasSegment(openT, "0,6", "120,6");
+            HasSegment(openT, "126,6", "240,6");
+            HasSegment(openT, "120,100", "120,6");
+
+            string closedT = Run(Script(tee, new[] { "wallTrimCloseT", "50,6", "120,50", "126,50", "" }));
+            HasSegment(closedT, "0,6", "240,6");
+            HasSegment(closedT, "126,100", "126,6");
+
+            string x = Run(Script(wall, settings, new[] { "120,100", "120,-40", "", "wallTrimX", "50,0", "50,6", "120,50", "126,50", "" }));
+            Assert.Equal(8, Segments(x).Length);
+            HasSegment(x, "0,0", "120,0");
+            HasSegment(x, "126,0", "126,-40");
+
+            string l = Run(Script(settings, new[] { "0,0", "100,0", "" }, settings, new[] { "95,-20", "95,100", "", "wallTrimL", "50,0", "50,6", "89,50", "95,50", "", "50,50" }));
+            HasSegment(l, "0,6", "89,6");
+            HasSegment(l, "89,6", "89,100");
+            HasSegment(l, "0,0", "95,0");
+            HasSegment(l, "95,0", "95,100");
+        }
+
+        [Fact]
+        public void QueriesAnswerForWallLines()
+        {
+            string output = Run(Script(wall, new[] { "isWall", "50,0", "isWallSegment", "50,0", "isWallEndCap", "50,0", "getWallHeight", "50,0", "getWallWidth", "50,0", "listWallHeights", "isWindow", "50,0" }));
+            Assert.Contains("Yes, the line selected is a Wall line.", output);
+            Assert.Contains("Yes, the line selected is a Wall Segment.", output);
+            Assert.Contains("No, the line selected is not a Wall End Cap.", output);
+            Assert.Contains("\t96.0000", output);
+            Assert.Contains("Wall width: 6.0000", output);
+            Assert.Contains("Wall heights set in this drawing:\n\t96.0000", output);
+            Assert.Contains("No, the line selected is not a part of a Window.", output);
+        }
+
+        [Fact]
+        public void MatchWallLinesPairsTwoLinesWithAChosenHeight()
+        {
+            string[] higher = settings.Select(a => a == "dlg:cmbbxHeight=96" ? "dlg:cmbbxHeight=120" : a).ToArray();
+            string output = Run(Script(wall, higher, new[] { "0,100", "240,100", "", "matchWallLines", "50,6", "50,100", "dlg:cmbbxHeight=120", "dlg:click btnApply" }));
+            string a = Segments(output).Single(l => l.Contains("from=(0,6,0)"));
+            string b = Segments(output).Single(l => l.Contains("from=(0,100,0)"));
+            Assert.Contains("(1005 " + Regex.Match(b, @"LINE #(\w+)").Groups[1].Value + ")(1040 120)", a);
+            Assert.Contains("(1005 " + Regex.Match(a, @"LINE #(\w+)").Groups[1].Value + ")(1040 120)", b);
+        }
+
+        [Fact]
+        public void LayerSettingsApplyToTheLayersAndTheWallsAndCanBeCleared()
+        {
+            string output = Run(Script(new[] { "psSetLayers", "dlg:click btnColor", "color:1", "dlg:click btnApply" }, wall, new[] { "LAYER", "?", "ArWindowSill", "", "clearRegistryPsSetLayers" }, settings, new[] { "0,50", "240,50", "" }));
+            Assert.Contains("LAYERS: 0 ArWall ArDoor ArWindow ArWindowGlass ArWindowSill", output);
+            // the first row found by the script's "click btnColor" is the window sill row
+            Assert.Matches(@"ArWindowSill\s+On\s+1\s", output);
+            Assert.Equal(2, Segments(output).Count(l => l.Contains("layer=ArWall")));
+            Assert.Equal(2, Segments(output).Count(l => l.Contains("layer=0 from=(0,50,0)") || l.Contains("layer=0 from=(0,56,0)")));
+        }
+    }
+}
