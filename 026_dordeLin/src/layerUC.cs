@@ -9,10 +9,10 @@ namespace dordeLin
     /// </summary>
     public class layerUC : UserControl
     {
-        public Label lblContent = new Label { Name = "lblContent", Location = new System.Drawing.Point(0, 4), Size = new System.Drawing.Size(110, 16) };
-        public ComboBox cmbBxLayerName = new ComboBox { Name = "cmbBxLayerName", DropDownStyle = ComboBoxStyle.DropDownList, Location = new System.Drawing.Point(112, 0), Size = new System.Drawing.Size(140, 21) };
-        public Button btnColor = new Button { Name = "btnColor", Location = new System.Drawing.Point(256, 0), Size = new System.Drawing.Size(110, 23) };
-        public Button btnLinetype = new Button { Name = "btnLinetype", Location = new System.Drawing.Point(370, 0), Size = new System.Drawing.Size(106, 23) };
+        public Label lblContent = new Label { Name = "lblContent", Location = new System.Drawing.Point(0, 4), Size = new System.Drawing.Size(105, 16) };
+        public ComboBox cmbBxLayerName = new ComboBox { Name = "cmbBxLayerName", DropDownStyle = ComboBoxStyle.DropDownList, Location = new System.Drawing.Point(108, 0), Size = new System.Drawing.Size(120, 21) };
+        public Button btnColor = new Button { Name = "btnColor", Location = new System.Drawing.Point(232, 0), Size = new System.Drawing.Size(100, 23) };
+        public Button btnLinetype = new Button { Name = "btnLinetype", Location = new System.Drawing.Point(336, 0), Size = new System.Drawing.Size(140, 23) };
         public Autodesk.AutoCAD.Colors.Color clr;
         public LinetypeTableRecord ltr;
         public string regSubKey;
