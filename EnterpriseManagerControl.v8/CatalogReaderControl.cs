@@ -231,6 +231,7 @@ namespace EnterpriseManagerControl.v8
         private static ManufactureInformation Fill(ManufactureInformation information, CatalogPart part)
         {
             information.Code = Text(part.Manufacturer, "Code");
+            information.Name = Text(part.Manufacturer, "Name");
             information.CatalogInfo.Code = Text(part.Catalog, "Code");
             information.CatalogInfo.Name = Text(part.Catalog, "Name");
             information.CatalogInfo.Version = Text(part.Catalog, "Version");

@@ -8,6 +8,7 @@ namespace EnterpriseManagerControl.v8
     public class ManufactureInformation
     {
         public string Code { get; set; } = "";
+        public string Name { get; set; } = "";
         public CatalogInfo CatalogInfo { get; set; } = new CatalogInfo();
         public PartInformation PartInformation { get; set; } = new PartInformation();
         public ErrorInformation ErrorInformation { get; set; } = new ErrorInformation();
