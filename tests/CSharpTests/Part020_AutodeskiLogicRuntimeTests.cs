@@ -119,6 +119,38 @@ namespace CSharpTests
         }
 
         [Fact]
+        public void TitleBlockAndBorderComeFromTheDrawingOrItsResourceFile()
+        {
+            string folder = Path.Combine(Path.GetTempPath(), "Part020_" + Guid.NewGuid().ToString("N"));
+            Directory.CreateDirectory(folder);
+            var resources = (DrawingDocument)m_server.Documents.Add(DocumentTypeEnum.kDrawingDocumentObject);
+            var company = new TitleBlockDefinition(resources, "Company");
+            company.Sketch.TextBoxes.Add(new TextBox("<Prompt ReadOnlyUniqueID='1'>NAME</Prompt>"));
+            resources.TitleBlockDefinitions.Add(company);
+            resources.BorderDefinitions.Add(new BorderDefinition(resources, "Frame"));
+            resources.SaveAs(Path.Combine(folder, "Resources.idw"), false);
+            resources.ReleaseReference();
+
+            var drawing = new CadDrawing(m_drawing, m_server);
+            ICadDrawingSheet sheet = drawing.ActiveSheet;
+            Assert.Equal("Title Block", sheet.TitleBlock);
+            sheet.SetTitleBlock("Title Block", "BRACKET", "JD");
+            TitleBlock block = m_drawing.ActiveSheet.TitleBlock;
+            Assert.Equal("BRACKET", block.GetResultText(block.Definition.Sketch.TextBoxes.Cast<TextBox>().First()));
+            Assert.Contains("'Company'", Assert.Throws<ArgumentException>(() => sheet.TitleBlock = "Company").Message);
+
+            drawing.ResourceFileName = Path.Combine(folder, "Resources.idw");
+            sheet.SetTitleBlock("Company", "ACME");
+            block = m_drawing.ActiveSheet.TitleBlock;
+            Assert.Equal("Company", sheet.TitleBlock);
+            Assert.Equal("ACME", block.GetResultText(block.Definition.Sketch.TextBoxes.Cast<TextBox>().First()));
+            Assert.Equal(TitleBlockLocationEnum.kBottomRightPosition, block.Location);
+            sheet.Border = "Frame";
+            Assert.Equal("Frame", m_drawing.ActiveSheet.Border.Name);
+            Assert.Throws<ArgumentException>(() => sheet.Border = "None");
+        }
+
+        [Fact]
         public void GeometryWorksInDocumentUnitsAndFindsNamedUcs()
         {
             var part = (PartDocument)m_server.Documents.Add(DocumentTypeEnum.kPartDocumentObject);
