@@ -17,11 +17,12 @@ using Common;
 
 using Configura.Lib.Credentials;
 
-using EnterpriseDataIOControl;
 
 using Application = Autodesk.AutoCAD.ApplicationServices.Application;
 
 [assembly: ExtensionApplication(typeof(prideRa.Commands.prideRaPrintCommands))]
+[assembly: CommandClass(typeof(prideRa.Commands))]
+[assembly: CommandClass(typeof(prideRa.PsMoveRotate))]
 namespace prideRa
 {
     public class Commands
@@ -1420,8 +1421,12 @@ namespace prideRa
         #region loading commands on initialization to autoCAD
         public class prideRaPrintCommands : IExtensionApplication
         {
+            private static readonly IExtensionApplication myPlugin = new MyPlugin();
+
             public void Initialize()
             {
+                myPlugin.Initialize();
+
                 // Get a list of all the commands in this DLL
                 object[] attbs = Assembly.GetExecutingAssembly().GetCustomAttributes(typeof(DebuggableAttribute), false);
                 // Lists every public instance method of Commands only when the assembly was built
@@ -1460,7 +1465,7 @@ namespace prideRa
                 Application.SystemVariableChanged += new SystemVariableChangedEventHandler(Methods.appSysVarChanged);
             }
 
-            public void Terminate() { }
+            public void Terminate() { myPlugin.Terminate(); }
         }
         #endregion loading commands on initialization to autoCAD
 	}

@@ -47,7 +47,7 @@ namespace prideRa
             Document doc = Autodesk.AutoCAD.ApplicationServices.Core.Application.DocumentManager.MdiActiveDocument;
             Editor ed = Autodesk.AutoCAD.ApplicationServices.Core.Application.DocumentManager.MdiActiveDocument.Editor;
             Database db = HostApplicationServices.WorkingDatabase;
-            psPlacementOption psPlacementOptionsValue = registry.psPlacementOptionGet();
+            string psPlacementOptionsValue = registry.psPlacementOptionGet();
             Matrix3d m = ed.CurrentUserCoordinateSystem;
             
 
@@ -801,27 +801,27 @@ namespace prideRa
             string _iText3 = values[15];
             string _iText4 = values[16];
             string _iText5 = values[17];
-            string _attDefsPartNum = psAcCommon.Methods.attDefsPartNum;
-            string _attDefsEnterpriseCode = psAcCommon.Methods.attDefsEnterpriseCode;
-            string _attDefsCatalogCode = psAcCommon.Methods.attDefsCatalogCode;
-            string _attDefsQty = psAcCommon.Methods.attDefsQty;
-            string _attDefsOptions = psAcCommon.Methods.attDefsOptions;
-            string _attDefsTag1 = psAcCommon.Methods.attDefsTag1;
-            string _attDefsTag2 = psAcCommon.Methods.attDefsTag2;
-            string _attDefsTag3 = psAcCommon.Methods.attDefsTag3;
-            string _attDefsTag4 = psAcCommon.Methods.attDefsTag4;
-            string _attDefsTag5 = psAcCommon.Methods.attDefsTag5;
-            string _attDefsDescrip = psAcCommon.Methods.attDefsDescrip;
-            string _attDefsIText = psAcCommon.Methods.attDefsIText;
-            string _attDefsIText2 = psAcCommon.Methods.attDefsIText2;
-            string _attDefsIText3 = psAcCommon.Methods.attDefsIText3;
-            string _attDefsIText4 = psAcCommon.Methods.attDefsIText4;
-            string _attDefsIText5 = psAcCommon.Methods.attDefsIText5;
-            string _attDefsIText6 = psAcCommon.Methods.attDefsIText6;
-            string _attDefsConn1 = psAcCommon.Methods.attDefsConn1;
-            string _attDefsConn2 = psAcCommon.Methods.attDefsConn2;
-            string _attDefsConn3 = psAcCommon.Methods.attDefsConn3;
-            string _attDefsConn4 = psAcCommon.Methods.attDefsConn4;
+            string[] _attDefsPartNum = psAcCommon.Methods.attDefsPartNum;
+            string[] _attDefsEnterpriseCode = psAcCommon.Methods.attDefsEnterpriseCode;
+            string[] _attDefsCatalogCode = psAcCommon.Methods.attDefsCatalogCode;
+            string[] _attDefsQty = psAcCommon.Methods.attDefsQty;
+            string[] _attDefsOptions = psAcCommon.Methods.attDefsOptions;
+            string[] _attDefsTag1 = psAcCommon.Methods.attDefsTag1;
+            string[] _attDefsTag2 = psAcCommon.Methods.attDefsTag2;
+            string[] _attDefsTag3 = psAcCommon.Methods.attDefsTag3;
+            string[] _attDefsTag4 = psAcCommon.Methods.attDefsTag4;
+            string[] _attDefsTag5 = psAcCommon.Methods.attDefsTag5;
+            string[] _attDefsDescrip = psAcCommon.Methods.attDefsDescrip;
+            string[] _attDefsIText = psAcCommon.Methods.attDefsIText;
+            string[] _attDefsIText2 = psAcCommon.Methods.attDefsIText2;
+            string[] _attDefsIText3 = psAcCommon.Methods.attDefsIText3;
+            string[] _attDefsIText4 = psAcCommon.Methods.attDefsIText4;
+            string[] _attDefsIText5 = psAcCommon.Methods.attDefsIText5;
+            string[] _attDefsIText6 = psAcCommon.Methods.attDefsIText6;
+            string[] _attDefsConn1 = psAcCommon.Methods.attDefsConn1;
+            string[] _attDefsConn2 = psAcCommon.Methods.attDefsConn2;
+            string[] _attDefsConn3 = psAcCommon.Methods.attDefsConn3;
+            string[] _attDefsConn4 = psAcCommon.Methods.attDefsConn4;
             if (registry.isPsPlacementOption2D3D(psPlacementOptionsValue))
             {
                 // if one of the 2D and 3D symbol names is blank use the other one

@@ -12,7 +12,6 @@ using Oid = Autodesk.AutoCAD.DatabaseServices.ObjectId;
 using Oids = Autodesk.AutoCAD.DatabaseServices.ObjectIdCollection;
 using VarCache = aCommon.SysVarCache;
 using valid = Common.valid;
-using psEvents = psAcCommon.psEvents;
 using sysVars = Common.sysVars;
 using attDefs= psAcCommon.Methods;
 using psSymbolMethods = psAcCommon.psSymbolMethods;
@@ -631,7 +630,7 @@ namespace prideRa
                 // The id is non-null once the reference has been added to the database.
                 if (!(blkRef.ObjectId == Autodesk.AutoCAD.DatabaseServices.ObjectId.Null))
                 {
-                    attInfo = dictTools.getDictionaryAttributeInformation(tr, owner, blkRef);
+                    attInfo = Methods.getDictionaryAttributeInformation(tr, owner, blkRef);
                 }
                 // Disposing SysVarCache restores the system variables changed by SetSnap. The jig
                 // is only built and cleaned up here, not dragged.

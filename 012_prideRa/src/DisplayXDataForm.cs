@@ -30,7 +30,7 @@ namespace prideRa
         }
         public void DisplayXData()
         {
-            Document doc = Autodesk.AutoCAD.ApplicationServices.Core.Application.DocumentManager.MdiActiveDocument;
+            Autodesk.AutoCAD.ApplicationServices.Document doc = Autodesk.AutoCAD.ApplicationServices.Core.Application.DocumentManager.MdiActiveDocument;
             Editor ed = doc.Editor;
             Database db = HostApplicationServices.WorkingDatabase;
             var tm = db.TransactionManager;

@@ -6,6 +6,7 @@ using System.Collections.Generic;
 using System.Data.SQLite;
 using System.Linq;
 using System.Windows.Forms;
+using Application = Autodesk.AutoCAD.ApplicationServices.Core.Application;
 
 namespace prideRa
 {

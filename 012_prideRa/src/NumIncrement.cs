@@ -7,7 +7,7 @@ using Autodesk.AutoCAD.Geometry;
 using Autodesk.AutoCAD.GraphicsInterface;
 
 // This line is not mandatory, but improves loading performances
-[assembly: Autodesk.AutoCAD.Runtime.CommandClass(typeof(prideRa.NumIncrement))]
+[assembly: Autodesk.AutoCAD.Runtime.CommandClass(typeof(prideRa.PsCopyRotate))]
 
 namespace prideRa
 {

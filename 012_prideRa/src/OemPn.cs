@@ -19,7 +19,6 @@ using Autodesk.AutoCAD.EditorInput;
 using EnterpriseManagerControl.v8;
 using static prideRa.insertPn;
 using System.IO.Compression;
-using SevenZip;
 using Newtonsoft.Json.Serialization;
 using static dordeLin.Schedule;
 

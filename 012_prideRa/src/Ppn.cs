@@ -27,20 +27,14 @@ using Common;
 
 using acBReptr = Autodesk.AutoCAD.BoundaryRepresentation.Brep;
 using acBRS = Autodesk.AutoCAD.BoundaryRepresentation.BrepBRepServices;
-using declareProjectDb;
 using selectionSetTools;
 using acRib = Autodesk.AutoCAD.Ribbon;
 using dordeLin;
-using setView;
 using Common.Numbers;
 
-using reallyTools;
-using settingTools;
 using datetime = System.DateTime;
-using drawingNumberTools;
 using psCommon;
 using scaleTools;
-using psSql;
 using Autodesk.AutoCAD.ApplicationServices.Globalization;
 
 namespace prideRa

@@ -13,9 +13,7 @@ using System.Windows.Forms;
 using Autodesk.AutoCAD.BoundaryRepresentation;
 using System.Windows;
 
-using psRevisions;
 using psCommon;
-using psSql;
 using layerTools;
 
 using psAcCommon;
@@ -24,21 +22,14 @@ using dordeLin;
 using selectionSetTools;
 
 using dictionaryTools;
-using declareProjectDb;
-using db = declareProjectDb.projectDbControl;
 using blockTools;
 
-using I = psCommon.initialStartup;
 using acBlRef = Autodesk.AutoCAD.DatabaseServices.BlockReference;
 using acWin = Autodesk.AutoCAD.Windows;
 using Autodesk.AutoCAD.Internal;
 using acDbExt = Autodesk.AutoCAD.DatabaseServices.DatabaseExtension;
-using project = declareProjectDb.projectVariables;
 using Autodesk.AutoCAD.ApplicationServices.Globalization;
 
-using smallPartTools;
-using settingTools;
-using psSymbols;
 
 namespace prideRa
 {

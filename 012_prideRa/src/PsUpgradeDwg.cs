@@ -9,7 +9,6 @@ using EnterpriseManagerControl.v8;
 using Microsoft.Win32;
 using psAcCommon;
 using Autodesk.AutoCAD.Windows;
-using SevenZip;
 using psCommon;
 using Common;
 

@@ -2,19 +2,18 @@ using Autodesk.AutoCAD.ApplicationServices.Core;
 using Autodesk.AutoCAD.DatabaseServices;
 using Microsoft.Win32;
 using psCommon;
-using SevenZip;
 using System.IO;
 using System.Windows.Forms;
 
 namespace prideRa
 {
-    public class PsZipFiles
+    public partial class PsZipFiles
     {
         public static string softwareName = "psZipFiles";
         /// <summary>
         /// Registry key under the current company name, e.g. Software\&lt;company&gt;\psZipFiles.
         /// </summary>
-        public static string regFolder = $"Software\\{Methods.companyName}\\{softwareName}";
+        public static string regFolder = $"Software\\{psCommon.Methods.companyName}\\{softwareName}";
         public static string archiveName = null;
         public static FileInfo[] sifFiles = null;
         public static FileInfo[] cifFiles = null;

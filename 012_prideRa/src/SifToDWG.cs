@@ -107,7 +107,7 @@ namespace prideRa
             Database db = doc.Database;
 
             Cursor.Current = Cursors.WaitCursor;
-            loop = linesInZXFfile.Length;
+            loop = linesInZXFfile?.Length ?? 0;
             if (linesInZXFfile != null && linesInZXFfile.Length >= 0)
             {
                 foreach (string line in linesInZXFfile)

@@ -22,7 +22,6 @@ using static Common.valid;
 using static psAcCommon.Methods;
 using static psAcCommon.Layers;
 using static psAcCommon.psSymbolMethods;
-using static dordeLin.dordeLin;
 using static scaleTools.Methods;
 
 namespace prideRa
@@ -177,7 +176,7 @@ namespace prideRa
         /// [2] and [3] block numbers, [4] enterprise code. It returns ObjectId.Null when blockData
         /// is null, [2] or [3] is empty, or no block name can be made.
         /// </summary>
-        public static ObjectId insertPnMethod(bool updateBlockDefinition)
+        public static ObjectId insertPnMethod(bool updateBlockDefinition = false)
         {
             brPnId = ObjectId.Null;
             
@@ -366,7 +365,7 @@ namespace prideRa
         /// returns the last reference placed. It returns ObjectId.Null on a cancelled drag or a
         /// missing block.
         /// </summary>
-        public static ObjectId insertPnGuts(string psPlacementOptionsValue, string blockName, string psEnterpriseCode, string[] values, bool updateBlockDefinition)
+        public static ObjectId insertPnGuts(string psPlacementOptionsValue, string blockName, string psEnterpriseCode, string[] values, bool updateBlockDefinition = false)
         {
             var doc = DocumentManager.MdiActiveDocument;
             var ed = doc.Editor;

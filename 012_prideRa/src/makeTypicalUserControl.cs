@@ -222,11 +222,11 @@ namespace prideRa {
             if (t.Substring(t.Length - 3) == "dwg") {
                 var doc = Autodesk.AutoCAD.ApplicationServices.Core.Application.DocumentManager.MdiActiveDocument;
 
-                System.Windows.Point dwgPosition = new System.Windows.Point((int)doc.Window.DeviceIndependentLocation.X, (int)doc.Window.DeviceIndependentLocation.Y);
-                System.Windows.Size dwgsize = new System.Windows.Size((int)doc.Window.DeviceIndependentSize.Width, (int)doc.Window.DeviceIndependentSize.Height);
+                System.Drawing.Point dwgPosition = new System.Drawing.Point((int)doc.Window.DeviceIndependentLocation.X, (int)doc.Window.DeviceIndependentLocation.Y);
+                System.Drawing.Size dwgsize = new System.Drawing.Size((int)doc.Window.DeviceIndependentSize.Width, (int)doc.Window.DeviceIndependentSize.Height);
                 // The cursor lands one twentieth across and one third down the drawing window. A
                 // window at (100, 50) sized 1600 by 900 gives (180, 350).
-                System.Windows.Point cursorPosition = new System.Windows.Point(dwgPosition.X + (dwgsize.Width / 20), dwgPosition.Y + (dwgsize.Height / 3));
+                System.Drawing.Point cursorPosition = new System.Drawing.Point(dwgPosition.X + (dwgsize.Width / 20), dwgPosition.Y + (dwgsize.Height / 3));
 
                 System.Windows.Forms.Cursor.Position = new System.Drawing.Point((int)cursorPosition.X, (int)cursorPosition.Y);
                 // Focus moves to the drawing view so the jig that follows receives the mouse.
@@ -396,9 +396,9 @@ namespace prideRa {
         private void placeTypicalButtonMethod() {
             var doc = Autodesk.AutoCAD.ApplicationServices.Core.Application.DocumentManager.MdiActiveDocument;
 
-            System.Windows.Point dwgPosition = new System.Windows.Point((int)doc.Window.DeviceIndependentLocation.X, (int)doc.Window.DeviceIndependentLocation.Y);
-            System.Windows.Size dwgsize = new System.Windows.Size((int)doc.Window.DeviceIndependentSize.Width, (int)doc.Window.DeviceIndependentSize.Height);
-            System.Windows.Point cursorPosition = new System.Windows.Point(dwgPosition.X + (dwgsize.Width / 20), dwgPosition.Y + (dwgsize.Height / 3));
+            System.Drawing.Point dwgPosition = new System.Drawing.Point((int)doc.Window.DeviceIndependentLocation.X, (int)doc.Window.DeviceIndependentLocation.Y);
+            System.Drawing.Size dwgsize = new System.Drawing.Size((int)doc.Window.DeviceIndependentSize.Width, (int)doc.Window.DeviceIndependentSize.Height);
+            System.Drawing.Point cursorPosition = new System.Drawing.Point(dwgPosition.X + (dwgsize.Width / 20), dwgPosition.Y + (dwgsize.Height / 3));
 
             System.Windows.Forms.Cursor.Position = new System.Drawing.Point((int)cursorPosition.X, (int)cursorPosition.Y);
             Autodesk.AutoCAD.Internal.Utils.SetFocusToDwgView();

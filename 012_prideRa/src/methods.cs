@@ -110,7 +110,7 @@ public class Methods
             {
                 // Layer switching and the visual style reset happen only in this workspace or when
                 // the 2D/3D placement option is on.
-                if (aCommon.Methods.isWorkSpace() || registry.isPsPlacementOption2D3D())
+                if (aCommon.Methods.isWorkSpace() || registry.isPsPlacementOption2D3D(insertPn.psPlacementOptionsValue))
                 {
                     // Layers are switched only when the view mode is 0.
                     if (SysVarsGet.getViewMode() == 0) managePs2dPs3dLayers();

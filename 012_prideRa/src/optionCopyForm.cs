@@ -6,11 +6,8 @@ using Microsoft.Win32;
 using Autodesk.AutoCAD.Runtime;
 using Autodesk.AutoCAD.DatabaseServices;
 
-using psAc = psAcCommon.psAcUtilities;
-using psAcCCM = psAcCommon.connectCustomMethods;
 
 using static prideRa.OptionCopy;
-using static prideRa.optionCopyFunctions;
 
 using static Common.valid;
 using static Common.message;

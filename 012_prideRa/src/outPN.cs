@@ -2,7 +2,6 @@ using System;
 using System.Collections.Generic;
 using System.Data.SQLite;
 using System.Linq;
-using System.Windows.Controls;
 using Autodesk.AutoCAD.ApplicationServices;
 using Autodesk.AutoCAD.ApplicationServices.Core;
 using Autodesk.AutoCAD.DatabaseServices;
@@ -314,7 +313,7 @@ namespace prideRa
 
                 br = new BlockReference(new Point3d(), btr.ObjectId);
                 br.Position = point;
-                br.Rotation = Degrees.ToRadians(degrees);
+                br.Rotation = Common.Angles.Degrees_Radians_Conversion(degrees);
 
                 // The reference is listed before it is added to the database; CombineBlocks later
                 // explodes and erases every listed reference.

@@ -19,30 +19,19 @@ using blockTools;
 using aCommon;
 using dictionaryTools;
 
-using declareProjectDb;
-using psSymbols;
 using Common;
-using btrTools;
-using styleTools;
-using settingTools;
 using psCommon;
-using psSql;
 
 using psAcCommon;
-using iDb= psSql.insertDb;
 using selectionSetTools;
-using declareXdata;
-using fileTools;
 
 using acWin = Autodesk.AutoCAD.Windows;
 using datetime = System.DateTime;
-using constructionDocTools;
 using Common.Numbers;
 
 using System.Drawing.Imaging;
 
 using Newtonsoft.Json;
-using psMenus;
 using System.Drawing.Drawing2D;
 
 namespace prideRa {

@@ -125,7 +125,7 @@ namespace prideRa
                     else
                     {
                         //* * * dbg * * *
-                        if (dev) Methods.pln(string.Format("Attribute Key Not Found: {0}", attRef.ObjectId.ToString()));
+                        if (dev) aCommon.Methods.pln(string.Format("Attribute Key Not Found: {0}", attRef.ObjectId.ToString()));
                     }
                 }
             }
