@@ -66,6 +66,27 @@ namespace CSharpTests
         }
 
         [Fact]
+        public void ModelStateScopesChangeTheEditScopeAndPutItBack()
+        {
+            var part = (PartDocument)m_server.Documents.Add(DocumentTypeEnum.kPartDocumentObject);
+            ModelStates states = part.ComponentDefinition.ModelStates;
+            var scope = new ModelStatesRulesScope { ParameterMemberEditScope = MemberEditScopeEnum.kEditAllMembers };
+            scope.EnsureEditScope(part, ObjectTypeEditScopeEnum.Feature);
+            Assert.Equal(MemberEditScopeEnum.kEditActiveMember, states.MemberEditScope);
+            scope.EnsureEditScope(part, ObjectTypeEditScopeEnum.Parameter);
+            Assert.Equal(MemberEditScopeEnum.kEditAllMembers, states.MemberEditScope);
+            scope.RestoreMemberEditScopes();
+            Assert.Equal(MemberEditScopeEnum.kEditActiveMember, states.MemberEditScope);
+            Assert.Throws<ArgumentException>(() => scope.FeatureMemberEditScope = MemberEditScopeEnum.kEditChosenMembers);
+            scope.EnsureEditScope(m_drawing, ObjectTypeEditScopeEnum.All);
+
+            states.ModelStatesInEdit = new ObjectCollection();
+            using (new ModelStatesGlobalScope(part))
+                Assert.Equal(MemberEditScopeEnum.kEditAllMembers, states.MemberEditScope);
+            Assert.Equal(MemberEditScopeEnum.kEditChosenMembers, states.MemberEditScope);
+        }
+
+        [Fact]
         public void ChangeSizeTakesStandardCustomAndGivenSizes()
         {
             ICadDrawingSheet sheet = Sheet;
