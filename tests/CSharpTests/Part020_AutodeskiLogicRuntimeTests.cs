@@ -49,6 +49,16 @@ namespace CSharpTests
             Assert.Equal(Path.Combine(folder, "Bracket"), doc.get_PathAndFileName());
             Assert.Equal(Path.Combine(folder, "Bracket.pdf"), doc.ChangeExtension(".pdf"));
             Assert.Same(m_view.ReferencedDocumentDescriptor.ReferencedDocument, doc.ModelDocument);
+
+            var part = (PartDocument)m_server.Documents.Add(DocumentTypeEnum.kPartDocumentObject);
+            part.SaveAs(Path.Combine(folder, "Pin.ipt"), false);
+            part.ReleaseReference();
+            int open = m_server.Documents.Count;
+            doc.Launch("Pin.ipt");
+            Assert.Equal(open + 1, m_server.Documents.Count);
+            File.WriteAllText(Path.Combine(folder, "run.exe"), "");
+            Assert.Throws<ArgumentException>(() => doc.Launch("run.exe"));
+            Assert.Throws<FileNotFoundException>(() => doc.Launch("Missing.ipt"));
         }
 
         [Fact]
