@@ -535,8 +535,8 @@ namespace prideRa
             // With a temp path of C:\Temp\ this gives C:\Temp\LanleVel Temp\2D. The comparison
             // below is an exact string match, so the folder returned by the downloader must have
             // the same case and no trailing separator.
-            string blockPath2D = Path.GetTempPath() + "LanleVel Temp" + @"\" + "2D";
-            string blockPath3D = Path.GetTempPath() + "LanleVel Temp" + @"\" + "3D";
+            string blockPath2D = Path.Combine(Path.GetTempPath(), "LanleVel Temp", "2D");
+            string blockPath3D = Path.Combine(Path.GetTempPath(), "LanleVel Temp", "3D");
 
             string[] allLinks = (string[])dxf_files.ToArray(typeof(string));
             string blocks = String.Join("\n", allLinks);

@@ -167,14 +167,11 @@ namespace prideRa
                                     // The catch below covers a null bId, such as a cancelled
                                     // placement, as well as a failed explode. The transaction
                                     // still commits in either case.
-                                    BlockReference bref = (BlockReference)acTrans.GetObject(bId, OpenMode.ForRead);
+                                    BlockReference bref = (BlockReference)acTrans.GetObject(bId, OpenMode.ForWrite);
                                     if (bref != null)
                                     {
                                         // ExplodeToOwnerSpace adds the pieces to the space that
-                                        // owns the reference. The reference is only open for read
-                                        // here, so the Erase call that follows throws and is
-                                        // swallowed by the catch, and the reference stays in the
-                                        // drawing.
+                                        // owns the reference, and the reference is then erased.
                                         bref.ExplodeToOwnerSpace();
                                         bref.Erase();
                                     }

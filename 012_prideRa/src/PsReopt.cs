@@ -12,7 +12,7 @@ namespace prideRa
 {
     /// <summary>
     /// PSREOPT: gives a placed project symbol a new set of option codes. The part is priced again
-    /// by the catalog with those codes, and the option string the catalog hands back is written to
+    /// by the catalog with those codes, and the option string the palette reads back is written to
     /// the symbol's options attribute.
     /// </summary>
     public class PsReopt
@@ -50,13 +50,23 @@ namespace prideRa
             CatalogReaderControl.MfcInformationDataChangedEventArgs args = new CatalogReaderControl.MfcInformationDataChangedEventArgs();
             args.Count = 1;
             args.mfgInformation = mfgInformation;
-            CatalogPaletteControl.catalogReaderControl1.c_MfgInformationChanged(mfgInformation, args);
+            // Re-optioning only refreshes the palette's part data (as optionView's Re-Option does),
+            // so the palette places no new part.
+            bool runOptionView = OptionView.runOptionView;
+            OptionView.runOptionView = true;
+            try
+            {
+                CatalogPaletteControl.catalogReaderControl1.c_MfgInformationChanged(mfgInformation, args);
+            }
+            finally
+            {
+                OptionView.runOptionView = runOptionView;
+            }
             if (mfgInformation.ErrorInformation != null && mfgInformation.ErrorInformation.Code == "ERROR")
             {
                 ed.WriteMessage("\n" + mfgInformation.ErrorInformation.Message);
                 return;
             }
-            CatalogPaletteControl.ReadXMLFile();
 
             using (Transaction tr = doc.TransactionManager.StartTransaction())
             {

@@ -18,8 +18,8 @@ namespace prideRa
 {
 	public class ReplaceBlock
 	{
-		public static String regFolder = @"Software\" + psCommon.Methods.companyName + @"\" + ReplaceBlock.softwareName;
 		public static String softwareName = "psReplaceBlock";
+		public static String regFolder = @"Software\" + psCommon.Methods.companyName + @"\" + ReplaceBlock.softwareName;
 
         public static String nameBlock = null;
 		public static psAcCommon.psSymbol psSelected = null;
