@@ -9,23 +9,37 @@ using Autodesk.AutoCAD.ApplicationServices;
 namespace Autodesk.AutoCAD.ApplicationServices
 {
     /// <summary>
-    /// Modal forms are shown for real; while shown, script lines that start with "dlg:" act on them:
-    /// "dlg:Name=value" sets a control's text/check/selection, "dlg:click Name" clicks a button, "dlg:ok" / "dlg:cancel" close it.
-    /// A form with no "dlg:" line waiting closes itself with Cancel once shown, so a script never hangs on it.
+    /// Modal forms are shown for real, the plug-ins' own ShowDialog and message boxes too; while one is up, script lines
+    /// that start with "dlg:" act on it: "dlg:Name=value" sets a control's text/check/selection, "dlg:click Name" clicks
+    /// a button, "dlg:ok" / "dlg:cancel" close it, "dlg:shot file" takes a screenshot, "dlg:wait" leaves it to the user.
+    /// A form with no "dlg:" line waiting closes itself with Cancel, so a script never hangs on it.
     /// </summary>
     internal static class Dialogs
     {
         internal static readonly List<string> Shown = new List<string>();
+        static Timer timer; static Form left, seen;
+        /// <summary>Started by the host: a timer that ticks inside every modal loop of the thread.</summary>
+        internal static void Watch()
+        {
+            if (timer != null) return;
+            // no display, no forms: the host then runs without one
+            if (Environment.OSVersion.Platform == PlatformID.Unix && string.IsNullOrEmpty(Environment.GetEnvironmentVariable("DISPLAY"))) return;
+            timer = new Timer { Interval = 50 };
+            timer.Tick += (s, e) =>
+            {
+                var form = System.Windows.Forms.Application.OpenForms.Cast<Form>().LastOrDefault(f => f.Modal && f.Visible && !f.IsDisposed);
+                if (form == null || form == left) return;
+                if (form != seen) { seen = form; if (!Shown.Contains(form.GetType().Name + "#" + form.GetHashCode())) Session.Write("[dialog " + form.GetType().Name + (string.IsNullOrEmpty(form.Text) ? "" : " \"" + form.Text + "\"") + "]\n"); }
+                Drive(form);
+            };
+            timer.Start();
+        }
         internal static DialogResult ShowModal(Form form)
         {
-            Shown.Add(form.GetType().Name);
+            Shown.Add(form.GetType().Name); Shown.Add(form.GetType().Name + "#" + form.GetHashCode());
             Session.Write("[dialog " + form.GetType().Name + (string.IsNullOrEmpty(form.Text) ? "" : " \"" + form.Text + "\"") + "]\n");
-            var timer = new Timer { Interval = 50 };
-            timer.Tick += (s, e) => { timer.Stop(); Drive(form); if (form.Visible && !form.IsDisposed && form.Modal) timer.Start(); };
-            form.Shown += (s, e) => timer.Start();
             form.StartPosition = FormStartPosition.CenterScreen;
-            try { return form.ShowDialog(); }
-            finally { timer.Dispose(); }
+            return form.ShowDialog();
         }
         static void Drive(Form form)
         {
@@ -34,12 +48,12 @@ namespace Autodesk.AutoCAD.ApplicationServices
             Session.Write("dlg:" + line + "\n");
             if (line.Equals("ok", StringComparison.OrdinalIgnoreCase)) { form.DialogResult = DialogResult.OK; return; }
             if (line.Equals("cancel", StringComparison.OrdinalIgnoreCase)) { form.DialogResult = DialogResult.Cancel; return; }
+            if (line.Equals("wait", StringComparison.OrdinalIgnoreCase)) { left = form; return; }
             if (line.StartsWith("click ", StringComparison.OrdinalIgnoreCase)) { (Find(form, line.Substring(6).Trim()) as Button)?.PerformClick(); return; }
             if (line.StartsWith("shot ", StringComparison.OrdinalIgnoreCase)) { Shot(line.Substring(5).Trim()); return; }
             int eq = line.IndexOf('=');
             if (eq > 0) Set(Find(form, line.Substring(0, eq).Trim()), line.Substring(eq + 1));
         }
-        /// <summary>A screenshot of the display (ImageMagick's import) into the file.</summary>
         internal static void Shot(string file)
         {
             System.Windows.Forms.Application.DoEvents();
