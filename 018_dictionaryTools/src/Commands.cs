@@ -318,13 +318,14 @@ namespace dictionaryTools
                 while (Xrbs.MoveNext())
                 {
                     TypedValue value = Xrbs.Current;
+                    Autodesk.AutoCAD.ApplicationServices.Application.DocumentManager.MdiActiveDocument.Editor.WriteMessage("\n{0}: {1}", value.TypeCode, value.Value);
                 }
             }
         }
         [CommandMethod("GetSelAllXData")]
         public void GetSelAllXData()
         {
-            List<ResultBuffer> rbs = Methods.GetAllXData(Autodesk.AutoCAD.ApplicationServices.Application.DocumentManager.MdiActiveDocument.Editor.GetEntity("Select:").ObjectId);
+            ResultBuffer[] rbs = Methods.GetAllXData(Autodesk.AutoCAD.ApplicationServices.Application.DocumentManager.MdiActiveDocument.Editor.GetEntity("Select:").ObjectId);
 
             foreach (ResultBuffer rb in rbs)
             {
@@ -335,6 +336,7 @@ namespace dictionaryTools
                     {
                         TypedValue value = Xrbs.Current;
                         var testType = value.TypeCode;
+                        Autodesk.AutoCAD.ApplicationServices.Application.DocumentManager.MdiActiveDocument.Editor.WriteMessage("\n{0}: {1}", value.TypeCode, value.Value);
                     }
                 }
             }

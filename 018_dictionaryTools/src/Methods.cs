@@ -165,6 +165,7 @@ namespace dictionaryTools
                 foreach (DBDictionaryEntry item in DictionaryIn)
                 {
                     DBObject dbObject = item.Value.GetObject(OpenMode.ForRead);
+                    Autodesk.AutoCAD.ApplicationServices.Application.DocumentManager.MdiActiveDocument.Editor.WriteMessage("\n{0}{1}", new string(' ', 2 * Level), item.Key);
 
                     if (dbObject is DBDictionary)
                         DebugDictionary((DBDictionary)dbObject, Level + 1);
@@ -182,6 +183,8 @@ namespace dictionaryTools
             if (resBuffer != null)
             {
                 TypedValue[] vals = resBuffer.AsArray();
+                foreach (TypedValue val in vals)
+                    Autodesk.AutoCAD.ApplicationServices.Application.DocumentManager.MdiActiveDocument.Editor.WriteMessage("\n{0}{1}: {2}", new string(' ', 2 * Level), val.TypeCode, val.Value);
             }
         }
 

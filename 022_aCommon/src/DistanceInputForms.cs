@@ -112,18 +112,19 @@ namespace aCommon {
     }
 
     /// <summary>
-    /// A message box that closes itself after the given milliseconds.
+    /// A message box that closes itself after the given milliseconds; the text is its caption
+    /// too.
     /// </summary>
     public static class MessageBoxEx {
         public static DialogResult Show(string text, int milliseconds) {
-            using (Form form = new Form { FormBorderStyle = FormBorderStyle.FixedDialog, StartPosition = FormStartPosition.CenterScreen,
+            using (Form form = new Form { Text = text, FormBorderStyle = FormBorderStyle.FixedDialog, StartPosition = FormStartPosition.CenterScreen,
                                           MinimizeBox = false, MaximizeBox = false, AutoSize = true, AutoSizeMode = AutoSizeMode.GrowAndShrink,
                                           Padding = new Padding(20) })
             using (System.Windows.Forms.Timer timer = new System.Windows.Forms.Timer { Interval = Math.Max(1, milliseconds) }) {
                 form.Controls.Add(new Label { Text = text, AutoSize = true });
                 timer.Tick += (sender, e) => { timer.Stop(); form.Close(); };
                 form.Shown += (sender, e) => timer.Start();
-                return form.ShowDialog();
+                return Autodesk.AutoCAD.ApplicationServices.Application.ShowModalDialog(form);
             }
         }
     }

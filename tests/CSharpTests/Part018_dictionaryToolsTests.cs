@@ -1,0 +1,73 @@
+using System.Linq;
+using Autodesk.AutoCAD.ApplicationServices.Core;
+using Xunit;
+
+namespace CSharpTests
+{
+    /// <summary>
+    /// 018 dictionaryTools: xrecords in the named objects dictionary, XData and extension
+    /// dictionaries on a picked entity, parent/child links.
+    /// </summary>
+    public class Part018_dictionaryToolsTests
+    {
+        [Fact]
+        public void StringXrecordIsSetListedAndReadBack()
+        {
+            string output = AcadTools.Run("setXrecordStringTest", "hello there", "getXrecordStringTest", "listDictionaries");
+
+            Assert.Contains("Command: getXrecordStringTest\nhello there", output);
+            Assert.Contains("ACAD_VISUALSTYLE\ntest\n", output);
+        }
+
+        [Fact]
+        public void IntegerXrecordIsSetAndReadBack()
+        {
+            string output = AcadTools.Run("setXrecordIntegerTest", "42", "getXrecordIntegerTest");
+
+            Assert.Contains("Command: getXrecordIntegerTest\n42", output);
+            Assert.Contains("test=(70 42)", output);
+        }
+
+        [Fact]
+        public void XDataIsAddedAppendedAndPrinted()
+        {
+            string output = AcadTools.Run(AcadTools.Script(AcadTools.Callout, new[] { "AddSelXData", "5,5", "GetSelXData", "5,5", "AppendSelXData", "5,5", "GetSelAllXData", "5,5" }));
+
+            string first = output.Substring(output.IndexOf("Command: GetSelXData"), output.IndexOf("Command: AppendSelXData") - output.IndexOf("Command: GetSelXData"));
+            Assert.Contains("\n1001: AppName\n1000: Text\n1003: Roads\n", first);
+            Assert.Contains("\n1040: 3.14159265358979\n", first);
+            Assert.DoesNotContain("Text2", first);
+            Assert.Contains("1071: 2147483647\n1000: Text2", output.Substring(output.IndexOf("Command: GetSelAllXData")));
+            Assert.Contains("(1000 Text)(1003 Roads)", AcadTools.Entities(output).Single(l => l.StartsWith("INSERT")));
+        }
+
+        [Fact]
+        public void ExtensionDictionaryOfTheEntityIsAddedAndPrinted()
+        {
+            string output = AcadTools.Run(AcadTools.Script(AcadTools.Callout, new[] { "AddDictionaryToSel", "5,5", "GetExtDictionarySel", "5,5" }));
+
+            Assert.Contains("\nAU2009_Store\n  AU2009_XRecord\n    1: cool\n    1: cool2", output);
+            Assert.Contains("extdict=AU2009_Store", AcadTools.Entities(output).Single());
+        }
+
+        [Fact]
+        public void ExtensionDictionaryOfTheNamedObjectsDictionaryIsAddedAndPrinted()
+        {
+            string output = AcadTools.Run("AddExtDictionaryToNOD", "GetExtDictionaryNOD");
+
+            Assert.Contains("\nAU2009_Store\n  1: testing5", output);
+        }
+
+        [Fact]
+        public void ChildIsLinkedToItsParentAndShownByZoomingToIt()
+        {
+            string output = AcadTools.Run(AcadTools.Script(AcadTools.Callout, AcadTools.Marker, new[] { "LinkParentChild", "5,5", "20,20", "ShowChildOfSelected", "5,5" }));
+
+            string child = AcadTools.Entities(output).Single(l => l.StartsWith("LWPOLYLINE")).Split(' ')[1].Substring(1);
+            Assert.Contains("(1001 child)(1005 " + child + ")", AcadTools.Entities(output).Single(l => l.StartsWith("INSERT")));
+            var view = Application.DocumentManager.MdiActiveDocument.Editor.GetCurrentView();
+            Assert.Equal(20, view.CenterPoint.X, 6);
+            Assert.Equal(20, view.CenterPoint.Y, 6);
+        }
+    }
+}

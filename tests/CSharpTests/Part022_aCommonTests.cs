@@ -1,0 +1,148 @@
+using System;
+using System.Collections.Generic;
+using System.Linq;
+using System.Reflection;
+using Autodesk.AutoCAD.ApplicationServices.Core;
+using Autodesk.AutoCAD.DatabaseServices;
+using Xunit;
+
+namespace CSharpTests
+{
+    /// <summary>
+    /// Runs the AutoCAD tool parts (022, 004, 015, 018, 021, 027) in the AutoCAD stand-in's host
+    /// from a script; the drawing is read back from the host's listing or the database.
+    /// </summary>
+    static class AcadTools
+    {
+        static readonly Assembly[] plugins =
+        {
+            typeof(aCommon.Methods).Assembly, typeof(selectionSetTools.Methods).Assembly, typeof(blockTools.Methods).Assembly,
+            typeof(dictionaryTools.Methods).Assembly, typeof(layerTools.Methods).Assembly, typeof(scaleTools.Methods).Assembly,
+        };
+
+        public static string Run(params string[] script) => AcadHost.Host.Run(plugins, script);
+
+        /// <summary>The callout symbol blocks (blockTools) and one callout with attributes 7 / A-1 at 5,5.</summary>
+        public static readonly string[] Callout = { "testMakeSymbolsBlocks", "INSERT", "callout", "5,5", "1", "1", "0", "7", "A-1" };
+
+        /// <summary>A small closed polyline around 20,20 on the current layer (the marker ssGetAtPoint2 leaves).</summary>
+        public static readonly string[] Marker = { "ssGetAtPoint2", "20,20" };
+
+        public static string[] Script(params string[][] parts) => parts.SelectMany(p => p).ToArray();
+
+        /// <summary>The entity lines of the drawing's last listing.</summary>
+        public static string[] Entities(string output) => output.Substring(output.LastIndexOf("LAYERS:")).Split('\n').Where(l => l.StartsWith("  ")).Select(l => l.Trim()).ToArray();
+
+        /// <summary>The last LAYERS: line of the output.</summary>
+        public static string Layers(string output) => output.Split('\n').Last(l => l.StartsWith("LAYERS:"));
+
+        public static Database Db => Application.DocumentManager.MdiActiveDocument.Database;
+
+        /// <summary>Runs the script and collects the texts of the message boxes shown meanwhile (the host closes them).</summary>
+        public static string RunCatchingMessages(out List<string> messages, params string[] script)
+        {
+            var seen = new List<string>();
+            bool running = true;
+            var watcher = new System.Threading.Thread(() =>
+            {
+                while (running)
+                {
+                    try
+                    {
+                        foreach (System.Windows.Forms.Form form in System.Windows.Forms.Application.OpenForms.Cast<System.Windows.Forms.Form>().ToArray())
+                        {
+                            var text = form.GetType().GetField("msgbox_text", BindingFlags.NonPublic | BindingFlags.Instance)?.GetValue(form) as string;
+                            lock (seen) if (text != null && !seen.Contains(text)) seen.Add(text);
+                        }
+                    }
+                    catch (InvalidOperationException) { }
+                    System.Threading.Thread.Sleep(2);
+                }
+            });
+            watcher.Start();
+            try { return Run(script); }
+            finally { running = false; watcher.Join(); messages = seen; }
+        }
+
+        /// <summary>Runs the script with a fresh working folder, in which the fixed "C:\\..." paths of a command land.</summary>
+        public static string RunInFolder(string folder, params string[] script)
+        {
+            string old = Environment.CurrentDirectory;
+            System.IO.Directory.CreateDirectory(folder);
+            Environment.CurrentDirectory = folder;
+            try { return Run(script); }
+            finally { Environment.CurrentDirectory = old; }
+        }
+    }
+
+    /// <summary>
+    /// 022 aCommon: its commands and the LISP c:DistanceInput.
+    /// </summary>
+    public class Part022_aCommonTests
+    {
+        [Fact]
+        public void DistanceInputHandsBackTheTypedDistanceAndClearRegistryForgetsIt()
+        {
+            string output = AcadTools.Run("(c:DistanceInput)", "dlg:cmbbxDistance=12", "dlg:click btnOK");
+
+            Assert.Contains("[dialog inputForm \"Distance Input\"]", output);
+            Assert.Equal("12", Common.Methods.readLast(aCommon.DistanceInput.regFolder, aCommon.DistanceInput.distanceRegistryName));
+            var form = new aCommon.distanceInputForm(new[] { "12" }, new[] { "45" });
+            Assert.Equal("12", ((System.Windows.Forms.ComboBox)form.Controls["cmbbxDistance"]).Text);
+
+            AcadTools.Run("distanceInputClearRegistry");
+            Assert.Null(Common.Methods.readLast(aCommon.DistanceInput.regFolder, aCommon.DistanceInput.distanceRegistryName));
+        }
+
+        [Fact]
+        public void EntityTypeNamesThePickedEntity()
+        {
+            string output = AcadTools.Run(AcadTools.Script(AcadTools.Callout, new[] { "entityType", "5,5", "^C" }));
+
+            Assert.Contains("[dialog Form \"It is a INSERT.\"]", output);
+        }
+
+        [Fact]
+        public void BackgroundColorsAreReadFromTheOptions()
+        {
+            string output = AcadTools.Run("getBackgroundColorModelSpace", "getBackgroundColorLayoutSpace", "getBackgroundColorPaperSpace",
+                "isBackgroundColorModelSpaceBlack", "isBackgroundColorModelSpaceWhite");
+
+            Assert.Contains("Model Space Background Color: 0", output);
+            Assert.Contains("Layout Background Color: 16777215", output);
+            Assert.Contains("Layout (Paper Space) Background Color: 16777215", output);
+            Assert.Contains("Is Model Space Background Color Black? Yes", output);
+            Assert.Contains("Is Model Space Background Color White? No", output);
+        }
+
+        [Fact]
+        public void SupportPathsAreListed()
+        {
+            Assert.Contains("Support Paths:", AcadTools.Run("getSupportPaths"));
+        }
+
+        [Fact]
+        public void ViewAndVirtualScreenCornersAreReported()
+        {
+            string output = AcadTools.Run("getCurrentViewMax", "getCurrentViewMin", "getVsMax", "getVsMin");
+
+            Assert.Contains("The current view's upper-right corner:\n\t11.625,9,0 (X, Y, Z)", output);
+            Assert.Contains("The current view's lower-left corner:\n\t0.375,0,0 (X, Y, Z)", output);
+            Assert.Contains("virtual screen upper-right corner:\n\t30.0000, 22.5000, 0.0000", output);
+            Assert.Contains("virtual screen lower-left corner:\n\t-18.0000, -13.5000, 0.0000", output);
+        }
+
+        [Fact]
+        public void ACommShowsItsMessage()
+        {
+            Assert.Contains("[dialog MessageBoxForm", AcadTools.Run("aComm"));
+        }
+
+        [Fact]
+        public void AnglesHalfATurnApartAreTheSameAngle()
+        {
+            Assert.True(aCommon.Methods.areSameAngle(0, Math.PI));
+            Assert.False(aCommon.Methods.areSameAngle(0, Math.PI / 2));
+        }
+    }
+}
