@@ -314,7 +314,10 @@ Partial Public Class frmPanelBuilder
 
         saveAsString = filePath & "." & BmpOrPng.ToString
 
-        bmpPanelType.Save(saveAsString, BmpOrPng)
+        ' Written through a .NET stream, so that a \ path is mapped under Mono as well.
+        Using jpegFile As New System.IO.FileStream(saveAsString, System.IO.FileMode.Create)
+            bmpPanelType.Save(jpegFile, BmpOrPng)
+        End Using
 
 Err_Exit:
 		Exit Sub
