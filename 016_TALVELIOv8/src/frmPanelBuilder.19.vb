@@ -501,7 +501,7 @@ Partial Public Class frmPanelBuilder
 
                 cSelriliaSpecials.ShowSpecialDialog(.Special.special, mSelriliaSpecials._specialWidth, .Special.sListPrice, .Special.sPartDescription, .Special.sSIFNote, .Special.sReportNote, .Special.sPartnumber, CatalogCode)
                 ' On Cancel nothing is written back and the part number stays as it was.
-                If Cancel = True Then Exit Sub
+                If cSelriliaSpecials.Cancel = True Then Exit Sub
                 ' special dialog for panelheight had to have been completed
                 .Special.special = cSelriliaSpecials.specialSpecial
                 .Special.sWidth = cSelriliaSpecials.specialWidth
@@ -522,7 +522,7 @@ Partial Public Class frmPanelBuilder
 
             With cPanel(0).SpecialTopTrim
                 cSelriliaSpecials.ShowSpecialDialog(.special, mSelriliaSpecials._specialWidth, .sListPrice, .sPartDescription, .sSIFNote, .sReportNote, .sPartnumber, CatalogCode)
-                If Cancel = True Then Exit Sub
+                If cSelriliaSpecials.Cancel = True Then Exit Sub
                 .special = cSelriliaSpecials.specialSpecial
                 .sWidth = cSelriliaSpecials.specialWidth
                 .sListPrice = cSelriliaSpecials.specialListPrice
@@ -594,7 +594,7 @@ Partial Public Class frmPanelBuilder
         cSelriliaSpecials.ShowSpecialDialog(TheTile.Specials.special, mSelriliaSpecials._specialWidth, TheTile.Specials.sListPrice, TheTile.Specials.sPartDescription, TheTile.Specials.sSIFNote, TheTile.Specials.sReportNote, TheTile.Specials.sPartnumber, CatalogCode)
 
         ' Cancel leaves the tile's special data and part number as they were.
-        If Cancel = True Then Exit Sub
+        If cSelriliaSpecials.Cancel = True Then Exit Sub
 
         With TheTile
             .Specials.special = cSelriliaSpecials.specialSpecial
