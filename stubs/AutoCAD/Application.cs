@@ -74,6 +74,12 @@ namespace Autodesk.AutoCAD.ApplicationServices
             { "LISPSYS", (short)0 }, { "DIMSCALE", 1.0 }, { "LTSCALE", 1.0 }, { "TEXTSIZE", 0.2 }, { "CELTSCALE", 1.0 }, { "ANGBASE", 0.0 }, { "ANGDIR", (short)0 },
             { "DWGCHECK", (short)0 }, { "PLINEWID", 0.0 }, { "CECOLOR", "BYLAYER" }, { "CELTYPE", "BYLAYER" }, { "ELEVATION", 0.0 }, { "THICKNESS", 0.0 }, { "COORDS", (short)1 },
         };
+        /// <summary>DBMOD: the drawing changed (a transaction that changed something was committed).</summary>
+        internal static void Modified()
+        {
+            if (Convert.ToInt16(Values["DBMOD"]) == 1) return;
+            Values["DBMOD"] = (short)1; Core.Application.OnChanged("DBMOD");
+        }
         internal static object Get(string name)
         {
             var doc = Core.Application.DocumentManager.MdiActiveDocument; var db = doc?.Database;
@@ -85,6 +91,7 @@ namespace Autodesk.AutoCAD.ApplicationServices
                 case "DWGNAME": return doc == null ? "Drawing1.dwg" : System.IO.Path.GetFileName(doc.Name);
                 case "DWGPREFIX": return doc == null ? "" : (System.IO.Path.GetDirectoryName(System.IO.Path.GetFullPath(doc.Name)) ?? "") + System.IO.Path.DirectorySeparatorChar;
                 case "SAVENAME": return db?.Filename ?? "";
+                case "VIEWDIR": { var v = doc?.View; return v == null ? new Point3d(0, 0, 1) : new Point3d(v.ViewDirection.X, v.ViewDirection.Y, v.ViewDirection.Z); }
                 case "VIEWCTR": { var v = doc?.View; return v == null ? Point3d.Origin : new Point3d(v.CenterPoint.X, v.CenterPoint.Y, 0); }
                 case "VIEWSIZE": return doc?.View.Height ?? 9.0;
                 case "VSMIN": { var v = doc.View; return new Point3d(v.CenterPoint.X - v.Width * 2, v.CenterPoint.Y - v.Height * 2, 0); }

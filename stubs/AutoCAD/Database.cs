@@ -359,6 +359,7 @@ namespace Autodesk.AutoCAD.DatabaseServices
             if (done) return;
             done = true;
             foreach (var o in Snapshots.Keys) { o.WriteOpen = false; if (commit) o.OnModified(); }
+            if (commit && (Snapshots.Count > 0 || Created.Count > 0)) ApplicationServices.SysVars.Modified();
             Manager.Ended(this, commit);
         }
         public override void Dispose() { if (!done) Abort(); base.Dispose(); }

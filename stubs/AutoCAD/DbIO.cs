@@ -164,6 +164,7 @@ namespace Autodesk.AutoCAD.DatabaseServices
                 sb.Append("OBJECT ").Append(o.H.ToString(CultureInfo.InvariantCulture)).Append(' ').Append(o.GetType().FullName).Append(' ').Append(Text.Fields(o, null)).Append('\n');
             File.WriteAllText(fileName, sb.ToString());
             Filename = fileName;
+            ApplicationServices.SysVars.Values["DBMOD"] = (short)0;
             SaveComplete?.Invoke(this, EventArgs.Empty);
         }
         public void Save() => SaveAs(Filename, DwgVersion.Current);

@@ -438,7 +438,12 @@ namespace Autodesk.AutoCAD.EditorInput
         public void SetImpliedSelection(ObjectId[] ids) { Implied = ids ?? new ObjectId[0]; }
         public void SetImpliedSelection(SelectionSet set) { Implied = set?.GetObjectIds() ?? new ObjectId[0]; }
         public ViewTableRecord GetCurrentView() => (ViewTableRecord)doc.View.Clone();
-        public void SetCurrentView(ViewTableRecord view) { doc.View = (ViewTableRecord)view.Clone(); doc.OnViewChanged(); }
+        public void SetCurrentView(ViewTableRecord view)
+        {
+            bool turned = !view.ViewDirection.IsEqualTo(doc.View.ViewDirection);
+            doc.View = (ViewTableRecord)view.Clone(); doc.OnViewChanged();
+            if (turned) Autodesk.AutoCAD.ApplicationServices.Core.Application.OnChanged("VIEWDIR");
+        }
         public Matrix3d WCS2DCS() => Matrix3d.Identity;
         public double GetPixelSize() => doc.View.Height / 1024;
         public void Command(params object[] parameters) => Commands.Run(doc, parameters);

@@ -8,9 +8,17 @@ namespace Autodesk.AutoCAD.Interop
     public class AcadApplication
     {
         public AcadPreferences Preferences { get; } = new AcadPreferences();
+        /// <summary>The active drawing, as the panel builders reach it late-bound (ActiveDocument.SendCommand).</summary>
+        public AcadDocument ActiveDocument => new AcadDocument();
         public string Version => "23.1s";
         public bool Visible { get; set; } = true;
         public string Name => "AutoCAD";
+    }
+    public class AcadDocument
+    {
+        /// <summary>Sends the text to the command line: it runs when the current command has ended, as typed (space or line end between items).</summary>
+        public void SendCommand(string command) => ApplicationServices.Core.Application.DocumentManager.MdiActiveDocument?.SendStringToExecute(command.Replace('\r', '\n'), true, false, true);
+        public string Name => System.IO.Path.GetFileName(ApplicationServices.Core.Application.DocumentManager.MdiActiveDocument?.Name ?? "");
     }
     public class AcadPreferences
     {
