@@ -8,8 +8,11 @@ if ! dotnet build Parts.sln -nologo -v:q -clp:ErrorsOnly -m:4; then
   echo "build failed"; echo "0 passed, 1 failed"; exit 1
 fi
 if [ -z "${DISPLAY:-}" ]; then
-  Xvfb :99 -noreset -screen 0 1280x1024x24 >/dev/null 2>&1 & xvfb=$!
-  export DISPLAY=:99; trap 'kill $xvfb 2>/dev/null' EXIT; sleep 1
+  # Xvfb picks a free display number itself and writes it to the file
+  dfile=$(mktemp); Xvfb -displayfd 3 -noreset -screen 0 1280x1024x24 3>"$dfile" >/dev/null 2>&1 & xvfb=$!
+  trap 'kill $xvfb 2>/dev/null' EXIT
+  for i in $(seq 50); do [ -s "$dfile" ] && break; sleep 0.2; done
+  export DISPLAY=:$(head -1 "$dfile")
 fi
 runner=$(ls "$(dotnet nuget locals global-packages -l | sed 's/^global-packages: //')"/xunit.runner.console/2.9.3/tools/net48/xunit.console.exe)
 rm -f bin/results-*.xml; status=0
