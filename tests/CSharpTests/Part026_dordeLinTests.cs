@@ -12,8 +12,8 @@ namespace CSharpTests
     {
         static string Run(params string[] script) => AcadHost.Host.Run(new[] { typeof(dordeLin.Commands).Assembly }, script);
 
-        /// <summary>The wall dialog answered: 6 wide, 96 high, right justified, no end caps.</summary>
-        static readonly string[] settings = { "psDrawWall", "dlg:cmbbxWidth=6", "dlg:cmbbxHeight=96", "dlg:rdBtnJustifyRight=1", "dlg:rdBtnEndCapNone=1", "dlg:click btnApply" };
+        /// <summary>The wall dialog answered: 6 wide, 96 high, right justified, no end caps, no breaks.</summary>
+        static readonly string[] settings = { "psDrawWall", "dlg:cmbbxWidth=6", "dlg:cmbbxHeight=96", "dlg:rdBtnJustifyRight=1", "dlg:rdBtnEndCapNone=1", "dlg:chkbxBreak=0", "dlg:click btnApply" };
 
         /// <summary>A wall from 0,0 to 240,0: lines at y=0 and y=6.</summary>
         static readonly string[] wall = settings.Concat(new[] { "0,0", "240,0", "" }).ToArray();
@@ -89,6 +89,18 @@ namespace CSharpTests
             HasSegment(l, "89,6", "89,100");
             HasSegment(l, "0,0", "95,0");
             HasSegment(l, "95,0", "95,100");
+
+            // a third wall at 45 degrees meets the outer corner of an L
+            string y = Run(Script(settings, new[] { "0,0", "100,0", "" }, settings, new[] { "94,100", "94,0", "" }, settings, new[] { "100,0", "180,-80", "", "wallTrimY", "50,0", "50,6", "94,50", "100,50", "140,-40", "144.242641,-35.757359", "", "50,50" }));
+            HasSegment(y, "0,6", "94,6");
+            HasSegment(y, "100,100", "100,8.485281");
+            HasSegment(y, "100,8.485281", "184.242641,-75.757359");
+
+            // the wall below the corner is brought to the corner's outer line
+            string closedL = Run(Script(settings, new[] { "0,0", "100,0", "" }, settings, new[] { "94,100", "94,-3", "" }, settings, new[] { "94,3", "94,-100", "", "wallTrimCloseL", "50,0", "50,6", "94,50", "100,50", "94,-50", "100,-50", "", "50,50" }));
+            HasSegment(closedL, "0,6", "94,6");
+            HasSegment(closedL, "94,0", "94,-100");
+            HasSegment(closedL, "100,0", "100,-100");
         }
 
         [Fact]
@@ -123,7 +135,7 @@ namespace CSharpTests
             // the first row found by the script's "click btnColor" is the window sill row
             Assert.Matches(@"ArWindowSill\s+On\s+1\s", output);
             Assert.Equal(2, Segments(output).Count(l => l.Contains("layer=ArWall")));
-            Assert.Equal(2, Segments(output).Count(l => l.Contains("layer=0 from=(0,50,0)") || l.Contains("layer=0 from=(0,56,0)")));
+            Assert.Equal(2, Segments(output).Count(l => l.Contains("layer=0 ") && (l.Contains("from=(0,50,0)") || l.Contains("from=(0,56,0)"))));
         }
     }
 }
