@@ -1,0 +1,105 @@
+Imports System.Reflection
+Imports WELVOVO.v8
+
+Public Class Part003_WELVOVOTests
+
+    Private Const Flags As BindingFlags = BindingFlags.Public Or BindingFlags.NonPublic Or BindingFlags.Instance Or BindingFlags.Static
+
+    ''' <summary>
+    ''' Runs the builder as the WELVOVO command opens it, over a project folder of its own: a 30"
+    ''' standard frame is picked (its options dialog answered), a 24" acoustic tile dropped on the
+    ''' outside elevation and the type saved as T1 from the File menu; then (reopen) File, New
+    ''' clears it and a double click in the type list opens T1 again.
+    ''' </summary>
+    Private Shared Function BuildAndSave(ByVal reopen As Action(Of Form)) As String
+        Dim project As String = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString())
+        Directory.CreateDirectory(project)
+        Dim ini As String = SelreBex.v8.cComm.iniPath("WELVOVO")
+        Dim saved As String = File.ReadAllText(ini)
+        Try
+            For Each key As String In {"Project Path", "3DSym Path", "SIF Path"}
+                SelreBex.v8.cComm.INI_Write("WELVOVO", key, project, ini)
+            Next
+            SelreBex.v8.cComm.INI_Write("WELVOVO", "Current Selected Type", "", ini)
+            Dim builder As New cPBTLE
+            ' A dialog no step answers would hold the test: after a minute every form is closed.
+            Dim watchdog As New Timer With {.Interval = 60000}
+            AddHandler watchdog.Tick, Sub()
+                                          watchdog.Stop()
+                                          For Each o As Form In Application.OpenForms.Cast(Of Form)().Reverse().ToList()
+                                              o.Dispose()
+                                          Next
+                                      End Sub
+            watchdog.Start()
+            Answer(Sub() builder.LaunchPanelBuilder(False, "8"),
+                   Function(f) Upon(TypeOf f Is frmPanelBuilder, Sub() Raise(Member(f, "Ex_Standard4"), "OnMouseDown", New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0))),
+                   Function(f) Upon(f.GetType().Name = "frmOptionsPanel", Sub() Press(f, "OK")),
+                   Function(f) Upon(TypeOf f Is frmPanelBuilder, Sub() DropTileAndSave(f)),
+                   Function(f) Upon(TypeOf f Is frmPanelBuilder, Sub()
+                                                                     If reopen IsNot Nothing Then reopen(f)
+                                                                     f.Close()
+                                                                 End Sub))
+            watchdog.Dispose()
+            Assert.True(builder.PanelClosed)
+        Finally
+            File.WriteAllText(ini, saved)
+        End Try
+        Return project
+    End Function
+
+    Private Shared Sub DropTileAndSave(ByVal f As Form)
+        Dim tile As Control = Member(f, "Ex_Acoustic6")
+        Raise(tile, "OnMouseDown", New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0))
+        Dim dragged As Control = CurrentTile()
+        Dim outside As Control = CType(Member(f, "Outsidepanel"), Control())(0)
+        dragged.Location = New Point(outside.Left + CInt(Member(f, "panelLeft")) + 2, outside.Top + CInt(Member(f, "panelTop")) + 2)
+        Raise(tile, "OnMouseMove", New MouseEventArgs(MouseButtons.Left, 0, 5, 5, 0))
+        Raise(tile, "OnMouseUp", New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0))
+        Field(f, "cboTypes").Text = "T1"
+        CType(Member(f, "mnuSave"), ToolStripItem).PerformClick()
+    End Sub
+
+    Private Shared Function CurrentTile() As Control
+        Dim index As Short = CShort(Modul("mTileInfo").GetField("IntcurrentTile").GetValue(Nothing))
+        Return CType(Modul("mDeclare").GetField("cTile").GetValue(Nothing), Control())(index)
+    End Function
+
+    Private Shared Function Modul(ByVal name As String) As Type
+        Return GetType(cPBTLE).Assembly.GetType("WELVOVO.v8." & name)
+    End Function
+
+    Private Shared Function Member(ByVal f As Object, ByVal name As String) As Object
+        Dim fi As FieldInfo = f.GetType().GetField("_" & name, Flags)
+        If fi Is Nothing Then fi = f.GetType().GetField(name, Flags)
+        Return fi.GetValue(f)
+    End Function
+
+    Private Shared Sub Raise(ByVal c As Object, ByVal method As String, ByVal e As EventArgs)
+        c.GetType().GetMethod(method, Flags).Invoke(c, {e})
+    End Sub
+
+    <Fact>
+    Public Sub SavedPanelType_OpensAgainFromTheTypeList()
+        Dim reopened As String = ""
+        Dim project As String = BuildAndSave(
+            Sub(f)
+                CType(Member(f, "mnuNew"), ToolStripItem).PerformClick()
+                Dim cleared As Boolean = Field(f, "lblTotalHeight").Text = "000"
+                Dim list As ListBox = CType(Field(f, "lstTypesList"), ListBox)
+                list.SelectedItem = "T1.pty"
+                Raise(list, "OnDoubleClick", EventArgs.Empty)
+                reopened = cleared & " " & Field(f, "lblTotalHeight").Text & " " & CType(Modul("mDeclare").GetField("cTile").GetValue(Nothing), Object())(0).PartNumber
+            End Sub)
+        Assert.True(File.Exists(Path.Combine(project, "T1.pty")))
+        Assert.Equal("True 30 KESS24xx", reopened)
+    End Sub
+
+    <Fact>
+    Public Sub SavedPanelType_WritesASifFilePerWidth()
+        Dim project As String = BuildAndSave(Nothing)
+        Dim sif As String() = File.ReadAllLines(Path.Combine(project, "24T1.sif"))
+        Assert.Equal(7, Directory.GetFiles(project, "*T1.sif").Length)
+        Assert.Equal({"PN=KPWT3024", "PN=KESS2424", "PN=KTR24"}, sif.Where(Function(l) l.StartsWith("PN=")).ToArray())
+        Assert.Contains("T5=Standard Panel", sif)
+    End Sub
+End Class
