@@ -308,6 +308,10 @@ Partial Public Class frmPanelBuilder
         Menu_Click("New")
     End Sub
 
+    Private Sub mnuDevdDeptPanel_Click(sender As Object, e As EventArgs) Handles mnuDevdDeptPanel.Click
+        Menu_Click("PanelView")
+    End Sub
+
     Private Sub mnuGraphic_Click(sender As Object, e As EventArgs) Handles mnuGraphic.Click
         Menu_Click("Graph")
     End Sub
