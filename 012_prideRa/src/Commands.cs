@@ -806,9 +806,15 @@ namespace prideRa
 
         #region Set Company Name 
         [CommandMethod("SXD")]
-        public static void SetXData(DBObject obj)
+        public static void SetXData()
         {
-            prideRa.xData.SetXData(obj);
+            PromptEntityResult per = Application.DocumentManager.MdiActiveDocument.Editor.GetEntity("\nSelect entity: ");
+            if (per.Status != PromptStatus.OK) return;
+            using (Transaction tr = per.ObjectId.Database.TransactionManager.StartTransaction())
+            {
+                prideRa.xData.SetXData(tr.GetObject(per.ObjectId, OpenMode.ForRead));
+                tr.Commit();
+            }
         }
         #endregion Set Company Name
 

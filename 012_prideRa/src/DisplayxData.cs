@@ -58,7 +58,7 @@ namespace prideRa
                 // This connection stays open after loading. The adapter and GetArrayFromDB reuse
                 // it, and only Save closes it.
                 con.Open();
-                SQLiteCommand cmd = new SQLiteCommand("CREATE TABLE xDataTable(" +
+                SQLiteCommand cmd = new SQLiteCommand("DROP TABLE IF EXISTS xDataTable; CREATE TABLE xDataTable(" +
                     "ID INTEGER PRIMARY KEY  AUTOINCREMENT, '2D_BLOCK_NAME' CHAR(50), '3DBLOCK_NAME' CHAR(50), 'PART_NUM' CHAR(50), OPTIONS CHAR(50), iTEXT CHAR(50)," +
                     "iTEXT2 CHAR(50), iTEXT3 CHAR(50), iTEXT4 CHAR(50), iTEXT5 CHAR(50), iTEXT6 CHAR(50), 'DEFAULT_BLOCK_HEIGHT' CHAR(50), CONN1 CHAR(50), CONN2 CHAR(50), CONN3 CHAR(50), CONN4 CHAR(50)," +
                     " 'PART_DESCRIP' CHAR(50), 'EXTENDED_PART_DESCRIP' CHAR(50), 'EXPANDED_DESCRIP' CHAR(50)," +

@@ -507,6 +507,7 @@ namespace prideRa
             lstPartNumber.Leave += lstPartNumber_Leave;
             lstPartNumber.MouseDown += lstPartNumbers_MouseDown;
             lstPartNumber.MouseMove += lstPartNumber_MouseMove;
+            lstPartNumber.SelectedIndexChanged += lstPartNumber_SelectedIndexChanged;
 
             btnPlace.Anchor = AnchorStyles.Bottom | AnchorStyles.Left;
             btnPlace.Location = new Point(113, 309);

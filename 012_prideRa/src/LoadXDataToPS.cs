@@ -50,7 +50,7 @@ namespace prideRa
         /// This is one shared connection that every method opens and closes around its own work.
         /// Open on a connection that is already open throws, so these calls must not overlap.
         /// </summary>
-        public static SQLiteConnection con = new SQLiteConnection("Data Source=" + path + ";Version=3;New=False;Compress=True; Password=" + dbPassword + "; ", true);
+        public static SQLiteConnection con = new SQLiteConnection("Data Source=" + path + ";Version=3;New=False;Compress=True; ", true);
         /// <summary>
         /// Becomes true after the first schema creation and stays true for the rest of the process.
         /// </summary>

@@ -53,6 +53,7 @@ namespace prideRa
             resources.ApplyResources(this.cmboxPartNumber, "cmboxPartNumber");
             this.cmboxPartNumber.FormattingEnabled = true;
             this.cmboxPartNumber.Name = "cmboxPartNumber";
+            this.cmboxPartNumber.MouseDown += new System.Windows.Forms.MouseEventHandler(this.cmboxPartNumber_MouseDown);
             // 
             // btnClear
             // 
