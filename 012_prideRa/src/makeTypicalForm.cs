@@ -279,8 +279,6 @@ public class makeTypicalForm : Form
                                 model.AppendEntity(ad);
                             }
                         }
-                        bt.UpgradeOpen();
-                        bt.Add(model);
                         IdMapping im = new IdMapping();
                         var idcol = new ObjectIdCollection();
                         for (int i = 0; i < newMakeObjectIds.Length; i++)

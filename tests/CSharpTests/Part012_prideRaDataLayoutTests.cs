@@ -25,6 +25,8 @@ namespace CSharpTests
 
         public Part012_prideRaDataLayoutTests()
         {
+            // psCommon makes its settings files once, under the user's own application data: before the test's own is set
+            Assert.NotNull(psCommon.Methods.companyName);
             Directory.CreateDirectory(home);
             Environment.SetEnvironmentVariable("XDG_CONFIG_HOME", home);
             Environment.CurrentDirectory = home;
@@ -168,7 +170,7 @@ namespace CSharpTests
             Assert.True(psCommon.registry.pmDebugMessagesValueGet());
             Run("turnOffDevComments");
             Assert.False(psCommon.registry.pmDebugMessagesValueGet());
-            Assert.Contains("This Command is temporary unavailable", messages);
+            Assert.Contains("Command: comingsoon\n[dialog MessageBoxForm \"CI Library\"]", output);
             Assert.Contains("The part information will not be displayed.\nCommand: psCursorInfoOn\nThe part information will now be displayed.", output);
             Assert.Matches(@"Command: testGetDxf\nseconds:\S+\n", output);
             // the sign-in refuses to sign out, and the access stays
@@ -342,14 +344,82 @@ namespace CSharpTests
             Assert.Equal("DESK-72", ((TextBox)palette.Controls["txtPartNumber"]).Text);
         }
 
-        [Fact]
-        public void TypicalsPaletteListsTheTypicalsAndSpecials()
+        /// <summary>Clicks a palette's button or menu item with the answers queued for the host (as typed while its dialogs
+        /// are up); returns the command line meanwhile.</summary>
+        static string Click(Control palette, string button, params string[] answers)
         {
-            string output = Run("psMakeTypical", "Special");
+            Type session = typeof(Autodesk.AutoCAD.ApplicationServices.Document).Assembly.GetType("Autodesk.AutoCAD.ApplicationServices.Session");
+            var input = (Queue<string>)session.GetField("Input", BindingFlags.Static | BindingFlags.NonPublic).GetValue(null);
+            var output = session.GetField("Output", BindingFlags.Static | BindingFlags.NonPublic);
+            var old = output.GetValue(null);
+            var sb = new System.Text.StringBuilder();
+            output.SetValue(null, (Action<string>)(t => sb.Append(t)));
+            foreach (string a in answers) input.Enqueue(a);
+            try
+            {
+                if (palette.Controls.Find(button, true).FirstOrDefault() is Button b) b.PerformClick();
+                else Field<ToolStripMenuItem>(palette, button).PerformClick();
+            }
+            finally { output.SetValue(null, old); input.Clear(); }
+            return sb.ToString();
+        }
 
-            Assert.Contains("[palette ProjectSymbols Make Typicals]", output);
+        [Fact]
+        public void TypicalIsMadeFromTheSelection()
+        {
+            // Mono's ApplicationSettingsBase.Upgrade (run once the catalog palette is made) blanks every setting: the
+            // defaults back, as a first start on Windows has them
+            var settings = plugin.GetType("prideRa.Properties.Settings");
+            ((System.Configuration.ApplicationSettingsBase)settings.GetProperty("Default").GetValue(null)).Reset();
+            // a label beside the desks: the stand-in's crossing window finds no block references
+            Run(Script(desks, new[] { "NumInc", "dlg:click btnOK", "150,40", "", "psMakeTypical", "Special" }));
             var tree = (TreeView)prideRa.makeTypical.psPalette.Controls.Find("trVwTypicals", true)[0];
+            Assert.True(prideRa.makeTypical.psPaletteSet.Visible);
             Assert.Equal(new[] { prideRa.makeTypical.diProjectSymbolsTypicals.Name, prideRa.makeTypical.diProjectSymbolsSpecials.Name }, tree.Nodes.Cast<TreeNode>().Select(n => n.Text).ToArray());
+            var ed = Autodesk.AutoCAD.ApplicationServices.Core.Application.DocumentManager.MdiActiveDocument.Editor;
+            var view = ed.GetCurrentView();
+            view.CenterPoint = new Autodesk.AutoCAD.Geometry.Point2d(60, 20);
+            view.Width = 200;
+            view.Height = 100;
+            ed.SetCurrentView(view);
+            string output = Click(prideRa.makeTypical.psPalette, "btnMakeTypical", "dlg:txtbxNewTypicalName=Pod", "dlg:click btnSelect", "10,10", "100,10", "", "dlg:click btnInsertionPoint", "10,10", "dlg:click btnApply");
+            Assert.Contains("Select entities for new typical: \n", output);
+            string pod = Path.Combine(prideRa.makeTypical.diProjectSymbolsTypicals.FullName, "Pod.dwg");
+            var db = new Autodesk.AutoCAD.DatabaseServices.Database(false, true);
+            db.ReadDwgFile(pod, FileShare.Read, true, null);
+            Assert.Equal(new Autodesk.AutoCAD.Geometry.Point3d(10, 10, 0), db.Insbase);
+            string listing = AcadHost.Host.Listing(db);
+            Assert.Equal(2, Inserts(listing).Count(l => l.Contains("block=DESK ")));
+            Assert.Equal(5, listing.Split('\n').Count(l => l.StartsWith("  ATTDEF")));
+            var info = db.SummaryInfo.CustomProperties;
+            var props = new Dictionary<string, string>();
+            while (info.MoveNext()) props[(string)info.Key] = (string)info.Value;
+            Assert.Contains("DESK-60 (2)\r\n", props.Values);
+            Assert.Equal("", props["Description"]);
+
+            // a group (folder) made under the typicals with the folder's right-click menu
+            var root = tree.Nodes[0].Bounds;
+            typeof(Control).GetMethod("OnMouseDown", BindingFlags.NonPublic | BindingFlags.Instance).Invoke(tree, new object[] { new MouseEventArgs(MouseButtons.Right, 1, root.X + 2, root.Y + 2, 0) });
+            Click(prideRa.makeTypical.psPalette, "makeGroupToolStripMenuItem", "dlg:txtBxNewGroupName=Desks", "dlg:click btnApply");
+            Assert.True(Directory.Exists(Path.Combine(prideRa.makeTypical.diProjectSymbolsTypicals.FullName, "Desks")));
+
+            // a special goes into the specials folder, picked in the tree
+            var specials = tree.Nodes[1].Bounds;
+            typeof(Control).GetMethod("OnMouseDown", BindingFlags.NonPublic | BindingFlags.Instance).Invoke(tree, new object[] { new MouseEventArgs(MouseButtons.Left, 1, specials.X + 2, specials.Y + 2, 0) });
+            typeof(TreeView).GetMethod("OnNodeMouseClick", BindingFlags.NonPublic | BindingFlags.Instance).Invoke(tree, new object[] { new TreeNodeMouseClickEventArgs(tree.Nodes[1], MouseButtons.Left, 1, 0, 0) });
+            output = Click(prideRa.makeTypical.psPalette, "btnMakeSpecials", "dlg:txtbxNewTypicalName=Corner", "dlg:click btnSelect", "100,10", "", "dlg:click btnInsertionPoint", "100,10", "dlg:click btnApply");
+            Assert.Contains("[dialog Special \"Make Special\"]", output);
+            Assert.True(File.Exists(Path.Combine(prideRa.makeTypical.diProjectSymbolsSpecials.FullName, "Corner.dwg")));
+        }
+
+        [Fact]
+        public void LinesOfAWallLieWithinEachOthersEnds()
+        {
+            psCommon.Methods.isValidAccessCode = true;
+            string output = AcadHost.Host.Run(new[] { plugin, typeof(dordeLin.Commands).Assembly }, new[] { "psDrawWall", "dlg:cmbbxWidth=6", "dlg:cmbbxHeight=96",
+                "dlg:rdBtnJustifyRight=1", "dlg:rdBtnEndCapNone=1", "dlg:click btnApply", "0,0", "240,0", "", "testLinesWithin", "50,0" });
+
+            Assert.Contains("Command: testLinesWithin\nSelect wall line: 50,0\n1 found\nTrue\n", output);
         }
     }
 }

@@ -67,7 +67,7 @@ namespace prideRa.Properties
         }
 
         [global::System.Configuration.UserScopedSettingAttribute()]
-        [global::System.Configuration.DefaultSettingValueAttribute("Enter a description")]
+        [global::System.Configuration.DefaultSettingValueAttribute("Enter a description for the new typical here (not Required)")]
         public string sMakeDescription
         {
             get { return ((string)(this["sMakeDescription"])); }
@@ -131,7 +131,7 @@ namespace prideRa.Properties
         }
 
         [global::System.Configuration.UserScopedSettingAttribute()]
-        [global::System.Configuration.DefaultSettingValueAttribute("New Group")]
+        [global::System.Configuration.DefaultSettingValueAttribute("Enter new group name here.")]
         public string sNewGroup
         {
             get { return ((string)(this["sNewGroup"])); }
