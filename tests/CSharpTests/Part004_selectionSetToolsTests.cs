@@ -1,4 +1,6 @@
+using System.Globalization;
 using System.Linq;
+using System.Text.RegularExpressions;
 using Xunit;
 
 namespace CSharpTests
@@ -15,7 +17,14 @@ namespace CSharpTests
 
             Assert.Contains("Entitys at point selected: 1", output);
             string marker = Assert.Single(AcadTools.Entities(output), l => l.StartsWith("LWPOLYLINE"));
-            Assert.Contains("closed pts=(19.944067,20.055933,0) (20.055933,20.055933,0) (20.055933,19.944067,0) (19.944067,19.944067,0)", marker);
+            // a square (its size follows the view) centred on the point
+            var xy = Regex.Matches(marker, @"\(([-0-9.]+),([-0-9.]+),0\)").Cast<Match>()
+                .Select(m => new[] { double.Parse(m.Groups[1].Value, CultureInfo.InvariantCulture), double.Parse(m.Groups[2].Value, CultureInfo.InvariantCulture) }).ToArray();
+            Assert.Contains("closed", marker);
+            Assert.Equal(4, xy.Length);
+            Assert.Equal(20, xy.Average(p => p[0]), 6);
+            Assert.Equal(20, xy.Average(p => p[1]), 6);
+            Assert.Equal(xy.Max(p => p[0]) - xy.Min(p => p[0]), xy.Max(p => p[1]) - xy.Min(p => p[1]), 6);
         }
 
         [Fact]

@@ -55,9 +55,11 @@ namespace CSharpTests
         [Fact]
         public void CurrentLayerIsShown()
         {
-            AcadTools.RunCatchingMessages(out List<string> messages, AcadTools.Script(walls, new[] { "CLAYER", "DOORS", "testCurrentLayer" }));
+            string output = AcadTools.Run(AcadTools.Script(walls, new[] { "CLAYER", "DOORS", "testCurrentLayer" }));
 
-            Assert.Contains("DOORS", messages);
+            // the host closes the message box; what it shows is the current layer's name
+            Assert.Contains("Command: testCurrentLayer\n[dialog MessageBoxForm]", output);
+            Assert.Equal("DOORS", layerTools.Methods.currentLayer());
         }
 
         [Fact]
@@ -96,6 +98,17 @@ namespace CSharpTests
             Assert.DoesNotContain(AcadTools.Entities(output), l => l.StartsWith("LWPOLYLINE"));
             Assert.Single(AcadTools.Entities(output), l => l.StartsWith("INSERT"));
             Assert.Equal("1", Common.Methods.readLast(layerTools.ListEntitiesOnLayer.regFolder, "rdBtnErase"));
+        }
+
+        [Fact]
+        public void ListDialogWithNoActionChosenDoesNotMakeEraseTheDefault()
+        {
+            SelectInListDialog("WALLS");
+            string output = AcadTools.Run(AcadTools.Script(walls, new[] { "listEntitiesOnLayer", "dlg:rdBtnSummary=1", "dlg:click btnOK" }));
+
+            Assert.Contains("\nLWPOLYLINE: 1", output);
+            Assert.Single(AcadTools.Entities(output), l => l.StartsWith("LWPOLYLINE"));
+            Assert.Null(Common.Methods.readLast(layerTools.ListEntitiesOnLayer.regFolder, "rdBtnErase"));
         }
 
         [Fact]

@@ -1,5 +1,4 @@
 using System;
-using System.Collections.Generic;
 using System.Linq;
 using System.Reflection;
 using Autodesk.AutoCAD.ApplicationServices.Core;
@@ -37,32 +36,6 @@ namespace CSharpTests
         public static string Layers(string output) => output.Split('\n').Last(l => l.StartsWith("LAYERS:"));
 
         public static Database Db => Application.DocumentManager.MdiActiveDocument.Database;
-
-        /// <summary>Runs the script and collects the texts of the message boxes shown meanwhile (the host closes them).</summary>
-        public static string RunCatchingMessages(out List<string> messages, params string[] script)
-        {
-            var seen = new List<string>();
-            bool running = true;
-            var watcher = new System.Threading.Thread(() =>
-            {
-                while (running)
-                {
-                    try
-                    {
-                        foreach (System.Windows.Forms.Form form in System.Windows.Forms.Application.OpenForms.Cast<System.Windows.Forms.Form>().ToArray())
-                        {
-                            var text = form.GetType().GetField("msgbox_text", BindingFlags.NonPublic | BindingFlags.Instance)?.GetValue(form) as string;
-                            lock (seen) if (text != null && !seen.Contains(text)) seen.Add(text);
-                        }
-                    }
-                    catch (InvalidOperationException) { }
-                    System.Threading.Thread.Sleep(2);
-                }
-            });
-            watcher.Start();
-            try { return Run(script); }
-            finally { running = false; watcher.Join(); messages = seen; }
-        }
 
         /// <summary>Runs the script with a fresh working folder, in which the fixed "C:\\..." paths of a command land.</summary>
         public static string RunInFolder(string folder, params string[] script)
@@ -121,15 +94,27 @@ namespace CSharpTests
             Assert.Contains("Support Paths:", AcadTools.Run("getSupportPaths"));
         }
 
+        static double[] Corner(string output, string corner)
+        {
+            var m = System.Text.RegularExpressions.Regex.Match(output, "The current view's " + corner + " corner:\n\t([-0-9.]+),([-0-9.]+),");
+            return new[] { double.Parse(m.Groups[1].Value, System.Globalization.CultureInfo.InvariantCulture), double.Parse(m.Groups[2].Value, System.Globalization.CultureInfo.InvariantCulture) };
+        }
+
         [Fact]
         public void ViewAndVirtualScreenCornersAreReported()
         {
             string output = AcadTools.Run("getCurrentViewMax", "getCurrentViewMin", "getVsMax", "getVsMin");
 
-            Assert.Contains("The current view's upper-right corner:\n\t11.625,9,0 (X, Y, Z)", output);
-            Assert.Contains("The current view's lower-left corner:\n\t0.375,0,0 (X, Y, Z)", output);
-            Assert.Contains("virtual screen upper-right corner:\n\t30.0000, 22.5000, 0.0000", output);
-            Assert.Contains("virtual screen lower-left corner:\n\t-18.0000, -13.5000, 0.0000", output);
+            var center = (Autodesk.AutoCAD.Geometry.Point3d)Application.GetSystemVariable("VIEWCTR");
+            double[] max = Corner(output, "upper-right"), min = Corner(output, "lower-left");
+            Assert.Equal(center.X, (max[0] + min[0]) / 2, 6);
+            Assert.Equal(center.Y, (max[1] + min[1]) / 2, 6);
+            Assert.Equal((double)Application.GetSystemVariable("VIEWSIZE"), max[1] - min[1], 6);
+            foreach (string vs in new[] { "VSMAX", "VSMIN" })
+            {
+                var p = (Autodesk.AutoCAD.Geometry.Point3d)Application.GetSystemVariable(vs);
+                Assert.Contains(string.Format("\n\t{0}, {1}, {2} (X, Y, Z)", aCommon.Methods.ToDistance(p.X), aCommon.Methods.ToDistance(p.Y), aCommon.Methods.ToDistance(p.Z)), output);
+            }
         }
 
         [Fact]
