@@ -59,6 +59,8 @@ namespace CSharpTests
             Environment.CurrentDirectory = oldFolder;
             Environment.SetEnvironmentVariable("XDG_CONFIG_HOME", oldConfig);
             Directory.Delete(home, true);
+            // the catalog reader forgets the test's catalogs
+            prideRa.CatalogPaletteControl.catalogReaderControl1?.GetServerInformation();
         }
 
         /// <summary>Runs the script behind the sign-in.</summary>
@@ -420,6 +422,29 @@ namespace CSharpTests
                 "dlg:rdBtnJustifyRight=1", "dlg:rdBtnEndCapNone=1", "dlg:click btnApply", "0,0", "240,0", "", "testLinesWithin", "50,0" });
 
             Assert.Contains("Command: testLinesWithin\nSelect wall line: 50,0\n1 found\nTrue\n", output);
+        }
+
+        [Fact]
+        public void TestTGinsertPlacesTheTestPartAtThePickedPoint()
+        {
+            File.WriteAllText(Path.Combine(CatalogReaderControl.CatalogsFolder, "TEK.xml"),
+                "<Manufacturer><Id>12</Id><Code>TEK</Code><Name>Tek</Name><Catalog><Code>TST</Code><Name>Test</Name><Version>1</Version>" +
+                "<Part><Name>NSAMF1FP</Name><Description>Pedestal</Description><ListPrice>400</ListPrice><Drawing2D>NSAMF1FP-2D</Drawing2D><Drawing3D>NSAMF1FP-3D</Drawing3D></Part></Catalog></Manufacturer>");
+            Symbol("NSAMF1FP-2D", "PARTNUMB", "PSEC", "PSMC", "PSQT", "PSON", "PSDESC", "PST1", "PST2", "PST3", "PST4", "PST5");
+            Symbol("NSAMF1FP-3D");
+            string oldBlocks = Environment.GetEnvironmentVariable("CONFIGURA_BLOCK_FOLDER");
+            Environment.SetEnvironmentVariable("CONFIGURA_BLOCK_FOLDER", home);
+            try
+            {
+                Run("psPreferences", "2D", "CatInit");
+                prideRa.CatalogPaletteControl.catalogReaderControl1.GetServerInformation();
+                string output = Run("testTGinsert", "30,40");
+
+                // the placed part is made into one block ("Test") at the picked point, as OUT does
+                Assert.Contains("block=Test at=(30,40,0)", Assert.Single(Inserts(output)));
+                Assert.Contains("BLOCK NSAMF1FP-2D (13 entities)", output);
+            }
+            finally { Environment.SetEnvironmentVariable("CONFIGURA_BLOCK_FOLDER", oldBlocks); }
         }
     }
 }
