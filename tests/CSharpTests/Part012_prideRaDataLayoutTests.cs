@@ -136,13 +136,30 @@ namespace CSharpTests
         [Fact]
         public void DxdShowsTheXDataColumnsAndSavesThemBackOnEveryRun()
         {
-            Assert.Equal(32, Field<DataGridView>(new prideRa.DisplayXData(), "dataGridView1").Columns.Count);
-            // the second run finds the table of the first
-            string output = Run(Script(desks, new[] { "SXD", "10,10", "SXD", "100,10", "DXD", "ALL", "", "dlg:click btnClose", "DXD", "ALL", "", "dlg:click btnSave" }));
+            // the grid shows the table's columns; in the second run the part number of the second desk is typed over
+            DataGridView grid = null;
+            var seen = new List<Form>();
+            using (var timer = new Timer { Interval = 10 })
+            {
+                timer.Tick += (s, e) =>
+                {
+                    Form form = Application.OpenForms.Cast<Form>().FirstOrDefault(f => f is prideRa.DisplayXData && f.Visible);
+                    if (form == null || seen.Contains(form)) return;
+                    seen.Add(form);
+                    grid = Field<DataGridView>(form, "dataGridView1");
+                    if (seen.Count == 2) grid.Rows[1].Cells["pARTNUMDataGridViewTextBoxColumn"].Value = "DESK-72";
+                };
+                timer.Start();
+                // the second run finds the table of the first
+                string output = Run(Script(desks, new[] { "SXD", "10,10", "SXD", "100,10", "DXD", "ALL", "", "dlg:click btnClose", "DXD", "ALL", "", "dlg:btnClose=Close", "dlg:click btnSave" }));
 
-            Assert.Equal(2, output.Split('\n').Count(l => l == "[dialog DisplayXData \"DisplayXData\"]"));
-            Assert.DoesNotContain("error", output);
-            Assert.All(Inserts(output), l => Assert.Contains("(1001 XData)(1000 DESK)(1000 DESK)(1000 DESK-60)", l));
+                Assert.Equal(32, grid.Columns.Count);
+                Assert.Equal(2, output.Split('\n').Count(l => l == "[dialog DisplayXData \"DisplayXData\"]"));
+                Assert.DoesNotContain("error", output);
+                string[] inserts = Inserts(output);
+                Assert.Contains("(1001 XData)(1000 DESK)(1000 DESK)(1000 DESK-60)", inserts[0]);
+                Assert.Contains("(1001 XData)(1000 DESK)(1000 DESK)(1000 DESK-72)", inserts[1]);
+            }
         }
 
         [Fact]
