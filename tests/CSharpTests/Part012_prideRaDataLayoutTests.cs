@@ -106,9 +106,24 @@ namespace CSharpTests
         {
             Run("CatInit");
             prideRa.CatalogPaletteControl.catalogReaderControl1.GetServerInformation();
-            string output = Run(Script(desks, new[] { "EQC", "ALL", "" }));
+            string total = null;
+            bool running = true;
+            var watcher = new System.Threading.Thread(() =>
+            {
+                while (running)
+                {
+                    try { total = Application.OpenForms.Cast<Form>().OfType<prideRa.DisplayFromDB>().FirstOrDefault()?.Controls["lblTotalListPrice"].Text ?? total; }
+                    catch (InvalidOperationException) { }
+                    System.Threading.Thread.Sleep(2);
+                }
+            });
+            watcher.Start();
+            string output;
+            try { output = Run(Script(desks, new[] { "EQC", "ALL", "" })); }
+            finally { running = false; watcher.Join(); }
 
             Assert.Contains("[dialog DisplayFromDB \"Specification\"]", output);
+            Assert.Equal("Total List Price: 530.00", total);
             using (var con = new SQLiteConnection("Data Source=" + Path.Combine(Path.GetTempPath(), "SimpleDataBase.pmx")))
             {
                 con.Open();
