@@ -59,7 +59,10 @@ namespace Autodesk.AutoCAD.ApplicationServices
     /// <summary>The application's system variables: values by name (case-insensitive), with the changed event.</summary>
     internal static class SysVars
     {
-        internal static readonly Dictionary<string, object> Values = new Dictionary<string, object>(StringComparer.OrdinalIgnoreCase)
+        internal static Dictionary<string, object> Values = Defaults();
+        /// <summary>A new session starts from the defaults.</summary>
+        internal static void Reset() => Values = Defaults();
+        static Dictionary<string, object> Defaults() => new Dictionary<string, object>(StringComparer.OrdinalIgnoreCase)
         {
             { "ORTHOMODE", (short)0 }, { "POLARMODE", (short)0 }, { "AUTOSNAP", (short)63 }, { "OSMODE", (short)4133 }, { "ATTMODE", (short)1 },
             { "VIEWMODE", (short)0 }, { "TILEMODE", (short)1 }, { "PICKBOX", (short)3 }, { "FILEDIA", (short)1 }, { "CMDECHO", (short)1 },
@@ -181,6 +184,8 @@ namespace Autodesk.AutoCAD.ApplicationServices
         public Window Window { get; } = new Window();
         public Hashtable UserData { get; } = new Hashtable();
         internal ViewTableRecord View = new ViewTableRecord { CenterPoint = new Point2d(6, 4.5), Height = 9, Width = 12 };
+        /// <summary>A new drawing in this window: the first view, an editor with no points or selections.</summary>
+        internal void Reset() { View = new ViewTableRecord { CenterPoint = new Point2d(6, 4.5), Height = 9, Width = 12 }; Editor.Reset(); UserData.Clear(); }
         public DocumentLock LockDocument() => new DocumentLock();
         public DocumentLock LockDocument(DocumentLockMode mode, string globalCommandName, string localCommandName, bool promptIfFails) => new DocumentLock();
         public void SendStringToExecute(string command, bool activate, bool wrapUpInactiveDoc, bool echoCommand)

@@ -410,6 +410,7 @@ namespace Autodesk.AutoCAD.EditorInput
         internal Point3d LastPoint = Point3d.Origin;
         internal ObjectId[] Previous = new ObjectId[0];
         internal ObjectId[] Implied = new ObjectId[0];
+        internal void Reset() { LastPoint = Point3d.Origin; Previous = new ObjectId[0]; Implied = new ObjectId[0]; CurrentUserCoordinateSystem = Matrix3d.Identity; }
         public Matrix3d CurrentUserCoordinateSystem { get; set; } = Matrix3d.Identity;
         public bool IsQuiescent => true;
         public bool IsDragging => false;

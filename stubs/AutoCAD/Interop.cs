@@ -5,6 +5,7 @@ using Autodesk.AutoCAD.DatabaseServices;
 
 namespace Autodesk.AutoCAD.Interop
 {
+    [System.Runtime.InteropServices.ProgId("AutoCAD.Application")]
     public class AcadApplication
     {
         public AcadPreferences Preferences { get; } = new AcadPreferences();
