@@ -102,4 +102,20 @@ Public Class Part003_WELVOVOTests
         Assert.Equal({"PN=KPWT3024", "PN=KESS2424", "PN=KTR24"}, sif.Where(Function(l) l.StartsWith("PN=")).ToArray())
         Assert.Contains("T5=Standard Panel", sif)
     End Sub
+
+    ''' <summary>
+    ''' View, Elevations on a saved type hands "PPN T1_ELE N" to the AutoCAD that runs the builder
+    ''' (here the AutoCAD stand-in, reached as "AutoCAD.Application"): its words wait to run next.
+    ''' </summary>
+    <Fact>
+    Public Sub Elevations_SendsPpnToTheRunningAutoCAD()
+        Dim pending = CType(GetType(Autodesk.AutoCAD.Interop.AcadApplication).Assembly.GetType("Autodesk.AutoCAD.ApplicationServices.Session").GetField("Pending", Flags).GetValue(Nothing), List(Of String))
+        pending.Clear()
+        If Autodesk.AutoCAD.ApplicationServices.Core.Application.DocumentManager.MdiActiveDocument Is Nothing Then Autodesk.AutoCAD.ApplicationServices.Core.Application.DocumentManager.Add("")
+        ' the type is saved again first: its replace prompt is answered Ok
+        BuildAndSave(Sub(f) Answer(Sub() f.GetType().GetMethod("PlaceElevationSymbol", Flags).Invoke(f, Nothing),
+                                   Function(d) Upon(d IsNot f, Sub() Press(d, "Ok"))))
+        Assert.Equal({"PPN", "T1_ELE", "N"}, pending.ToArray())
+        pending.Clear()
+    End Sub
 End Class
