@@ -17,8 +17,10 @@ namespace Autodesk.AutoCAD.ApplicationServices
     internal static class Dialogs
     {
         internal static readonly List<string> Shown = new List<string>();
-        static Timer timer; static Form left, seen;
-        /// <summary>Started by the host: a timer that ticks inside every modal loop of the thread.</summary>
+        [ThreadStatic] static Timer timer;
+        static Form left, seen;
+        [ThreadStatic] static bool busy;
+        /// <summary>Started by the host (and by each modal dialog): a timer that ticks inside every modal loop of its thread.</summary>
         internal static void Watch()
         {
             if (timer != null) return;
@@ -28,9 +30,11 @@ namespace Autodesk.AutoCAD.ApplicationServices
             timer.Tick += (s, e) =>
             {
                 var form = System.Windows.Forms.Application.OpenForms.Cast<Form>().LastOrDefault(f => f.Modal && f.Visible && !f.IsDisposed);
-                if (form == null || form == left) return;
+                if (form == null || form == left || busy) return;
                 if (form != seen) { seen = form; if (!Shown.Contains(form.GetType().Name + "#" + form.GetHashCode())) Session.Write("[dialog " + form.GetType().Name + (string.IsNullOrEmpty(form.Text) ? "" : " \"" + form.Text + "\"") + "]\n"); }
-                Drive(form);
+                // acted on from the message loop, not inside the tick: what it opens is driven by the next ticks
+                busy = true;
+                form.BeginInvoke((Action)(() => { busy = false; if (form.Visible && !form.IsDisposed) Drive(form); }));
             };
             timer.Start();
         }
@@ -39,6 +43,7 @@ namespace Autodesk.AutoCAD.ApplicationServices
             Shown.Add(form.GetType().Name); Shown.Add(form.GetType().Name + "#" + form.GetHashCode());
             Session.Write("[dialog " + form.GetType().Name + (string.IsNullOrEmpty(form.Text) ? "" : " \"" + form.Text + "\"") + "]\n");
             form.StartPosition = FormStartPosition.CenterScreen;
+            Watch();
             return form.ShowDialog();
         }
         static void Drive(Form form)
