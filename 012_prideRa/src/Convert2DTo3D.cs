@@ -183,6 +183,7 @@ namespace prideRa
                                     CatalogPaletteControl.point3D = positionBlock;
                                     CatalogPaletteControl.insertingDegrees = rotationBlock;
 
+                                    CatalogPaletteControl.catalogReaderControl1.MfcInformationDataChanged -= CatalogPaletteControl.MfcInformationDataChanged;
                                     CatalogPaletteControl.catalogReaderControl1.MfcInformationDataChanged += new EventHandler<CatalogReaderControl.MfcInformationDataChangedEventArgs>(CatalogPaletteControl.MfcInformationDataChanged);
                                     ManufactureInformation mfcInfo = new ManufactureInformation();
                                     mfcInfo.Code = ps.enterpriseCode;

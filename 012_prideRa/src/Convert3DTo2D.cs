@@ -218,6 +218,7 @@ namespace prideRa
                                     // The handler is attached on each pass before
                                     // GetPartInformation, because blockData is read back through
                                     // CatalogPaletteControl after the call.
+                                    CatalogPaletteControl.catalogReaderControl1.MfcInformationDataChanged -= CatalogPaletteControl.MfcInformationDataChanged;
                                     CatalogPaletteControl.catalogReaderControl1.MfcInformationDataChanged += new EventHandler<CatalogReaderControl.MfcInformationDataChangedEventArgs>(CatalogPaletteControl.MfcInformationDataChanged);
                                     EnterpriseManagerControl.v8.ManufactureInformation mfcInfo = new EnterpriseManagerControl.v8.ManufactureInformation();
                                     mfcInfo.Code = EnterpriceCode;
@@ -409,6 +410,7 @@ namespace prideRa
                             }
                             if (!string.IsNullOrEmpty(PartNumber) && blnPFound == false)
                             {
+                                CatalogPaletteControl.catalogReaderControl1.MfcInformationDataChanged -= CatalogPaletteControl.MfcInformationDataChanged;
                                 CatalogPaletteControl.catalogReaderControl1.MfcInformationDataChanged += new EventHandler<CatalogReaderControl.MfcInformationDataChangedEventArgs>(CatalogPaletteControl.MfcInformationDataChanged);
                                 EnterpriseManagerControl.v8.ManufactureInformation mfcInfo = new EnterpriseManagerControl.v8.ManufactureInformation();
                                 mfcInfo.Code = EnterpriceCode;

@@ -121,6 +121,7 @@ namespace prideRa
                             {
                                 #region get part info
 
+                                CatalogPaletteControl.catalogReaderControl1.MfcInformationDataChanged -= CatalogPaletteControl.MfcInformationDataChanged;
                                 CatalogPaletteControl.catalogReaderControl1.MfcInformationDataChanged += CatalogPaletteControl.MfcInformationDataChanged;
                                 ManufactureInformation Mfi = new ManufactureInformation();
                                 Mfi.Code = psToCopy.enterpriseCode;

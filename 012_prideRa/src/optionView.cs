@@ -114,8 +114,8 @@ namespace prideRa
                           {
                               acBlockReference br = (acBlockReference)tr.GetObject(ps.id, acDbServices.OpenMode.ForRead);
 
-                              // The handler is added each time the command runs, and nothing here
-                              // removes it.
+                              // Removed before it is added, so repeated runs do not attach it twice.
+                              CatalogPaletteControl.catalogReaderControl1.MfcInformationDataChanged -= CatalogPaletteControl.MfcInformationDataChanged;
                               CatalogPaletteControl.catalogReaderControl1.MfcInformationDataChanged += CatalogPaletteControl.MfcInformationDataChanged;
 
                               EnterpriseManagerControl.v8.ManufactureInformation mfgInfo = new EnterpriseManagerControl.v8.ManufactureInformation();

@@ -87,9 +87,6 @@ namespace prideRa
 										newBr.Layer = layerName;
 									}
 
-									//Set the attribute values and visibilities
-									psAcCommon.Methods.setAttributeValues(trans, newBr, ps);
-
 									//Append the new blockReference to the "current" block table record
 									btr.AppendEntity(newBr);
 									trans.AddNewlyCreatedDBObject(newBr, true);
@@ -100,6 +97,9 @@ namespace prideRa
 
 									//apply the extension dictionaries and any related extended properties
 									Methods.getDictionaryAttributeInformation(trans, btrSymbol, newBr);
+
+									//Set the attribute values and visibilities
+									psAcCommon.Methods.setAttributeValues(trans, newBr, ps);
 
 									//erase the old symbol
 									br.UpgradeOpen();

@@ -1,0 +1,212 @@
+using System;
+using System.Collections.Generic;
+using System.IO;
+using System.Linq;
+using System.Reflection;
+using System.Threading;
+using System.Windows.Forms;
+using Timer = System.Windows.Forms.Timer;
+using EnterpriseManagerControl.v8;
+using Xunit;
+
+namespace CSharpTests
+{
+    /// <summary>
+    /// 012_prideRa's catalog, insertion, symbol editing and conversion commands, run in the AutoCAD
+    /// stand-in's host from a script over a sample catalog (TEK / TST / NSAMF1FP) and its symbol
+    /// blocks (Part012_prideRa). The tests start behind the sign-in by setting the access flags.
+    /// </summary>
+    public class Part012_prideRaTests : IDisposable
+    {
+        static readonly Assembly plugin = typeof(prideRa.Commands).Assembly;
+        static readonly string data = Path.Combine(Path.GetDirectoryName(typeof(Part012_prideRaTests).Assembly.Location), "Part012_prideRa");
+        static bool loaded;
+        readonly string home = Path.Combine(Path.GetTempPath(), "pr-" + Guid.NewGuid().ToString("N"));
+        readonly string oldConfig = Environment.GetEnvironmentVariable("XDG_CONFIG_HOME");
+        readonly string oldBlocks = Environment.GetEnvironmentVariable("CONFIGURA_BLOCK_FOLDER");
+
+        static readonly Type dialogs = typeof(Autodesk.AutoCAD.ApplicationServices.Application).Assembly.GetType("Autodesk.AutoCAD.ApplicationServices.Dialogs");
+        static readonly FieldInfo dialogTimer = dialogs.GetField("timer", BindingFlags.NonPublic | BindingFlags.Static);
+        [ThreadStatic] static object dialogDriver;
+
+        /// <summary>
+        /// The host answers dialogs from a timer, and a timer ticks only on the thread that made it:
+        /// when the host's timer was made on another test thread, this thread gets one of its own.
+        /// </summary>
+        static void DriveDialogsOnThisThread()
+        {
+            object current = dialogTimer.GetValue(null);
+            if (current == null || current == dialogDriver)
+                return;
+            dialogTimer.SetValue(null, null);
+            dialogs.GetMethod("Watch", BindingFlags.NonPublic | BindingFlags.Static).Invoke(null, null);
+            dialogDriver = dialogTimer.GetValue(null);
+            dialogTimer.SetValue(null, current);
+        }
+
+        static string HostRun(string[] script)
+        {
+            DriveDialogsOnThisThread();
+            bool made = dialogTimer.GetValue(null) == null;
+            string output = AcadHost.Host.Run(new[] { plugin }, script);
+            if (made)
+                dialogDriver = dialogTimer.GetValue(null);
+            return output;
+        }
+
+        public Part012_prideRaTests()
+        {
+            Environment.SetEnvironmentVariable("XDG_CONFIG_HOME", home);
+            Environment.SetEnvironmentVariable("CONFIGURA_BLOCK_FOLDER", data);
+            Directory.CreateDirectory(CatalogReaderControl.CatalogsFolder);
+            File.Copy(Path.Combine(data, "TEK.xml"), Path.Combine(CatalogReaderControl.CatalogsFolder, "TEK.xml"));
+            // the installed roaming folder, which the zxf reader checks for (and ends the program without)
+            Directory.CreateDirectory(psCommon.Methods.roamingFolder);
+            // a catalog palette made before reads the catalogs again
+            prideRa.CatalogPaletteControl.catalogReaderControl1?.GetServerInformation();
+            if (!loaded)
+            {
+                // loads the plug-in: both start classes run, and the sign-in refuses
+                HostRun(new string[0]);
+                Thread.Sleep(300);
+                loaded = true;
+            }
+        }
+
+        public void Dispose()
+        {
+            Environment.SetEnvironmentVariable("XDG_CONFIG_HOME", oldConfig);
+            Environment.SetEnvironmentVariable("CONFIGURA_BLOCK_FOLDER", oldBlocks);
+            if (Directory.Exists(home))
+                Directory.Delete(home, true);
+        }
+
+        /// <summary>Runs the script behind the sign-in, in 2D placement, with the catalog palette made.</summary>
+        static string Run(params string[] script)
+        {
+            psCommon.Methods.isValidAccessCode = true;
+            prideRa.MyPlugin.isAuthorized = true;
+            // references a placement in an earlier drawing left for combining
+            prideRa.outPN.lstBlockReferences.Clear();
+            return HostRun(new[] { "psPreferences", "2D", "CatInit" }.Concat(script).ToArray());
+        }
+
+        /// <summary>OUT's test part (TEK NSAMF1FP of catalog TST) placed at 10,10.</summary>
+        static readonly string[] placed = { "OUT", "10,10", "0" };
+
+        static string[] Script(params string[][] parts) => parts.SelectMany(p => p).ToArray();
+
+        static string[] Inserts(string output, string block) => output.Split('\n').Where(l => l.StartsWith("  INSERT") && l.Contains("block=" + block + " ")).ToArray();
+
+        /// <summary>Answers the message boxes that come up, in order, by the text of their buttons.</summary>
+        static string WithMessageBoxAnswers(string[] answers, params string[] script)
+        {
+            var queue = new Queue<string>(answers);
+            using (var timer = new Timer { Interval = 30 })
+            {
+                timer.Tick += (s, e) =>
+                {
+                    Form box = Application.OpenForms.Cast<Form>().LastOrDefault(f => f.Modal && f.Visible && f.GetType().Name == "MessageBoxForm");
+                    Button button = box == null || queue.Count == 0 ? null : Buttons(box).FirstOrDefault(b => b.Text.Replace("&", "") == queue.Peek());
+                    if (button == null) return;
+                    queue.Dequeue();
+                    button.PerformClick();
+                };
+                timer.Start();
+                return Run(script);
+            }
+        }
+
+        static IEnumerable<Button> Buttons(Control c) => c.Controls.OfType<Button>().Concat(c.Controls.Cast<Control>().SelectMany(Buttons));
+
+        [Fact]
+        public void StartClassesRunAndTheSignInGatesTheCatalogCommands()
+        {
+            // MyPlugin's Initialize ran through the start class and asked the sign-in
+            Assert.NotNull(prideRa.MyPlugin.login);
+            psCommon.Methods.isValidAccessCode = false;
+            prideRa.MyPlugin.isAuthorized = false;
+            string output = HostRun(new[] { "PSREOPT", "L", "ZXFLOAD" });
+            Assert.DoesNotContain("re-option", output);
+            Assert.DoesNotContain("zxfPnForm", output);
+            Assert.False(psCommon.Methods.isValidAccessCode);
+        }
+
+        [Fact]
+        public void OutPlacesTheCatalogPartWithItsAttributes()
+        {
+            string output = Run(Script(placed));
+            string insert = Assert.Single(Inserts(output, "NSAMF1FP-2D"));
+            Assert.Contains("at=(10,10,0)", insert);
+            Assert.Contains("PARTNUMB=\"NSAMF1FP\" PSEC=\"TEK\" PSMC=\"TST\" PSQT=\"1\"", insert);
+            Assert.Contains("LAYERS: 0 PS-2D", output);
+        }
+
+        [Fact]
+        public void PpnPlacesASymbolByItsTypedNameAndAngle()
+        {
+            string output = Run(Script(placed, new[] { "PPN", "NSAMF1FP-2D", "No", "50,50", "90" }));
+            string[] inserts = Inserts(output, "NSAMF1FP-2D");
+            Assert.Equal(2, inserts.Length);
+            Assert.Contains(inserts, l => l.Contains("at=(50,50,0) rot=90"));
+        }
+
+        [Fact]
+        public void ZxfLoadPlacesThePlannedParts()
+        {
+            string plan = Path.Combine(home, "plan.zxf");
+            File.WriteAllLines(plan, new[] { "; planned parts", "TEK,NSAMF1FP,TST,200,0,0,0,Z1", "TEK,NSAMF1FP,TST,300,0,0,0,Z2" });
+            string output = Run("ZXFLOAD", "dlg:txtFileName=" + plan, "dlg:click btnOK");
+            // the first part placed is combined into the block Test; the next stays a symbol
+            Assert.Contains("at=(200,0,0)", Assert.Single(Inserts(output, "Test")));
+            string insert = Assert.Single(Inserts(output, "NSAMF1FP-2D"));
+            Assert.Contains("at=(300,0,0)", insert);
+            Assert.Contains("PST1=\"Z2\"", insert);
+        }
+
+        [Fact]
+        public void SifOutWritesTheTakeOffOfTheSelectedSymbols()
+        {
+            string sif = Path.Combine(home, "takeoff.sif");
+            string output = Run(Script(placed, new[] { "PSREOPT", "L", "\\GRY", "SifOut", "L", "", "dlg:txtFileName=" + sif, "dlg:click btnSave" }));
+            Assert.Contains("1 parts written to", output);
+            Assert.Equal(new[] { "PN=NSAMF1FP", "MC=TEK", "GC=TST", "QT=1", "ON=GRY" }, File.ReadAllLines(sif).Where(l => l.Length > 3).ToArray());
+        }
+
+        [Fact]
+        public void PsReoptWritesTheNewOptionCodes()
+        {
+            string output = Run(Script(placed, new[] { "PSREOPT", "L", "\\BLK" }));
+            Assert.Contains("NSAMF1FP re-optioned: \\BLK", output);
+            Assert.Contains("PSON=\"\\BLK\"", Assert.Single(Inserts(output, "NSAMF1FP-2D")));
+        }
+
+        [Fact]
+        public void SymbolsAreTaggedMovedAndCopied()
+        {
+            string output = Run(Script(placed, new[] { "tagBySelection", "1", "A1", "L", "", "CHANGEZ", "L", "12", "psrotcopy", "L", "100,0", "45", "" }));
+            string[] inserts = Inserts(output, "NSAMF1FP-2D");
+            Assert.Equal(2, inserts.Length);
+            Assert.Contains(inserts, l => l.Contains("at=(10,10,12) rot=0") && l.Contains("PST1=\"A1\""));
+            Assert.Contains(inserts, l => l.Contains("at=(100,0,0) rot=45") && l.Contains("PST1=\"A1\""));
+
+            output = Run(Script(placed, new[] { "psmoverot", "L", "30,30", "90" }));
+            Assert.Contains("at=(30,30,0) rot=90", Assert.Single(Inserts(output, "NSAMF1FP-2D")));
+        }
+
+        [Fact]
+        public void SymbolsConvertTo3DAndBackTo2D()
+        {
+            // each time "Make a copy?" No and "Continue?" Yes: the selection is converted in place
+            string output = WithMessageBoxAnswers(new[] { "No", "Yes", "No", "Yes" }, Script(placed, new[] { "2DTO3D", "L", "", "dlg:wait", "dlg:wait", "3DTO2D", "L", "", "dlg:wait", "dlg:wait" }));
+            Assert.Contains("Converting to 3D", output);
+            Assert.Contains("Converting to 2D", output);
+            // the 3D symbol came from the catalog's 3D block, and the 2D symbol is back in its place
+            Assert.Contains("BLOCK NSAMF1FP-3D-3 (", output);
+            Assert.Empty(Inserts(output, "NSAMF1FP-3D-3"));
+            string insert = Assert.Single(Inserts(output, "NSAMF1FP-2D"));
+            Assert.Contains("at=(10,10,0)", insert);
+            Assert.Contains("PARTNUMB=\"NSAMF1FP\" PSEC=\"TEK\" PSMC=\"TST\"", insert);
+        }
+    }
+}
