@@ -44,11 +44,11 @@ namespace CSharpTests
             dialogTimer.SetValue(null, current);
         }
 
-        static string HostRun(string[] script)
+        static string HostRun(string[] script, string drawing = null)
         {
             DriveDialogsOnThisThread();
             bool made = dialogTimer.GetValue(null) == null;
-            string output = AcadHost.Host.Run(new[] { plugin }, script);
+            string output = AcadHost.Host.Run(new[] { plugin }, script, drawing);
             if (made)
                 dialogDriver = dialogTimer.GetValue(null);
             return output;
@@ -82,13 +82,16 @@ namespace CSharpTests
         }
 
         /// <summary>Runs the script behind the sign-in, in 2D placement, with the catalog palette made.</summary>
-        static string Run(params string[] script)
+        static string Run(params string[] script) => RunOn(null, script);
+
+        /// <summary>Runs the script on the given drawing.</summary>
+        static string RunOn(string drawing, params string[] script)
         {
             psCommon.Methods.isValidAccessCode = true;
             prideRa.MyPlugin.isAuthorized = true;
             // references a placement in an earlier drawing left for combining
             prideRa.outPN.lstBlockReferences.Clear();
-            return HostRun(new[] { "psPreferences", "2D", "CatInit" }.Concat(script).ToArray());
+            return HostRun(new[] { "psPreferences", "2D", "CatInit" }.Concat(script).ToArray(), drawing);
         }
 
         /// <summary>OUT's test part (TEK NSAMF1FP of catalog TST) placed at 10,10.</summary>
@@ -207,6 +210,67 @@ namespace CSharpTests
             string insert = Assert.Single(Inserts(output, "NSAMF1FP-2D"));
             Assert.Contains("at=(10,10,0)", insert);
             Assert.Contains("PARTNUMB=\"NSAMF1FP\" PSEC=\"TEK\" PSMC=\"TST\"", insert);
+        }
+
+        [Fact]
+        public void PnPlacesThePartChosenInItsDialog()
+        {
+            string output = Run("PN", "dlg:txtEnterprise=TEK", "dlg:txtCatalog=TST", "dlg:txtPartNumber=NSAMF1FP", "dlg:click btnPlace", "40,40", "0", "40,40", "0");
+            Assert.Contains("PARTNUMB=\"NSAMF1FP\" PSEC=\"TEK\" PSMC=\"TST\"", Assert.Single(Inserts(output, "NSAMF1FP-2D")));
+        }
+
+        [Fact]
+        public void OptionViewAppliesTheNewRotation()
+        {
+            string output = Run(Script(placed, new[] { "optionView", "L", "dlg:cmbbxRotate=90", "dlg:click grphbtnApply" }));
+            Assert.Contains("at=(10,10,0) rot=90", Assert.Single(Inserts(output, "NSAMF1FP-2D")));
+        }
+
+        [Fact]
+        public void UserTextAndAttributesAreSetOnTheSymbols()
+        {
+            string output = Run(Script(placed, new[] { "uText", "dlg:cmbBxLabel1=Part Number", "dlg:cmbBxLabel2=Catalog Code", "dlg:cmbBxLabel3=< Blank >", "dlg:click btnOK", "L", "",
+                "psAttributeModifier", "L", "dlg:txtTag2=B2", "dlg:click btnOK", "SetBlkAttributes", "L" }));
+            string insert = Assert.Single(Inserts(output, "NSAMF1FP-2D"));
+            Assert.Contains("PSUT1=\"NSAMF1FP\" PSUT2=\"TST\" PSUT3=\"\"", insert);
+            Assert.Contains("PST2=\"B2\"", insert);
+            Assert.Contains("Instance of block: NSAMF1FP-2D", output);
+        }
+
+        [Fact]
+        public void DrawingIsUpgradedFromTheCatalogAndDowngradedTo2DSymbols()
+        {
+            string output = Run(Script(placed, new[] { "psUpgradeDwg", "L", "" }));
+            Assert.Contains("PM_CONVERTED", output);
+            Assert.Contains("PARTNUMB=\"NSAMF1FP\"", Assert.Single(Inserts(output, "NSAMF1FP-2D")));
+
+            output = Run(Script(placed, new[] { "psDowngradeDwg" }));
+            string insert = Assert.Single(Inserts(output, "NSAMF1FP-2D"));
+            Assert.Contains("layer=PS-2D", insert);
+            Assert.Contains("PARTNUMB=\"NSAMF1FP\" PSEC=\"TEK\" PSMC=\"TST\"", insert);
+        }
+
+        [Fact]
+        public void SolidsBecomeMeshesAndADrawingIsWrittenAsDxf()
+        {
+            string dwg = Path.Combine(home, "solid.dwg");
+            using (var db = new Autodesk.AutoCAD.DatabaseServices.Database(true, true))
+            {
+                using (var tr = db.TransactionManager.StartTransaction())
+                {
+                    var ms = (Autodesk.AutoCAD.DatabaseServices.BlockTableRecord)tr.GetObject(Autodesk.AutoCAD.DatabaseServices.SymbolUtilityServices.GetBlockModelSpaceId(db), Autodesk.AutoCAD.DatabaseServices.OpenMode.ForWrite);
+                    var solid = new Autodesk.AutoCAD.DatabaseServices.Solid3d();
+                    solid.CreateBox(10, 20, 30);
+                    ms.AppendEntity(solid);
+                    tr.AddNewlyCreatedDBObject(solid, true);
+                    tr.Commit();
+                }
+                db.SaveAs(dwg, Autodesk.AutoCAD.DatabaseServices.DwgVersion.Current);
+            }
+            string output = RunOn(dwg, "psSolidToMesh", "ALL", "", "psmDxf", dwg);
+            Assert.Contains("1 solids converted to mesh.", output);
+            Assert.DoesNotContain("3DSOLID", output.Substring(output.LastIndexOf("ENTITIES in *Model_Space")));
+            Assert.True(File.Exists(Path.ChangeExtension(dwg, ".dxf")));
         }
     }
 }
