@@ -118,7 +118,7 @@ namespace Autodesk.AutoCAD.DatabaseServices
                 if (type == "ATTRIB" || type == "VERTEX" || type == "SEQEND")
                 {
                     var last = owner.Entities.Count == 0 ? null : Objects[owner.Entities[owner.Entities.Count - 1]];
-                    if (type == "ATTRIB" && last is BlockReference br) { var a = new AttributeReference(); Fill(a, group); a.Tag = Get1(2, ""); br.AttributeCollection.AppendAttribute(a); }
+                    if (type == "ATTRIB" && last is BlockReference br) { var a = new AttributeReference { Tag = Get1(2, ""), TextString = Get1(1, ""), Position = new Point3d(D(Get1(10, "0")), D(Get1(20, "0")), D(Get1(30, "0"))), Height = D(Get1(40, "0.2")) }; Fill(a, group); br.AttributeCollection.AppendAttribute(a); }
                     if (type == "VERTEX" && last is Polyline2d p2) p2.AppendVertex(new Vertex2d(new Point3d(D(Get1(10, "0")), D(Get1(20, "0")), D(Get1(30, "0"))), D(Get1(42, "0")), 0, 0, 0));
                     if (type == "VERTEX" && last is Polyline3d p3) p3.AppendVertex(new PolylineVertex3d(new Point3d(D(Get1(10, "0")), D(Get1(20, "0")), D(Get1(30, "0")))));
                     continue;
