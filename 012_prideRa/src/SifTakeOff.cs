@@ -13,8 +13,8 @@ namespace prideRa
 {
     /// <summary>
     /// SifOut's dialog: writes a SIF take-off of the selected project symbols, one entry per part
-    /// number, enterprise, catalog and option string, with the count as its quantity. The keys are
-    /// the ones SIFTODWG reads back (PN, PD, MC, GC, QT, TG, T3-T5, ON).
+    /// number, catalog and option string, with the count as its quantity. The keys are the ones
+    /// SIFTODWG reads back (PN, PD, MC for the catalog code, QT, TG, T3-T5, ON).
     /// </summary>
     public class SifTakeOff : Form
     {
@@ -59,13 +59,12 @@ namespace prideRa
                     symbols.Add(getPsSymbolMethods.getPsSymbol(id, null, false));
             }
             List<string> lines = new List<string>();
-            foreach (var part in symbols.Where(s => s != null).GroupBy(s => new { s.partNumber, s.enterpriseCode, s.catalogCode, s.options }))
+            foreach (var part in symbols.Where(s => s != null).GroupBy(s => new { s.partNumber, s.catalogCode, s.options }))
             {
                 psSymbol ps = part.First();
                 lines.Add("PN=" + ps.partNumber);
                 lines.Add("PD=" + ps.description);
-                lines.Add("MC=" + ps.enterpriseCode);
-                lines.Add("GC=" + ps.catalogCode);
+                lines.Add("MC=" + ps.catalogCode);
                 lines.Add("QT=" + part.Count());
                 lines.Add("TG=" + ps.tag1);
                 lines.Add("T3=" + ps.tag3);

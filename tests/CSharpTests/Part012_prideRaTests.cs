@@ -25,34 +25,7 @@ namespace CSharpTests
         readonly string oldConfig = Environment.GetEnvironmentVariable("XDG_CONFIG_HOME");
         readonly string oldBlocks = Environment.GetEnvironmentVariable("CONFIGURA_BLOCK_FOLDER");
 
-        static readonly Type dialogs = typeof(Autodesk.AutoCAD.ApplicationServices.Application).Assembly.GetType("Autodesk.AutoCAD.ApplicationServices.Dialogs");
-        static readonly FieldInfo dialogTimer = dialogs.GetField("timer", BindingFlags.NonPublic | BindingFlags.Static);
-        [ThreadStatic] static object dialogDriver;
-
-        /// <summary>
-        /// The host answers dialogs from a timer, and a timer ticks only on the thread that made it:
-        /// when the host's timer was made on another test thread, this thread gets one of its own.
-        /// </summary>
-        static void DriveDialogsOnThisThread()
-        {
-            object current = dialogTimer.GetValue(null);
-            if (current == null || current == dialogDriver)
-                return;
-            dialogTimer.SetValue(null, null);
-            dialogs.GetMethod("Watch", BindingFlags.NonPublic | BindingFlags.Static).Invoke(null, null);
-            dialogDriver = dialogTimer.GetValue(null);
-            dialogTimer.SetValue(null, current);
-        }
-
-        static string HostRun(string[] script, string drawing = null)
-        {
-            DriveDialogsOnThisThread();
-            bool made = dialogTimer.GetValue(null) == null;
-            string output = AcadHost.Host.Run(new[] { plugin }, script, drawing);
-            if (made)
-                dialogDriver = dialogTimer.GetValue(null);
-            return output;
-        }
+        static string HostRun(string[] script, string drawing = null) => AcadHost.Host.Run(new[] { plugin }, script, drawing);
 
         public Part012_prideRaTests()
         {
@@ -75,10 +48,13 @@ namespace CSharpTests
 
         public void Dispose()
         {
+            // references left for combining belong to this test's drawings
+            prideRa.outPN.lstBlockReferences.Clear();
             Environment.SetEnvironmentVariable("XDG_CONFIG_HOME", oldConfig);
             Environment.SetEnvironmentVariable("CONFIGURA_BLOCK_FOLDER", oldBlocks);
             if (Directory.Exists(home))
                 Directory.Delete(home, true);
+            prideRa.CatalogPaletteControl.catalogReaderControl1?.GetServerInformation();
         }
 
         /// <summary>Runs the script behind the sign-in, in 2D placement, with the catalog palette made.</summary>
@@ -173,7 +149,18 @@ namespace CSharpTests
             string sif = Path.Combine(home, "takeoff.sif");
             string output = Run(Script(placed, new[] { "PSREOPT", "L", "\\GRY", "SifOut", "L", "", "dlg:txtFileName=" + sif, "dlg:click btnSave" }));
             Assert.Contains("1 parts written to", output);
-            Assert.Equal(new[] { "PN=NSAMF1FP", "MC=TEK", "GC=TST", "QT=1", "ON=GRY" }, File.ReadAllLines(sif).Where(l => l.Length > 3).ToArray());
+            Assert.Equal(new[] { "PN=NSAMF1FP", "MC=TST", "QT=1", "ON=GRY" }, File.ReadAllLines(sif).Where(l => l.Length > 3).ToArray());
+        }
+
+        [Fact]
+        public void SifToDwgPlacesThePartsOfASifFile()
+        {
+            string sif = Path.Combine(home, "order.sif");
+            File.WriteAllLines(sif, new[] { "PN=NSAMF1FP", "MC=TST", "QT=1", "ON=GRY", "" });
+            // the file the dialog's Browse button hands on
+            psCommon.Methods.zxfPath = sif;
+            string output = Run("SIFTODWG", "dlg:txtFileName=order.sif", "dlg:chkIncludeQty=1", "dlg:click btnOK", "0,0", "5,5", "0");
+            Assert.Contains("PARTNUMB=\"NSAMF1FP\" PSEC=\"TEK\" PSMC=\"TST\"", Assert.Single(Inserts(output, "NSAMF1FP-2D")));
         }
 
         [Fact]
