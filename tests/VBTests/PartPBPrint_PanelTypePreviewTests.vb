@@ -40,8 +40,9 @@ Public Class PartPBPrint_PanelTypePreviewTests
         Next
         Dim preview As New cPanelTypePreview
         Dim chosen As Integer
+        ' the dialog's Load lets events run while it lists the files: answer once it has checked the first
         Answer(Sub() chosen = preview.DoPrint(root, Nothing),
-               Function(f) Upon(f.Text = "Printing...", Sub() CheckAllAndOk(f)))
+               Function(f) Upon(f.Text = "Printing..." AndAlso CType(Field(f, "chklstPanelType"), CheckedListBox).CheckedItems.Count > 0, Sub() CheckAllAndOk(f)))
         Assert.Equal({"A.pty", "B.pty", "C.pty"}, preview.SelectedTypesToPrint.OrderBy(Function(n) n))
         Assert.Equal(2, preview.TotalPanelTypeToPrint)
         Assert.Equal(3, chosen)
