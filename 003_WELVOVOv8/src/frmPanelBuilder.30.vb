@@ -454,7 +454,7 @@ Partial Public Class frmPanelBuilder
             cSelriliaSpecials.ShowSpecialDialog(.Specials.special, _specialWidth, .Specials.sListPrice, .Specials.sPartDescription, .Specials.sSIFNote, .Specials.sReportNote, .Specials.sPartnumber, "")
             ' The tile's special fields change only when the dialog was not cancelled. On cancel
             ' the tile keeps its previous special data and part number.
-            If Not cancel Then
+            If Not cSelriliaSpecials.Cancel Then
                 .Specials.special = cSelriliaSpecials.specialSpecial
                 .Specials.sWidth = cSelriliaSpecials.specialWidth
                 .Specials.sListPrice = cSelriliaSpecials.specialListPrice

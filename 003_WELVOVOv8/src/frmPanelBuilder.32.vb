@@ -479,7 +479,7 @@ Partial Public Class frmPanelBuilder
             Dim pn = cPanel(selectedPanelIndex)
             cSelriliaSpecials.ShowSpecialDialog(pn.Special.special, _specialWidth, pn.Special.sListPrice, pn.Special.sPartDescription, pn.Special.sSIFNote, pn.Special.sReportNote, pn.Special.sPartnumber, "")
             ' On Cancel nothing is copied back, and TopTrimOption is left as it was.
-            If Cancel Then Exit Sub
+            If cSelriliaSpecials.Cancel Then Exit Sub
             pn.Special.special = cSelriliaSpecials.specialSpecial
             pn.Special.sWidth = cSelriliaSpecials.specialWidth
             pn.Special.sListPrice = cSelriliaSpecials.specialListPrice
@@ -496,7 +496,7 @@ Partial Public Class frmPanelBuilder
         ElseIf MakeSpecialItem = cSelriliaSpecials.TekSpecialItems.Panel_TopTrim Then
             With cPanel(0).SpecialTopTrim
                 cSelriliaSpecials.ShowSpecialDialog(.special, _specialWidth, .sListPrice, .sPartDescription, .sSIFNote, .sReportNote, .sPartnumber, "")
-                If Cancel Then Exit Sub
+                If cSelriliaSpecials.Cancel Then Exit Sub
                 .special = cSelriliaSpecials.specialSpecial
                 .sWidth = cSelriliaSpecials.specialWidth
                 .sListPrice = cSelriliaSpecials.specialListPrice
