@@ -304,7 +304,8 @@ namespace dictionaryTools
         public void ShowFileFromSelected()
         {
             ObjectId id = Autodesk.AutoCAD.ApplicationServices.Application.DocumentManager.MdiActiveDocument.Editor.GetEntity("Select:").ObjectId;
-            DirectoryInfo TempDI = new DirectoryInfo(Environment.GetFolderPath(Environment.SpecialFolder.InternetCache));
+            // Mono has no InternetCache folder (empty path): the temp folder stands in for it
+            DirectoryInfo TempDI = new DirectoryInfo(Environment.GetFolderPath(Environment.SpecialFolder.InternetCache) is string cache && cache != "" ? cache : Path.GetTempPath());
             Process.Start(Methods.WriteBinaryXData(id, "file", TempDI).FullName);
         }
         [CommandMethod("GetSelXData")]
@@ -425,7 +426,8 @@ namespace dictionaryTools
         public void ShowExtDictionaryFileSel()
         {
             ObjectId id = Autodesk.AutoCAD.ApplicationServices.Application.DocumentManager.MdiActiveDocument.Editor.GetEntity("Select:").ObjectId;
-            DirectoryInfo TempDI = new DirectoryInfo(Environment.GetFolderPath(Environment.SpecialFolder.InternetCache));
+            // Mono has no InternetCache folder (empty path): the temp folder stands in for it
+            DirectoryInfo TempDI = new DirectoryInfo(Environment.GetFolderPath(Environment.SpecialFolder.InternetCache) is string cache && cache != "" ? cache : Path.GetTempPath());
             FileInfo myPpath = Methods.WriteBinaryExtDictinoary(id, "file", TempDI);
             Process.Start(myPpath.FullName);
         }

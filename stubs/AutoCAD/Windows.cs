@@ -48,6 +48,13 @@ namespace Autodesk.AutoCAD.ApplicationServices
         }
         static void Drive(Form form)
         {
+            // WinForms' file and folder dialogs (unnamed controls under Mono) take "file:path", as the stand-in's own file dialogs do
+            if (Session.Input.Count > 0 && Session.Input.Peek().StartsWith("file:") && form.GetType().GetField("owner", System.Reflection.BindingFlags.NonPublic | System.Reflection.BindingFlags.Instance)?.GetValue(form) is CommonDialog cd)
+            {
+                var path = Session.Input.Dequeue().Substring(5).Trim(); Session.Write("file:" + path + "\n");
+                if (cd is FolderBrowserDialog fb) { fb.SelectedPath = path; form.DialogResult = DialogResult.OK; return; }
+                ((ComboBox)Field(cd, "fileNameComboBox")).Text = path; ((Button)Field(cd, "openSaveButton")).PerformClick(); return;
+            }
             if (Session.Input.Count == 0 || !Session.Input.Peek().StartsWith("dlg:")) { form.DialogResult = DialogResult.Cancel; form.Close(); return; }
             var line = Session.Input.Dequeue().Substring(4).Trim();
             Session.Write("dlg:" + line + "\n");
@@ -65,6 +72,7 @@ namespace Autodesk.AutoCAD.ApplicationServices
             try { using (var p = System.Diagnostics.Process.Start(new System.Diagnostics.ProcessStartInfo("import", "-window root \"" + file + "\"") { UseShellExecute = false })) p.WaitForExit(); }
             catch (System.ComponentModel.Win32Exception) { Session.Write("no screenshot: import not found\n"); }
         }
+        static object Field(CommonDialog d, string name) => typeof(FileDialog).GetField(name, System.Reflection.BindingFlags.NonPublic | System.Reflection.BindingFlags.Instance).GetValue(d);
         internal static Control Find(Control root, string name) => root.Controls.Find(name, true).FirstOrDefault();
         static void Set(Control c, string value)
         {

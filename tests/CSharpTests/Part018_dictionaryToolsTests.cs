@@ -1,3 +1,5 @@
+using System;
+using System.IO;
 using System.Linq;
 using Autodesk.AutoCAD.ApplicationServices.Core;
 using Xunit;
@@ -68,6 +70,48 @@ namespace CSharpTests
             var view = Application.DocumentManager.MdiActiveDocument.Editor.GetCurrentView();
             Assert.Equal(20, view.CenterPoint.X, 6);
             Assert.Equal(20, view.CenterPoint.Y, 6);
+        }
+
+        /// <summary>A file of 300 bytes (three chunks of 127 at most) in a folder of its own; returns its path.</summary>
+        static string Payload(string folder)
+        {
+            Directory.CreateDirectory(folder);
+            string file = Path.Combine(folder, "p018-" + Guid.NewGuid().ToString("N") + ".bin");
+            File.WriteAllBytes(file, Enumerable.Range(0, 300).Select(i => (byte)i).ToArray());
+            return file;
+        }
+
+        [Fact]
+        public void FileIsAddedToTheSelectedEntityAndSavedBackOut()
+        {
+            string folder = Path.Combine(Path.GetTempPath(), "p018-" + Guid.NewGuid().ToString("N")), file = Payload(folder), saved = Path.Combine(folder, "out");
+            Directory.CreateDirectory(saved);
+
+            string output = AcadTools.Run(AcadTools.Script(AcadTools.Callout, new[] { "AddFileToSelected", "file:" + file, "5,5", "SaveFileFromSelected", "5,5", "file:" + saved }));
+
+            Assert.Contains("(1001 file)(1000 " + Path.GetFileName(file) + ")(1002 {)", AcadTools.Entities(output).Single());
+            Assert.Equal(File.ReadAllBytes(file), File.ReadAllBytes(Path.Combine(saved, Path.GetFileName(file))));
+        }
+
+        [Fact]
+        public void FileOfTheSelectedEntityIsShownFromTheTempFolder()
+        {
+            string file = Payload(Path.Combine(Path.GetTempPath(), "p018-" + Guid.NewGuid().ToString("N")));
+
+            AcadTools.Run(AcadTools.Script(AcadTools.Callout, new[] { "AddFileToSelected", "file:" + file, "5,5", "ShowFileFromSelected", "5,5" }));
+
+            Assert.Equal(File.ReadAllBytes(file), File.ReadAllBytes(Path.Combine(Path.GetTempPath(), Path.GetFileName(file))));
+        }
+
+        [Fact]
+        public void BinaryFileInTheExtensionDictionaryIsShownFromTheTempFolder()
+        {
+            string file = Payload(Path.Combine(Path.GetTempPath(), "p018-" + Guid.NewGuid().ToString("N")));
+
+            string output = AcadTools.Run(AcadTools.Script(AcadTools.Callout, new[] { "AddExtDictionaryBinaryToSel", "file:" + file, "5,5", "ShowExtDictionaryFileSel", "5,5" }));
+
+            Assert.Contains("extdict=file", AcadTools.Entities(output).Single());
+            Assert.Equal(File.ReadAllBytes(file), File.ReadAllBytes(Path.Combine(Path.GetTempPath(), Path.GetFileName(file))));
         }
     }
 }
