@@ -137,9 +137,8 @@ namespace prideRa
                                       
                                             if (valid.str(insertPn.fPartNum) && valid.str(insertPn.fCatalogCode))
                                             {
-                                                // This subscribes again on every symbol, so the
-                                                // handler piles up one extra subscription per part
-                                                // processed in the run and is never removed here.
+                                                // Removed before it is added, so one pick inserts once.
+                                                prideRa.CatalogPaletteControl.catalogReaderControl1.MfcInformationDataChanged -= prideRa.CatalogPaletteControl.MfcInformationDataChanged;
                                                 prideRa.CatalogPaletteControl.catalogReaderControl1.MfcInformationDataChanged += new EventHandler<CatalogReaderControl.MfcInformationDataChangedEventArgs>(prideRa.CatalogPaletteControl.MfcInformationDataChanged);
 
                                                 ManufactureInformation manufacture = new ManufactureInformation();

@@ -373,6 +373,8 @@ namespace CSharpTests
 
             var palette = (UserControl)plugin.GetType("prideRa.DragDrop").GetField("psPalette").GetValue(null);
             var list = (ListBox)palette.Controls["lstPartNumber"];
+            // the recent numbers that earlier placements saved are shown first: the test's own list
+            list.Items.Clear();
             list.Items.AddRange(new object[] { "DESK-60", "DESK-72" });
             list.SelectedIndex = 1;
             Assert.Equal("DESK-72", ((TextBox)palette.Controls["txtPartNumber"]).Text);

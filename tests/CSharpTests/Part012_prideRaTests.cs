@@ -230,6 +230,8 @@ namespace CSharpTests
             string output = Run(Script(placed, new[] { "psUpgradeDwg", "L", "" }));
             Assert.Contains("PM_CONVERTED", output);
             Assert.Contains("PARTNUMB=\"NSAMF1FP\"", Assert.Single(Inserts(output, "NSAMF1FP-2D")));
+            // the upgrade leaves the palette's part handler attached once: a placement after it inserts once
+            Assert.Single(Run("testTGinsert", "30,40").Split('\n'), l => l.StartsWith("  INSERT"));
 
             output = Run(Script(placed, new[] { "psDowngradeDwg" }));
             string insert = Assert.Single(Inserts(output, "NSAMF1FP-2D"));
