@@ -309,6 +309,9 @@ namespace RceBrokerUtils
                             }
                             else if (task.HasExited)
                             {
+                                // the output is read asynchronously: the wait without a timeout
+                                // returns once all of it has been handed to the handlers
+                                task.WaitForExit();
                                 break;
                             }
                             task.WaitForExit(100);
