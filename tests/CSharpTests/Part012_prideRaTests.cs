@@ -119,6 +119,10 @@ namespace CSharpTests
             Assert.Contains("at=(10,10,0)", insert);
             Assert.Contains("PARTNUMB=\"NSAMF1FP\" PSEC=\"TEK\" PSMC=\"TST\" PSQT=\"1\"", insert);
             Assert.Contains("LAYERS: 0 PS-2D", output);
+            // psAcCommon reads the placed project symbol back from its block reference
+            var id = Assert.Single(psAcCommon.Selection.ssGetAllPsInserts().Cast<Autodesk.AutoCAD.DatabaseServices.ObjectId>());
+            psAcCommon.psSymbol ps = psAcCommon.getPsSymbolMethods.getPsSymbol(id);
+            Assert.Equal("NSAMF1FP-2D|NSAMF1FP|TEK|TST|(10,10,0)", string.Join("|", ps.blockName, ps.partNumber, ps.enterpriseCode, ps.catalogCode, ps.position));
         }
 
         [Fact]
