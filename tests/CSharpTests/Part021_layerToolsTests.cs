@@ -112,6 +112,18 @@ namespace CSharpTests
         }
 
         [Fact]
+        public void ListDialogPurgesTheLayersAndBlocksLeftUnusedAfterErasing()
+        {
+            SelectInListDialog("WALLS");
+            string output = AcadTools.Run(AcadTools.Script(walls, new[] { "listEntitiesOnLayer", "dlg:rdBtnErase=1", "dlg:chkBxPurge=1", "dlg:click btnOK" }));
+
+            Assert.Contains("Deleting layer \"WALLS\".", output);
+            Assert.Equal("LAYERS: 0", AcadTools.Layers(output));
+            Assert.Single(AcadTools.Entities(output), l => l.StartsWith("INSERT") && l.Contains("block=callout"));
+            Assert.Contains("\nBLOCK callout ", output.Substring(output.LastIndexOf("LAYERS:")));
+        }
+
+        [Fact]
         public void MergeDialogMovesTheEntitiesToTheChosenLayer()
         {
             AcadTools.Run(walls);
