@@ -162,11 +162,15 @@ namespace CSharpTests
                     if (form == null || seen.Contains(form)) return;
                     seen.Add(form);
                     grid = Field<DataGridView>(form, "dataGridView1");
-                    if (seen.Count == 2) grid.Rows[1].Cells["pARTNUMDataGridViewTextBoxColumn"].Value = "DESK-72";
+                    if (seen.Count < 2) return;
+                    // the second dialog is left to the test (dlg:wait): the part number typed over, then Save
+                    grid.Rows[1].Cells["pARTNUMDataGridViewTextBoxColumn"].Value = "DESK-72";
+                    ((System.Data.DataRowView)grid.Rows[1].DataBoundItem).EndEdit();
+                    Field<Button>(form, "btnSave").PerformClick();
                 };
                 timer.Start();
                 // the second run finds the table of the first
-                string output = Run(Script(desks, new[] { "SXD", "10,10", "SXD", "100,10", "DXD", "ALL", "", "dlg:click btnClose", "DXD", "ALL", "", "dlg:btnClose=Close", "dlg:click btnSave" }));
+                string output = Run(Script(desks, new[] { "SXD", "10,10", "SXD", "100,10", "DXD", "ALL", "", "dlg:click btnClose", "DXD", "ALL", "", "dlg:wait" }));
 
                 Assert.Equal(32, grid.Columns.Count);
                 Assert.Equal(2, output.Split('\n').Count(l => l == "[dialog DisplayXData \"DisplayXData\"]"));
