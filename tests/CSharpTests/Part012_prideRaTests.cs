@@ -244,6 +244,29 @@ namespace CSharpTests
         }
 
         [Fact]
+        public void Ps2dTo3dBuildsSolidsFromTheWallLines()
+        {
+            psCommon.Methods.isValidAccessCode = true;
+            prideRa.MyPlugin.isAuthorized = true;
+            // a wall drawn by dordeLin's psDrawWall: 6 wide, 96 high, 0,0 to 240,0
+            string output = AcadHost.Host.Run(new[] { plugin, typeof(dordeLin.Commands).Assembly }, new[] { "psDrawWall", "dlg:cmbbxWidth=6", "dlg:cmbbxHeight=96", "dlg:rdBtnJustifyRight=1",
+                "dlg:rdBtnEndCapNone=1", "dlg:chkbxBreak=0", "dlg:click btnApply", "0,0", "240,0", "", "ps2dTo3d" });
+            // one solid between the pair, as high as the wall
+            Assert.Contains("extents=(0,0,0)-(240,6,96)", Assert.Single(output.Split('\n'), l => l.StartsWith("  3DSOLID")));
+        }
+
+        [Fact]
+        public void ReplaceBlockReplacesTheSymbolsOfThePickedPartWithThePickedBlock()
+        {
+            // the replacement comes from this drawing's tab, the one used last
+            Common.Methods.saveLast(prideRa.ReplaceBlock.regFolder, "lastTabUsed", "this");
+            string output = Run(Script(placed, new[] { "-INSERT", "NSAMF1FP-3D=" + Path.Combine(data, "NSAMF1FP-3D.dxf"), "50,50", "", "", "", "X1" }, Enumerable.Repeat("", 13).ToArray(), new[] { "replaceBlock", "dlg:click btnSelect", "10,10", "dlg:click btnThisSelect", "50,50", "dlg:click btnApplyAll" }));
+            // the symbol of the picked part (10,10) becomes the picked block (part X1, at 50,50)
+            Assert.Empty(Inserts(output, "NSAMF1FP-2D"));
+            Assert.Contains(Inserts(output, "NSAMF1FP-3D"), l => l.Contains("at=(10,10,0)") && l.Contains("PARTNUMB=\"X1\""));
+        }
+
+        [Fact]
         public void SolidsBecomeMeshesAndADrawingIsWrittenAsDxf()
         {
             string dwg = Path.Combine(home, "solid.dwg");
