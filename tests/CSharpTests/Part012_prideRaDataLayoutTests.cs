@@ -122,6 +122,7 @@ namespace CSharpTests
             try { output = Run(Script(desks, new[] { "EQC", "ALL", "" })); }
             finally { running = false; watcher.Join(); }
 
+
             Assert.Contains("[dialog DisplayFromDB \"Specification\"]", output);
             Assert.Equal("Total List Price: 530.00", total);
             using (var con = new SQLiteConnection("Data Source=" + Path.Combine(Path.GetTempPath(), "SimpleDataBase.pmx")))
@@ -158,19 +159,22 @@ namespace CSharpTests
             {
                 timer.Tick += (s, e) =>
                 {
-                    Form form = Application.OpenForms.Cast<Form>().FirstOrDefault(f => f is prideRa.DisplayXData && f.Visible);
-                    if (form == null || seen.Contains(form)) return;
+                    // both dialogs are left to the test (dlg:wait): the first is closed; in the second the part number is typed over, then saved
+                    Form form = Application.OpenForms.Cast<Form>().FirstOrDefault(f => f is prideRa.DisplayXData && f.Visible && !seen.Contains(f));
+                    if (form == null) return;
                     seen.Add(form);
                     grid = Field<DataGridView>(form, "dataGridView1");
-                    if (seen.Count < 2) return;
-                    // the second dialog is left to the test (dlg:wait): the part number typed over, then Save
-                    grid.Rows[1].Cells["pARTNUMDataGridViewTextBoxColumn"].Value = "DESK-72";
-                    ((System.Data.DataRowView)grid.Rows[1].DataBoundItem).EndEdit();
-                    Field<Button>(form, "btnSave").PerformClick();
+                    if (seen.Count == 1) { Field<Button>(form, "btnClose").PerformClick(); return; }
+                    try
+                    {
+                        grid.Rows[1].Cells["pARTNUMDataGridViewTextBoxColumn"].Value = "DESK-72";
+                        ((System.Data.DataRowView)grid.Rows[1].DataBoundItem).EndEdit();
+                    }
+                    finally { Field<Button>(form, "btnSave").PerformClick(); }
                 };
                 timer.Start();
                 // the second run finds the table of the first
-                string output = Run(Script(desks, new[] { "SXD", "10,10", "SXD", "100,10", "DXD", "ALL", "", "dlg:click btnClose", "DXD", "ALL", "", "dlg:wait" }));
+                string output = Run(Script(desks, new[] { "SXD", "10,10", "SXD", "100,10", "DXD", "ALL", "", "dlg:wait", "DXD", "ALL", "", "dlg:wait" }));
 
                 Assert.Equal(32, grid.Columns.Count);
                 Assert.Equal(2, output.Split('\n').Count(l => l == "[dialog DisplayXData \"DisplayXData\"]"));
