@@ -216,7 +216,7 @@ namespace prideRa
         /// Registers regAppName in its own committed transaction if it is absent. It does nothing
         /// when the name already exists, so repeated calls are harmless.
         /// </summary>
-        static void AddRegAppTableRecord(string regAppName)
+        internal static void AddRegAppTableRecord(string regAppName)
         {
             var doc = DocumentManager.MdiActiveDocument;
 

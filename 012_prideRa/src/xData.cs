@@ -105,18 +105,10 @@ namespace prideRa
 
         static void write(DBObject obj, params string[] values)
         {
+            insertPn.AddRegAppTableRecord(appName);
             Database db = obj.Database;
             using (Transaction tr = db.TransactionManager.StartTransaction())
             {
-                RegAppTable rat = (RegAppTable)tr.GetObject(db.RegAppTableId, OpenMode.ForRead);
-                if (!rat.Has(appName))
-                {
-                    rat.UpgradeOpen();
-                    RegAppTableRecord ratr = new RegAppTableRecord();
-                    ratr.Name = appName;
-                    rat.Add(ratr);
-                    tr.AddNewlyCreatedDBObject(ratr, true);
-                }
                 ResultBuffer rb = new ResultBuffer(new TypedValue((int)DxfCode.ExtendedDataRegAppName, appName));
                 foreach (string value in values)
                     rb.Add(new TypedValue((int)DxfCode.ExtendedDataAsciiString, value ?? ""));
