@@ -132,6 +132,14 @@ namespace CSharpTests
             string[] inserts = Inserts(output, "NSAMF1FP-2D");
             Assert.Equal(2, inserts.Length);
             Assert.Contains(inserts, l => l.Contains("at=(50,50,0) rot=90"));
+
+            // wsppn places only in the workspace program, and does nothing in the others
+            string[] wsppn = { "wsppn", "NSAMF1FP-2D", "No", "60,60", "0" };
+            Assert.Single(Inserts(Run(Script(placed, wsppn)), "NSAMF1FP-2D"));
+            Environment.SetEnvironmentVariable("ACADHOST_PROGRAM", "prjwrksp");
+            try { output = Run(Script(placed, wsppn)); }
+            finally { Environment.SetEnvironmentVariable("ACADHOST_PROGRAM", null); }
+            Assert.Contains(Inserts(output, "NSAMF1FP-2D"), l => l.Contains("at=(60,60,0) rot=0"));
         }
 
         [Fact]
