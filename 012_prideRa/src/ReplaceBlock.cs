@@ -350,12 +350,13 @@ namespace prideRa
                 // SelectAll with an INSERT filter returns only block references, so the cast below
                 // matches the selection.
                 ObjectId[] objIds = (acEd.SelectAll(acSelFltr)).Value.GetObjectIds();
+                // The name is looked up once, before the reference it comes from can be erased.
+                // Only references with exactly that name are replaced.
+                nameBlock = getNameOfBlockWithoutAttributes(nameBlock);
                 foreach (ObjectId objId in objIds)
                 {
                     Autodesk.AutoCAD.DatabaseServices.BlockReference br = (Autodesk.AutoCAD.DatabaseServices.BlockReference)acTrans.GetObject(objId, Autodesk.AutoCAD.DatabaseServices.OpenMode.ForRead);
-                    // The name is looked up again for each reference. Only references with exactly
-                    // that name are replaced.
-                    if ((br != null) && (br.Name == getNameOfBlockWithoutAttributes(nameBlock)))
+                    if ((br != null) && (br.Name == nameBlock))
                     {
                         ObjectId layoutOid = blockTools.Methods.getLayout(acCurDb, br.BlockName);
                         Layout lay = new Layout();
@@ -414,10 +415,11 @@ namespace prideRa
                     return;
                 }
                 ObjectId[] objIds = psr.Value.GetObjectIds();
+                nameBlock = getNameOfBlockWithoutAttributes(nameBlock);
                 foreach (ObjectId objId in objIds)
                 {
                     Autodesk.AutoCAD.DatabaseServices.BlockReference br = (Autodesk.AutoCAD.DatabaseServices.BlockReference)acTrans.GetObject(objId, Autodesk.AutoCAD.DatabaseServices.OpenMode.ForRead);
-                    if ((br != null) && (br.Name == getNameOfBlockWithoutAttributes(nameBlock)))
+                    if ((br != null) && (br.Name == nameBlock))
                     {
                         ObjectId layoutOid = blockTools.Methods.getLayout(acCurDb, br.BlockName);
                         Layout lay = new Layout();

@@ -275,6 +275,48 @@ namespace CSharpTests
         }
 
         [Fact]
+        public void CReplaceBlockCommandsReplaceBlocksWithoutAttributesByName()
+        {
+            // a drawing with blocks that carry no attributes: PLAIN at 300,0 200,0 100,0 and OTHER at 400,0
+            string dwg = Path.Combine(home, "plain.dwg");
+            using (var db = new Autodesk.AutoCAD.DatabaseServices.Database(true, true))
+            {
+                using (var tr = db.TransactionManager.StartTransaction())
+                {
+                    var bt = (Autodesk.AutoCAD.DatabaseServices.BlockTable)tr.GetObject(db.BlockTableId, Autodesk.AutoCAD.DatabaseServices.OpenMode.ForWrite);
+                    var ms = (Autodesk.AutoCAD.DatabaseServices.BlockTableRecord)tr.GetObject(bt[Autodesk.AutoCAD.DatabaseServices.BlockTableRecord.ModelSpace], Autodesk.AutoCAD.DatabaseServices.OpenMode.ForWrite);
+                    foreach (var (name, x) in new[] { ("PLAIN", 300), ("PLAIN", 200), ("PLAIN", 100), ("OTHER", 400) })
+                    {
+                        if (!bt.Has(name))
+                        {
+                            var def = new Autodesk.AutoCAD.DatabaseServices.BlockTableRecord { Name = name };
+                            bt.Add(def);
+                            tr.AddNewlyCreatedDBObject(def, true);
+                            var circle = new Autodesk.AutoCAD.DatabaseServices.Circle(Autodesk.AutoCAD.Geometry.Point3d.Origin, Autodesk.AutoCAD.Geometry.Vector3d.ZAxis, 2);
+                            def.AppendEntity(circle);
+                            tr.AddNewlyCreatedDBObject(circle, true);
+                        }
+                        var br = new Autodesk.AutoCAD.DatabaseServices.BlockReference(new Autodesk.AutoCAD.Geometry.Point3d(x, 0, 0), bt[name]);
+                        ms.AppendEntity(br);
+                        tr.AddNewlyCreatedDBObject(br, true);
+                    }
+                    tr.Commit();
+                }
+                db.SaveAs(dwg, Autodesk.AutoCAD.DatabaseServices.DwgVersion.Current);
+            }
+            Common.Methods.saveLast(prideRa.ReplaceBlock.regFolder, "lastTabUsed", "this");
+            // cReplaceBlock: the picked part (10,10) becomes the picked block (part X1) in the selection, which keeps PLAIN at 100,0 as the block without attributes
+            string output = RunOn(dwg, Script(placed, new[] { "-INSERT", "NSAMF1FP-3D=" + Path.Combine(data, "NSAMF1FP-3D.dxf"), "50,50", "", "", "", "X1" }, Enumerable.Repeat("", 13).ToArray(),
+                new[] { "cReplaceBlock", "dlg:click btnSelect", "10,10", "dlg:click btnThisSelect", "50,50", "dlg:click btnApplySelected", "10,10", "100,0", "",
+                "cReplaceBlockWithoutAttributes", "200,0", "400,0", "", "cReplaceBlockWithoutAttributesOneToMany", "400,0", "", "cReplaceBlockWithoutAttributesApplyToAll" }));
+            Assert.Empty(Inserts(output, "PLAIN"));
+            Assert.Empty(Inserts(output, "OTHER"));
+            string[] replaced = Inserts(output, "NSAMF1FP-3D");
+            foreach (string at in new[] { "10,10", "50,50", "100,0", "200,0", "300,0", "400,0" })
+                Assert.Contains(replaced, l => l.Contains("at=(" + at + ",0)") && l.Contains("PARTNUMB=\"X1\""));
+        }
+
+        [Fact]
         public void SolidsBecomeMeshesAndADrawingIsWrittenAsDxf()
         {
             string dwg = Path.Combine(home, "solid.dwg");
