@@ -60,14 +60,14 @@ namespace Autodesk.AutoCAD.ApplicationServices
     internal static class SysVars
     {
         internal static Dictionary<string, object> Values = Defaults();
-        /// <summary>A new session starts from the defaults. PROGRAM, the product the host plays, is ACADHOST_PROGRAM's value, else acad.</summary>
+        /// <summary>A new session starts from the defaults.</summary>
         internal static void Reset() => Values = Defaults();
         static Dictionary<string, object> Defaults() => new Dictionary<string, object>(StringComparer.OrdinalIgnoreCase)
         {
             { "ORTHOMODE", (short)0 }, { "POLARMODE", (short)0 }, { "AUTOSNAP", (short)63 }, { "OSMODE", (short)4133 }, { "ATTMODE", (short)1 },
             { "VIEWMODE", (short)0 }, { "TILEMODE", (short)1 }, { "PICKBOX", (short)3 }, { "FILEDIA", (short)1 }, { "CMDECHO", (short)1 },
             { "DWGTITLED", (short)0 }, { "DBMOD", (short)0 }, { "CMDACTIVE", 0 }, { "AUPREC", (short)0 }, { "LUPREC", (short)4 }, { "LUNITS", (short)2 },
-            { "PROGRAM", Environment.GetEnvironmentVariable("ACADHOST_PROGRAM") ?? "acad" }, { "MENUNAME", "ACAD" }, { "RIBBONSTATE", 0 }, { "SCREENSIZE", new Point2d(1280, 1024) },
+            { "PROGRAM", "acad" }, { "MENUNAME", "ACAD" }, { "RIBBONSTATE", 0 }, { "SCREENSIZE", new Point2d(1280, 1024) },
             { "VIEWDIR", new Point3d(0, 0, 1) }, { "LASTPOINT", new Point3d(0, 0, 0) }, { "ACADPREFIX", "" }, { "ACADVER", "23.1s (stand-in)" },
             { "NOMUTT", (short)0 }, { "ATTREQ", (short)1 }, { "ATTDIA", (short)0 }, { "EXPERT", (short)0 }, { "INSUNITS", (short)1 }, { "MEASUREMENT", (short)0 },
             { "SECURELOAD", 0 }, { "LOCALROOTPREFIX", System.IO.Path.GetTempPath() }, { "ROAMABLEROOTPREFIX", System.IO.Path.GetTempPath() }, { "MYDOCUMENTSPREFIX", Environment.GetFolderPath(Environment.SpecialFolder.Personal) },

@@ -126,6 +126,72 @@ namespace CSharpTests
         }
 
         [Fact]
+        public void PsPlaceShowsThePaletteWhosePartIsPlacedOnDoubleClick()
+        {
+            var doc = Autodesk.AutoCAD.ApplicationServices.Core.Application.DocumentManager.MdiActiveDocument;
+            bool shown = false;
+            Autodesk.AutoCAD.ApplicationServices.CommandEventHandler pick = (s, e) =>
+            {
+                if (e.GlobalCommandName != "PSPLACE") return;
+                // the user double-clicks the part in the palette's list
+                ListBox list = prideRa.CatalogPaletteControl.catalogReaderControl1.Controls.OfType<ListBox>().Single();
+                shown = list.Visible;
+                list.SelectedIndex = list.Items.Cast<object>().ToList().FindIndex(i => i.ToString().Contains("NSAMF1FP"));
+                typeof(Control).GetMethod("OnDoubleClick", BindingFlags.NonPublic | BindingFlags.Instance).Invoke(list, new object[] { EventArgs.Empty });
+            };
+            doc.CommandEnded += pick;
+            string output;
+            try { output = Run("PSPLACE", "20,20", "0"); }
+            finally { doc.CommandEnded -= pick; }
+            Assert.True(shown);
+            // PSPLACE keeps the 2D/3D layers in step with the view; that handler is taken off again for the other tests
+            var handlers = ((Delegate)doc.GetType().GetField("ViewChanged", BindingFlags.NonPublic | BindingFlags.Instance).GetValue(doc)).GetInvocationList().Where(d => d.Method.Name == "dwg_viewchanged").ToArray();
+            Assert.Single(handlers);
+            doc.GetType().GetEvent("ViewChanged").RemoveEventHandler(doc, handlers[0]);
+            Assert.Contains("at=(20,20,0)", Assert.Single(Inserts(output, "NSAMF1FP-2D")));
+        }
+
+        [Fact]
+        public void MfgListsTheInstalledCatalogsInTheCatalogManager()
+        {
+            var listed = new List<string>();
+            using (var timer = new Timer { Interval = 20 })
+            {
+                timer.Tick += (s, e) =>
+                {
+                    Form manager = Application.OpenForms.Cast<Form>().FirstOrDefault(f => f.Text == "Catalog Manager" && f.Visible);
+                    if (manager == null) return;
+                    listed.AddRange(manager.Controls.OfType<ListBox>().Single().Items.Cast<object>().Select(i => i.ToString()));
+                    manager.Close();
+                };
+                timer.Start();
+                Assert.Contains("[dialog Form \"Catalog Manager\"]", Run("mfg", "dlg:wait"));
+            }
+            Assert.Contains(listed, l => l.StartsWith("TEK") && l.Contains(": TST"));
+        }
+
+        [Fact]
+        public void DeleteDxfsEmptiesTheTempFolderOfDxfFiles()
+        {
+            // in a host of its own, whose temp folder is this test's
+            Directory.CreateDirectory(home);
+            File.WriteAllText(Path.Combine(home, "a.dxf"), "");
+            File.WriteAllText(Path.Combine(home, "keep.txt"), "");
+            string bin = Path.GetDirectoryName(plugin.Location);
+            var start = new System.Diagnostics.ProcessStartInfo("mono", $"\"{Path.Combine(bin, "acadhost.exe")}\" \"{plugin.Location}\"") { UseShellExecute = false, RedirectStandardInput = true, RedirectStandardOutput = true };
+            start.EnvironmentVariables["TMPDIR"] = home;
+            using (var host = System.Diagnostics.Process.Start(start))
+            {
+                host.StandardInput.WriteLine("deleteDxfs");
+                host.StandardInput.Close();
+                string output = host.StandardOutput.ReadToEnd();
+                Assert.True(host.WaitForExit(60000));
+                Assert.Contains("** Complete **", output);
+            }
+            Assert.Equal(new[] { "keep.txt" }, Directory.GetFiles(home).Select(Path.GetFileName).ToArray());
+        }
+
+        [Fact]
         public void PpnPlacesASymbolByItsTypedNameAndAngle()
         {
             string output = Run(Script(placed, new[] { "PPN", "NSAMF1FP-2D", "No", "50,50", "90" }));
@@ -136,9 +202,7 @@ namespace CSharpTests
             // wsppn places only in the workspace program, and does nothing in the others
             string[] wsppn = { "wsppn", "NSAMF1FP-2D", "No", "60,60", "0" };
             Assert.Single(Inserts(Run(Script(placed, wsppn)), "NSAMF1FP-2D"));
-            Environment.SetEnvironmentVariable("ACADHOST_PROGRAM", "prjwrksp");
-            try { output = Run(Script(placed, wsppn)); }
-            finally { Environment.SetEnvironmentVariable("ACADHOST_PROGRAM", null); }
+            output = Run(Script(placed, new[] { "PROGRAM", "prjwrksp" }, wsppn));
             Assert.Contains(Inserts(output, "NSAMF1FP-2D"), l => l.Contains("at=(60,60,0) rot=0"));
         }
 
@@ -223,6 +287,21 @@ namespace CSharpTests
         {
             string output = Run(Script(placed, new[] { "optionView", "L", "dlg:cmbbxRotate=90", "dlg:click grphbtnApply" }));
             Assert.Contains("at=(10,10,0) rot=90", Assert.Single(Inserts(output, "NSAMF1FP-2D")));
+        }
+
+        [Fact]
+        public void OptionCopyCopiesThePickedSymbolsOptionsAndItsFiltersAreCleared()
+        {
+            string[] filtersOff = new[] { "PartNumber", "CatalogCode", "Tag1", "Tag2", "Tag3", "Tag4", "Tag5" }.Select(f => "dlg:chkBx" + f + "To=0").ToArray();
+            string output = Run(Script(placed, new[] { "psrotcopy", "L", "100,0", "0", "", "PSREOPT", "L", "\\BLK", "optionCopy", "100,0" }, filtersOff, new[] { "dlg:rdBtnEntireDrawing=1", "dlg:click btnApply" }));
+            // the entire drawing takes the picked symbol's options
+            Assert.Equal(2, Inserts(output, "NSAMF1FP-2D").Count(l => l.Contains("PSON=\"\\BLK\"")));
+            // the filters left off are kept for the next time, until optionCopyClearRegistry
+            using (var key = Microsoft.Win32.Registry.CurrentUser.OpenSubKey(prideRa.OptionCopy.regFolder))
+                Assert.Equal(0, key.GetValue("chkBxTag1To"));
+            Run("optionCopyClearRegistry");
+            using (var key = Microsoft.Win32.Registry.CurrentUser.OpenSubKey(prideRa.OptionCopy.regFolder))
+                Assert.Null(key.GetValue("chkBxTag1To"));
         }
 
         [Fact]
