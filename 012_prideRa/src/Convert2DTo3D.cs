@@ -781,27 +781,21 @@ namespace prideRa
 
             // Abbreviate some frequently used strings
             string blockNameOriginal = blockName;
-            // values must hold at least 18 entries. The order is 0 enterprise, 1 part number, 2 2D
-            // symbol, 3 3D symbol, 4 catalog, 5 options, 6-10 tags, 11 description, 12 quantity,
-            // 13-17 info texts.
+            // values is XMLFileToCrossRef's data: 0 enterprise, 1 part number, 2 2D symbol, 3 3D
+            // symbol, 4 catalog, 5 options, 6-11 info texts, 12 quantity. It holds no tags or
+            // description.
             _catalogCode = values[4];
             _partNumber = values[1];
             string symbol2D = _symbol2D = values[2];
             string symbol3D = _symbol3D = values[3];
             string enterpriseCode = _enterpriseCode = values[0];
             _options = values[5];
-            string _tag1 = values[6];
-            string _tag2 = values[7];
-            string _tag3 = values[8];
-            string _tag4 = values[9];
-            string _tag5 = values[10];
-            string _descrip = values[11];
             _quantity = values[12];
-            string _iText = values[13];
-            string _iText2 = values[14];
-            string _iText3 = values[15];
-            string _iText4 = values[16];
-            string _iText5 = values[17];
+            string _iText = values[6];
+            string _iText2 = values[7];
+            string _iText3 = values[8];
+            string _iText4 = values[9];
+            string _iText5 = values[10];
             string[] _attDefsPartNum = psAcCommon.Methods.attDefsPartNum;
             string[] _attDefsEnterpriseCode = psAcCommon.Methods.attDefsEnterpriseCode;
             string[] _attDefsCatalogCode = psAcCommon.Methods.attDefsCatalogCode;
