@@ -31,11 +31,16 @@ Public Class Part003_WELVOVOTests
                                           Next
                                       End Sub
             watchdog.Start()
+            ' the save lets the timer tick (DoEvents while it draws the type's picture): the builder is closed once it is done
+            Dim typeSaved As Boolean = False
             Answer(Sub() builder.LaunchPanelBuilder(False, "8"),
                    Function(f) Upon(TypeOf f Is frmPanelBuilder, Sub() Raise(Member(f, "Ex_Standard4"), "OnMouseDown", New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0))),
                    Function(f) Upon(f.GetType().Name = "frmOptionsPanel", Sub() Press(f, "OK")),
-                   Function(f) Upon(TypeOf f Is frmPanelBuilder, Sub() DropTileAndSave(f)),
                    Function(f) Upon(TypeOf f Is frmPanelBuilder, Sub()
+                                                                     DropTileAndSave(f)
+                                                                     typeSaved = True
+                                                                 End Sub),
+                   Function(f) Upon(typeSaved AndAlso TypeOf f Is frmPanelBuilder, Sub()
                                                                      If reopen IsNot Nothing Then reopen(f)
                                                                      f.Close()
                                                                  End Sub))
