@@ -96,6 +96,22 @@ namespace CSharpTests
             }
         }
 
+        /// <summary>Saves a new drawing of this test's, whose model space the given code fills; returns its path.</summary>
+        string SaveDrawing(string name, Action<Autodesk.AutoCAD.DatabaseServices.Transaction, Autodesk.AutoCAD.DatabaseServices.BlockTableRecord> fill)
+        {
+            string dwg = Path.Combine(home, name);
+            using (var db = new Autodesk.AutoCAD.DatabaseServices.Database(true, true))
+            {
+                using (var tr = db.TransactionManager.StartTransaction())
+                {
+                    fill(tr, (Autodesk.AutoCAD.DatabaseServices.BlockTableRecord)tr.GetObject(Autodesk.AutoCAD.DatabaseServices.SymbolUtilityServices.GetBlockModelSpaceId(db), Autodesk.AutoCAD.DatabaseServices.OpenMode.ForWrite));
+                    tr.Commit();
+                }
+                db.SaveAs(dwg, Autodesk.AutoCAD.DatabaseServices.DwgVersion.Current);
+            }
+            return dwg;
+        }
+
         static IEnumerable<Button> Buttons(Control c) => c.Controls.OfType<Button>().Concat(c.Controls.Cast<Control>().SelectMany(Buttons));
 
         [Fact]
@@ -357,32 +373,25 @@ namespace CSharpTests
         public void CReplaceBlockCommandsReplaceBlocksWithoutAttributesByName()
         {
             // a drawing with blocks that carry no attributes: PLAIN at 300,0 200,0 100,0 and OTHER at 400,0
-            string dwg = Path.Combine(home, "plain.dwg");
-            using (var db = new Autodesk.AutoCAD.DatabaseServices.Database(true, true))
+            string dwg = SaveDrawing("plain.dwg", (tr, ms) =>
             {
-                using (var tr = db.TransactionManager.StartTransaction())
+                var bt = (Autodesk.AutoCAD.DatabaseServices.BlockTable)tr.GetObject(ms.Database.BlockTableId, Autodesk.AutoCAD.DatabaseServices.OpenMode.ForWrite);
+                foreach (var (name, x) in new[] { ("PLAIN", 300), ("PLAIN", 200), ("PLAIN", 100), ("OTHER", 400) })
                 {
-                    var bt = (Autodesk.AutoCAD.DatabaseServices.BlockTable)tr.GetObject(db.BlockTableId, Autodesk.AutoCAD.DatabaseServices.OpenMode.ForWrite);
-                    var ms = (Autodesk.AutoCAD.DatabaseServices.BlockTableRecord)tr.GetObject(bt[Autodesk.AutoCAD.DatabaseServices.BlockTableRecord.ModelSpace], Autodesk.AutoCAD.DatabaseServices.OpenMode.ForWrite);
-                    foreach (var (name, x) in new[] { ("PLAIN", 300), ("PLAIN", 200), ("PLAIN", 100), ("OTHER", 400) })
+                    if (!bt.Has(name))
                     {
-                        if (!bt.Has(name))
-                        {
-                            var def = new Autodesk.AutoCAD.DatabaseServices.BlockTableRecord { Name = name };
-                            bt.Add(def);
-                            tr.AddNewlyCreatedDBObject(def, true);
-                            var circle = new Autodesk.AutoCAD.DatabaseServices.Circle(Autodesk.AutoCAD.Geometry.Point3d.Origin, Autodesk.AutoCAD.Geometry.Vector3d.ZAxis, 2);
-                            def.AppendEntity(circle);
-                            tr.AddNewlyCreatedDBObject(circle, true);
-                        }
-                        var br = new Autodesk.AutoCAD.DatabaseServices.BlockReference(new Autodesk.AutoCAD.Geometry.Point3d(x, 0, 0), bt[name]);
-                        ms.AppendEntity(br);
-                        tr.AddNewlyCreatedDBObject(br, true);
+                        var def = new Autodesk.AutoCAD.DatabaseServices.BlockTableRecord { Name = name };
+                        bt.Add(def);
+                        tr.AddNewlyCreatedDBObject(def, true);
+                        var circle = new Autodesk.AutoCAD.DatabaseServices.Circle(Autodesk.AutoCAD.Geometry.Point3d.Origin, Autodesk.AutoCAD.Geometry.Vector3d.ZAxis, 2);
+                        def.AppendEntity(circle);
+                        tr.AddNewlyCreatedDBObject(circle, true);
                     }
-                    tr.Commit();
+                    var br = new Autodesk.AutoCAD.DatabaseServices.BlockReference(new Autodesk.AutoCAD.Geometry.Point3d(x, 0, 0), bt[name]);
+                    ms.AppendEntity(br);
+                    tr.AddNewlyCreatedDBObject(br, true);
                 }
-                db.SaveAs(dwg, Autodesk.AutoCAD.DatabaseServices.DwgVersion.Current);
-            }
+            });
             Common.Methods.saveLast(prideRa.ReplaceBlock.regFolder, "lastTabUsed", "this");
             // cReplaceBlock: the picked part (10,10) becomes the picked block (part X1) in the selection, which keeps PLAIN at 100,0 as the block without attributes
             string output = RunOn(dwg, Script(placed, new[] { "-INSERT", "NSAMF1FP-3D=" + Path.Combine(data, "NSAMF1FP-3D.dxf"), "50,50", "", "", "", "X1" }, Enumerable.Repeat("", 13).ToArray(),
@@ -398,20 +407,13 @@ namespace CSharpTests
         [Fact]
         public void SolidsBecomeMeshesAndADrawingIsWrittenAsDxf()
         {
-            string dwg = Path.Combine(home, "solid.dwg");
-            using (var db = new Autodesk.AutoCAD.DatabaseServices.Database(true, true))
+            string dwg = SaveDrawing("solid.dwg", (tr, ms) =>
             {
-                using (var tr = db.TransactionManager.StartTransaction())
-                {
-                    var ms = (Autodesk.AutoCAD.DatabaseServices.BlockTableRecord)tr.GetObject(Autodesk.AutoCAD.DatabaseServices.SymbolUtilityServices.GetBlockModelSpaceId(db), Autodesk.AutoCAD.DatabaseServices.OpenMode.ForWrite);
-                    var solid = new Autodesk.AutoCAD.DatabaseServices.Solid3d();
-                    solid.CreateBox(10, 20, 30);
-                    ms.AppendEntity(solid);
-                    tr.AddNewlyCreatedDBObject(solid, true);
-                    tr.Commit();
-                }
-                db.SaveAs(dwg, Autodesk.AutoCAD.DatabaseServices.DwgVersion.Current);
-            }
+                var solid = new Autodesk.AutoCAD.DatabaseServices.Solid3d();
+                solid.CreateBox(10, 20, 30);
+                ms.AppendEntity(solid);
+                tr.AddNewlyCreatedDBObject(solid, true);
+            });
             string output = RunOn(dwg, "psSolidToMesh", "ALL", "", "psmDxf", dwg);
             Assert.Contains("1 solids converted to mesh.", output);
             Assert.DoesNotContain("3DSOLID", output.Substring(output.LastIndexOf("ENTITIES in *Model_Space")));
