@@ -90,7 +90,7 @@ namespace CSharpTests
                             if (form.GetType().GetField("msgbox_text", BindingFlags.NonPublic | BindingFlags.Instance)?.GetValue(form) is string text)
                                 lock (seen) if (!seen.Contains(text)) seen.Add(text);
                     }
-                    catch (InvalidOperationException) { }
+                    catch (Exception) { } // forms opened or closed meanwhile: looked at again on the next pass
                     System.Threading.Thread.Sleep(2);
                 }
             });
@@ -107,21 +107,21 @@ namespace CSharpTests
             Run("CatInit");
             prideRa.CatalogPaletteControl.catalogReaderControl1.GetServerInformation();
             string total = null;
-            bool running = true;
-            var watcher = new System.Threading.Thread(() =>
-            {
-                while (running)
-                {
-                    try { total = Application.OpenForms.Cast<Form>().OfType<prideRa.DisplayFromDB>().FirstOrDefault()?.Controls["lblTotalListPrice"].Text ?? total; }
-                    catch (InvalidOperationException) { }
-                    System.Threading.Thread.Sleep(2);
-                }
-            });
-            watcher.Start();
             string output;
-            try { output = Run(Script(desks, new[] { "EQC", "ALL", "" })); }
-            finally { running = false; watcher.Join(); }
-
+            Form seen = null;
+            using (var timer = new Timer { Interval = 100 })
+            {
+                // the report is left to the test (dlg:wait): a tick after the host has seen it, its total is read and it is closed
+                timer.Tick += (s, e) =>
+                {
+                    Form form = Application.OpenForms.Cast<Form>().OfType<prideRa.DisplayFromDB>().FirstOrDefault(f => f.Visible);
+                    if (form == null || form != seen) { seen = form; return; }
+                    total = form.Controls["lblTotalListPrice"].Text;
+                    form.Close();
+                };
+                timer.Start();
+                output = Run(Script(desks, new[] { "EQC", "ALL", "", "dlg:wait" }));
+            }
 
             Assert.Contains("[dialog DisplayFromDB \"Specification\"]", output);
             Assert.Equal("Total List Price: 530.00", total);

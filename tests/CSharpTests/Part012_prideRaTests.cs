@@ -171,12 +171,14 @@ namespace CSharpTests
         public void MfgListsTheInstalledCatalogsInTheCatalogManager()
         {
             var listed = new List<string>();
-            using (var timer = new Timer { Interval = 20 })
+            Form seen = null;
+            using (var timer = new Timer { Interval = 100 })
             {
+                // left to the test (dlg:wait): read and closed a tick after the host has seen it
                 timer.Tick += (s, e) =>
                 {
                     Form manager = Application.OpenForms.Cast<Form>().FirstOrDefault(f => f.Text == "Catalog Manager" && f.Visible);
-                    if (manager == null) return;
+                    if (manager == null || manager != seen) { seen = manager; return; }
                     listed.AddRange(manager.Controls.OfType<ListBox>().Single().Items.Cast<object>().Select(i => i.ToString()));
                     manager.Close();
                 };
