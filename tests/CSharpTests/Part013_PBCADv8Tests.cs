@@ -14,7 +14,9 @@ public class Part013_PBCADv8Tests
         {
             close.Tick += (s, e) =>
             {
-                // the builder's own timer titles it once loading is done
+                // the builder's own timer titles it once loading is done; it is not closed from inside the builder's DoEvents
+                // (its Shown draws the type's picture with one, and goes on with the closed builder's cleared state)
+                if (new System.Diagnostics.StackTrace().GetFrames().Any(fr => fr.GetMethod().Name == "DoEvents")) return;
                 foreach (Form f in Application.OpenForms.Cast<Form>().Where(f => f.Visible && f.Text.Contains("Panel Builder")).ToList())
                 {
                     opened++;

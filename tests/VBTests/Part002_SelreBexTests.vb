@@ -10,6 +10,8 @@ Friend Module PanelBuilderDialogs
         Using t As New Timer With {.Interval = 150}
             AddHandler t.Tick, Sub()
                                    If done >= steps.Length Then t.Stop() : Return
+                                   ' not from inside a form's own DoEvents (the builder's Shown draws the type's picture with one), only from a message loop
+                                   If New StackTrace().GetFrames().Any(Function(fr) fr.GetMethod().Name = "DoEvents") Then Return
                                    For Each f As Form In Application.OpenForms.Cast(Of Form)().Reverse().ToList()
                                        Dim act As Action = If(f.Visible, steps(done)(f), Nothing)
                                        ' run after this tick, so the timer goes on ticking in any dialog the action opens
