@@ -300,12 +300,17 @@ namespace dictionaryTools
                 Methods.WriteBinaryXData(id, "file", new DirectoryInfo(dialog.SelectedPath));
             }
         }
+        /// <summary>The internet cache folder; Mono has none (empty path), and the temp folder stands in for it.</summary>
+        static DirectoryInfo InternetCache()
+        {
+            string cache = Environment.GetFolderPath(Environment.SpecialFolder.InternetCache);
+            return new DirectoryInfo(cache != "" ? cache : Path.GetTempPath());
+        }
         [CommandMethod("ShowFileFromSelected")]
         public void ShowFileFromSelected()
         {
             ObjectId id = Autodesk.AutoCAD.ApplicationServices.Application.DocumentManager.MdiActiveDocument.Editor.GetEntity("Select:").ObjectId;
-            // Mono has no InternetCache folder (empty path): the temp folder stands in for it
-            DirectoryInfo TempDI = new DirectoryInfo(Environment.GetFolderPath(Environment.SpecialFolder.InternetCache) is string cache && cache != "" ? cache : Path.GetTempPath());
+            DirectoryInfo TempDI = InternetCache();
             Process.Start(Methods.WriteBinaryXData(id, "file", TempDI).FullName);
         }
         [CommandMethod("GetSelXData")]
@@ -426,8 +431,7 @@ namespace dictionaryTools
         public void ShowExtDictionaryFileSel()
         {
             ObjectId id = Autodesk.AutoCAD.ApplicationServices.Application.DocumentManager.MdiActiveDocument.Editor.GetEntity("Select:").ObjectId;
-            // Mono has no InternetCache folder (empty path): the temp folder stands in for it
-            DirectoryInfo TempDI = new DirectoryInfo(Environment.GetFolderPath(Environment.SpecialFolder.InternetCache) is string cache && cache != "" ? cache : Path.GetTempPath());
+            DirectoryInfo TempDI = InternetCache();
             FileInfo myPpath = Methods.WriteBinaryExtDictinoary(id, "file", TempDI);
             Process.Start(myPpath.FullName);
         }
