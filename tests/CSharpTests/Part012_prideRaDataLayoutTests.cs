@@ -71,8 +71,6 @@ namespace CSharpTests
             return AcadHost.Host.Run(new[] { plugin }, script);
         }
 
-        static string[] Script(params string[][] parts) => parts.SelectMany(p => p).ToArray();
-
         static string[] Inserts(string output) => output.Substring(output.LastIndexOf("LAYERS:")).Split('\n').Where(l => l.StartsWith("  INSERT")).ToArray();
 
         /// <summary>Runs the script and collects the texts of the message boxes shown meanwhile (the host closes them).</summary>
@@ -107,21 +105,8 @@ namespace CSharpTests
             Run("CatInit");
             prideRa.CatalogPaletteControl.catalogReaderControl1.GetServerInformation();
             string total = null;
-            string output;
-            Form seen = null;
-            using (var timer = new Timer { Interval = 100 })
-            {
-                // the report is left to the test (dlg:wait): a tick after the host has seen it, its total is read and it is closed
-                timer.Tick += (s, e) =>
-                {
-                    Form form = Application.OpenForms.Cast<Form>().OfType<prideRa.DisplayFromDB>().FirstOrDefault(f => f.Visible);
-                    if (form == null || form != seen) { seen = form; return; }
-                    total = form.Controls["lblTotalListPrice"].Text;
-                    form.Close();
-                };
-                timer.Start();
-                output = Run(Script(desks, new[] { "EQC", "ALL", "", "dlg:wait" }));
-            }
+            string output = AcadTools.WithLeftForm(f => f is prideRa.DisplayFromDB, f => total = f.Controls["lblTotalListPrice"].Text,
+                () => Run(AcadTools.Script(desks, new[] { "EQC", "ALL", "", "dlg:wait" })));
 
             Assert.Contains("[dialog DisplayFromDB \"Specification\"]", output);
             Assert.Equal("Total List Price: 530.00", total);
@@ -143,7 +128,7 @@ namespace CSharpTests
         [Fact]
         public void SxdWritesTheSymbolsXDataThatGxdPrints()
         {
-            string output = Run(Script(desks, new[] { "SXD", "10,10", "GXD", "10,10" }));
+            string output = Run(AcadTools.Script(desks, new[] { "SXD", "10,10", "GXD", "10,10" }));
 
             Assert.Contains("\n[0] xData\n[1] DESK\n[2] DESK\n[3] DESK-60\n[4] \\A\\B\n", output);
             Assert.Contains("(1001 xData)(1000 DESK)(1000 DESK)(1000 DESK-60)", Inserts(output)[0]);
@@ -174,7 +159,7 @@ namespace CSharpTests
                 };
                 timer.Start();
                 // the second run finds the table of the first
-                string output = Run(Script(desks, new[] { "SXD", "10,10", "SXD", "100,10", "DXD", "ALL", "", "dlg:wait", "DXD", "ALL", "", "dlg:wait" }));
+                string output = Run(AcadTools.Script(desks, new[] { "SXD", "10,10", "SXD", "100,10", "DXD", "ALL", "", "dlg:wait", "DXD", "ALL", "", "dlg:wait" }));
 
                 Assert.Equal(32, grid.Columns.Count);
                 Assert.Equal(2, output.Split('\n').Count(l => l == "[dialog DisplayXData \"DisplayXData\"]"));
@@ -188,7 +173,7 @@ namespace CSharpTests
         [Fact]
         public void DispIdShowsTheHandleOfTheSelectedBlock()
         {
-            string output = RunCatchingMessages(out List<string> messages, () => Run(Script(desks, new[] { "DispID", "10,10", "" })));
+            string output = RunCatchingMessages(out List<string> messages, () => Run(AcadTools.Script(desks, new[] { "DispID", "10,10", "" })));
 
             string handle = System.Text.RegularExpressions.Regex.Match(Inserts(output)[0], @"#(\w+)").Groups[1].Value;
             Assert.Contains("Instance ID is:" + Convert.ToInt64(handle, 16), messages);
@@ -226,14 +211,14 @@ namespace CSharpTests
         public void LayersOfTheSymbolsFollowThePlanOr3DView()
         {
             string[] layers = { "LAYER", "Make", "PS-2D", "Make", "PS-3D", "Set", "0", "" };
-            Run(Script(layers, new[] { "manage2d3dLayers" }));
+            Run(AcadTools.Script(layers, new[] { "manage2d3dLayers" }));
             Assert.Equal("LAYERS: 0 PS-2D PS-3D[frozen]", AcadTools.Layers(AcadHost.Host.Listing(AcadTools.Db)));
 
             // with the event on, turning the view to 3D freezes the 2D symbols
-            Run(Script(layers, new[] { "PROGRAM", "prjwrksp", "addSysVarAppEvent" }));
+            Run(AcadTools.Script(layers, new[] { "PROGRAM", "prjwrksp", "addSysVarAppEvent" }));
             Turn(new Autodesk.AutoCAD.Geometry.Vector3d(1, -1, 1));
             Assert.Equal("LAYERS: 0 PS-2D[frozen] PS-3D", AcadTools.Layers(AcadHost.Host.Listing(AcadTools.Db)));
-            Run(Script(layers, new[] { "removeSysVarAppEvent", "PROGRAM", "acad" }));
+            Run(AcadTools.Script(layers, new[] { "removeSysVarAppEvent", "PROGRAM", "acad" }));
             Turn(Autodesk.AutoCAD.Geometry.Vector3d.ZAxis);
             Assert.Equal("LAYERS: 0 PS-2D PS-3D", AcadTools.Layers(AcadHost.Host.Listing(AcadTools.Db)));
         }
@@ -253,7 +238,7 @@ namespace CSharpTests
         public void BlocksAreMergedCombinedAndInsertedFromTheTestDrawing()
         {
             string top = Symbol("top");
-            string output = Run(Script(desks, new[] { "INSERT", "TOP=" + top, "0,100", "1", "1", "0", "MB", "desk", "top", "both",
+            string output = Run(AcadTools.Script(desks, new[] { "INSERT", "TOP=" + top, "0,100", "1", "1", "0", "MB", "desk", "top", "both",
                 "CombineBlocks", "10,10", "100,10", "10,10", "200,200", "CombinedBlock",
                 "SAVEAS", Path.Combine(Directory.CreateDirectory(Path.Combine(home, "C:", "Users", "designer", "Desktop", "_Testing Drawing")).FullName, "block test.dwg") }));
 
@@ -281,7 +266,7 @@ namespace CSharpTests
         [Fact]
         public void ThruViewShowsAClearCopyOfTheSymbolAndRestoreTakesItAway()
         {
-            string output = Run(Script(desks, new[] { "thruView", "10,10", "^C" }));
+            string output = Run(AcadTools.Script(desks, new[] { "thruView", "10,10", "^C" }));
 
             Assert.Contains("INSERT", Assert.Single(Inserts(output), l => l.Contains("block=DESK-PsWoAttsAndPnts at=(10,10,0)")));
             Assert.Contains("BLOCK DESK-PsWoAttsAndPnts (2 entities)", output);
@@ -293,7 +278,7 @@ namespace CSharpTests
                 Assert.Equal(new[] { false, true, true }, Visibility(tr));
             }
 
-            output = Run(Script(desks, new[] { "thruView", "10,10", "^C", "thruView-Restore" }));
+            output = Run(AcadTools.Script(desks, new[] { "thruView", "10,10", "^C", "thruView-Restore" }));
             Assert.Equal(2, Inserts(output).Length);
             using (var tr = AcadTools.Db.TransactionManager.StartTransaction())
                 Assert.Equal(new[] { true, true }, Visibility(tr));
@@ -350,7 +335,7 @@ namespace CSharpTests
             Directory.CreateDirectory(Path.Combine(home, "job", "Project"));
             File.WriteAllText(Path.Combine(home, "job", "desks.sif"), "PN=DESK-60");
             File.WriteAllText(Path.Combine(home, "job", "Project", "a.typ"), "type");
-            Run(Script(desks, new[] { "SAVEAS", Path.Combine(home, "job", "plan.dwg") }));
+            Run(AcadTools.Script(desks, new[] { "SAVEAS", Path.Combine(home, "job", "plan.dwg") }));
             string zip = Path.Combine(home, "plan.zip");
 
             psCommon.Methods.isValidAccessCode = true;
@@ -416,7 +401,7 @@ namespace CSharpTests
             var settings = plugin.GetType("prideRa.Properties.Settings");
             ((System.Configuration.ApplicationSettingsBase)settings.GetProperty("Default").GetValue(null)).Reset();
             // a label beside the desks: the stand-in's crossing window finds no block references
-            Run(Script(desks, new[] { "NumInc", "dlg:click btnOK", "150,40", "", "psMakeTypical", "Special" }));
+            Run(AcadTools.Script(desks, new[] { "NumInc", "dlg:click btnOK", "150,40", "", "psMakeTypical", "Special" }));
             var tree = (TreeView)prideRa.makeTypical.psPalette.Controls.Find("trVwTypicals", true)[0];
             Assert.True(prideRa.makeTypical.psPaletteSet.Visible);
             Assert.Equal(new[] { prideRa.makeTypical.diProjectSymbolsTypicals.Name, prideRa.makeTypical.diProjectSymbolsSpecials.Name }, tree.Nodes.Cast<TreeNode>().Select(n => n.Text).ToArray());

@@ -73,8 +73,6 @@ namespace CSharpTests
         /// <summary>OUT's test part (TEK NSAMF1FP of catalog TST) placed at 10,10.</summary>
         static readonly string[] placed = { "OUT", "10,10", "0" };
 
-        static string[] Script(params string[][] parts) => parts.SelectMany(p => p).ToArray();
-
         static string[] Inserts(string output, string block) => output.Split('\n').Where(l => l.StartsWith("  INSERT") && l.Contains("block=" + block + " ")).ToArray();
 
         /// <summary>Answers the message boxes that come up, in order, by the text of their buttons.</summary>
@@ -130,7 +128,7 @@ namespace CSharpTests
         [Fact]
         public void OutPlacesTheCatalogPartWithItsAttributes()
         {
-            string output = Run(Script(placed));
+            string output = Run(AcadTools.Script(placed));
             string insert = Assert.Single(Inserts(output, "NSAMF1FP-2D"));
             Assert.Contains("at=(10,10,0)", insert);
             Assert.Contains("PARTNUMB=\"NSAMF1FP\" PSEC=\"TEK\" PSMC=\"TST\" PSQT=\"1\"", insert);
@@ -171,20 +169,8 @@ namespace CSharpTests
         public void MfgListsTheInstalledCatalogsInTheCatalogManager()
         {
             var listed = new List<string>();
-            Form seen = null;
-            using (var timer = new Timer { Interval = 100 })
-            {
-                // left to the test (dlg:wait): read and closed a tick after the host has seen it
-                timer.Tick += (s, e) =>
-                {
-                    Form manager = Application.OpenForms.Cast<Form>().FirstOrDefault(f => f.Text == "Catalog Manager" && f.Visible);
-                    if (manager == null || manager != seen) { seen = manager; return; }
-                    listed.AddRange(manager.Controls.OfType<ListBox>().Single().Items.Cast<object>().Select(i => i.ToString()));
-                    manager.Close();
-                };
-                timer.Start();
-                Assert.Contains("[dialog Form \"Catalog Manager\"]", Run("mfg", "dlg:wait"));
-            }
+            Assert.Contains("[dialog Form \"Catalog Manager\"]", AcadTools.WithLeftForm(f => f.Text == "Catalog Manager",
+                f => listed.AddRange(f.Controls.OfType<ListBox>().Single().Items.Cast<object>().Select(i => i.ToString())), () => Run("mfg", "dlg:wait")));
             Assert.Contains(listed, l => l.StartsWith("TEK") && l.Contains(": TST"));
         }
 
@@ -212,15 +198,15 @@ namespace CSharpTests
         [Fact]
         public void PpnPlacesASymbolByItsTypedNameAndAngle()
         {
-            string output = Run(Script(placed, new[] { "PPN", "NSAMF1FP-2D", "No", "50,50", "90" }));
+            string output = Run(AcadTools.Script(placed, new[] { "PPN", "NSAMF1FP-2D", "No", "50,50", "90" }));
             string[] inserts = Inserts(output, "NSAMF1FP-2D");
             Assert.Equal(2, inserts.Length);
             Assert.Contains(inserts, l => l.Contains("at=(50,50,0) rot=90"));
 
             // wsppn places only in the workspace program, and does nothing in the others
             string[] wsppn = { "wsppn", "NSAMF1FP-2D", "No", "60,60", "0" };
-            Assert.Single(Inserts(Run(Script(placed, wsppn)), "NSAMF1FP-2D"));
-            output = Run(Script(placed, new[] { "PROGRAM", "prjwrksp" }, wsppn));
+            Assert.Single(Inserts(Run(AcadTools.Script(placed, wsppn)), "NSAMF1FP-2D"));
+            output = Run(AcadTools.Script(placed, new[] { "PROGRAM", "prjwrksp" }, wsppn));
             Assert.Contains(Inserts(output, "NSAMF1FP-2D"), l => l.Contains("at=(60,60,0) rot=0"));
         }
 
@@ -241,7 +227,7 @@ namespace CSharpTests
         public void SifOutWritesTheTakeOffOfTheSelectedSymbols()
         {
             string sif = Path.Combine(home, "takeoff.sif");
-            string output = Run(Script(placed, new[] { "PSREOPT", "L", "\\GRY", "SifOut", "L", "", "dlg:txtFileName=" + sif, "dlg:click btnSave" }));
+            string output = Run(AcadTools.Script(placed, new[] { "PSREOPT", "L", "\\GRY", "SifOut", "L", "", "dlg:txtFileName=" + sif, "dlg:click btnSave" }));
             Assert.Contains("1 parts written to", output);
             Assert.Equal(new[] { "PN=NSAMF1FP", "MC=TST", "QT=1", "ON=GRY" }, File.ReadAllLines(sif).Where(l => l.Length > 3).ToArray());
         }
@@ -260,7 +246,7 @@ namespace CSharpTests
         [Fact]
         public void PsReoptWritesTheNewOptionCodes()
         {
-            string output = Run(Script(placed, new[] { "PSREOPT", "L", "\\BLK" }));
+            string output = Run(AcadTools.Script(placed, new[] { "PSREOPT", "L", "\\BLK" }));
             Assert.Contains("NSAMF1FP re-optioned: \\BLK", output);
             Assert.Contains("PSON=\"\\BLK\"", Assert.Single(Inserts(output, "NSAMF1FP-2D")));
         }
@@ -268,13 +254,13 @@ namespace CSharpTests
         [Fact]
         public void SymbolsAreTaggedMovedAndCopied()
         {
-            string output = Run(Script(placed, new[] { "tagBySelection", "1", "A1", "L", "", "CHANGEZ", "L", "12", "psrotcopy", "L", "100,0", "45", "" }));
+            string output = Run(AcadTools.Script(placed, new[] { "tagBySelection", "1", "A1", "L", "", "CHANGEZ", "L", "12", "psrotcopy", "L", "100,0", "45", "" }));
             string[] inserts = Inserts(output, "NSAMF1FP-2D");
             Assert.Equal(2, inserts.Length);
             Assert.Contains(inserts, l => l.Contains("at=(10,10,12) rot=0") && l.Contains("PST1=\"A1\""));
             Assert.Contains(inserts, l => l.Contains("at=(100,0,0) rot=45") && l.Contains("PST1=\"A1\""));
 
-            output = Run(Script(placed, new[] { "psmoverot", "L", "30,30", "90" }));
+            output = Run(AcadTools.Script(placed, new[] { "psmoverot", "L", "30,30", "90" }));
             Assert.Contains("at=(30,30,0) rot=90", Assert.Single(Inserts(output, "NSAMF1FP-2D")));
         }
 
@@ -282,7 +268,7 @@ namespace CSharpTests
         public void SymbolsConvertTo3DAndBackTo2D()
         {
             // each time "Make a copy?" No and "Continue?" Yes: the selection is converted in place
-            string output = WithMessageBoxAnswers(new[] { "No", "Yes", "No", "Yes" }, Script(placed, new[] { "2DTO3D", "L", "", "dlg:wait", "dlg:wait", "3DTO2D", "L", "", "dlg:wait", "dlg:wait" }));
+            string output = WithMessageBoxAnswers(new[] { "No", "Yes", "No", "Yes" }, AcadTools.Script(placed, new[] { "2DTO3D", "L", "", "dlg:wait", "dlg:wait", "3DTO2D", "L", "", "dlg:wait", "dlg:wait" }));
             Assert.Contains("Converting to 3D", output);
             Assert.Contains("Converting to 2D", output);
             // the 3D symbol came from the catalog's 3D block, and the 2D symbol is back in its place
@@ -303,7 +289,7 @@ namespace CSharpTests
         [Fact]
         public void OptionViewAppliesTheNewRotation()
         {
-            string output = Run(Script(placed, new[] { "optionView", "L", "dlg:cmbbxRotate=90", "dlg:click grphbtnApply" }));
+            string output = Run(AcadTools.Script(placed, new[] { "optionView", "L", "dlg:cmbbxRotate=90", "dlg:click grphbtnApply" }));
             Assert.Contains("at=(10,10,0) rot=90", Assert.Single(Inserts(output, "NSAMF1FP-2D")));
         }
 
@@ -311,7 +297,7 @@ namespace CSharpTests
         public void OptionCopyCopiesThePickedSymbolsOptionsAndItsFiltersAreCleared()
         {
             string[] filtersOff = new[] { "PartNumber", "CatalogCode", "Tag1", "Tag2", "Tag3", "Tag4", "Tag5" }.Select(f => "dlg:chkBx" + f + "To=0").ToArray();
-            string output = Run(Script(placed, new[] { "psrotcopy", "L", "100,0", "0", "", "PSREOPT", "L", "\\BLK", "optionCopy", "100,0" }, filtersOff, new[] { "dlg:rdBtnEntireDrawing=1", "dlg:click btnApply" }));
+            string output = Run(AcadTools.Script(placed, new[] { "psrotcopy", "L", "100,0", "0", "", "PSREOPT", "L", "\\BLK", "optionCopy", "100,0" }, filtersOff, new[] { "dlg:rdBtnEntireDrawing=1", "dlg:click btnApply" }));
             // the entire drawing takes the picked symbol's options
             Assert.Equal(2, Inserts(output, "NSAMF1FP-2D").Count(l => l.Contains("PSON=\"\\BLK\"")));
             // the filters left off are kept for the next time, until optionCopyClearRegistry
@@ -325,7 +311,7 @@ namespace CSharpTests
         [Fact]
         public void UserTextAndAttributesAreSetOnTheSymbols()
         {
-            string output = Run(Script(placed, new[] { "uText", "dlg:cmbBxLabel1=Part Number", "dlg:cmbBxLabel2=Catalog Code", "dlg:cmbBxLabel3=< Blank >", "dlg:click btnOK", "L", "",
+            string output = Run(AcadTools.Script(placed, new[] { "uText", "dlg:cmbBxLabel1=Part Number", "dlg:cmbBxLabel2=Catalog Code", "dlg:cmbBxLabel3=< Blank >", "dlg:click btnOK", "L", "",
                 "psAttributeModifier", "L", "dlg:txtTag2=B2", "dlg:click btnOK", "SetBlkAttributes", "L" }));
             string insert = Assert.Single(Inserts(output, "NSAMF1FP-2D"));
             Assert.Contains("PSUT1=\"NSAMF1FP\" PSUT2=\"TST\" PSUT3=\"\"", insert);
@@ -336,13 +322,13 @@ namespace CSharpTests
         [Fact]
         public void DrawingIsUpgradedFromTheCatalogAndDowngradedTo2DSymbols()
         {
-            string output = Run(Script(placed, new[] { "psUpgradeDwg", "L", "" }));
+            string output = Run(AcadTools.Script(placed, new[] { "psUpgradeDwg", "L", "" }));
             Assert.Contains("PM_CONVERTED", output);
             Assert.Contains("PARTNUMB=\"NSAMF1FP\"", Assert.Single(Inserts(output, "NSAMF1FP-2D")));
             // the upgrade leaves the palette's part handler attached once: a placement after it inserts once
             Assert.Single(Run("testTGinsert", "30,40").Split('\n'), l => l.StartsWith("  INSERT"));
 
-            output = Run(Script(placed, new[] { "psDowngradeDwg" }));
+            output = Run(AcadTools.Script(placed, new[] { "psDowngradeDwg" }));
             string insert = Assert.Single(Inserts(output, "NSAMF1FP-2D"));
             Assert.Contains("layer=PS-2D", insert);
             Assert.Contains("PARTNUMB=\"NSAMF1FP\" PSEC=\"TEK\" PSMC=\"TST\"", insert);
@@ -365,7 +351,7 @@ namespace CSharpTests
         {
             // the replacement comes from this drawing's tab, the one used last
             Common.Methods.saveLast(prideRa.ReplaceBlock.regFolder, "lastTabUsed", "this");
-            string output = Run(Script(placed, new[] { "-INSERT", "NSAMF1FP-3D=" + Path.Combine(data, "NSAMF1FP-3D.dxf"), "50,50", "", "", "", "X1" }, Enumerable.Repeat("", 13).ToArray(), new[] { "replaceBlock", "dlg:click btnSelect", "10,10", "dlg:click btnThisSelect", "50,50", "dlg:click btnApplyAll" }));
+            string output = Run(AcadTools.Script(placed, new[] { "-INSERT", "NSAMF1FP-3D=" + Path.Combine(data, "NSAMF1FP-3D.dxf"), "50,50", "", "", "", "X1" }, Enumerable.Repeat("", 13).ToArray(), new[] { "replaceBlock", "dlg:click btnSelect", "10,10", "dlg:click btnThisSelect", "50,50", "dlg:click btnApplyAll" }));
             // the symbol of the picked part (10,10) becomes the picked block (part X1, at 50,50)
             Assert.Empty(Inserts(output, "NSAMF1FP-2D"));
             Assert.Contains(Inserts(output, "NSAMF1FP-3D"), l => l.Contains("at=(10,10,0)") && l.Contains("PARTNUMB=\"X1\""));
@@ -396,7 +382,7 @@ namespace CSharpTests
             });
             Common.Methods.saveLast(prideRa.ReplaceBlock.regFolder, "lastTabUsed", "this");
             // cReplaceBlock: the picked part (10,10) becomes the picked block (part X1) in the selection, which keeps PLAIN at 100,0 as the block without attributes
-            string output = RunOn(dwg, Script(placed, new[] { "-INSERT", "NSAMF1FP-3D=" + Path.Combine(data, "NSAMF1FP-3D.dxf"), "50,50", "", "", "", "X1" }, Enumerable.Repeat("", 13).ToArray(),
+            string output = RunOn(dwg, AcadTools.Script(placed, new[] { "-INSERT", "NSAMF1FP-3D=" + Path.Combine(data, "NSAMF1FP-3D.dxf"), "50,50", "", "", "", "X1" }, Enumerable.Repeat("", 13).ToArray(),
                 new[] { "cReplaceBlock", "dlg:click btnSelect", "10,10", "dlg:click btnThisSelect", "50,50", "dlg:click btnApplySelected", "10,10", "100,0", "",
                 "cReplaceBlockWithoutAttributes", "200,0", "400,0", "", "cReplaceBlockWithoutAttributesOneToMany", "400,0", "", "cReplaceBlockWithoutAttributesApplyToAll" }));
             Assert.Empty(Inserts(output, "PLAIN"));

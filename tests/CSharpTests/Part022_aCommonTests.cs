@@ -37,6 +37,25 @@ namespace CSharpTests
 
         public static Database Db => Application.DocumentManager.MdiActiveDocument.Database;
 
+        /// <summary>Runs run with a form left to the test ("dlg:wait"): a tick after the host has seen the visible form that match
+        /// picks, read reads it and the form is closed.</summary>
+        public static string WithLeftForm(Func<System.Windows.Forms.Form, bool> match, Action<System.Windows.Forms.Form> read, Func<string> run)
+        {
+            System.Windows.Forms.Form seen = null;
+            using (var timer = new System.Windows.Forms.Timer { Interval = 100 })
+            {
+                timer.Tick += (s, e) =>
+                {
+                    var form = System.Windows.Forms.Application.OpenForms.Cast<System.Windows.Forms.Form>().FirstOrDefault(f => f.Visible && match(f));
+                    if (form == null || form != seen) { seen = form; return; }
+                    read(form);
+                    form.Close();
+                };
+                timer.Start();
+                return run();
+            }
+        }
+
         /// <summary>Runs the script with a fresh working folder, in which the fixed "C:\\..." paths of a command land.</summary>
         public static string RunInFolder(string folder, params string[] script)
         {

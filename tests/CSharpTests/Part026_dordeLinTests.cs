@@ -18,8 +18,6 @@ namespace CSharpTests
         /// <summary>A wall from 0,0 to 240,0: lines at y=0 and y=6.</summary>
         static readonly string[] wall = settings.Concat(new[] { "0,0", "240,0", "" }).ToArray();
 
-        static string[] Script(params string[][] parts) => parts.SelectMany(p => p).ToArray();
-
         static string[] Segments(string output) => output.Split('\n').Where(l => l.StartsWith("  LINE") && l.Contains("(1000 wallSegment)")).ToArray();
 
         static void HasSegment(string output, string from, string to) => Assert.Contains(Segments(output), l => l.Contains("from=(" + from + ",0) to=(" + to + ",0)"));
@@ -27,7 +25,7 @@ namespace CSharpTests
         [Fact]
         public void WallIsDrawnThroughPickedPointsAsPairedLines()
         {
-            string output = Run(Script(settings, new[] { "0,0", "240,0", "240,120", "" }));
+            string output = Run(AcadTools.Script(settings, new[] { "0,0", "240,0", "240,120", "" }));
             string[] segments = Segments(output);
             Assert.Equal(4, segments.Length);
             HasSegment(output, "0,0", "240,0");
@@ -43,7 +41,7 @@ namespace CSharpTests
         [Fact]
         public void DoorCutsTheWallAndIsDrawnInTheOpening()
         {
-            string output = Run(Script(wall, new[] { "psDrawDoor", "dlg:optbtnDrawDoor=1", "dlg:cmbbxWidth=36", "dlg:cmbbxHeight=80", "dlg:chkbxDrawDoubleDoors=0", "dlg:chkbxDrawJambs=1", "dlg:cmbbxJambWidth=1", "dlg:click btnApply", "120,0", "100,0" }));
+            string output = Run(AcadTools.Script(wall, new[] { "psDrawDoor", "dlg:optbtnDrawDoor=1", "dlg:cmbbxWidth=36", "dlg:cmbbxHeight=80", "dlg:chkbxDrawDoubleDoors=0", "dlg:chkbxDrawJambs=1", "dlg:cmbbxJambWidth=1", "dlg:click btnApply", "120,0", "100,0" }));
             HasSegment(output, "0,0", "100,0");
             HasSegment(output, "138,6", "240,6");
             string[] jambs = output.Split('\n').Where(l => l.Contains("(1000 wallOpeningJamb)")).ToArray();
@@ -56,7 +54,7 @@ namespace CSharpTests
         [Fact]
         public void WindowCutsTheWallAndDrawsGlassSillsAndJambs()
         {
-            string output = Run(Script(wall, new[] { "psDrawWindow", "dlg:cmbbxHeader=80", "dlg:cmbbxWidth=36", "dlg:cmbbxHeight=48", "dlg:chkbxOnePane=1", "dlg:chkbxDrawJambs=1", "dlg:cmbbxJambWidth=1", "dlg:click btnApply", "120,0", "150,0" }));
+            string output = Run(AcadTools.Script(wall, new[] { "psDrawWindow", "dlg:cmbbxHeader=80", "dlg:cmbbxWidth=36", "dlg:cmbbxHeight=48", "dlg:chkbxOnePane=1", "dlg:chkbxDrawJambs=1", "dlg:cmbbxJambWidth=1", "dlg:click btnApply", "120,0", "150,0" }));
             HasSegment(output, "0,0", "150,0");
             HasSegment(output, "186,6", "240,6");
             string[] jambs = output.Split('\n').Where(l => l.Contains("(1000 wallWindowJamb)")).ToArray();
@@ -69,35 +67,35 @@ namespace CSharpTests
         [Fact]
         public void WallTrimsJoinTheirLines()
         {
-            string[] tee = Script(wall, settings, new[] { "120,100", "120,-2", "" });
-            string openT = Run(Script(tee, new[] { "wallTrimOpenT", "50,6", "120,50", "126,50", "" }));
+            string[] tee = AcadTools.Script(wall, settings, new[] { "120,100", "120,-2", "" });
+            string openT = Run(AcadTools.Script(tee, new[] { "wallTrimOpenT", "50,6", "120,50", "126,50", "" }));
             HasSegment(openT, "0,6", "120,6");
             HasSegment(openT, "126,6", "240,6");
             HasSegment(openT, "120,100", "120,6");
 
-            string closedT = Run(Script(tee, new[] { "wallTrimCloseT", "50,6", "120,50", "126,50", "" }));
+            string closedT = Run(AcadTools.Script(tee, new[] { "wallTrimCloseT", "50,6", "120,50", "126,50", "" }));
             HasSegment(closedT, "0,6", "240,6");
             HasSegment(closedT, "126,100", "126,6");
 
-            string x = Run(Script(wall, settings, new[] { "120,100", "120,-40", "", "wallTrimX", "50,0", "50,6", "120,50", "126,50", "" }));
+            string x = Run(AcadTools.Script(wall, settings, new[] { "120,100", "120,-40", "", "wallTrimX", "50,0", "50,6", "120,50", "126,50", "" }));
             Assert.Equal(8, Segments(x).Length);
             HasSegment(x, "0,0", "120,0");
             HasSegment(x, "126,0", "126,-40");
 
-            string l = Run(Script(settings, new[] { "0,0", "100,0", "" }, settings, new[] { "95,-20", "95,100", "", "wallTrimL", "50,0", "50,6", "89,50", "95,50", "", "50,50" }));
+            string l = Run(AcadTools.Script(settings, new[] { "0,0", "100,0", "" }, settings, new[] { "95,-20", "95,100", "", "wallTrimL", "50,0", "50,6", "89,50", "95,50", "", "50,50" }));
             HasSegment(l, "0,6", "89,6");
             HasSegment(l, "89,6", "89,100");
             HasSegment(l, "0,0", "95,0");
             HasSegment(l, "95,0", "95,100");
 
             // a third wall at 45 degrees meets the outer corner of an L
-            string y = Run(Script(settings, new[] { "0,0", "100,0", "" }, settings, new[] { "94,100", "94,0", "" }, settings, new[] { "100,0", "180,-80", "", "wallTrimY", "50,0", "50,6", "94,50", "100,50", "140,-40", "144.242641,-35.757359", "", "50,50" }));
+            string y = Run(AcadTools.Script(settings, new[] { "0,0", "100,0", "" }, settings, new[] { "94,100", "94,0", "" }, settings, new[] { "100,0", "180,-80", "", "wallTrimY", "50,0", "50,6", "94,50", "100,50", "140,-40", "144.242641,-35.757359", "", "50,50" }));
             HasSegment(y, "0,6", "94,6");
             HasSegment(y, "100,100", "100,8.485281");
             HasSegment(y, "100,8.485281", "184.242641,-75.757359");
 
             // the wall below the corner is brought to the corner's outer line
-            string closedL = Run(Script(settings, new[] { "0,0", "100,0", "" }, settings, new[] { "94,100", "94,-3", "" }, settings, new[] { "94,3", "94,-100", "", "wallTrimCloseL", "50,0", "50,6", "94,50", "100,50", "94,-50", "100,-50", "", "50,50" }));
+            string closedL = Run(AcadTools.Script(settings, new[] { "0,0", "100,0", "" }, settings, new[] { "94,100", "94,-3", "" }, settings, new[] { "94,3", "94,-100", "", "wallTrimCloseL", "50,0", "50,6", "94,50", "100,50", "94,-50", "100,-50", "", "50,50" }));
             HasSegment(closedL, "0,6", "94,6");
             HasSegment(closedL, "94,0", "94,-100");
             HasSegment(closedL, "100,0", "100,-100");
@@ -106,7 +104,7 @@ namespace CSharpTests
         [Fact]
         public void QueriesAnswerForWallLines()
         {
-            string output = Run(Script(wall, new[] { "isWall", "50,0", "isWallSegment", "50,0", "isWallEndCap", "50,0", "getWallHeight", "50,0", "getWallWidth", "50,0", "listWallHeights", "isWindow", "50,0" }));
+            string output = Run(AcadTools.Script(wall, new[] { "isWall", "50,0", "isWallSegment", "50,0", "isWallEndCap", "50,0", "getWallHeight", "50,0", "getWallWidth", "50,0", "listWallHeights", "isWindow", "50,0" }));
             Assert.Contains("Yes, the line selected is a Wall line.", output);
             Assert.Contains("Yes, the line selected is a Wall Segment.", output);
             Assert.Contains("No, the line selected is not a Wall End Cap.", output);
@@ -120,7 +118,7 @@ namespace CSharpTests
         public void MatchWallLinesPairsTwoLinesWithAChosenHeight()
         {
             string[] higher = settings.Select(a => a == "dlg:cmbbxHeight=96" ? "dlg:cmbbxHeight=120" : a).ToArray();
-            string output = Run(Script(wall, higher, new[] { "0,100", "240,100", "", "matchWallLines", "50,6", "50,100", "dlg:cmbbxHeight=120", "dlg:click btnApply" }));
+            string output = Run(AcadTools.Script(wall, higher, new[] { "0,100", "240,100", "", "matchWallLines", "50,6", "50,100", "dlg:cmbbxHeight=120", "dlg:click btnApply" }));
             string a = Segments(output).Single(l => l.Contains("from=(0,6,0)"));
             string b = Segments(output).Single(l => l.Contains("from=(0,100,0)"));
             Assert.Contains("(1005 " + Regex.Match(b, @"LINE #(\w+)").Groups[1].Value + ")(1040 120)", a);
@@ -130,7 +128,7 @@ namespace CSharpTests
         [Fact]
         public void LayerSettingsApplyToTheLayersAndTheWallsAndCanBeCleared()
         {
-            string output = Run(Script(new[] { "psSetLayers", "dlg:click btnColor", "color:1", "dlg:click btnApply" }, wall, new[] { "LAYER", "?", "ArWindowSill", "", "clearRegistryPsSetLayers" }, settings, new[] { "0,50", "240,50", "" }));
+            string output = Run(AcadTools.Script(new[] { "psSetLayers", "dlg:click btnColor", "color:1", "dlg:click btnApply" }, wall, new[] { "LAYER", "?", "ArWindowSill", "", "clearRegistryPsSetLayers" }, settings, new[] { "0,50", "240,50", "" }));
             Assert.Contains("LAYERS: 0 ArWall ArDoor ArWindow ArWindowGlass ArWindowSill", output);
             // the first row found by the script's "click btnColor" is the window sill row
             Assert.Matches(@"ArWindowSill\s+On\s+1\s", output);
