@@ -293,7 +293,7 @@ namespace dordeLin
                         {
                             bCorners = true;
                         }
-                        else if (startPtResult.Status == PromptStatus.Keyword && startPtResult.StringResult.Substring(0, sSettings.Length) == sSettings)
+                        else if (startPtResult.Status == PromptStatus.Keyword && startPtResult.StringResult.StartsWith(sSettings))
                         {   //settings input form
                             bSettings = true;
                         }

@@ -135,5 +135,12 @@ namespace CSharpTests
             Assert.Equal(2, Segments(output).Count(l => l.Contains("layer=ArWall")));
             Assert.Equal(2, Segments(output).Count(l => l.Contains("layer=0 ") && (l.Contains("from=(0,50,0)") || l.Contains("from=(0,56,0)"))));
         }
+
+        [Fact]
+        public void FromAtTheStartPromptStartsTheWallThere()
+        {
+            string output = Run(AcadTools.Script(settings, new[] { "From", "0,0", "0", "10", "240,0", "" }));
+            HasSegment(output, "10,0", "240,0");
+        }
     }
 }
