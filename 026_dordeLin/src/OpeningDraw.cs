@@ -95,9 +95,7 @@ namespace dordeLin
             // IF DOOR
             if (openingType.ToLower() == "door")
             {
-                // The form writes doorWidth, doorHeight and the related fields into the statics; a
-                // cancelled form leaves earlier values, so the size check below may still pass
-                // with sizes from a previous run.
+                // The form writes doorWidth, doorHeight and the related fields into the statics.
                 acadApp.ShowModalDialog(new DoorForm());
             }
 
@@ -109,8 +107,8 @@ namespace dordeLin
 
 
             // PROCESS - IF INPUT VALUES ARE APPROPRIATE, CREATE DOOR OR WINDOW.
-            if ((doorWidth > 0 && doorHeight > 0) ||
-                (windowHeader > 0 && windowWidth > 0 && windowHeight > 0))
+            if ((openingType.ToLower() == "door" && doorWidth > 0 && doorHeight > 0) ||
+                (openingType.ToLower() == "window" && windowHeader > 0 && windowWidth > 0 && windowHeight > 0))
             {
 
                 // Layers.

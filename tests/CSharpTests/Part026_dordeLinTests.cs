@@ -18,6 +18,12 @@ namespace CSharpTests
         /// <summary>A wall from 0,0 to 240,0: lines at y=0 and y=6.</summary>
         static readonly string[] wall = settings.Concat(new[] { "0,0", "240,0", "" }).ToArray();
 
+        /// <summary>A 36 wide door with 1 wide jambs: the wall picked at 120,0, the opening from 100,0.</summary>
+        static readonly string[] door = { "psDrawDoor", "dlg:optbtnDrawDoor=1", "dlg:cmbbxWidth=36", "dlg:cmbbxHeight=80", "dlg:chkbxDrawDoubleDoors=0", "dlg:chkbxDrawJambs=1", "dlg:cmbbxJambWidth=1", "dlg:click btnApply", "120,0", "100,0" };
+
+        /// <summary>A 36 wide one-pane window with 1 wide jambs: the wall picked at 120,0, the opening from 150,0.</summary>
+        static readonly string[] window = { "psDrawWindow", "dlg:cmbbxHeader=80", "dlg:cmbbxWidth=36", "dlg:cmbbxHeight=48", "dlg:chkbxOnePane=1", "dlg:chkbxDrawJambs=1", "dlg:cmbbxJambWidth=1", "dlg:click btnApply", "120,0", "150,0" };
+
         static string[] Segments(string output) => output.Split('\n').Where(l => l.StartsWith("  LINE") && l.Contains("(1000 wallSegment)")).ToArray();
 
         static void HasSegment(string output, string from, string to) => Assert.Contains(Segments(output), l => l.Contains("from=(" + from + ",0) to=(" + to + ",0)"));
@@ -41,7 +47,7 @@ namespace CSharpTests
         [Fact]
         public void DoorCutsTheWallAndIsDrawnInTheOpening()
         {
-            string output = Run(AcadTools.Script(wall, new[] { "psDrawDoor", "dlg:optbtnDrawDoor=1", "dlg:cmbbxWidth=36", "dlg:cmbbxHeight=80", "dlg:chkbxDrawDoubleDoors=0", "dlg:chkbxDrawJambs=1", "dlg:cmbbxJambWidth=1", "dlg:click btnApply", "120,0", "100,0" }));
+            string output = Run(AcadTools.Script(wall, door));
             HasSegment(output, "0,0", "100,0");
             HasSegment(output, "138,6", "240,6");
             string[] jambs = output.Split('\n').Where(l => l.Contains("(1000 wallOpeningJamb)")).ToArray();
@@ -54,7 +60,7 @@ namespace CSharpTests
         [Fact]
         public void WindowCutsTheWallAndDrawsGlassSillsAndJambs()
         {
-            string output = Run(AcadTools.Script(wall, new[] { "psDrawWindow", "dlg:cmbbxHeader=80", "dlg:cmbbxWidth=36", "dlg:cmbbxHeight=48", "dlg:chkbxOnePane=1", "dlg:chkbxDrawJambs=1", "dlg:cmbbxJambWidth=1", "dlg:click btnApply", "120,0", "150,0" }));
+            string output = Run(AcadTools.Script(wall, window));
             HasSegment(output, "0,0", "150,0");
             HasSegment(output, "186,6", "240,6");
             string[] jambs = output.Split('\n').Where(l => l.Contains("(1000 wallWindowJamb)")).ToArray();
@@ -141,6 +147,13 @@ namespace CSharpTests
         {
             string output = Run(AcadTools.Script(settings, new[] { "From", "0,0", "0", "10", "240,0", "" }));
             HasSegment(output, "10,0", "240,0");
+        }
+
+        [Fact]
+        public void WindowDialogCancelledAfterADoorDrawsNoWindow()
+        {
+            string output = Run(AcadTools.Script(wall, door, new[] { "psDrawWindow", "dlg:cancel", "200,0", "200,0" }));
+            Assert.DoesNotContain("psDrawWindows", output);
         }
     }
 }
