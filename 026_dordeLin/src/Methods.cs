@@ -1899,7 +1899,7 @@ namespace dordeLin
             SelectionSet sset;
             do
             {
-                sset = selectionSetTools.Methods.ssGetSingleLwPolyline(prompt);
+                sset = selectionSetTools.Methods.ssGetSingleWithFilter(new TypedValue[] { new TypedValue((int)DxfCode.Start, "POLYLINE,LWPOLYLINE") }, prompt);
             } while (sset != null && sset.GetObjectIds().Length > 0
                 && !isDoor(sset.GetObjectIds()[0]));
             return sset;

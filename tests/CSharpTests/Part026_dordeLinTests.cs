@@ -155,5 +155,13 @@ namespace CSharpTests
             string output = Run(AcadTools.Script(wall, door, new[] { "psDrawWindow", "dlg:cancel", "200,0", "200,0" }));
             Assert.DoesNotContain("psDrawWindows", output);
         }
+
+        [Fact]
+        public void DoorCornerQueryTakesThePickedDoorLeaf()
+        {
+            // the leaf swings from the hinge at 101,2.5 to 126.46,-22.96
+            string output = Run(AcadTools.Script(wall, door, new[] { "isDoorLL", "113.7,-10.2" }));
+            Assert.Contains("Yes, the line selected is a LowerLeft Door.", output);
+        }
     }
 }
