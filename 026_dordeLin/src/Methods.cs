@@ -946,7 +946,7 @@ namespace dordeLin
 
         public static void isWindowJamb()
         {
-            bool isWindowJamb = dordeLin.Methods.isWindowJamb(getWindowLine());
+            bool isWindowJamb = dordeLin.Methods.isWindowJamb(getWindowPLine());
             Application.ShowAlertDialog(string.Format("{0},{1}{2} a Window Jamb.", isWindowJamb ? sY : sN,
                 sLnSlctd, isWindowJamb ? "" : sNot));
 

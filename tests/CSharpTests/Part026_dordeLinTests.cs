@@ -163,5 +163,12 @@ namespace CSharpTests
             string output = Run(AcadTools.Script(wall, door, new[] { "isDoorLL", "113.7,-10.2" }));
             Assert.Contains("Yes, the line selected is a LowerLeft Door.", output);
         }
+
+        [Fact]
+        public void WindowJambQueryTakesThePickedJamb()
+        {
+            string output = Run(AcadTools.Script(wall, window, new[] { "isWindowJamb", "150.5,3" }));
+            Assert.Contains("Yes, the line selected is a Window Jamb.", output);
+        }
     }
 }
