@@ -151,6 +151,7 @@ namespace dordeLin
                 // Suppresses the color conflict dialog, since the layers were just created from
                 // these same values.
                 applyColorResolutionToAll = true;
+                applyStandardColorToAll = true;
                 if (defaultLayers.Count() > defaultLayerColors.Count())
                 {
                     int num = defaultLayerColors.Count() - 1;

@@ -1,3 +1,5 @@
+using System;
+using System.IO;
 using System.Linq;
 using System.Text.RegularExpressions;
 using Xunit;
@@ -169,6 +171,16 @@ namespace CSharpTests
         {
             string output = Run(AcadTools.Script(wall, window, new[] { "isWindowJamb", "150.5,3" }));
             Assert.Contains("Yes, the line selected is a Window Jamb.", output);
+        }
+
+        [Fact]
+        public void LayerImportOnFirstUseSetsTheImportedColours()
+        {
+            string folder = Directory.CreateDirectory(Path.Combine(Path.GetTempPath(), "dordeLin-" + Guid.NewGuid().ToString("N"))).FullName;
+            string ini = Path.Combine(folder, "dordeLinLayers.ini");
+            File.WriteAllText(ini, "[Wall]\nlayerName=ArWall\ncolorMethod=ByAci\ncolorIndex=1\ncolorR=255\ncolorG=0\ncolorB=0\nlinetypeName=Continuous\n");
+            string output = Run("psSetLayers", "dlg:click btnImport", "file:" + ini, "dlg:click btnApply", "LAYER", "?", "ArWall", "", "clearRegistryPsSetLayers");
+            Assert.Matches(@"ArWall\s+On\s+1\s", output);
         }
     }
 }
