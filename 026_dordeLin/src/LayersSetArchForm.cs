@@ -420,6 +420,7 @@ namespace dordeLin
                 value = defaultLyrName;
             }
             setLayerName(uc, value);
+            value = uc.cmbBxLayerName.Text;
             // Same order assumption as in Import: the index into the name list is used on layers.
             LayerTableRecord ltr = layers[Array.IndexOf(allLayerNames(), uc.cmbBxLayerName.Text)];
             // Earlier rows have already settled this layer, so its color is copied and no new
@@ -563,6 +564,10 @@ namespace dordeLin
                     }
                     applyLinetypeResolutionToAll = layerLinetype.chkBxApplyToAll.Checked;
                 }
+            }
+            else if ((DisposableWrapper)uc.ltr == (DisposableWrapper)null)
+            {
+                uc.ltr = aCommon.Linetypes.getLinetype("Continuous");
             }
             if ((DisposableWrapper)uc.ltr != (DisposableWrapper)null)
             {

@@ -182,5 +182,16 @@ namespace CSharpTests
             string output = Run("psSetLayers", "dlg:click btnImport", "file:" + ini, "dlg:click btnApply", "LAYER", "?", "ArWall", "", "clearRegistryPsSetLayers");
             Assert.Matches(@"ArWall\s+On\s+1\s", output);
         }
+
+        [Fact]
+        public void LayerSettingsOkWithAnotherLayerAndNothingSavedSavesEveryRow()
+        {
+            // no saved row names an existing layer, so every row takes layer 0 with colour 1; the colour
+            // conflict asked for the rows after the first is answered once for all
+            Run("clearRegistryPsSetLayers", "-LAYER", "Make", "Other", "", "psSetLayers", "dlg:chkBxApplyToAll=1", "dlg:click btnStandard", "dlg:click btnApply");
+            string lastRowLinetype = Common.Methods.readLast(dordeLin.LayersSetArchForm.regFolder, dordeLin.LayersSetArchForm.regSubKeys.Last() + "LinesLinetypeName");
+            Run("clearRegistryPsSetLayers");
+            Assert.Equal("Continuous", lastRowLinetype);
+        }
     }
 }
