@@ -741,7 +741,7 @@ namespace Autodesk.AutoCAD.EditorInput
             return Result(sel, filter, SelectionMethod.PickPoint);
         }
 
-        /// <summary>A jig takes one scripted answer: the point (or distance/angle) it is dragged to, then it is updated and the result is OK.</summary>
+        /// <summary>A jig takes one scripted answer: the point (or distance/angle) it is dragged to, or a keyword its sampler acts on; then it is updated.</summary>
         public PromptResult Drag(Jig jig)
         {
             var o = jig.CurrentOptions(this);
@@ -749,10 +749,9 @@ namespace Autodesk.AutoCAD.EditorInput
             if (IsCancel(s)) return new PromptResult(PromptStatus.Cancel, "");
             if (s.Length == 0) return new PromptResult(PromptStatus.None, "");
             var k = o?.Keywords.Match(s);
-            if (k != null) return new PromptResult(PromptStatus.Keyword, k);
-            var st = jig.Feed(this, s);
+            var st = jig.Feed(this, k ?? s);
             if (st == SamplerStatus.Cancel) return new PromptResult(PromptStatus.Cancel, "");
-            return new PromptResult(PromptStatus.OK, "");
+            return k != null ? new PromptResult(PromptStatus.Keyword, k) : new PromptResult(PromptStatus.OK, "");
         }
         public PromptPointResult Drag(SelectionSet set, string message, DragCallback callback)
         {

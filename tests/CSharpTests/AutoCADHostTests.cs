@@ -1,6 +1,7 @@
 // Drives a plug-in command through the AutoCAD stand-in's host, with scripted answers, and reads the drawing back.
 using Autodesk.AutoCAD.ApplicationServices.Core;
 using Autodesk.AutoCAD.DatabaseServices;
+using CSharpTests;
 using Xunit;
 
 public class AutoCADHostTests
@@ -20,5 +21,16 @@ public class AutoCADHostTests
             Assert.Equal(7, layer.Color.ColorIndex);
             Assert.Equal("Continuous", ((LinetypeTableRecord)tr.GetObject(layer.LinetypeObjectId, OpenMode.ForRead)).Name);
         }
+    }
+
+    [Fact]
+    public void KeywordsTypedDuringADragReachTheJig()
+    {
+        // CLose during 026's wall drag closes the room at its start point
+        string output = Part026_dordeLinTests.Run(AcadTools.Script(Part026_dordeLinTests.settings, new[] { "20,20", "260,20", "260,140", "20,140", "CL" }));
+        Assert.Contains(output.Split('\n'), l => l.Contains("from=(20,140,0) to=(20,20,0)"));
+        // Swing during the door's drag turns it to the next swing
+        output = Part026_dordeLinTests.Run(AcadTools.Script(Part026_dordeLinTests.wall, new[] { "psDrawDoor", "dlg:click btnApply", "120,0", "S", "100,0" }));
+        Assert.Contains("(1000 DoorLR)", output);
     }
 }

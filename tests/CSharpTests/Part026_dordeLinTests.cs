@@ -12,13 +12,13 @@ namespace CSharpTests
     /// </summary>
     public class Part026_dordeLinTests
     {
-        static string Run(params string[] script) => AcadHost.Host.Run(new[] { typeof(dordeLin.Commands).Assembly }, script);
+        internal static string Run(params string[] script) => AcadHost.Host.Run(new[] { typeof(dordeLin.Commands).Assembly }, script);
 
         /// <summary>The wall dialog answered: 6 wide, 96 high, right justified, no end caps, no breaks.</summary>
-        static readonly string[] settings = { "psDrawWall", "dlg:cmbbxWidth=6", "dlg:cmbbxHeight=96", "dlg:rdBtnJustifyRight=1", "dlg:rdBtnEndCapNone=1", "dlg:chkbxBreak=0", "dlg:click btnApply" };
+        internal static readonly string[] settings = { "psDrawWall", "dlg:cmbbxWidth=6", "dlg:cmbbxHeight=96", "dlg:rdBtnJustifyRight=1", "dlg:rdBtnEndCapNone=1", "dlg:chkbxBreak=0", "dlg:click btnApply" };
 
         /// <summary>A wall from 0,0 to 240,0: lines at y=0 and y=6.</summary>
-        static readonly string[] wall = settings.Concat(new[] { "0,0", "240,0", "" }).ToArray();
+        internal static readonly string[] wall = settings.Concat(new[] { "0,0", "240,0", "" }).ToArray();
 
         /// <summary>A 36 wide door with 1 wide jambs: the wall picked at 120,0, the opening from 100,0.</summary>
         static readonly string[] door = { "psDrawDoor", "dlg:optbtnDrawDoor=1", "dlg:cmbbxWidth=36", "dlg:cmbbxHeight=80", "dlg:chkbxDrawDoubleDoors=0", "dlg:chkbxDrawJambs=1", "dlg:cmbbxJambWidth=1", "dlg:click btnApply", "120,0", "100,0" };
