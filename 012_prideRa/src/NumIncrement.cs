@@ -294,9 +294,6 @@ namespace prideRa
                 WorldGeometry geo = draw.Geometry;
                 if (geo != null)
                 {
-                    // The center comes from the extents as they stand before this frame's position
-                    // and rotation are applied.
-                    Point3d textCenter = StandardFunctions.GetEntityCenter(dbText.GeometricExtents);
                     dbText.Position = currentPosition; // Sets text position (this overrides alignment/justification)
                     // Left is the default justification, so only other alignments set Justify and
                     // the alignment point.
@@ -309,6 +306,8 @@ namespace prideRa
                     // QuickText appended the text to the space before the drag began.
                     dbText.AdjustAlignment(dbText.Database); //Used to re-adjust text after changing text justification and alignment point
                     dbText.Rotation = reqAngle;
+                    // The center comes from the extents after this frame's position and rotation.
+                    Point3d textCenter = StandardFunctions.GetEntityCenter(dbText.GeometricExtents);
                     geo.Draw(dbText);
 
                     if (reqBorder == BorderType.Circle)

@@ -33,4 +33,11 @@ public class AutoCADHostTests
         output = Part026_dordeLinTests.Run(AcadTools.Script(Part026_dordeLinTests.wall, new[] { "psDrawDoor", "dlg:click btnApply", "120,0", "S", "100,0" }));
         Assert.Contains("(1000 DoorLR)", output);
     }
+
+    [Fact]
+    public void NumIncCentresTheCircleOnItsText()
+    {
+        string output = AcadHost.Host.Run(new[] { typeof(prideRa.Commands).Assembly }, new[] { "NumInc", "dlg:txtPrefix=A-", "dlg:cmbBorder=Circle", "dlg:nudTextHeight=2", "dlg:click btnOK", "10,10", "" });
+        Assert.Contains(" center=(12.4,11,0) r=2.4", output);
+    }
 }
