@@ -40,4 +40,11 @@ public class AutoCADHostTests
         string output = AcadHost.Host.Run(new[] { typeof(prideRa.Commands).Assembly }, new[] { "NumInc", "dlg:txtPrefix=A-", "dlg:cmbBorder=Circle", "dlg:nudTextHeight=2", "dlg:click btnOK", "10,10", "" });
         Assert.Contains(" center=(12.4,11,0) r=2.4", output);
     }
+
+    [Fact]
+    public void PsSetLayersReopenedUnchangedShowsNoColorConflict()
+    {
+        string output = Part026_dordeLinTests.Run("psSetLayers", "dlg:click btnApply", "psSetLayers", "dlg:click btnApply");
+        Assert.DoesNotContain("Layer Color Conflict", output);
+    }
 }
