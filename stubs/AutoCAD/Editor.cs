@@ -691,10 +691,18 @@ namespace Autodesk.AutoCAD.EditorInput
             var border = new Polyline(); foreach (var p in poly) border.AddVertexAt(border.NumberOfVertices, p, 0, 0, 0); border.Closed = true;
             foreach (var e in SpaceEntities().ToList())
             {
-                var ps = e.Points().ToList(); if (ps.Count == 0) continue;
+                var parts = Placed(e);
+                var ps = parts.SelectMany(x => x.Points()).ToList(); if (ps.Count == 0) continue;
                 bool allIn = ps.All(p => Inside(poly, p)), anyIn = ps.Any(p => Inside(poly, p));
-                if (allIn || (crossing && (anyIn || Crosses(border, e)))) yield return e.ObjectId;
+                if (allIn || (crossing && (anyIn || parts.Any(x => Crosses(border, x))))) yield return e.ObjectId;
             }
+        }
+        /// <summary>What a selection sees of an entity: a block reference's contents as placed by its transform, with its attributes.</summary>
+        List<Entity> Placed(Entity e)
+        {
+            if (!(e is BlockReference br)) return new List<Entity> { e };
+            var set = new DBObjectCollection(); br.Explode(set);
+            return set.Cast<Entity>().SelectMany(Placed).Concat(br.Atts.Select(h => doc.Database.Objects[h]).Where(a => !a.IsErased).Cast<Entity>()).ToList();
         }
         static bool Crosses(Polyline border, Entity e) { var c = new Point3dCollection(); try { border.IntersectWith(e, Intersect.OnBothOperands, c, IntPtr.Zero, IntPtr.Zero); } catch { } return c.Count > 0; }
         static bool Inside(List<Point2d> poly, Point3d p)

@@ -47,4 +47,12 @@ public class AutoCADHostTests
         string output = Part026_dordeLinTests.Run("psSetLayers", "dlg:click btnApply", "psSetLayers", "dlg:click btnApply");
         Assert.DoesNotContain("Layer Color Conflict", output);
     }
+
+    [Fact]
+    public void WindowsAndCrossingsSelectBlockReferencesByTheirContents()
+    {
+        string output = AcadTools.Run(AcadTools.Script(AcadTools.Callout, new[] { "ssGetAtPoint2", "5,5", "scaleBlocks", "W 4,4 6,6", "", "2" }));
+        Assert.Contains("Entitys at point selected: 2", output);
+        Assert.Contains("block=callout at=(5,5,0) rot=0 scale=2,2,2", output);
+    }
 }
