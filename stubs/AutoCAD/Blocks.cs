@@ -154,6 +154,8 @@ namespace Autodesk.AutoCAD.DatabaseServices
     {
         internal long BlockTableRecordH;
         internal List<long> Atts = new List<long>();
+        /// <summary>A copy's own attributes (made by Clone), added to the drawing with it.</summary>
+        [NonSerialized] internal List<AttributeReference> AttCopies;
         public BlockReference() { }
         public BlockReference(Point3d position, ObjectId blockTableRecord) { Position = position; BlockTableRecordH = blockTableRecord.H; }
         public Point3d Position { get; set; }
@@ -201,7 +203,15 @@ namespace Autodesk.AutoCAD.DatabaseServices
         {
             BlockTransform = m * BlockTransform;
             if (Db != null) foreach (var h in Atts) (Db.Objects[h] as Entity)?.TransformBy(m);
+            foreach (var a in AttCopies ?? new List<AttributeReference>()) a.TransformBy(m);
         }
+        public override object Clone()
+        {
+            var c = (BlockReference)base.Clone();
+            if (Db != null) { c.Atts = new List<long>(); c.AttCopies = Atts.Where(h => Db.Objects.TryGetValue(h, out var a) && !a.IsErased).Select(h => (AttributeReference)Db.Objects[h].Clone()).ToList(); }
+            return c;
+        }
+        internal override void OnAppended() { foreach (var a in AttCopies ?? new List<AttributeReference>()) AttributeCollection.AppendAttribute(a); AttCopies = null; }
         /// <summary>Copies of the block's entities placed by this reference's transform (attribute references become text).</summary>
         public override void Explode(DBObjectCollection set)
         {

@@ -47,7 +47,7 @@ namespace Autodesk.AutoCAD.DatabaseServices
             if (c is BlockTableRecord cb) { cb.Entities = new List<long>(); cb.LayoutH = 0; }
             if (c is SymbolTable st) st.Records = new List<long>();
             if (c is DBDictionary cd) cd.Entries = new List<KeyValuePair<string, long>>();
-            if (c is BlockReference cr) cr.Atts = new List<long>();
+            if (c is BlockReference cr) { cr.Atts = new List<long>(); cr.AttCopies = null; }
             if (src is SymbolTableRecord r2 && owner is SymbolTable t2 && t2.Has(r2.Name) && existingRecord(t2, r2.Name) is BlockTableRecord keep)
                 c = keep;
             else

@@ -55,4 +55,20 @@ public class AutoCADHostTests
         Assert.Contains("Entitys at point selected: 2", output);
         Assert.Contains("block=callout at=(5,5,0) rot=0 scale=2,2,2", output);
     }
+
+    [Fact]
+    public void ThreeDTo2DsCopyLeavesTheOriginalItsAttributes()
+    {
+        using (new Part012_prideRaTests())
+        {
+            // 2DTO3D in place, then 3DTO2D on a copy moved by 100,0: the copy is erased and replaced by a 2D symbol
+            string output = Part012_prideRaTests.WithMessageBoxAnswers(new[] { "No", "Yes", "Yes" }, AcadTools.Script(Part012_prideRaTests.placed,
+                new[] { "2DTO3D", "L", "", "dlg:wait", "dlg:wait", "LIST", "3DTO2D", "L", "", "dlg:wait", "0,0", "100,0" }));
+            Assert.Contains("at=(110,10,0)", Assert.Single(Part012_prideRaTests.Inserts(output, "NSAMF1FP-2D")));
+            string[] original = Part012_prideRaTests.Inserts(output, "NSAMF1FP-3D-3");
+            Assert.Equal(2, original.Length);
+            Assert.Contains("PARTNUMB=", original[1]);
+            Assert.Equal(original[0], original[1]);
+        }
+    }
 }

@@ -58,7 +58,7 @@ namespace CSharpTests
         }
 
         /// <summary>Runs the script behind the sign-in, in 2D placement, with the catalog palette made.</summary>
-        static string Run(params string[] script) => RunOn(null, script);
+        internal static string Run(params string[] script) => RunOn(null, script);
 
         /// <summary>Runs the script on the given drawing.</summary>
         static string RunOn(string drawing, params string[] script)
@@ -71,12 +71,12 @@ namespace CSharpTests
         }
 
         /// <summary>OUT's test part (TEK NSAMF1FP of catalog TST) placed at 10,10.</summary>
-        static readonly string[] placed = { "OUT", "10,10", "0" };
+        internal static readonly string[] placed = { "OUT", "10,10", "0" };
 
-        static string[] Inserts(string output, string block) => output.Split('\n').Where(l => l.StartsWith("  INSERT") && l.Contains("block=" + block + " ")).ToArray();
+        internal static string[] Inserts(string output, string block) => output.Split('\n').Where(l => l.StartsWith("  INSERT") && l.Contains("block=" + block + " ")).ToArray();
 
         /// <summary>Answers the message boxes that come up, in order, by the text of their buttons.</summary>
-        static string WithMessageBoxAnswers(string[] answers, params string[] script)
+        internal static string WithMessageBoxAnswers(string[] answers, params string[] script)
         {
             var queue = new Queue<string>(answers);
             using (var timer = new Timer { Interval = 30 })
