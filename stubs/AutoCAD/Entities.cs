@@ -127,16 +127,16 @@ namespace Autodesk.AutoCAD.DatabaseServices
     /// <summary>Base of every entity: layer, colour, linetype, owner block, extents, transforms, intersections.</summary>
     public abstract class Entity : DBObject
     {
-        string layer = "0", linetype = "ByLayer";
+        string layer, linetype = "ByLayer";
         Color color = Color.FromColorIndex(ColorMethod.ByLayer, 256);
         public string Layer
         {
-            get => layer;
+            get => layer ?? "0";
             set { if (Db != null && !Db.Get<LayerTable>(Db.LayerTableH).Has(value)) throw new AcEx(ErrorStatus.InvalidLayer, "eKeyNotFound"); layer = value; }
         }
         public ObjectId LayerId
         {
-            get => Db != null && Db.Get<LayerTable>(Db.LayerTableH).Has(layer) ? Db.Get<LayerTable>(Db.LayerTableH)[layer] : ObjectId.Null;
+            get => Db != null && Db.Get<LayerTable>(Db.LayerTableH).Has(Layer) ? Db.Get<LayerTable>(Db.LayerTableH)[Layer] : ObjectId.Null;
             set { var r = value.Db.Objects[value.H] as LayerTableRecord; layer = r.Name; }
         }
         public Color Color { get => color; set => color = value; }
@@ -176,6 +176,8 @@ namespace Autodesk.AutoCAD.DatabaseServices
         public virtual void Explode(DBObjectCollection entitySet) => throw new AcEx(ErrorStatus.NotApplicable);
         internal virtual IEnumerable<TypedValue> Dxf() => Enumerable.Empty<TypedValue>();
         internal virtual void OnAppended() { }
+        /// <summary>An entity whose layer was never set takes the drawing's current layer (CLAYER) when it is appended.</summary>
+        internal void TakeCurrentLayer() { if (layer == null) layer = Db.Get<LayerTableRecord>(Db.ClayerH)?.Name; }
         public void SetDatabaseDefaults() => SetDatabaseDefaults(HostApplicationServices.WorkingDatabase);
         public void SetDatabaseDefaults(Database db)
         {

@@ -366,6 +366,7 @@ namespace Autodesk.AutoCAD.DatabaseServices
             if (Db == null) throw new AcEx(ErrorStatus.NotInDatabase);
             Db.AddObject(entity, H);
             Entities.Add(entity.H);
+            entity.TakeCurrentLayer();
             entity.OnAppended();
             Db.OnAppended(entity);
             return entity.ObjectId;

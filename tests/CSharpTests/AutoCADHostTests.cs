@@ -71,4 +71,14 @@ public class AutoCADHostTests
             Assert.Equal(original[0], original[1]);
         }
     }
+
+    [Fact]
+    public void PsUpgradeDwgRebuildsTheSymbolsOnTheConversionLayer()
+    {
+        using (new Part012_prideRaTests())
+        {
+            string output = Part012_prideRaTests.Run(AcadTools.Script(Part012_prideRaTests.placed, new[] { "psUpgradeDwg", "L", "" }));
+            Assert.Contains("layer=PM_CONVERTED", Assert.Single(Part012_prideRaTests.Inserts(output, "NSAMF1FP-2D")));
+        }
+    }
 }
