@@ -306,12 +306,17 @@ namespace dictionaryTools
             string cache = Environment.GetFolderPath(Environment.SpecialFolder.InternetCache);
             return new DirectoryInfo(cache != "" ? cache : Path.GetTempPath());
         }
+        /// <summary>Opens the file with its program; Mono on Linux cannot hand a file to the shell, xdg-open opens it there.</summary>
+        static void Open(FileInfo file)
+        {
+            if (Environment.OSVersion.Platform == PlatformID.Unix) Process.Start("xdg-open", "\"" + file.FullName + "\""); else Process.Start(file.FullName);
+        }
         [CommandMethod("ShowFileFromSelected")]
         public void ShowFileFromSelected()
         {
             ObjectId id = Autodesk.AutoCAD.ApplicationServices.Application.DocumentManager.MdiActiveDocument.Editor.GetEntity("Select:").ObjectId;
             DirectoryInfo TempDI = InternetCache();
-            Process.Start(Methods.WriteBinaryXData(id, "file", TempDI).FullName);
+            Open(Methods.WriteBinaryXData(id, "file", TempDI));
         }
         [CommandMethod("GetSelXData")]
         public void GetSelXData()
@@ -433,7 +438,7 @@ namespace dictionaryTools
             ObjectId id = Autodesk.AutoCAD.ApplicationServices.Application.DocumentManager.MdiActiveDocument.Editor.GetEntity("Select:").ObjectId;
             DirectoryInfo TempDI = InternetCache();
             FileInfo myPpath = Methods.WriteBinaryExtDictinoary(id, "file", TempDI);
-            Process.Start(myPpath.FullName);
+            Open(myPpath);
         }
         [CommandMethod("AddDictionaryToSel")]
         public void AddDictionaryToSel()

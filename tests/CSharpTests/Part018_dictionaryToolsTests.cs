@@ -94,13 +94,22 @@ namespace CSharpTests
         }
 
         [Fact]
-        public void FileOfTheSelectedEntityIsShownFromTheTempFolder()
+        public void FileOfTheSelectedEntityIsShownFromTheTempFolderWithXdgOpen()
         {
-            string file = Payload(Path.Combine(Path.GetTempPath(), "p018-" + Guid.NewGuid().ToString("N")));
+            string folder = Path.Combine(Path.GetTempPath(), "p018-" + Guid.NewGuid().ToString("N")), file = Payload(folder), opened = Path.Combine(folder, "opened"), path = Environment.GetEnvironmentVariable("PATH");
+            File.WriteAllText(Path.Combine(folder, "xdg-open"), "#!/bin/sh\nprintf %s \"$*\" > \"$0.tmp\" && mv \"$0.tmp\" '" + opened + "'\n");
+            System.Diagnostics.Process.Start("chmod", "+x \"" + Path.Combine(folder, "xdg-open") + "\"").WaitForExit();
+            Environment.SetEnvironmentVariable("PATH", folder + ":" + path);
+            try
+            {
+                string output = AcadTools.Run(AcadTools.Script(AcadTools.Callout, new[] { "AddFileToSelected", "file:" + file, "5,5", "ShowFileFromSelected", "5,5" }));
 
-            AcadTools.Run(AcadTools.Script(AcadTools.Callout, new[] { "AddFileToSelected", "file:" + file, "5,5", "ShowFileFromSelected", "5,5" }));
-
-            Assert.Equal(File.ReadAllBytes(file), File.ReadAllBytes(Path.Combine(Path.GetTempPath(), Path.GetFileName(file))));
+                Assert.DoesNotContain("; error", output);
+                Assert.True(System.Threading.SpinWait.SpinUntil(() => File.Exists(opened), 20000));
+                Assert.Equal(Path.Combine(Path.GetTempPath(), Path.GetFileName(file)), File.ReadAllText(opened));
+                Assert.Equal(File.ReadAllBytes(file), File.ReadAllBytes(File.ReadAllText(opened)));
+            }
+            finally { Environment.SetEnvironmentVariable("PATH", path); }
         }
 
         [Fact]
