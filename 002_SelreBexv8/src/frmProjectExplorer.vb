@@ -21,7 +21,7 @@ Public Class frmProjectExplorer
     Private Sub lblProjectPath_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles lblProjectPath.MouseDown
         ' Any mouse button on the label opens the folder in Explorer; the dialog then closes at
         ' once.
-        Process.Start("explorer.exe", strTheProjectPath)
+        If Environment.OSVersion.Platform = PlatformID.Unix Then Process.Start("xdg-open", """" & strTheProjectPath & """") Else Process.Start("explorer.exe", strTheProjectPath)
         Me.Close()
     End Sub
 End Class

@@ -159,7 +159,8 @@ namespace prideRa {
 
             if (p != null) {
                 var di = new System.IO.DirectoryInfo(p);
-                if (di.Exists) System.Diagnostics.Process.Start("explorer.exe", di.FullName);
+                if (di.Exists && Environment.OSVersion.Platform == PlatformID.Unix) System.Diagnostics.Process.Start("xdg-open", "\"" + di.FullName + "\"");
+                else if (di.Exists) System.Diagnostics.Process.Start("explorer.exe", di.FullName);
             }
         }
 

@@ -246,6 +246,7 @@ namespace Autodesk.iLogic.Runtime
                         // UseShellExecute lets Windows pick the associated application for a
                         // document file.
                         var startInfo = new ProcessStartInfo(absFileName) { UseShellExecute = true };
+                        if (Environment.OSVersion.Platform == PlatformID.Unix) startInfo = new ProcessStartInfo("xdg-open", "\"" + absFileName + "\"");
                         return Process.Start(startInfo);
                     }
                     catch (Exception ex)

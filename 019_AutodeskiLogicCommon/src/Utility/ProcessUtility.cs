@@ -32,6 +32,7 @@ namespace Autodesk.iLogic.Common.Utility
         {
             // Process.Start can return null when the shell hands the request to an already running
             // process instead of starting a new one.
+            if (Environment.OSVersion.Platform == PlatformID.Unix) return Process.Start(new ProcessStartInfo("xdg-open", "\"" + filename + "\"") { WorkingDirectory = workingDirectory });
             return Process.Start(new ProcessStartInfo(filename) { UseShellExecute = true, WorkingDirectory = workingDirectory });
         }
     }
