@@ -89,6 +89,7 @@ End Class
         public bool RunRule(string ruleName, string ruleText, string ruleFolder)
         {
             Errors.Clear();
+            m_source = string.Empty;
             RuleFinished = false;
             AppDomain domain = m_domainManager.GetOrCreateOtherDomain(ruleFolder);
             m_domainManager.SetAddinPath(ruleFolder);

@@ -113,6 +113,34 @@ namespace CSharpTests
             manager.SetAddinPath(Path.GetTempPath());
         }
 
+        /// <summary>Runs examples/iLogicHost on the named rules among the files written to a new folder; returns what it printed.</summary>
+        internal static string RunExample(string[] rules, params (string Name, string Text)[] files)
+        {
+            string folder = NewFolder();
+            foreach (var file in files)
+                File.WriteAllText(Path.Combine(folder, file.Name), file.Text);
+            string exe = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "iLogicHost.exe");
+            var start = new System.Diagnostics.ProcessStartInfo("mono", "\"" + exe + "\" " + string.Join(" ", rules)) { UseShellExecute = false, RedirectStandardOutput = true, WorkingDirectory = folder };
+            using (var host = System.Diagnostics.Process.Start(start))
+            {
+                string output = host.StandardOutput.ReadToEnd();
+                host.WaitForExit();
+                return output;
+            }
+        }
+
+        [Fact]
+        public void ExampleHostNamesEachRulesOwnSourceInItsErrors()
+        {
+            string output = RunExample(new[] { "UsesHelper.vb", "Own.vb" },
+                ("BrokenHelpers.vb", "Public Module BrokenHelpers\nSub S()\nDim x = Nope\nEnd Sub\nEnd Module\n"),
+                ("UsesHelper.vb", "AddVbFile \"BrokenHelpers.vb\"\nS()\n"),
+                ("Own.vb", "Dim a As Integer = 1\nDim b = Undeclared\n"));
+
+            Assert.Contains("\n  BrokenHelpers.vb: line 3, column ", output);
+            Assert.Matches("\n  line 2, column \\d+: BC30451 'Undeclared'", output);
+        }
+
         [Fact]
         public void ReferencedDllsAreFoundInTheRuleFolderAndScannedForFieldNames()
         {
