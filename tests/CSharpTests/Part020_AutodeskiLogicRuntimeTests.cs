@@ -207,6 +207,24 @@ namespace CSharpTests
             Assert.Equal(3, geometry.Matrix(1, 0, 0, 30, 0, 1, 0, 0, 0, 0, 1, 0, 0, 0, 0, 1).InDatabaseUnits.get_Cell(1, 4), 9);
         }
 
+        [Fact]
+        public void RuleErrorsNameWhatTheirCallersPass()
+        {
+            string[] lines = { "ThisDoc.ActiveModelState = \"Long\"", "Dim s = ThisDrawing.Sheet(\"Sheet:9\")", "MathString.RoundToFraction(1, 0.3, RoundingMethod.Round)",
+                "Dim scope As New ModelStatesRulesScope() : scope.FeatureMemberEditScope = Inventor.MemberEditScopeEnum.kEditChosenMembers",
+                "RunDialogs.InputRadioBox(\"Pick\", \"Yes\", \"Yes\")", "ThisDrawing.ResourceFileName = ThisDoc.PathAndFileName(True) : ThisDrawing.ActiveSheet.TitleBlock = \"Company\"" };
+            string rule = string.Concat(lines.Select(l => "Try : " + l + " : Catch ex As Exception : Console.WriteLine(ex.Message) : End Try\n"));
+
+            string output = Part014_AutodeskiLogicExecTests.RunExample(new[] { "Errors.vb" }, ("Errors.vb", rule));
+
+            Assert.Contains("ThisDoc.ActiveModelState: Cannot set active Model State in drawing.\nDrawing: 'Bracket.idw'\n", output);
+            Assert.Contains("ThisDrawing.Sheet: Drawing Sheet 'Sheet:9' not found.", output);
+            Assert.Contains("RoundToFraction: Fraction factor 0.3 is not valid.", output.Replace("0,3", "0.3"));
+            Assert.Contains("Member edit scope must be kEditActiveMember or kEditAllMembers.", output);
+            Assert.Contains("InputRadioBox: Invalid input: Second radio box label 'Yes' is the same", output);
+            Assert.Matches("Title Block named 'Company' not found in '.*Bracket.idw'", output);
+        }
+
         static object Component(Balloon balloon) =>
             balloon.BalloonValueSets.Cast<BalloonValueSet>().Single().ReferencedRow.BOMRow.ComponentDefinitions.Cast<object>().Single();
 
