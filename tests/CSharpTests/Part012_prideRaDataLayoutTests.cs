@@ -97,7 +97,7 @@ namespace CSharpTests
             finally { running = false; watcher.Join(); messages = seen; }
         }
 
-        static T Field<T>(object o, string name) => (T)o.GetType().GetField(name, BindingFlags.NonPublic | BindingFlags.Instance | BindingFlags.Static).GetValue(o);
+        internal static T Field<T>(object o, string name) => (T)o.GetType().GetField(name, BindingFlags.NonPublic | BindingFlags.Instance | BindingFlags.Static).GetValue(o);
 
         [Fact]
         public void EqcWritesTheSelectedSymbolsToTheSpecificationDatabaseAndShowsThem()

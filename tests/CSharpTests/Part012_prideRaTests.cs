@@ -18,8 +18,8 @@ namespace CSharpTests
     /// </summary>
     public class Part012_prideRaTests : IDisposable
     {
-        static readonly Assembly plugin = typeof(prideRa.Commands).Assembly;
-        static readonly string data = Path.Combine(Path.GetDirectoryName(typeof(Part012_prideRaTests).Assembly.Location), "Part012_prideRa");
+        internal static readonly Assembly plugin = typeof(prideRa.Commands).Assembly;
+        internal static readonly string data = Path.Combine(Path.GetDirectoryName(typeof(Part012_prideRaTests).Assembly.Location), "Part012_prideRa");
         static bool loaded;
         readonly string home = Path.Combine(Path.GetTempPath(), "pr-" + Guid.NewGuid().ToString("N"));
         readonly string oldConfig = Environment.GetEnvironmentVariable("XDG_CONFIG_HOME");
@@ -35,7 +35,12 @@ namespace CSharpTests
             File.Copy(Path.Combine(data, "TEK.xml"), Path.Combine(CatalogReaderControl.CatalogsFolder, "TEK.xml"));
             // the installed roaming folder, which the zxf reader checks for (and ends the program without)
             Directory.CreateDirectory(psCommon.Methods.roamingFolder);
-            // a catalog palette made before reads the catalogs again
+            LoadPlugin();
+        }
+
+        /// <summary>A catalog palette made before reads the catalogs again; the plug-in is loaded once.</summary>
+        internal static void LoadPlugin()
+        {
             prideRa.CatalogPaletteControl.catalogReaderControl1?.GetServerInformation();
             if (!loaded)
             {
@@ -61,7 +66,7 @@ namespace CSharpTests
         internal static string Run(params string[] script) => RunOn(null, script);
 
         /// <summary>Runs the script on the given drawing.</summary>
-        static string RunOn(string drawing, params string[] script)
+        internal static string RunOn(string drawing, params string[] script)
         {
             psCommon.Methods.isValidAccessCode = true;
             prideRa.MyPlugin.isAuthorized = true;
@@ -181,18 +186,25 @@ namespace CSharpTests
             Directory.CreateDirectory(home);
             File.WriteAllText(Path.Combine(home, "a.dxf"), "");
             File.WriteAllText(Path.Combine(home, "keep.txt"), "");
+            Assert.Contains("** Complete **", RunInHostProcess(env => env["TMPDIR"] = home, "deleteDxfs"));
+            Assert.Equal(new[] { "keep.txt" }, Directory.GetFiles(home).Select(Path.GetFileName).ToArray());
+        }
+
+        /// <summary>Runs the script in a host of its own with the plug-in, in the environment as changed by the given code; returns its output.</summary>
+        internal static string RunInHostProcess(Action<System.Collections.Specialized.StringDictionary> environment, params string[] script)
+        {
             string bin = Path.GetDirectoryName(plugin.Location);
             var start = new System.Diagnostics.ProcessStartInfo("mono", $"\"{Path.Combine(bin, "acadhost.exe")}\" \"{plugin.Location}\"") { UseShellExecute = false, RedirectStandardInput = true, RedirectStandardOutput = true };
-            start.EnvironmentVariables["TMPDIR"] = home;
+            environment(start.EnvironmentVariables);
             using (var host = System.Diagnostics.Process.Start(start))
             {
-                host.StandardInput.WriteLine("deleteDxfs");
+                foreach (string line in script)
+                    host.StandardInput.WriteLine(line);
                 host.StandardInput.Close();
                 string output = host.StandardOutput.ReadToEnd();
                 Assert.True(host.WaitForExit(60000));
-                Assert.Contains("** Complete **", output);
+                return output;
             }
-            Assert.Equal(new[] { "keep.txt" }, Directory.GetFiles(home).Select(Path.GetFileName).ToArray());
         }
 
         [Fact]
