@@ -55,7 +55,7 @@ namespace prideRa
             pso.MessageForAdding = "Select the items to convert to 3D ";
             PromptSelectionResult res = ed.GetSelection(pso);
             // Both conversion flags are raised before the selection status is checked. They are
-            // lowered again after each converted block further down.
+            // lowered again once the whole selection is converted.
             Convert2DTo3D.convert2DTO3D = true;
             Convert3DTo2D.convert3DTO2D = true;
             ObjectId[] objectIds = null;
@@ -151,7 +151,7 @@ namespace prideRa
                         
                         if (tr.GetObject(objectId, OpenMode.ForRead, false) as BlockReference != null)
                         {
-                            psSymbol ps = new psSymbol();
+                            psSymbol ps = getPsSymbolMethods.getPsSymbol_Lite(objectId, db, tr);
                             try
                             {
                                 Entity entity = tr.GetObject(objectId, OpenMode.ForWrite, false) as Entity;
@@ -267,7 +267,7 @@ namespace prideRa
                             {
                                 ed.WriteMessage("Error: " + ex.Message);
                             }
-                            if (!insertPn.brPnId.IsNull) RemoveBlock(objectId);
+                            if (!insertPn.brPnId.IsNull) { RemoveBlock(objectId); psAcCommon.Methods.setAttributeValues(tr, (BlockReference)tr.GetObject(insertPn.brPnId, OpenMode.ForRead), ps); }
                             // Multi-graphic state is static and shared. It is cleared after each
                             // block so the next block does not reuse this block's 3D symbols or
                             // offsets.
@@ -277,10 +277,6 @@ namespace prideRa
                             Array.Clear(CatalogPaletteControl.mgSymbol3D, 0, CatalogPaletteControl.mgSymbol3D.Length);
                             ReadXML.blockInfoXML.MultiGraphicInformationDrawing3DOffset = "";
                             ReadXML.blockInfoXML.MultiGraphicInformationDrawing2DOffset = "";
-                            
-                            convert2DTO3D = false;
-                            Convert3DTo2D.convert3DTO2D = false;
-
                         }
                     }
 
@@ -299,6 +295,8 @@ namespace prideRa
                 _lstBlockData.Clear();
                 _lstBlockname.Clear();
                 newobjectIds.Clear();
+                convert2DTO3D = false;
+                Convert3DTo2D.convert3DTO2D = false;
                 progBar.Stop();
 
             }

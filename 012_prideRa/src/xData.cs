@@ -20,22 +20,22 @@ namespace prideRa
         public const string appName = "xData";
 
         /// <summary>
-        /// Catalog placement: [1] enterprise code, [2] part number, [3] 2D symbol, [4] 3D symbol,
-        /// [5] catalog code, [6] description, [7] options, [8] origin "(x,y,z)", [9] rotation in
-        /// degrees.
+        /// Catalog placement of a converted symbol, from the part and place that 2DTO3D's insert
+        /// has just set: [1] enterprise code, [2] part number, [3] 2D symbol, [4] 3D symbol,
+        /// [5] catalog code, [6] description, [7] options, [8] origin "(x,y,z)", [9] rotation.
         /// </summary>
         public static void SetXDataCPC(DBObject obj)
         {
             write(obj,
-                CatalogPaletteControl.EnterpriseCode,
-                CatalogPaletteControl.PartNumber,
-                CatalogPaletteControl.Symbol2D,
-                CatalogPaletteControl.Symbol3D,
-                CatalogPaletteControl.CatalogCode,
+                Convert2DTo3D._enterpriseCode,
+                Convert2DTo3D._partNumber,
+                Convert2DTo3D._symbol2D,
+                Convert2DTo3D._symbol3D,
+                Convert2DTo3D._catalogCode,
                 CatalogPaletteControl.PartDescription,
-                CatalogPaletteControl.Options,
-                CatalogPaletteControl.point3D.ToString(),
-                CatalogPaletteControl.insertingDegrees.ToString());
+                Convert2DTo3D._options,
+                Convert2DTo3D.positionBlock.ToString(),
+                Convert2DTo3D.rotationBlock.ToString());
         }
 
         /// <summary>

@@ -1,0 +1,82 @@
+using System;
+using System.IO;
+using System.Linq;
+using System.Windows.Forms;
+using EnterpriseManagerControl.v8;
+using Xunit;
+using static CSharpTests.Part012_prideRaTests;
+
+namespace CSharpTests
+{
+    /// <summary>
+    /// 012_prideRa's conversions (2DTO3D, 3DTO2D, psUpgradeDwg, psDowngradeDwg, ps2dTo3d), DXD, NumInc's borders
+    /// and the settings, run in the AutoCAD stand-in's host over a catalog of three parts (TEK / TST / NSAMF1FP,
+    /// CHR200, WKS6030, options BLK and LCK) whose symbol blocks are copies of the sample ones. The first
+    /// line of each ZXF file only fills ZXFLOAD's first place (see the placement tests); the tests look at the others.
+    /// </summary>
+    public class Part012_prideRaConversionTests : IDisposable
+    {
+        readonly string home = Path.Combine(Path.GetTempPath(), "prc-" + Guid.NewGuid().ToString("N"));
+        readonly string oldConfig = Environment.GetEnvironmentVariable("XDG_CONFIG_HOME");
+        readonly string oldBlocks = Environment.GetEnvironmentVariable("CONFIGURA_BLOCK_FOLDER");
+
+        public Part012_prideRaConversionTests()
+        {
+            Directory.CreateDirectory(home);
+            Environment.SetEnvironmentVariable("XDG_CONFIG_HOME", home);
+            Environment.SetEnvironmentVariable("CONFIGURA_BLOCK_FOLDER", home);
+            string parts = "";
+            foreach (string part in new[] { "NSAMF1FP", "CHR200", "WKS6030" })
+            {
+                File.Copy(Path.Combine(data, "NSAMF1FP-2D.dxf"), Path.Combine(home, part + "-2D.dxf"));
+                File.Copy(Path.Combine(data, "NSAMF1FP-3D.dxf"), Path.Combine(home, part + "-3D.dxf"));
+                parts += "<Part><Name>" + part + "</Name><Description>" + part + "</Description><ListPrice>100</ListPrice><Drawing2D>" + part + "-2D</Drawing2D><Drawing3D>" + part +
+                    "-3D</Drawing3D><Option><Code>BLK</Code><Prompt>Finish</Prompt><Description>Black</Description><Price>1</Price></Option>" +
+                    "<Option><Code>LCK</Code><Prompt>Lock</Prompt><Description>Lock</Description><Price>1</Price></Option></Part>";
+            }
+            Directory.CreateDirectory(CatalogReaderControl.CatalogsFolder);
+            File.WriteAllText(Catalog, "<Manufacturer><Id>12</Id><Code>TEK</Code><Name>Tek</Name><Catalog><Code>TST</Code><Name>Test</Name><Version>1</Version>" + parts + "</Catalog></Manufacturer>");
+            Directory.CreateDirectory(psCommon.Methods.roamingFolder);
+            LoadPlugin();
+        }
+
+        public void Dispose()
+        {
+            prideRa.outPN.lstBlockReferences.Clear();
+            Environment.SetEnvironmentVariable("XDG_CONFIG_HOME", oldConfig);
+            Environment.SetEnvironmentVariable("CONFIGURA_BLOCK_FOLDER", oldBlocks);
+            Directory.Delete(home, true);
+            prideRa.CatalogPaletteControl.catalogReaderControl1?.GetServerInformation();
+        }
+
+        static string Catalog => Path.Combine(CatalogReaderControl.CatalogsFolder, "TEK.xml");
+
+        /// <summary>ZXFLOAD of the given lines (after one that fills its first place) in the current placement.</summary>
+        string[] ZxfLoad(params string[] lines)
+        {
+            string plan = Path.Combine(home, Guid.NewGuid().ToString("N") + ".zxf");
+            File.WriteAllLines(plan, new[] { "TEK,NSAMF1FP,TST,100,0,0,0" }.Concat(lines));
+            return new[] { "ZXFLOAD", "dlg:txtFileName=" + plan, "dlg:click btnOK" };
+        }
+
+        /// <summary>Two chairs (200,0 tag A1 \BLK; 300,0 tag A2 \LCK) and a work surface (400,0 tag A3 \BLK\LCK).</summary>
+        string[] Placed => ZxfLoad(@"TEK,CHR200,TST,200,0,0,0,A1,,,,,\BLK", @"TEK,CHR200,TST,300,0,0,0,A2,,,,,\LCK", @"TEK,WKS6030,TST,400,0,0,0,A3,,,,,\BLK\LCK");
+
+        static string At(string[] inserts, string at) => Assert.Single(inserts, l => l.Contains("at=(" + at + ")"));
+
+        [Fact]
+        public void TwoDTo3DKeepsEachSymbolsPlaceAndAttributes()
+        {
+            // "Make a copy?" No, "Continue?" Yes
+            string output = WithMessageBoxAnswers(new[] { "No", "Yes" }, AcadTools.Script(Placed, new[] { "2DTO3D", "200,0", "300,0", "400,0", "", "dlg:wait", "dlg:wait" }));
+
+            string chair = At(Inserts(output, "CHR200-3D-3"), "300,0,0");
+            Assert.Contains("PARTNUMB=\"CHR200\" PSEC=\"TEK\" PSMC=\"TST\" PSQT=\"1\" PSON=\"\\LCK\" PSDESC=\"\" PST1=\"A2\"", chair);
+            Assert.Contains("(1000 CHR200)(1000 CHR200-2D)(1000 CHR200-3D)(1000 TST)(1000 )(1000 )(1000 (300,0,0))", chair);
+            Assert.Contains("PST1=\"A3\"", At(Inserts(output, "WKS6030-3D-3"), "400,0,0"));
+            // no palette insertion started meanwhile
+            Assert.Empty(Inserts(output, "WKS6030-2D"));
+            Assert.DoesNotContain("InsBlk", output);
+        }
+    }
+}
