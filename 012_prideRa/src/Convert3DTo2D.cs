@@ -87,8 +87,8 @@ namespace prideRa
             PromptSelectionOptions pOpts = new PromptSelectionOptions();
             pOpts.MessageForAdding = "Select the itmes to convert to 2D ";
             PromptSelectionResult selRes = ed.GetSelection(pOpts);
-            // Both flags are raised before the selection result is checked. They are only lowered
-            // again at the end of the in-place branch.
+            // Both flags are raised before the selection result is checked. They are lowered again
+            // at the end of the copy and the in-place branch.
             convert3DTO2D = true;
             Convert2DTo3D.convert2DTO3D = true;
             if (selRes.Status != PromptStatus.OK)
@@ -128,6 +128,8 @@ namespace prideRa
                     CopyMove(objectIds, displacement);
                     ConvertTo2D();
                     newobjectIds.Clear();
+                    convert3DTO2D = false;
+                    Convert2DTo3D.convert2DTO3D = false;
                 }
                 catch (System.Exception ex)
                 {
@@ -164,13 +166,14 @@ namespace prideRa
                             System.Windows.Forms.Application.DoEvents();
 
                             Entity acEnt = tr.GetObject(objectId, OpenMode.ForWrite) as Entity;
-                            // This is a hard cast, so anything selected that is not a block
-                            // reference throws here. These lines sit outside the inner try, so
-                            // that exception leaves the loop.
+                            // Anything selected without "xData" (other blocks and entities) is
+                            // left as it is.
+                            if (acEnt.GetXDataForApplication("xData") == null) continue;
                             BlockReference blkRef = (BlockReference)tr.GetObject(objectId, OpenMode.ForRead);
                             // xData under "xData" is read by position: [1] enterprise code, [2]
                             // part number, [5] catalogue code, [8] symbol origin, [9] rotation.
                             TypedValue[] values1 = blkRef.GetXDataForApplication("xData").AsArray();
+                            psAcCommon.psSymbol ps = psAcCommon.getPsSymbolMethods.getPsSymbol_Lite(objectId, db, tr);
 
                             PartNumber = values1[2].Value.ToString();
                             EnterpriceCode = values1[1].Value.ToString();
@@ -233,9 +236,7 @@ namespace prideRa
                                     // its source stays in the drawing.
                                     if (!mfcInfo.ErrorInformation.Message.Contains("is not active or not available"))
                                     {
-                                        // This erases every selected object, not only the current
-                                        // one.
-                                        RemoveBlock(objectIds);
+                                        RemoveBlock(new[] { objectId });
                                         // blockData is rebuilt from the XML file before it is
                                         // cached and passed to insertOutPnGuts as the attribute
                                         // values.
@@ -255,6 +256,7 @@ namespace prideRa
                                             if (!string.IsNullOrEmpty(mfcInfoTemp))
                                             {
                                                 insertPn.brPnId = insertOutPnGuts("2D", mfcInfoTemp, mfcInfo.Code, CatalogPaletteControl.blockData, CatalogPaletteControl.point3D, CatalogPaletteControl.insertingDegrees);
+                                                if (!insertPn.brPnId.IsNull) attDefs.setAttributeValues(tr, (BlockReference)tr.GetObject(insertPn.brPnId, OpenMode.ForRead), ps);
                                             }
                                         }
                                     }
@@ -372,12 +374,14 @@ namespace prideRa
                     System.Threading.Thread.Sleep(1);
                     pm_1.MeterProgress();
                     System.Windows.Forms.Application.DoEvents();
-                    // Non-block copies stay in the drawing as plain displaced entities.
-                    if (tr.GetObject(objectId, OpenMode.ForRead) is BlockReference)
+                    // Copies that are no block with "xData" stay in the drawing as plain displaced
+                    // entities.
+                    if (tr.GetObject(objectId, OpenMode.ForRead) is BlockReference && tr.GetObject(objectId, OpenMode.ForRead).GetXDataForApplication("xData") != null)
                     {
                         BlockReference blkRef = (BlockReference)tr.GetObject(objectId, OpenMode.ForRead);
                         Point3d blockPos = blkRef.Position;
                         TypedValue[] values1 = blkRef.GetXDataForApplication("xData").AsArray();
+                        psAcCommon.psSymbol ps = psAcCommon.getPsSymbolMethods.getPsSymbol_Lite(objectId, db, tr);
                         PartNumber = values1[2].Value.ToString();
                         EnterpriceCode = values1[1].Value.ToString();
                         ManufactureCode = values1[5].Value.ToString();
@@ -440,6 +444,7 @@ namespace prideRa
                                     if (!string.IsNullOrEmpty(mfcInfoTemp))
                                     {
                                         insertPn.brPnId = insertOutPnGuts("2D", mfcInfoTemp, mfcInfo.Code, CatalogPaletteControl.blockData, CatalogPaletteControl.point3D, CatalogPaletteControl.insertingDegrees);
+                                        if (!insertPn.brPnId.IsNull) attDefs.setAttributeValues(tr, (BlockReference)tr.GetObject(insertPn.brPnId, OpenMode.ForRead), ps);
                                     }
                                 }
                             }

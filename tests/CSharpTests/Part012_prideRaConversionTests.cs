@@ -78,5 +78,24 @@ namespace CSharpTests
             Assert.Empty(Inserts(output, "WKS6030-2D"));
             Assert.DoesNotContain("InsBlk", output);
         }
+
+        [Fact]
+        public void ThreeDTo2DConvertsEverySymbolWithItsOwnTagsAndOptions()
+        {
+            string[] to3D = { "2DTO3D", "200,0", "300,0", "", "dlg:wait", "dlg:wait" };
+            // in place: the selection also holds the work surface, a 2D symbol without xData
+            string output = WithMessageBoxAnswers(new[] { "No", "Yes", "No", "Yes" }, AcadTools.Script(Placed, to3D, new[] { "3DTO2D", "ALL", "", "dlg:wait", "dlg:wait" }));
+            Assert.DoesNotContain("error", output);
+            Assert.Empty(Inserts(output, "CHR200-3D-3"));
+            Assert.Contains("PST1=\"A1\"", At(Inserts(output, "CHR200-2D"), "200,0,0"));
+            Assert.Contains("PSON=\"\\LCK\" PSDESC=\"\" PST1=\"A2\"", At(Inserts(output, "CHR200-2D"), "300,0,0"));
+            Assert.Single(Inserts(output, "WKS6030-2D"));
+
+            // as a displaced copy
+            output = WithMessageBoxAnswers(new[] { "No", "Yes", "Yes" }, AcadTools.Script(Placed, to3D, new[] { "3DTO2D", "ALL", "", "dlg:wait", "0,0", "0,100" }));
+            Assert.DoesNotContain("error", output);
+            Assert.Contains("PSON=\"\\BLK\" PSDESC=\"\" PST1=\"A1\"", At(Inserts(output, "CHR200-2D"), "200,100,0"));
+            Assert.Contains("PSON=\"\\LCK\" PSDESC=\"\" PST1=\"A2\"", At(Inserts(output, "CHR200-2D"), "300,100,0"));
+        }
     }
 }
