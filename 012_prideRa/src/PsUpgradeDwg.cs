@@ -151,7 +151,8 @@ namespace prideRa
                                                 manufacture.PartInformation.Name = currentSSymbol.partNumber;
                                                 manufacture.PartInformation.Description = "";
                                               
-                                                prideRa.CatalogPaletteControl.catalogReaderControl1.SearchForParts(manufacture, false);
+                                                if (!prideRa.CatalogPaletteControl.catalogReaderControl1.SearchForParts(manufacture, false))
+                                                    continue;
 
                                                 // The cross-reference data is reread from the XML
                                                 // file after each search, so blockData reflects the

@@ -87,6 +87,11 @@ namespace prideRa
         public static int counter = 0;
 
         /// <summary>
+        /// The symbol that insertPnForPsUpgrade replaces: only the definition it is on is renamed.
+        /// </summary>
+        static ObjectId upgradeId = ObjectId.Null;
+
+        /// <summary>
         /// Names the registered application that owns the rotation XData. It must exist in the
         /// RegAppTable before XData under this name can be assigned.
         /// </summary>
@@ -106,6 +111,7 @@ namespace prideRa
             // The ObjectId is reset first so a call that fails validation never returns a
             // reference left over from a previous call.
             brPnId = ObjectId.Null;
+            upgradeId = id;
             
             psPlacementOptionsValue = psPlacementOptionGet();
 
@@ -1080,8 +1086,9 @@ namespace prideRa
                             // The old definition becomes "Test" plus counter, and existing
                             // references keep pointing to it. The counter advances only when a
                             // rename actually happens. If the next "Test" name is already taken,
-                            // the rename is skipped.
-                            if (acBlkTbl.Has(blockName))
+                            // the rename is skipped. A definition made earlier in this run, which
+                            // the symbol being upgraded is not on, keeps its name.
+                            if (acBlkTbl.Has(blockName) && ((BlockReference)acTrans.GetObject(upgradeId, OpenMode.ForRead)).BlockTableRecord == acBlkTbl[blockName])
                             {
                                 if (!acBlkTbl.Has("Test" + counter.ToString()))
                                 {

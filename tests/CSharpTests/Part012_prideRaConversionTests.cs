@@ -97,5 +97,33 @@ namespace CSharpTests
             Assert.Contains("PSON=\"\\BLK\" PSDESC=\"\" PST1=\"A1\"", At(Inserts(output, "CHR200-2D"), "200,100,0"));
             Assert.Contains("PSON=\"\\LCK\" PSDESC=\"\" PST1=\"A2\"", At(Inserts(output, "CHR200-2D"), "300,100,0"));
         }
+
+        [Fact]
+        public void PsUpgradeDwgReplacesEachSymbolOnceAndLeavesPartsTheCatalogNoLongerHolds()
+        {
+            // the work surfaces (200,0 400,0 500,0) are upgraded; the chair between them has left the catalog
+            var doc = Autodesk.AutoCAD.ApplicationServices.Core.Application.DocumentManager.MdiActiveDocument;
+            Autodesk.AutoCAD.ApplicationServices.CommandEventHandler dropChair = (s, e) =>
+            {
+                if (e.GlobalCommandName != "ZXFLOAD") return;
+                string catalog = File.ReadAllText(Catalog);
+                int start = catalog.IndexOf("<Part><Name>CHR200");
+                File.WriteAllText(Catalog, catalog.Remove(start, catalog.IndexOf("</Part>", start) + 7 - start));
+                prideRa.CatalogPaletteControl.catalogReaderControl1.GetServerInformation();
+            };
+            doc.CommandEnded += dropChair;
+            string output;
+            try
+            {
+                output = Run(AcadTools.Script(ZxfLoad("TEK,WKS6030,TST,200,0,0,0,A1", "TEK,CHR200,TST,300,0,0,0,A2", "TEK,WKS6030,TST,400,0,0,0,A3", "TEK,WKS6030,TST,500,0,0,0,A4"),
+                    new[] { "psUpgradeDwg", "ALL", "" }));
+            }
+            finally { doc.CommandEnded -= dropChair; }
+
+            Assert.Contains("PARTNUMB=\"CHR200\"", Assert.Single(Inserts(output, "CHR200-2D")));
+            string[] surfaces = Inserts(output, "WKS6030-2D");
+            foreach (string at in new[] { "200,0,0", "400,0,0", "500,0,0" })
+                Assert.Contains("PARTNUMB=\"WKS6030\"", At(surfaces, at));
+        }
     }
 }
