@@ -174,6 +174,19 @@ namespace EnterpriseManagerControl.v8
         }
 
         /// <summary>
+        /// The part as GetPartInformation fills it in from the installed catalogs, with no export
+        /// written and no event raised; null when no catalog holds it.
+        /// </summary>
+        public static ManufactureInformation LookUpPart(ManufactureInformation information)
+        {
+            using (CatalogReaderControl reader = new CatalogReaderControl())
+            {
+                CatalogPart part = reader.Find(information);
+                return part == null ? null : Fill(information, part);
+            }
+        }
+
+        /// <summary>
         /// Prices the part with the options given by their codes: each option's prompt,
         /// description and price come from the catalog, the list price is the part's plus its
         /// options'.

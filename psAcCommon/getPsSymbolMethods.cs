@@ -3,6 +3,7 @@ using System.Linq;
 using Autodesk.AutoCAD.ApplicationServices;
 using Autodesk.AutoCAD.DatabaseServices;
 using Autodesk.AutoCAD.EditorInput;
+using EnterpriseManagerControl.v8;
 
 namespace psAcCommon
 {
@@ -91,6 +92,11 @@ namespace psAcCommon
                 else if (is_(Methods.attDefsIText6, tag)) ps.iText6 = value;
             }
             ps.enterpriseCodeSet = !string.IsNullOrEmpty(ps.enterpriseCode);
+            // the 2D symbol is the catalog's 2D drawing of the part, the block a 2D placement uses
+            ManufactureInformation part = string.IsNullOrEmpty(ps.partNumber) ? null : CatalogReaderControl.LookUpPart(new ManufactureInformation
+                { Code = ps.enterpriseCode ?? "", CatalogInfo = new CatalogInfo { Code = ps.catalogCode ?? "" }, PartInformation = new PartInformation { Name = ps.partNumber } });
+            if (part != null && !string.IsNullOrEmpty(part.PartInformation.Drawing2D))
+                ps.symbol2d = part.PartInformation.Drawing2D;
             return ps;
         }
 

@@ -125,5 +125,18 @@ namespace CSharpTests
             foreach (string at in new[] { "200,0,0", "400,0,0", "500,0,0" })
                 Assert.Contains("PARTNUMB=\"WKS6030\"", At(surfaces, at));
         }
+
+        [Fact]
+        public void PsDowngradeDwgPuts3DAndCombinedSymbolsOnTheir2DSymbols()
+        {
+            string output = Run(AcadTools.Script(new[] { "psPreferences", "3D" }, ZxfLoad("TEK,WKS6030,TST,200,0,0,0,A1"),
+                new[] { "psPreferences", "2D3D" }, ZxfLoad("TEK,CHR200,TST,300,0,0,0,A2", "TEK,WKS6030,TST,400,0,0,0,A3"), new[] { "psDowngradeDwg", "psPreferences", "2D" }));
+
+            Assert.Empty(Inserts(output, "WKS6030-3D-3"));
+            Assert.Empty(Inserts(output, "TEK_TST_CHR200-2D_CHR200-3D"));
+            Assert.Contains("layer=PS-2D", At(Inserts(output, "WKS6030-2D"), "200,0,0"));
+            Assert.Contains("PST1=\"A3\"", At(Inserts(output, "WKS6030-2D"), "400,0,0"));
+            Assert.Contains("PARTNUMB=\"CHR200\" PSEC=\"TEK\" PSMC=\"TST\"", At(Inserts(output, "CHR200-2D"), "300,0,0"));
+        }
     }
 }
