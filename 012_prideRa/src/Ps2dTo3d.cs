@@ -163,19 +163,14 @@ namespace prideRa
 
                 if (doneSolids.Count() > 0)
                 {
-                    // Each solid is united with every other solid. BoolUnite takes in s2's
-                    // geometry, and reopening a solid that has already been consumed can throw.
-                    for (int i = 0; i < doneSolids.Length; i++)
+                    // The other solids are united into the first one. BoolUnite takes in s2's
+                    // geometry and leaves s2 empty, so s2 is erased.
+                    Solid3d s1 = trans.GetObject(doneSolids[0], OpenMode.ForWrite) as Solid3d;
+                    for (int j = 1; j < doneSolids.Length; j++)
                     {
-                        Solid3d s1 = trans.GetObject(doneSolids[i], OpenMode.ForWrite) as Solid3d;
-                        for (int j = 0; j < doneSolids.Length; j++)
-                        {
-                            if (i != j)
-                            {
-                                Solid3d s2 = trans.GetObject(doneSolids[j], OpenMode.ForWrite) as Solid3d;
-                                s1.BooleanOperation(BooleanOperationType.BoolUnite, s2);
-                            }
-                        }
+                        Solid3d s2 = trans.GetObject(doneSolids[j], OpenMode.ForWrite) as Solid3d;
+                        s1.BooleanOperation(BooleanOperationType.BoolUnite, s2);
+                        s2.Erase();
                     }
                 }
 

@@ -138,5 +138,17 @@ namespace CSharpTests
             Assert.Contains("PST1=\"A3\"", At(Inserts(output, "WKS6030-2D"), "400,0,0"));
             Assert.Contains("PARTNUMB=\"CHR200\" PSEC=\"TEK\" PSMC=\"TST\"", At(Inserts(output, "CHR200-2D"), "300,0,0"));
         }
+
+        [Fact]
+        public void Ps2dTo3dMakesOneSolidOfAWallOfTwoPieces()
+        {
+            psCommon.Methods.isValidAccessCode = true;
+            prideRa.MyPlugin.isAuthorized = true;
+            string output = AcadHost.Host.Run(new[] { plugin, typeof(dordeLin.Commands).Assembly }, new[] { "psDrawWall", "dlg:cmbbxWidth=6", "dlg:cmbbxHeight=96",
+                "dlg:rdBtnJustifyRight=1", "dlg:rdBtnEndCapNone=1", "dlg:chkbxBreak=0", "dlg:click btnApply", "0,0", "240,0", "240,120", "", "ps2dTo3d" });
+
+            Assert.DoesNotContain("error", output);
+            Assert.Contains("extents=(0,0,0)-(240,120,96)", Assert.Single(output.Split('\n'), l => l.StartsWith("  3DSOLID")));
+        }
     }
 }
