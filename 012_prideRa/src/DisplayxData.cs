@@ -51,9 +51,9 @@ namespace prideRa
                 if (psr.Status != PromptStatus.OK)
                     return;
                 ObjectId[] ids = psr.Value.GetObjectIds();
-                // The selection is kept because the save step writes back to these same ids in
-                // this order.
-                IdArrayXData = ids;
+                // The blocks that get a row below are kept, in the rows' order, because the save
+                // step writes back to them.
+                IdArrayXData = ids.Where(id => ((BlockReference)tr.GetObject(id, OpenMode.ForRead)).GetXDataForApplication("xData") != null).ToArray();
 
                 // This connection stays open after loading. The adapter and GetArrayFromDB reuse
                 // it, and only Save closes it.
@@ -229,9 +229,8 @@ namespace prideRa
                 List<string> messages = new List<string>();
                 foreach (ObjectId id in IdArrayXData)
                 {
-                    // Rows are paired with the selected ids purely by position: the n-th row read
-                    // goes onto the n-th selected block. Blocks skipped at load time because they
-                    // had no "xData" still take a row in this order.
+                    // Rows are paired with the kept ids by position: the n-th row read goes onto
+                    // the n-th block that got a row at load time.
                     sqlite_datareader.Read();
                     // The block is opened for write because its XData is replaced. All blocks are
                     // written within the one AutoCAD transaction committed below.

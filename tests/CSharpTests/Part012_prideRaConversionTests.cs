@@ -150,5 +150,32 @@ namespace CSharpTests
             Assert.DoesNotContain("error", output);
             Assert.Contains("extents=(0,0,0)-(240,120,96)", Assert.Single(output.Split('\n'), l => l.StartsWith("  3DSOLID")));
         }
+
+        [Fact]
+        public void DxdSavesEachRowOnTheBlockItCameFrom()
+        {
+            // the chairs carry xData, the work surface between them none; the second row (the chair at 300,0) is edited
+            string old = Environment.CurrentDirectory;
+            Environment.CurrentDirectory = home;
+            string output;
+            try
+            {
+                output = AcadTools.WithLeftForm(f => f is prideRa.DisplayXData, f =>
+                {
+                    var grid = Part012_prideRaDataLayoutTests.Field<DataGridView>(f, "dataGridView1");
+                    grid.Rows[1].Cells["pARTNUMDataGridViewTextBoxColumn"].Value = "CHR201";
+                    ((System.Data.DataRowView)grid.Rows[1].DataBoundItem).EndEdit();
+                    Part012_prideRaDataLayoutTests.Field<Button>(f, "btnSave").PerformClick();
+                }, () => Run(AcadTools.Script(ZxfLoad("TEK,CHR200,TST,200,0,0,0", "TEK,WKS6030,TST,250,0,0,0", "TEK,CHR200,TST,300,0,0,0"),
+                    new[] { "SXD", "200,0", "SXD", "300,0", "DXD", "ALL", "", "dlg:wait" })));
+            }
+            finally { Environment.CurrentDirectory = old; }
+
+            Assert.DoesNotContain("error", output);
+            string[] chairs = Inserts(output, "CHR200-2D");
+            Assert.Contains("(1000 CHR200-2D)(1000 CHR200)", At(chairs, "200,0,0"));
+            Assert.Contains("(1000 CHR200-2D)(1000 CHR201)", At(chairs, "300,0,0"));
+            Assert.DoesNotContain("xdata=", Assert.Single(Inserts(output, "WKS6030-2D")));
+        }
     }
 }
