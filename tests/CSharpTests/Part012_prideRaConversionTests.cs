@@ -177,5 +177,20 @@ namespace CSharpTests
             Assert.Contains("(1000 CHR200-2D)(1000 CHR201)", At(chairs, "300,0,0"));
             Assert.DoesNotContain("xdata=", Assert.Single(Inserts(output, "WKS6030-2D")));
         }
+
+        [Fact]
+        public void NumIncDrawsRectangleSlotAndPolygonBordersAroundTheLabels()
+        {
+            string output = Run("NumInc", "dlg:cmbBorder=Rectangle", "dlg:nudTextHeight=2", "dlg:click btnOK", "10,10", "",
+                "NumInc", "dlg:cmbBorder=Slot", "dlg:nudTextHeight=2", "dlg:click btnOK", "50,10", "",
+                "NumInc", "dlg:cmbBorder=Polygon", "dlg:nudPolygonSides=5", "dlg:nudTextHeight=2", "dlg:click btnOK", "100,10", "");
+
+            string[] entities = AcadTools.Entities(output);
+            // four sides and two of the slot, five of the pentagon, each a real line; the slot's ends are arcs beside the label
+            string[] lines = entities.Where(l => l.StartsWith("LINE")).ToArray();
+            Assert.Equal(11, lines.Length);
+            Assert.All(lines, l => Assert.Matches(@"from=\(([-\d.]+,[-\d.]+),0\) to=\((?!\1,0\))", l));
+            Assert.Equal(2, entities.Count(l => l.StartsWith("ARC") && l.Contains("center=(") && !l.Contains("center=(0,0,0)") && !l.Contains(" r=0 ")));
+        }
     }
 }
