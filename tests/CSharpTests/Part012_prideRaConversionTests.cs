@@ -192,5 +192,20 @@ namespace CSharpTests
             Assert.All(lines, l => Assert.Matches(@"from=\(([-\d.]+,[-\d.]+),0\) to=\((?!\1,0\))", l));
             Assert.Equal(2, entities.Count(l => l.StartsWith("ARC") && l.Contains("center=(") && !l.Contains("center=(0,0,0)") && !l.Contains(" r=0 ")));
         }
+
+        [Fact]
+        public void SettingsKeepTheirValuesOnceTheCatalogPaletteIsMade()
+        {
+            // a first start: the palette made (its settings upgraded and saved) in a host whose user has no saved settings yet
+            string profile = Path.Combine(home, "profile");
+            RunInHostProcess(env => { env["HOME"] = profile; env["XDG_DATA_HOME"] = Path.Combine(profile, "data"); }, "CatInit");
+
+            // what the next start reads
+            var saved = System.Xml.Linq.XDocument.Load(Directory.GetFiles(profile, "user.config", SearchOption.AllDirectories).Single())
+                .Descendants("prideRa.Properties.Settings").Single().Elements("setting").ToDictionary(e => (string)e.Attribute("name"), e => (string)e.Element("value"));
+            Assert.Equal("Select project symbols to replace: ", saved["pSelectToReplace"]);
+            Assert.Equal("Description", saved["sDescription"]);
+            Assert.Equal("True", saved["isUpgraded"]);
+        }
     }
 }

@@ -396,8 +396,7 @@ namespace CSharpTests
         [Fact]
         public void TypicalIsMadeFromTheSelection()
         {
-            // Mono's ApplicationSettingsBase.Upgrade (run once the catalog palette is made) blanks every setting: the
-            // defaults back, as a first start on Windows has them
+            // the settings at their defaults, as a first start has them
             var settings = plugin.GetType("prideRa.Properties.Settings");
             ((System.Configuration.ApplicationSettingsBase)settings.GetProperty("Default").GetValue(null)).Reset();
             // a label beside the desks: the stand-in's crossing window finds no block references

@@ -10,6 +10,18 @@ namespace prideRa.Properties
             get { return defaultInstance; }
         }
 
+        /// <summary>
+        /// Saves every setting with its value: Mono's provider writes a setting that keeps its
+        /// default, or that has not been read yet, as an empty one (so after the palette's first
+        /// Upgrade and Save all of them read back empty); each is given its own value first.
+        /// </summary>
+        public override void Save()
+        {
+            foreach (global::System.Configuration.SettingsPropertyValue value in PropertyValues)
+                value.PropertyValue = value.PropertyValue;
+            base.Save();
+        }
+
         [global::System.Configuration.UserScopedSettingAttribute()]
         [global::System.Configuration.DefaultSettingValueAttribute("True")]
         public bool isFirstUse
