@@ -7,7 +7,14 @@ Imports SelreBex.v8
 Friend Module PanelBuilderDialogs
     Public Sub Answer(ByVal job As Action, ParamArray steps() As Func(Of Form, Action))
         Dim done As Integer = 0
-        Using t As New Timer With {.Interval = 150}
+        Using t As New Timer With {.Interval = 150}, watchdog As New Timer With {.Interval = 60000}
+            ' A dialog no step answers would hold the test: after a minute every form is hidden, which ends its modal loop.
+            AddHandler watchdog.Tick, Sub()
+                                          watchdog.Stop()
+                                          For Each o As Form In Application.OpenForms.Cast(Of Form)().Reverse().ToList()
+                                              o.Hide()
+                                          Next
+                                      End Sub
             AddHandler t.Tick, Sub()
                                    If done >= steps.Length Then t.Stop() : Return
                                    ' not from inside a form's own DoEvents (the builder's Shown draws the type's picture with one), only from a message loop
@@ -19,6 +26,7 @@ Friend Module PanelBuilderDialogs
                                    Next
                                End Sub
             t.Start()
+            watchdog.Start()
             job()
         End Using
         Assert.Equal(steps.Length, done)
@@ -41,6 +49,20 @@ Friend Module PanelBuilderDialogs
             If Press(c, text) Then Return True
         Next
         Return False
+    End Function
+
+    ''' <summary>
+    ''' Types name into the file name box of WinForms' file dialog shown as f (Mono's) and presses its Open/Save button.
+    ''' </summary>
+    Public Sub ChooseFile(ByVal f As Form, ByVal name As String)
+        Dim flags As Reflection.BindingFlags = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance
+        Dim dialog As Object = f.GetType().GetField("owner", flags).GetValue(f)
+        CType(GetType(FileDialog).GetField("fileNameComboBox", flags).GetValue(dialog), ComboBox).Text = name
+        CType(GetType(FileDialog).GetField("openSaveButton", flags).GetValue(dialog), Button).PerformClick()
+    End Sub
+
+    Public Function IsFileDialog(ByVal f As Form) As Boolean
+        Return f.GetType().GetField("owner", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance) IsNot Nothing
     End Function
 End Module
 

@@ -22,15 +22,6 @@ Public Class Part003_WELVOVOTests
             Next
             SelreBex.v8.cComm.INI_Write("WELVOVO", "Current Selected Type", "", ini)
             Dim builder As New cPBTLE
-            ' A dialog no step answers would hold the test: after a minute every form is closed.
-            Dim watchdog As New Timer With {.Interval = 60000}
-            AddHandler watchdog.Tick, Sub()
-                                          watchdog.Stop()
-                                          For Each o As Form In Application.OpenForms.Cast(Of Form)().Reverse().ToList()
-                                              o.Dispose()
-                                          Next
-                                      End Sub
-            watchdog.Start()
             ' the save lets the timer tick (DoEvents while it draws the type's picture): the builder is closed once it is done
             Dim typeSaved As Boolean = False
             Answer(Sub() builder.LaunchPanelBuilder(False, "8"),
@@ -44,7 +35,6 @@ Public Class Part003_WELVOVOTests
                                                                      If reopen IsNot Nothing Then reopen(f)
                                                                      f.Close()
                                                                  End Sub))
-            watchdog.Dispose()
             Assert.True(builder.PanelClosed)
         Finally
             File.WriteAllText(ini, saved)
@@ -53,15 +43,22 @@ Public Class Part003_WELVOVOTests
     End Function
 
     Private Shared Sub DropTileAndSave(ByVal f As Form)
-        Dim tile As Control = Member(f, "Ex_Acoustic6")
-        Raise(tile, "OnMouseDown", New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0))
-        Dim dragged As Control = CurrentTile()
-        Dim outside As Control = CType(Member(f, "Outsidepanel"), Control())(0)
-        dragged.Location = New Point(outside.Left + CInt(Member(f, "panelLeft")) + 2, outside.Top + CInt(Member(f, "panelTop")) + 2)
-        Raise(tile, "OnMouseMove", New MouseEventArgs(MouseButtons.Left, 0, 5, 5, 0))
-        Raise(tile, "OnMouseUp", New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0))
+        Drop(f, "Ex_Acoustic6", "Outsidepanel", 0)
         Field(f, "cboTypes").Text = "T1"
         CType(Member(f, "mnuSave"), ToolStripItem).PerformClick()
+    End Sub
+
+    ''' <summary>
+    ''' Drags the palette tile named tile onto the first panel of face (Outsidepanel or Insidepanel), dy pixels below its top.
+    ''' </summary>
+    Private Shared Sub Drop(ByVal f As Form, ByVal tile As String, ByVal face As String, ByVal dy As Integer)
+        Dim source As Control = Member(f, tile)
+        Raise(source, "OnMouseDown", New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0))
+        Dim dragged As Control = CurrentTile()
+        Dim panel As Control = CType(Member(f, face), Control())(0)
+        dragged.Location = New Point(panel.Left + CInt(Member(f, "panelLeft")) + 2, panel.Top + CInt(Member(f, "panelTop")) + 2 + dy)
+        Raise(source, "OnMouseMove", New MouseEventArgs(MouseButtons.Left, 0, 5, 5, 0))
+        Raise(source, "OnMouseUp", New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0))
     End Sub
 
     Private Shared Function CurrentTile() As Control
@@ -123,4 +120,6 @@ Public Class Part003_WELVOVOTests
         Assert.Equal({"PPN", "T1_ELE", "N"}, pending.ToArray())
         pending.Clear()
     End Sub
+
+
 End Class
