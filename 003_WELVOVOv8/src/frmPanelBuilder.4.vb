@@ -44,7 +44,7 @@ Partial Public Class frmPanelBuilder
 
 
     Private Sub frmPanelBuilder_Load(sender As Object, e As EventArgs) Handles MyBase.Load
-        Me.Size = New System.Drawing.Size(900, 590)
+        Me.Size = New System.Drawing.Size(Math.Max(900, MinimumSize.Width), Math.Max(590, MinimumSize.Height))
         EnsureElevationActions()
 
         Dim X As Short

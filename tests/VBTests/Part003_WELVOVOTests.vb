@@ -121,5 +121,13 @@ Public Class Part003_WELVOVOTests
         pending.Clear()
     End Sub
 
-
+    <Fact>
+    Public Sub Builder_OpensAtLeastAtItsMinimumSize()
+        Dim size, minimum As Size
+        BuildAndSave(Sub(f)
+                         size = f.Size
+                         minimum = f.MinimumSize
+                     End Sub)
+        Assert.True(size.Width >= minimum.Width AndAlso size.Height >= minimum.Height, size.ToString() & " < " & minimum.ToString())
+    End Sub
 End Class
