@@ -349,8 +349,8 @@ Partial Public Class frmPanelBuilder
                 If .ShowDialog = DialogResult.OK Then
 
                     ' InStrRev is 1-based and Substring is 0-based, so this skips the last
-                    ' backslash. For example "C:\P\ABC.pty" gives 5 and then "ABC.pty".
-                    iFNP = InStrRev(.FileName, "\")
+                    ' separator ("/" in Mono's dialog). For example "C:\P\ABC.pty" gives 5 and then "ABC.pty".
+                    iFNP = InStrRev(.FileName.Replace("/", "\"), "\")
                     strFNP = .FileName.Substring(iFNP) 'This gives us the file name that was typed in the file dialog.
                     cboTypes.Text = strFNP
                     ' Drops the last four characters, which are ".pty" when the default extension

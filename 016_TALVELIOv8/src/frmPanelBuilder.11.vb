@@ -29,10 +29,10 @@ Partial Public Class frmPanelBuilder
 
                 If .ShowDialog() = System.Windows.Forms.DialogResult.OK Then
                     ' InStrRev is 1-based and Substring is 0-based, so Substring(start) begins
-                    ' just after the last "\". For example, "C:\p\A.pty" gives 4, then "A.pty",
+                    ' just after the last "\" (or "/"). For example, "C:\p\A.pty" gives 4, then "A.pty",
                     ' then "A" once the last four characters are cut. The cut happens whatever the
                     ' extension is.
-                    start = InStrRev(.FileName, "\")
+                    start = InStrRev(.FileName.Replace("/", "\"), "\")
                     cboTypes.Text = .FileName.Substring(start)
                     cboTypes.Text = cboTypes.Text.Substring(0, cboTypes.Text.Length - 4)
 

@@ -481,8 +481,8 @@ Partial Public Class frmPanelBuilder
                             wStream = wOpen.OpenFile
                             If Not wStream Is Nothing Then
                                 If Load_PTY(.FileName) Then
-                                    i = InStrRev(.FileName, "\")
-                                    ' InStrRev gives the 1-based position of the last "\", which
+                                    i = InStrRev(.FileName.Replace("/", "\"), "\")
+                                    ' InStrRev gives the 1-based position of the last "\" (or "/"), which
                                     ' as a 0-based start index is the first character after it.
                                     ' The length subtracts 4 so the ".pty" extension is dropped.
                                     ' Example: "C:\p\AB.pty" has length 11 and its last "\" at 5,

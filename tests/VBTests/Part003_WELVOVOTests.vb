@@ -130,4 +130,12 @@ Public Class Part003_WELVOVOTests
                      End Sub)
         Assert.True(size.Width >= minimum.Width AndAlso size.Height >= minimum.Height, size.ToString() & " < " & minimum.ToString())
     End Sub
+
+    <Fact>
+    Public Sub SaveAs_NamesTheTypeAfterTheFileChosen()
+        Dim project As String = BuildAndSave(Sub(f) Answer(Sub() CType(Member(f, "mnuSaveAs"), ToolStripItem).PerformClick(),
+                                                           Function(d) Upon(IsFileDialog(d), Sub() ChooseFile(d, "T2.pty"))))
+        Assert.True(File.Exists(Path.Combine(project, "T2.pty")))
+        Assert.True(File.Exists(Path.Combine(project, "24T2.sif")))
+    End Sub
 End Class

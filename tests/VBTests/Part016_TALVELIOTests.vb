@@ -100,4 +100,16 @@ Public Class Part016_TALVELIOTests
                       Assert.Equal("TL=0", lines.Last())
                   End Sub)
     End Sub
+
+    <Fact>
+    Public Sub SaveAs_NamesTheTypeAfterTheFileChosen()
+        InProject(Sub(prj)
+                      Launch(Sub(f)
+                                 Answer(Sub() CType(f.GetType().GetField("_mnuSaveAs", Flags).GetValue(f), ToolStripItem).PerformClick(),
+                                        Function(d) Upon(IsFileDialog(d), Sub() ChooseFile(d, "T2.pty")))
+                                 f.Close()
+                             End Sub)
+                      Assert.True(File.Exists(Path.Combine(prj, "T2.pty")))
+                  End Sub)
+    End Sub
 End Class
