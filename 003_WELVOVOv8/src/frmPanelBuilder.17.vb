@@ -443,7 +443,10 @@ Partial Public Class frmPanelBuilder
         PicturePanelType()
         ' ImageFormat.Jpeg.ToString gives "Jpeg", so the file is saved as filePath & ".Jpeg".
         FullPathNameBMP = filePath & "." & bmpFormat.ToString
-        bmpPanelType.Save(FullPathNameBMP, bmpFormat)
+        ' Written through a .NET stream, so that a \ path is mapped under Mono as well.
+        Using jpegFile As New System.IO.FileStream(FullPathNameBMP, System.IO.FileMode.Create)
+            bmpPanelType.Save(jpegFile, bmpFormat)
+        End Using
     End Sub
 
 

@@ -138,4 +138,10 @@ Public Class Part003_WELVOVOTests
         Assert.True(File.Exists(Path.Combine(project, "T2.pty")))
         Assert.True(File.Exists(Path.Combine(project, "24T2.sif")))
     End Sub
+
+    <Fact>
+    Public Sub Save_WritesThePanelPictureIntoTheSifFolder()
+        Dim project As String = BuildAndSave(Nothing)
+        Assert.True(File.Exists(Path.Combine(project, "T1.Jpeg")))
+    End Sub
 End Class
