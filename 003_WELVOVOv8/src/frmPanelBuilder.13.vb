@@ -434,6 +434,8 @@ Partial Public Class frmPanelBuilder
                 Else
                     cboTypes.Text = strPanelTypeName
                 End If
+            Else
+                Return False
             End If
 
         End If

@@ -144,4 +144,14 @@ Public Class Part003_WELVOVOTests
         Dim project As String = BuildAndSave(Nothing)
         Assert.True(File.Exists(Path.Combine(project, "T1.Jpeg")))
     End Sub
+
+    <Fact>
+    Public Sub Save_RefusesATypeNameWithASpace()
+        Dim project As String = BuildAndSave(Sub(f)
+                                                 Field(f, "cboTypes").Text = "BAD NAME"
+                                                 Answer(Sub() CType(Member(f, "mnuSave"), ToolStripItem).PerformClick(),
+                                                        Function(d) Upon(d IsNot f, Sub() Press(d, "OK")))
+                                             End Sub)
+        Assert.Empty(Directory.GetFiles(project, "*BAD NAME*"))
+    End Sub
 End Class
