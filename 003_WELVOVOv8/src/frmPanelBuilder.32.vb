@@ -562,6 +562,7 @@ Partial Public Class frmPanelBuilder
     ''' </summary>
     Private Sub munRemoveSpecials_Click(sender As Object, e As EventArgs) Handles munRemoveSpecials.Click
         ClearTileSpecials(IntcurrentTile)
+        cTile(IntcurrentTile).PartNumber = FindPartNumber_Tile(IntcurrentTile, ConvertTileHeight_TH_STR(cTile(IntcurrentTile).TileHeight), cTile(IntcurrentTile).Specials.sWidth)
         AssignTilePartnumber(IntcurrentTile)
         cTile(IntcurrentTile).Refresh()
     End Sub

@@ -569,6 +569,7 @@ Partial Public Class frmPanelBuilder
         ' The tile is cleared and repainted, then its part number is reassigned from the cleared
         ' data.
         ClearTileSpecials(IntcurrentTile)
+        cTile(IntcurrentTile).PartNumber = FindPartNumber_Tile(IntcurrentTile, ConvertTileHeight_TH_STR(cTile(IntcurrentTile).TileHeight), "xx")
         cTile(IntcurrentTile).Refresh()
         AssignTilePartnumber(IntcurrentTile)
     End Sub

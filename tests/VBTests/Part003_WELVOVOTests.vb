@@ -154,4 +154,22 @@ Public Class Part003_WELVOVOTests
                                              End Sub)
         Assert.Empty(Directory.GetFiles(project, "*BAD NAME*"))
     End Sub
+
+    <Fact>
+    Public Sub RemoveSpecial_GivesTheTileItsStandardPartNumberAgain()
+        Dim project As String = BuildAndSave(Sub(f)
+                                                 Dim tiles As Object() = CType(Modul("mDeclare").GetField("cTile").GetValue(Nothing), Object())
+                                                 Modul("mTileInfo").GetField("IntcurrentTile").SetValue(Nothing, CShort(Array.FindIndex(tiles, Function(t) t.Placed)))
+                                                 Answer(Sub() CType(Member(f, "mnuMakeSpecials"), ToolStripItem).PerformClick(),
+                                                        Function(d) Upon(TypeOf d Is JalmeVo.v8.frmSpecials, Sub()
+                                                                                                                 Field(d, "txtWidth").Text = "30"
+                                                                                                                 Field(d, "txtcustomerRequest").Text = "SP1"
+                                                                                                                 Press(d, "OK")
+                                                                                                             End Sub))
+                                                 CType(Member(f, "munRemoveSpecials"), ToolStripItem).PerformClick()
+                                                 Field(f, "cboTypes").Text = "T2"
+                                                 CType(Member(f, "mnuSave"), ToolStripItem).PerformClick()
+                                             End Sub)
+        Assert.Contains("PN=KESS2424", File.ReadAllLines(Path.Combine(project, "24T2.sif")))
+    End Sub
 End Class

@@ -105,11 +105,39 @@ Public Class Part016_TALVELIOTests
     Public Sub SaveAs_NamesTheTypeAfterTheFileChosen()
         InProject(Sub(prj)
                       Launch(Sub(f)
-                                 Answer(Sub() CType(f.GetType().GetField("_mnuSaveAs", Flags).GetValue(f), ToolStripItem).PerformClick(),
+                                 Answer(Sub() Click(f, "mnuSaveAs"),
                                         Function(d) Upon(IsFileDialog(d), Sub() ChooseFile(d, "T2.pty")))
                                  f.Close()
                              End Sub)
                       Assert.True(File.Exists(Path.Combine(prj, "T2.pty")))
+                  End Sub)
+    End Sub
+
+    Private Shared Sub Click(f As Form, item As String)
+        CType(f.GetType().GetField("_" & item, Flags).GetValue(f), ToolStripItem).PerformClick()
+    End Sub
+
+    Private Shared Sub SaveAsT2(f As Form)
+        Field(f, "cboTypes").Text = "T2"
+        Raise(Field(f, "cboTypes"), "KeyUp", New KeyEventArgs(Keys.Enter))
+        f.Close()
+    End Sub
+
+    <Fact>
+    Public Sub RemoveSpecial_GivesTheTileItsStandardPartNumberAgain()
+        InProject(Sub(prj)
+                      Launch(Sub(f)
+                                 GetType(TALVELIO.v8.cPBTDI).Assembly.GetType("TALVELIO.v8.mTileInfo").GetField("IntcurrentTile").SetValue(Nothing, CShort(Array.FindIndex(CType(Declared("cTile"), TALVELIO.v8.TDIPAD()), Function(t) t.Placed)))
+                                 Answer(Sub() Click(f, "mnuMakeSpecials"),
+                                        Function(d) Upon(TypeOf d Is JalmeVo.v8.frmSpecials, Sub()
+                                                                                                 Field(d, "txtWidth").Text = "30"
+                                                                                                 Field(d, "txtcustomerRequest").Text = "SP1"
+                                                                                                 Press(d, "OK")
+                                                                                             End Sub))
+                                 Click(f, "munRemoveSpecials")
+                                 SaveAsT2(f)
+                             End Sub)
+                      Assert.Contains("PN=UNEUTR2248", File.ReadAllLines(Path.Combine(prj, "SIFFILES", "48T2.sif")))
                   End Sub)
     End Sub
 End Class
