@@ -538,7 +538,7 @@ Partial Public Class frmPanelBuilder
             If cTile(lCount).Placed And cTile(lCount).PanelLocation = TLEPAD.PanelLocations.PanelInside Then
                 ' Only inside tiles whose type is not in this list are copied. Each copy takes a
                 ' free slot among the 15 tiles, indexes 0 to 14.
-                If Not cTile(lCount).Type = TLEPAD.TileTypes.Glazed And Not cTile(lCount).Type = TLEPAD.TileTypes.Glazed_Corridor_Back And Not cTile(lCount).Type = TLEPAD.TileTypes.Double_Architectural_Glazed_Back And Not cTile(lCount).Type = TLEPAD.TileTypes.Double_Architectural_Glazed_Corridor_Back And Not cTile(lCount).Type = TLEPAD.TileTypes.Double_Glaze_Corridor_Back And Not cTile(lCount).Type = TLEPAD.TileTypes.Double_Glazed_Back And Not cTile(lCount).Type = TLEPAD.TileTypes.Architectural_Glazed_Back And Not cTile(lCount).Type = TLEPAD.TileTypes.Architectural_Glazed_Corridor_Back Then
+                If Not cTile(lCount).Type = TLEPAD.TileTypes.Glazed_Back And Not cTile(lCount).Type = TLEPAD.TileTypes.Glazed_Corridor_Back And Not cTile(lCount).Type = TLEPAD.TileTypes.Double_Architectural_Glazed_Back And Not cTile(lCount).Type = TLEPAD.TileTypes.Double_Architectural_Glazed_Corridor_Back And Not cTile(lCount).Type = TLEPAD.TileTypes.Double_Glaze_Corridor_Back And Not cTile(lCount).Type = TLEPAD.TileTypes.Double_Glazed_Back And Not cTile(lCount).Type = TLEPAD.TileTypes.Architectural_Glazed_Back And Not cTile(lCount).Type = TLEPAD.TileTypes.Architectural_Glazed_Corridor_Back Then
                     Dim cNewTile As Short = FindAvailableTileIndex()
                     ' A return of 100 is treated as meaning no free tile slot is left.
                     If cNewTile <> 100 Then
@@ -574,6 +574,7 @@ Partial Public Class frmPanelBuilder
                             .InterationalPowerConfiguration = cTile(lCount).InterationalPowerConfiguration
                             .TileFrameStyle = cTile(lCount).TileFrameStyle
                             .FinishStyle = cTile(lCount).FinishStyle
+                            .PowerLocation = cTile(lCount).PowerLocation
                             .TileON_Counter = cTile(lCount).TileON_Counter
                             .GTable_Counter = cTile(lCount).GTable_Counter
                             .TileON_Level = cTile(lCount).TileON_Level

@@ -8,9 +8,8 @@ Friend Module PanelBuilderDialogs
     Public Sub Answer(ByVal job As Action, ParamArray steps() As Func(Of Form, Action))
         Dim done As Integer = 0
         Using t As New Timer With {.Interval = 150}, watchdog As New Timer With {.Interval = 60000}
-            ' A dialog no step answers would hold the test: after a minute every form is hidden, which ends its modal loop.
+            ' A dialog no step answers would hold the test: each minute every form is hidden, which ends its modal loop.
             AddHandler watchdog.Tick, Sub()
-                                          watchdog.Stop()
                                           For Each o As Form In Application.OpenForms.Cast(Of Form)().Reverse().ToList()
                                               o.Hide()
                                           Next

@@ -172,4 +172,21 @@ Public Class Part003_WELVOVOTests
                                              End Sub)
         Assert.Contains("PN=KESS2424", File.ReadAllLines(Path.Combine(project, "24T2.sif")))
     End Sub
+
+    <Fact>
+    Public Sub MatchOutsideToInside_CopiesTheInsideTilesButNotTheGlazedBack()
+        Dim outside As New List(Of String)
+        BuildAndSave(Sub(f)
+                         For Each spot As String() In {({"Ex_Acoustic_Power24", "Insidepanel"}), ({"Ex_Glazed24", "Outsidepanel"})}
+                             CType(Member(f, "mnuCClearAllElements"), ToolStripItem).PerformClick()
+                             Answer(Sub() Drop(f, spot(0), spot(1), 0), Function(d) Upon(TypeOf d Is frmTileOptions, Sub() Press(d, "OK")))
+                             CType(Member(f, "mnuMatchOutToIn"), ToolStripItem).PerformClick()
+                             outside.Add(String.Join(", ", CType(Modul("mDeclare").GetField("cTile").GetValue(Nothing), TLEPAD()).
+                                 Where(Function(t) t.Placed AndAlso t.PanelLocation = TLEPAD.PanelLocations.PanelOutside).Select(Function(t) t.Type.ToString() & " " & t.PowerLocation.ToString())))
+                         Next
+                         Field(f, "cboTypes").Text = "T2"
+                         CType(Member(f, "mnuSave"), ToolStripItem).PerformClick()
+                     End Sub)
+        Assert.Equal({"Acoustic_PowerComm T", "Glazed N"}, outside)
+    End Sub
 End Class
