@@ -307,6 +307,7 @@ Partial Public Class frmPanelBuilder
 
             Next X
             ' ItemCount holds the last index used, not the number of rows. Three rows give 2.
+            ReDim Preserve PanelOptionPreview(m)
             PanelOptionPreview(m).ItemCount = Index
 
         Catch ex As Exception

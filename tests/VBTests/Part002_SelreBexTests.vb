@@ -60,6 +60,14 @@ Friend Module PanelBuilderDialogs
         CType(GetType(FileDialog).GetField("openSaveButton", flags).GetValue(dialog), Button).PerformClick()
     End Sub
 
+    ''' <summary>
+    ''' Checks every type in the print selection and presses OK.
+    ''' </summary>
+    Public Sub CheckAllAndOk(ByVal f As Form)
+        Press(f, "Check All")
+        Press(f, "OK")
+    End Sub
+
     Public Function IsFileDialog(ByVal f As Form) As Boolean
         Return f.GetType().GetField("owner", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance) IsNot Nothing
     End Function

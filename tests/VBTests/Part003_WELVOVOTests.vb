@@ -189,4 +189,18 @@ Public Class Part003_WELVOVOTests
                      End Sub)
         Assert.Equal({"Acoustic_PowerComm T", "Glazed N"}, outside)
     End Sub
+
+    <Fact>
+    Public Sub Print_PreparesEveryTypeChosen()
+        Dim prepared As Integer
+        BuildAndSave(Sub(f)
+                         Field(f, "cboTypes").Text = "T2"
+                         CType(Member(f, "mnuSave"), ToolStripItem).PerformClick()
+                         Answer(Sub() CType(Member(f, "mnuPrint"), ToolStripItem).PerformClick(),
+                                Function(d) Upon(d.Text = "Printing..." AndAlso CType(Field(d, "chklstPanelType"), CheckedListBox).CheckedItems.Count > 0, Sub() CheckAllAndOk(d)))
+                         prepared = CType(Modul("mPanelBuilder").GetField("PanelOptionPreview").GetValue(Nothing), Array).Length
+                         Application.OpenForms.OfType(Of PrintPreviewDialog)().Single().Close()
+                     End Sub)
+        Assert.Equal(2, prepared)
+    End Sub
 End Class

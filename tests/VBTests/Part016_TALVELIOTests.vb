@@ -120,7 +120,6 @@ Public Class Part016_TALVELIOTests
     Private Shared Sub SaveAsT2(f As Form)
         Field(f, "cboTypes").Text = "T2"
         Raise(Field(f, "cboTypes"), "KeyUp", New KeyEventArgs(Keys.Enter))
-        f.Close()
     End Sub
 
     <Fact>
@@ -136,6 +135,7 @@ Public Class Part016_TALVELIOTests
                                                                                              End Sub))
                                  Click(f, "munRemoveSpecials")
                                  SaveAsT2(f)
+                                 f.Close()
                              End Sub)
                       Assert.Contains("PN=UNEUTR2248", File.ReadAllLines(Path.Combine(prj, "SIFFILES", "48T2.sif")))
                   End Sub)

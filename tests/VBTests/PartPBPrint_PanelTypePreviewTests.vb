@@ -49,9 +49,4 @@ Public Class PartPBPrint_PanelTypePreviewTests
         Answer(Sub() chosen = preview.DoPrint(root, Nothing), Function(f) Upon(f.Text = "Printing...", Sub() Press(f, "Cancel")))
         Assert.Equal(-1, chosen)
     End Sub
-
-    Private Shared Sub CheckAllAndOk(f As Form)
-        Press(f, "Check All")
-        Press(f, "OK")
-    End Sub
 End Class
