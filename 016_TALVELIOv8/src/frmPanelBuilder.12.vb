@@ -202,6 +202,7 @@ Partial Public Class frmPanelBuilder
                             PrintLine(1, "Tile_" & b & "_tPowerOrin=" & .PowerCommHrOrientation)
                             PrintLine(1, "Tile_" & b & "_tPowerOrinFD=" & .PowerCommOrientationFD)
                             PrintLine(1, "Tile_" & b & "_tPowerVertOrin=" & .VertPowerCommOrientation)
+                            PrintLine(1, "Tile_" & b & "_tStretchSide=" & .StretchSide)
                             PrintLine(1, "Tile_" & b & "_tLevel=" & .Level)
                             PrintLine(1, "Tile_" & b & "_tLocationSTR=" & .PanelLocation)
                             PrintLine(1, "Tile_" & b & "_tType=" & .Type)

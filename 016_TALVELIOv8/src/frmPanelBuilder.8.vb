@@ -335,6 +335,7 @@ Partial Public Class frmPanelBuilder
                     ' The tile is snapped into place first, so PlaceGlazeOpenBack works on a tile
                     ' that is already positioned.
                     SnapTileIntoPlace(zNewTile, .PanelLocation)
+                    .PartNumber = FindPartNumber_Tile(zNewTile, ConvertTileHeight_TH_STR(.TileHeight), .Specials.sWidth)
 
                     ' Window tiles also get a matching glazed back tile placed for them.
                     If cTile(zNewTile).Type = TDIPAD.TileTypes.WindowDoubleD_UNEWDR Or cTile(zNewTile).Type = TDIPAD.TileTypes.WindowDoubleL_UNELWD Or cTile(zNewTile).Type = TDIPAD.TileTypes.WindowSingleD_UNEWSR Or cTile(zNewTile).Type = TDIPAD.TileTypes.WindowSingleL_UNELWS Then

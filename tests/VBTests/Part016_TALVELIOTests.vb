@@ -39,19 +39,25 @@ Public Class Part016_TALVELIOTests
     ''' the pointer steps onto the spot where its top left must land.
     ''' </summary>
     Private Shared Sub BuildAndSave(f As Form)
+        Raise(Field(f, "Ex_Flush_Wall0"), "MouseDown", New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0))
+        Drag(f, "Ex_TackD3", "OutsidePanel_0")
+        SaveAs(f, "T1")
+        f.Close()
+    End Sub
+
+    ''' <summary>
+    ''' Drags the palette tile named tile onto level 2 of the face panel (OutsidePanel_0 or InsidePanel_0).
+    ''' </summary>
+    Private Shared Sub Drag(f As Form, tile As String, panel As String)
         Dim press As New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0)
-        Raise(Field(f, "Ex_Flush_Wall0"), "MouseDown", press)
-        Dim left As Integer = f.PointToClient(Field(f, "OutsidePanel_0").PointToScreen(Point.Empty)).X + 2
-        Dim source As Control = Field(f, "Ex_TackD3")
+        Dim left As Integer = f.PointToClient(Field(f, panel).PointToScreen(Point.Empty)).X + 2
+        Dim source As Control = Field(f, tile)
         Raise(source, "MouseDown", press)
         For Each dx As Integer In {2, 1, 0}
             Cursor.Position = f.PointToScreen(New Point(left + dx - 2, CInt(Declared("Tile_Level2")) - 2))
             Raise(source, "MouseMove", press)
         Next
         Raise(source, "MouseUp", press)
-        Field(f, "cboTypes").Text = "T1"
-        Raise(Field(f, "cboTypes"), "KeyUp", New KeyEventArgs(Keys.Enter))
-        f.Close()
     End Sub
 
     Private Shared Sub InProject(test As Action(Of String))
@@ -117,27 +123,58 @@ Public Class Part016_TALVELIOTests
         CType(f.GetType().GetField("_" & item, Flags).GetValue(f), ToolStripItem).PerformClick()
     End Sub
 
-    Private Shared Sub SaveAsT2(f As Form)
-        Field(f, "cboTypes").Text = "T2"
+    Private Shared Sub SaveAs(f As Form, name As String)
+        Field(f, "cboTypes").Text = name
         Raise(Field(f, "cboTypes"), "KeyUp", New KeyEventArgs(Keys.Enter))
+    End Sub
+
+    ''' <summary>
+    ''' Makes the one placed tile a special 30" wide, customer request SP1.
+    ''' </summary>
+    Private Shared Sub MakeSpecial(f As Form)
+        GetType(TALVELIO.v8.cPBTDI).Assembly.GetType("TALVELIO.v8.mTileInfo").GetField("IntcurrentTile").SetValue(Nothing, CShort(Array.FindIndex(CType(Declared("cTile"), TALVELIO.v8.TDIPAD()), Function(t) t.Placed)))
+        Answer(Sub() Click(f, "mnuMakeSpecials"),
+               Function(d) Upon(TypeOf d Is JalmeVo.v8.frmSpecials, Sub()
+                                                                        Field(d, "txtWidth").Text = "30"
+                                                                        Field(d, "txtcustomerRequest").Text = "SP1"
+                                                                        Press(d, "OK")
+                                                                    End Sub))
     End Sub
 
     <Fact>
     Public Sub RemoveSpecial_GivesTheTileItsStandardPartNumberAgain()
         InProject(Sub(prj)
                       Launch(Sub(f)
-                                 GetType(TALVELIO.v8.cPBTDI).Assembly.GetType("TALVELIO.v8.mTileInfo").GetField("IntcurrentTile").SetValue(Nothing, CShort(Array.FindIndex(CType(Declared("cTile"), TALVELIO.v8.TDIPAD()), Function(t) t.Placed)))
-                                 Answer(Sub() Click(f, "mnuMakeSpecials"),
-                                        Function(d) Upon(TypeOf d Is JalmeVo.v8.frmSpecials, Sub()
-                                                                                                 Field(d, "txtWidth").Text = "30"
-                                                                                                 Field(d, "txtcustomerRequest").Text = "SP1"
-                                                                                                 Press(d, "OK")
-                                                                                             End Sub))
+                                 MakeSpecial(f)
                                  Click(f, "munRemoveSpecials")
-                                 SaveAsT2(f)
+                                 SaveAs(f, "T2")
                                  f.Close()
                              End Sub)
                       Assert.Contains("PN=UNEUTR2248", File.ReadAllLines(Path.Combine(prj, "SIFFILES", "48T2.sif")))
+                  End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub ReopenedType_KeepsTheStretchSideAndTheSpecialPartNumber()
+        InProject(Sub(prj)
+                      Launch(Sub(f)
+                                 MakeSpecial(f)
+                                 Answer(Sub() Drag(f, "Ex_StretchSolid22", "InsidePanel_0"),
+                                        Function(d) Upon(TypeOf d Is TALVELIO.v8.frmStrechedSolidFascia, Sub()
+                                                                                                            CType(Field(d, "optRight"), RadioButton).Checked = True
+                                                                                                            Press(d, "OK")
+                                                                                                        End Sub))
+                                 SaveAs(f, "T2")
+                                 f.Close()
+                             End Sub)
+                      ' the next start opens T2 again, which is saved as T3
+                      Launch(Sub(f)
+                                 SaveAs(f, "T3")
+                                 f.Close()
+                             End Sub)
+                      Dim sif As String() = File.ReadAllLines(Path.Combine(prj, "SIFFILES", "30T3.sif"))
+                      Assert.Contains("PN=UNEUTR2230", sif)
+                      Assert.Contains("PN=UNYSD2230R", sif)
                   End Sub)
     End Sub
 End Class
