@@ -252,7 +252,7 @@ Public Class frmImporting
                 End If
             Next
         End With
-        If mDeclare.ImportPanelTypeIndex > 0 Then 'If at lease one item is checked then import them
+        If chklstPanelType.CheckedItems.Count > 0 Then 'If at lease one item is checked then import them
             Me.Visible = False
             Me.Close()
         Else 'If no item was checked

@@ -6,10 +6,11 @@ Imports SelreBex.v8
 ''' </summary>
 Friend Module PanelBuilderDialogs
     Public Sub Answer(ByVal job As Action, ParamArray steps() As Func(Of Form, Action))
-        Dim done As Integer = 0
+        Dim done As Integer = 0, stuck As Boolean = False
         Using t As New Timer With {.Interval = 150}, watchdog As New Timer With {.Interval = 60000}
-            ' A dialog no step answers would hold the test: each minute every form is hidden, which ends its modal loop.
+            ' A dialog no step answers would hold the test: each minute every form is hidden, which ends its modal loop, and the test fails.
             AddHandler watchdog.Tick, Sub()
+                                          stuck = True
                                           For Each o As Form In Application.OpenForms.Cast(Of Form)().Reverse().ToList()
                                               o.Hide()
                                           Next
@@ -28,6 +29,7 @@ Friend Module PanelBuilderDialogs
             watchdog.Start()
             job()
         End Using
+        Assert.False(stuck, "a dialog was left unanswered")
         Assert.Equal(steps.Length, done)
     End Sub
 
@@ -51,11 +53,17 @@ Friend Module PanelBuilderDialogs
     End Function
 
     ''' <summary>
-    ''' Types name into the file name box of WinForms' file dialog shown as f (Mono's) and presses its Open/Save button.
+    ''' Types name into the file name box of WinForms' file dialog shown as f (Mono's) and presses its Open/Save button;
+    ''' a folder dialog takes name as the chosen folder.
     ''' </summary>
     Public Sub ChooseFile(ByVal f As Form, ByVal name As String)
         Dim flags As Reflection.BindingFlags = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance
         Dim dialog As Object = f.GetType().GetField("owner", flags).GetValue(f)
+        If TypeOf dialog Is FolderBrowserDialog Then
+            CType(dialog, FolderBrowserDialog).SelectedPath = name
+            f.DialogResult = DialogResult.OK
+            Return
+        End If
         CType(GetType(FileDialog).GetField("fileNameComboBox", flags).GetValue(dialog), ComboBox).Text = name
         CType(GetType(FileDialog).GetField("openSaveButton", flags).GetValue(dialog), Button).PerformClick()
     End Sub

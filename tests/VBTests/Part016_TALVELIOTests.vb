@@ -177,4 +177,25 @@ Public Class Part016_TALVELIOTests
                       Assert.Contains("PN=UNYSD2230R", sif)
                   End Sub)
     End Sub
+
+    <Fact>
+    Public Sub ImportProject_TakesTheOnlyTypeChecked()
+        InProject(Sub(prj)
+                      Dim other As String = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString())
+                      Directory.CreateDirectory(other)
+                      File.WriteAllText(Path.Combine(other, "T9.pty"), File.ReadAllText(Path.Combine(prj, "T1.pty")).Replace("Panel Type=T1", "Panel Type=T9"))
+                      Launch(Sub(f)
+                                 Answer(Sub() Click(f, "mnuImport_Project"),
+                                        Function(d) Upon(IsFileDialog(d), Sub() ChooseFile(d, other)),
+                                        Function(d) Upon(TypeOf d Is TALVELIO.v8.frmImporting, Sub()
+                                                                                                  Dim list As CheckedListBox = CType(Field(d, "chklstPanelType"), CheckedListBox)
+                                                                                                  list.SetItemChecked(0, True)
+                                                                                                  list.SelectedIndex = 0
+                                                                                              End Sub),
+                                        Function(d) Upon(TypeOf d Is TALVELIO.v8.frmImporting AndAlso Field(d, "btnImport").Enabled, Sub() Press(d, "Import")))
+                                 f.Close()
+                             End Sub)
+                      Assert.True(File.Exists(Path.Combine(prj, "T9.pty")))
+                  End Sub)
+    End Sub
 End Class
