@@ -304,7 +304,6 @@ Friend Module mTileInfo
             .Visible = False
             ClearTileSpecials(Index)
             .BringToFront()
-            .Index = -1
             .StackOnLevel = 0
             .Enabled = True
             .Type = TDIPAD.TileTypes.None_PT

@@ -198,4 +198,22 @@ Public Class Part016_TALVELIOTests
                       Assert.True(File.Exists(Path.Combine(prj, "T9.pty")))
                   End Sub)
     End Sub
+
+    <Fact>
+    Public Sub DeletingATile_UnderThePointerKeepsTheBuilderRunning()
+        Dim failure As Exception = Nothing
+        InProject(Sub(prj) Launch(Sub(f)
+                                      Dim tile As TALVELIO.v8.TDIPAD = CType(Declared("cTile"), TALVELIO.v8.TDIPAD()).First(Function(t) t.Placed)
+                                      GetType(TALVELIO.v8.cPBTDI).Assembly.GetType("TALVELIO.v8.mTileInfo").GetField("IntcurrentTile").SetValue(Nothing, tile.Index)
+                                      Click(f, "mnuDeleteTile")
+                                      ' the pointer is still over the deleted tile, which gets the move queued for it
+                                      Try
+                                          Raise(tile, "MouseMove", New MouseEventArgs(MouseButtons.None, 0, 5, 5, 0))
+                                      Catch ex As Reflection.TargetInvocationException
+                                          failure = ex.InnerException
+                                      End Try
+                                      f.Close()
+                                  End Sub, Function(d) Upon(d.Text = "Save Changes", Sub() Press(d, "No"))))
+        Assert.Null(failure)
+    End Sub
 End Class
