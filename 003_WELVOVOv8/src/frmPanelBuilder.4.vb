@@ -324,6 +324,7 @@ Partial Public Class frmPanelBuilder
         ' Only a saved, unchanged type can be printed. Only a non-negative index passes the
         ' selection on.
         If newType = False And typeChanged = False Then
+            SelreBex.v8.cPrint.PanelTypeName = strPanelTypeName
             SelectedListIndex = cPrint.DoPrint(strTheProjectPath, My.Resources.WELVOVO)
             If SelectedListIndex >= 0 Then
                 SetPrintVariables(cPrint.TotalPanelTypeToPrint, cPrint.SelectedTypesToPrint)

@@ -360,6 +360,7 @@ Err_Handler:
 		' *** PRINTS A LIST OF PTY FILES THAT MAY HAVE OPTIONS ASSOCIATED WITH IT ***
 		If (newType = False) And (typeChanged = False) Then
 			' *** USES A SEPARATE REPORT FILE THAN PCB1 ***
+			SelreBex.v8.cPrint.PanelTypeName = strPanelTypeName
 			SelectedListIndex = cPrint.DoPrint(strTheProjectPath, My.Resources.TALVELIO)
 
             ' *** CHECK TO SEE IF THERE IS OPTIONS IF NO OPTIONS MARK AS LOADED. 

@@ -76,6 +76,26 @@ Friend Module PanelBuilderDialogs
         Press(f, "OK")
     End Sub
 
+    ''' <summary>
+    ''' The print selection once its Load has checked a type.
+    ''' </summary>
+    Public Function IsPrintSelection(ByVal f As Form) As Boolean
+        Return f.Text = "Printing..." AndAlso CType(Field(f, "chklstPanelType"), CheckedListBox).CheckedItems.Count > 0
+    End Function
+
+    Public Function CheckedTypesAndCancel(ByVal f As Form) As String()
+        CheckedTypesAndCancel = CType(Field(f, "chklstPanelType"), CheckedListBox).CheckedItems.Cast(Of String)().ToArray()
+        Press(f, "Cancel")
+    End Function
+
+    ''' <summary>
+    ''' Of T1.pty and T2.pty in folder, the one Dir does not list first: the print selection checks the first listed
+    ''' when it is not told the open type.
+    ''' </summary>
+    Public Function OtherThanFirstListed(ByVal folder As String) As String
+        Return If(Dir(Path.Combine(folder, "*.pty")) = "T1.pty", "T2.pty", "T1.pty")
+    End Function
+
     Public Function IsFileDialog(ByVal f As Form) As Boolean
         Return f.GetType().GetField("owner", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance) IsNot Nothing
     End Function

@@ -197,10 +197,26 @@ Public Class Part003_WELVOVOTests
                          Field(f, "cboTypes").Text = "T2"
                          CType(Member(f, "mnuSave"), ToolStripItem).PerformClick()
                          Answer(Sub() CType(Member(f, "mnuPrint"), ToolStripItem).PerformClick(),
-                                Function(d) Upon(d.Text = "Printing..." AndAlso CType(Field(d, "chklstPanelType"), CheckedListBox).CheckedItems.Count > 0, Sub() CheckAllAndOk(d)))
+                                Function(d) Upon(IsPrintSelection(d), Sub() CheckAllAndOk(d)))
                          prepared = CType(Modul("mPanelBuilder").GetField("PanelOptionPreview").GetValue(Nothing), Array).Length
                          Application.OpenForms.OfType(Of PrintPreviewDialog)().Single().Close()
                      End Sub)
         Assert.Equal(2, prepared)
+    End Sub
+
+    <Fact>
+    Public Sub PrintSelection_ChecksTheOpenType()
+        Dim checkedTypes As String() = Nothing, open As String = Nothing
+        BuildAndSave(Sub(f)
+                         Field(f, "cboTypes").Text = "T2"
+                         CType(Member(f, "mnuSave"), ToolStripItem).PerformClick()
+                         open = OtherThanFirstListed(CStr(Modul("mDeclare").GetField("strTheProjectPath").GetValue(Nothing)))
+                         If open = "T1.pty" Then
+                             CType(Field(f, "lstTypesList"), ListBox).SelectedItem = open
+                             Raise(Field(f, "lstTypesList"), "OnDoubleClick", EventArgs.Empty)
+                         End If
+                         Answer(Sub() CType(Member(f, "mnuPrint"), ToolStripItem).PerformClick(), Function(d) Upon(IsPrintSelection(d), Sub() checkedTypes = CheckedTypesAndCancel(d)))
+                     End Sub)
+        Assert.Equal({open}, checkedTypes)
     End Sub
 End Class

@@ -216,4 +216,20 @@ Public Class Part016_TALVELIOTests
                                   End Sub, Function(d) Upon(d.Text = "Save Changes", Sub() Press(d, "No"))))
         Assert.Null(failure)
     End Sub
+
+    <Fact>
+    Public Sub PrintSelection_ChecksTheOpenType()
+        Dim checkedTypes As String() = Nothing, open As String = Nothing
+        InProject(Sub(prj) Launch(Sub(f)
+                                      SaveAs(f, "T2")
+                                      open = OtherThanFirstListed(prj)
+                                      If open = "T1.pty" Then
+                                          CType(Field(f, "lstTypesList"), ListBox).SelectedItem = open
+                                          Raise(Field(f, "lstTypesList"), "DoubleClick", EventArgs.Empty)
+                                      End If
+                                      Answer(Sub() Click(f, "mnuPrint"), Function(d) Upon(IsPrintSelection(d), Sub() checkedTypes = CheckedTypesAndCancel(d)))
+                                      f.Close()
+                                  End Sub))
+        Assert.Equal({open}, checkedTypes)
+    End Sub
 End Class
