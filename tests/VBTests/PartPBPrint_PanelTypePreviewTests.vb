@@ -40,6 +40,8 @@ Public Class PartPBPrint_PanelTypePreviewTests
         Next
         Dim preview As New cPanelTypePreview
         Dim chosen As Integer
+        ' no open type is named (a builder's print names its own), so the selection checks the first file
+        SelreBex.v8.cPrint.PanelTypeName = ""
         ' the dialog's Load lets events run while it lists the files: answer once it has checked the first
         Answer(Sub() chosen = preview.DoPrint(root, Nothing),
                Function(f) Upon(f.Text = "Printing..." AndAlso CType(Field(f, "chklstPanelType"), CheckedListBox).CheckedItems.Count > 0, Sub() CheckAllAndOk(f)))
