@@ -375,7 +375,7 @@ namespace CSharpTests
 
         /// <summary>Clicks a palette's button or menu item with the answers queued for the host (as typed while its dialogs
         /// are up); returns the command line meanwhile.</summary>
-        static string Click(Control palette, string button, params string[] answers)
+        internal static string Click(Control palette, string button, params string[] answers)
         {
             Type session = typeof(Autodesk.AutoCAD.ApplicationServices.Document).Assembly.GetType("Autodesk.AutoCAD.ApplicationServices.Session");
             var input = (Queue<string>)session.GetField("Input", BindingFlags.Static | BindingFlags.NonPublic).GetValue(null);
@@ -393,23 +393,39 @@ namespace CSharpTests
             return sb.ToString();
         }
 
-        [Fact]
-        public void TypicalIsMadeFromTheSelection()
+        /// <summary>Mono's ApplicationSettingsBase.Upgrade (run once the catalog palette is made) blanks every setting of
+        /// prideRa's: the defaults back, as a first start on Windows has them.</summary>
+        internal static void DefaultSettings() =>
+            ((System.Configuration.ApplicationSettingsBase)plugin.GetType("prideRa.Properties.Settings").GetProperty("Default").GetValue(null)).Reset();
+
+        /// <summary>Picks the node of the typicals palette's tree with the left button.</summary>
+        internal static void Pick(TreeNode node)
         {
-            // the settings at their defaults, as a first start has them
-            var settings = plugin.GetType("prideRa.Properties.Settings");
-            ((System.Configuration.ApplicationSettingsBase)settings.GetProperty("Default").GetValue(null)).Reset();
-            // a label beside the desks: the stand-in's crossing window finds no block references
-            Run(AcadTools.Script(desks, new[] { "NumInc", "dlg:click btnOK", "150,40", "", "psMakeTypical", "Special" }));
-            var tree = (TreeView)prideRa.makeTypical.psPalette.Controls.Find("trVwTypicals", true)[0];
-            Assert.True(prideRa.makeTypical.psPaletteSet.Visible);
-            Assert.Equal(new[] { prideRa.makeTypical.diProjectSymbolsTypicals.Name, prideRa.makeTypical.diProjectSymbolsSpecials.Name }, tree.Nodes.Cast<TreeNode>().Select(n => n.Text).ToArray());
+            typeof(Control).GetMethod("OnMouseDown", BindingFlags.NonPublic | BindingFlags.Instance).Invoke(node.TreeView, new object[] { new MouseEventArgs(MouseButtons.Left, 1, node.Bounds.X + 2, node.Bounds.Y + 2, 0) });
+            typeof(TreeView).GetMethod("OnNodeMouseClick", BindingFlags.NonPublic | BindingFlags.Instance).Invoke(node.TreeView, new object[] { new TreeNodeMouseClickEventArgs(node, MouseButtons.Left, 1, 0, 0) });
+        }
+
+        /// <summary>The view over 10,10 .. 150,40, in which a typical's entities are looked for.</summary>
+        internal static void ViewAroundTheDesks()
+        {
             var ed = Autodesk.AutoCAD.ApplicationServices.Core.Application.DocumentManager.MdiActiveDocument.Editor;
             var view = ed.GetCurrentView();
             view.CenterPoint = new Autodesk.AutoCAD.Geometry.Point2d(60, 20);
             view.Width = 200;
             view.Height = 100;
             ed.SetCurrentView(view);
+        }
+
+        [Fact]
+        public void TypicalIsMadeFromTheSelection()
+        {
+            DefaultSettings();
+            // a label beside the desks: the stand-in's crossing window finds no block references
+            Run(AcadTools.Script(desks, new[] { "NumInc", "dlg:click btnOK", "150,40", "", "psMakeTypical", "Special" }));
+            var tree = (TreeView)prideRa.makeTypical.psPalette.Controls.Find("trVwTypicals", true)[0];
+            Assert.True(prideRa.makeTypical.psPaletteSet.Visible);
+            Assert.Equal(new[] { prideRa.makeTypical.diProjectSymbolsTypicals.Name, prideRa.makeTypical.diProjectSymbolsSpecials.Name }, tree.Nodes.Cast<TreeNode>().Select(n => n.Text).ToArray());
+            ViewAroundTheDesks();
             string output = Click(prideRa.makeTypical.psPalette, "btnMakeTypical", "dlg:txtbxNewTypicalName=Pod", "dlg:click btnSelect", "10,10", "100,10", "", "dlg:click btnInsertionPoint", "10,10", "dlg:click btnApply");
             Assert.Contains("Select entities for new typical: \n", output);
             string pod = Path.Combine(prideRa.makeTypical.diProjectSymbolsTypicals.FullName, "Pod.dwg");
@@ -432,9 +448,7 @@ namespace CSharpTests
             Assert.True(Directory.Exists(Path.Combine(prideRa.makeTypical.diProjectSymbolsTypicals.FullName, "Desks")));
 
             // a special goes into the specials folder, picked in the tree
-            var specials = tree.Nodes[1].Bounds;
-            typeof(Control).GetMethod("OnMouseDown", BindingFlags.NonPublic | BindingFlags.Instance).Invoke(tree, new object[] { new MouseEventArgs(MouseButtons.Left, 1, specials.X + 2, specials.Y + 2, 0) });
-            typeof(TreeView).GetMethod("OnNodeMouseClick", BindingFlags.NonPublic | BindingFlags.Instance).Invoke(tree, new object[] { new TreeNodeMouseClickEventArgs(tree.Nodes[1], MouseButtons.Left, 1, 0, 0) });
+            Pick(tree.Nodes[1]);
             output = Click(prideRa.makeTypical.psPalette, "btnMakeSpecials", "dlg:txtbxNewTypicalName=Corner", "dlg:click btnSelect", "100,10", "", "dlg:click btnInsertionPoint", "100,10", "dlg:click btnApply");
             Assert.Contains("[dialog Special \"Make Special\"]", output);
             Assert.True(File.Exists(Path.Combine(prideRa.makeTypical.diProjectSymbolsSpecials.FullName, "Corner.dwg")));

@@ -21,7 +21,7 @@ namespace CSharpTests
         internal static readonly Assembly plugin = typeof(prideRa.Commands).Assembly;
         internal static readonly string data = Path.Combine(Path.GetDirectoryName(typeof(Part012_prideRaTests).Assembly.Location), "Part012_prideRa");
         static bool loaded;
-        readonly string home = Path.Combine(Path.GetTempPath(), "pr-" + Guid.NewGuid().ToString("N"));
+        internal readonly string home = Path.Combine(Path.GetTempPath(), "pr-" + Guid.NewGuid().ToString("N"));
         readonly string oldConfig = Environment.GetEnvironmentVariable("XDG_CONFIG_HOME");
         readonly string oldBlocks = Environment.GetEnvironmentVariable("CONFIGURA_BLOCK_FOLDER");
 
@@ -77,6 +77,9 @@ namespace CSharpTests
 
         /// <summary>OUT's test part (TEK NSAMF1FP of catalog TST) placed at 10,10.</summary>
         internal static readonly string[] placed = { "OUT", "10,10", "0" };
+
+        /// <summary>PN's answers that place the part of catalog TEK TST at the point and angle.</summary>
+        internal static string[] PN(string part, string point, string angle) => new[] { "PN", "dlg:txtEnterprise=TEK", "dlg:txtCatalog=TST", "dlg:txtPartNumber=" + part, "dlg:click btnPlace", point, angle };
 
         internal static string[] Inserts(string output, string block) => output.Split('\n').Where(l => l.StartsWith("  INSERT") && l.Contains("block=" + block + " ")).ToArray();
 
@@ -294,7 +297,7 @@ namespace CSharpTests
         [Fact]
         public void PnPlacesThePartChosenInItsDialog()
         {
-            string output = Run("PN", "dlg:txtEnterprise=TEK", "dlg:txtCatalog=TST", "dlg:txtPartNumber=NSAMF1FP", "dlg:click btnPlace", "40,40", "0", "40,40", "0");
+            string output = Run(AcadTools.Script(PN("NSAMF1FP", "40,40", "0"), new[] { "40,40", "0" }));
             Assert.Contains("PARTNUMB=\"NSAMF1FP\" PSEC=\"TEK\" PSMC=\"TST\"", Assert.Single(Inserts(output, "NSAMF1FP-2D")));
         }
 
