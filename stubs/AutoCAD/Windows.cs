@@ -44,7 +44,10 @@ namespace Autodesk.AutoCAD.ApplicationServices
             Session.Write("[dialog " + form.GetType().Name + (string.IsNullOrEmpty(form.Text) ? "" : " \"" + form.Text + "\"") + "]\n");
             form.StartPosition = FormStartPosition.CenterScreen;
             Watch();
-            return form.ShowDialog();
+            // the windows enabled before are enabled after it (Mono leaves them disabled when the dialog hid itself and showed a message box)
+            var enabled = System.Windows.Forms.Application.OpenForms.Cast<Form>().Where(f => f.Enabled).ToList();
+            try { return form.ShowDialog(); }
+            finally { foreach (var f in enabled) if (!f.IsDisposed) f.Enabled = true; }
         }
         static void Drive(Form form)
         {
@@ -55,7 +58,9 @@ namespace Autodesk.AutoCAD.ApplicationServices
                 if (cd is FolderBrowserDialog fb) { fb.SelectedPath = path; form.DialogResult = DialogResult.OK; return; }
                 ((ComboBox)Field(cd, "fileNameComboBox")).Text = path; ((Button)Field(cd, "openSaveButton")).PerformClick(); return;
             }
-            if (Session.Input.Count == 0 || !Session.Input.Peek().StartsWith("dlg:")) { form.DialogResult = DialogResult.Cancel; form.Close(); return; }
+            // closed with Cancel and let go by its owner (Mono makes the active window the owner of a message box; left undisposed,
+            // it would lay that window out when finalized at exit, after its fonts are gone)
+            if (Session.Input.Count == 0 || !Session.Input.Peek().StartsWith("dlg:")) { form.DialogResult = DialogResult.Cancel; form.Close(); form.Owner = null; return; }
             var line = Session.Input.Dequeue().Substring(4).Trim();
             Session.Write("dlg:" + line + "\n");
             if (line.Equals("ok", StringComparison.OrdinalIgnoreCase)) { form.DialogResult = DialogResult.OK; return; }
