@@ -315,7 +315,7 @@ namespace prideRa
                 br.Position = point;
                 br.Rotation = Common.Angles.Degrees_Radians_Conversion(degrees);
 
-                // The reference is listed before it is added to the database; CombineBlocks later
+                // The reference is listed before it is added to the database; CombineBlocks
                 // explodes and erases every listed reference.
                 lstBlockReferences.Add(br);
 
@@ -486,13 +486,9 @@ namespace prideRa
                 acTrans.Commit();
             }
 
-            // Runs only after Commit, so the new reference is written to the database before
-            // CombineBlocks explodes it.
-            CombineBlocks();
             Methods.managePs2dPs3dLayers();
 
-            // Returns the id of the reference inserted in this call, but CombineBlocks has already
-            // erased it, so callers get the id of an erased object rather than ObjectId.Null.
+            // Returns the id of the reference inserted in this call.
             return br.Id;
         }
 

@@ -480,8 +480,10 @@ namespace CSharpTests
                 prideRa.CatalogPaletteControl.catalogReaderControl1.GetServerInformation();
                 string output = Run("testTGinsert", "30,40");
 
-                // the placed part is made into one block ("Test") at the picked point, as OUT does
-                Assert.Contains("block=Test at=(30,40,0)", Assert.Single(Inserts(output)));
+                // the test part is placed at the picked point with its tags
+                string insert = Assert.Single(Inserts(output));
+                Assert.Contains("block=NSAMF1FP-2D at=(30,40,0)", insert);
+                Assert.Contains("PST1=\"TG1\"", insert);
                 Assert.Contains("BLOCK NSAMF1FP-2D (13 entities)", output);
             }
             finally { Environment.SetEnvironmentVariable("CONFIGURA_BLOCK_FOLDER", oldBlocks); }

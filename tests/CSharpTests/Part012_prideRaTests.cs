@@ -53,8 +53,6 @@ namespace CSharpTests
 
         public void Dispose()
         {
-            // references left for combining belong to this test's drawings
-            prideRa.outPN.lstBlockReferences.Clear();
             Environment.SetEnvironmentVariable("XDG_CONFIG_HOME", oldConfig);
             Environment.SetEnvironmentVariable("CONFIGURA_BLOCK_FOLDER", oldBlocks);
             if (Directory.Exists(home))
@@ -70,8 +68,6 @@ namespace CSharpTests
         {
             psCommon.Methods.isValidAccessCode = true;
             prideRa.MyPlugin.isAuthorized = true;
-            // references a placement in an earlier drawing left for combining
-            prideRa.outPN.lstBlockReferences.Clear();
             return HostRun(new[] { "psPreferences", "2D", "CatInit" }.Concat(script).ToArray(), drawing);
         }
 
@@ -231,11 +227,10 @@ namespace CSharpTests
             string plan = Path.Combine(home, "plan.zxf");
             File.WriteAllLines(plan, new[] { "; planned parts", "TEK,NSAMF1FP,TST,200,0,0,0,Z1", "TEK,NSAMF1FP,TST,300,0,0,0,Z2" });
             string output = Run("ZXFLOAD", "dlg:txtFileName=" + plan, "dlg:click btnOK");
-            // the first part placed is combined into the block Test; the next stays a symbol
-            Assert.Contains("at=(200,0,0)", Assert.Single(Inserts(output, "Test")));
-            string insert = Assert.Single(Inserts(output, "NSAMF1FP-2D"));
-            Assert.Contains("at=(300,0,0)", insert);
-            Assert.Contains("PST1=\"Z2\"", insert);
+            string[] inserts = Inserts(output, "NSAMF1FP-2D");
+            Assert.Equal(2, inserts.Length);
+            Assert.Contains(inserts, l => l.Contains("at=(200,0,0)") && l.Contains("PST1=\"Z1\""));
+            Assert.Contains(inserts, l => l.Contains("at=(300,0,0)") && l.Contains("PST1=\"Z2\""));
         }
 
         [Fact]
