@@ -404,7 +404,9 @@ namespace prideRa
         [CommandMethod("OUT")]
         public void OUT()
         {
+            PartPlaceForm.runPN = true;
             outPN.outPnMethod("TEK", "NSAMF1FP", "TST", 0.0, 0.0, 0.0, -90.0, "", "", "", "", "", "");
+            PartPlaceForm.runPN = false;
         }
         #endregion for test Out PN
 

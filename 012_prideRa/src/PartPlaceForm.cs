@@ -14,6 +14,8 @@ namespace prideRa
     /// </summary>
     public class PartPlaceForm : Form
     {
+        /// <summary>Set while PN, or OUT (its test), places through outPN, so the palette starts no placement of its own.</summary>
+        public static bool runPN = false;
         /// <summary>The part information of the last catalog lookup raised while dropping or placing.</summary>
         public static ManufactureInformation mfgInformation;
 
@@ -49,7 +51,9 @@ namespace prideRa
             {
                 PromptDoubleResult pdr = ed.GetAngle(new PromptAngleOptions("\nRotation angle: ") { BasePoint = ppr.Value, UseBasePoint = true });
                 double angle = pdr.Status == PromptStatus.OK ? pdr.Value * 180.0 / Math.PI : 0.0;
+                runPN = true;
                 outPN.outPnMethod(txtEnterprise.Text, txtPartNumber.Text, txtCatalog.Text, ppr.Value.X, ppr.Value.Y, ppr.Value.Z, angle);
+                runPN = false;
             }
             DialogResult = DialogResult.OK;
         }

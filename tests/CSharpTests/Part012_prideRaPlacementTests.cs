@@ -25,5 +25,15 @@ namespace CSharpTests
             Assert.Contains("at=(10,10,0)", Assert.Single(Inserts(output, "NSAMF1FP-2D"), l => l.Contains("PARTNUMB=\"NSAMF1FP\" PSEC=\"TEK\" PSMC=\"TST\"")));
             Assert.DoesNotContain("Block already exit", output);
         }
+
+        [Fact]
+        public void PnAndOutPlaceOnePartEach()
+        {
+            // the points after each command would go to a second placement, were one started
+            string output = Run(AcadTools.Script(PN("SHELF", "50,50", "0"), new[] { "20,20", "0", "OUT", "30,30", "0" }));
+            Assert.DoesNotContain("Command: InsBlk", output);
+            Assert.Equal(new[] { "SHELF-2D at=(50,50,0) rot=0", "NSAMF1FP-2D at=(0,0,0) rot=270" },
+                AcadTools.Entities(output).Select(l => l.Split(new[] { "block=" }, StringSplitOptions.None)[1].Split(new[] { " scale" }, StringSplitOptions.None)[0]));
+        }
     }
 }

@@ -71,8 +71,8 @@ namespace CSharpTests
             return HostRun(new[] { "psPreferences", "2D", "CatInit" }.Concat(script).ToArray(), drawing);
         }
 
-        /// <summary>OUT's test part (TEK NSAMF1FP of catalog TST) placed at 10,10.</summary>
-        internal static readonly string[] placed = { "OUT", "10,10", "0" };
+        /// <summary>The test part (TEK NSAMF1FP of catalog TST) placed at 10,10 with PN.</summary>
+        internal static readonly string[] placed = PN("NSAMF1FP", "10,10", "0");
 
         /// <summary>PN's answers that place the part of catalog TEK TST at the point and angle.</summary>
         internal static string[] PN(string part, string point, string angle) => new[] { "PN", "dlg:txtEnterprise=TEK", "dlg:txtCatalog=TST", "dlg:txtPartNumber=" + part, "dlg:click btnPlace", point, angle };
@@ -132,15 +132,15 @@ namespace CSharpTests
         [Fact]
         public void OutPlacesTheCatalogPartWithItsAttributes()
         {
-            string output = Run(AcadTools.Script(placed));
+            string output = Run("OUT");
             string insert = Assert.Single(Inserts(output, "NSAMF1FP-2D"));
-            Assert.Contains("at=(10,10,0)", insert);
+            Assert.Contains("at=(0,0,0) rot=270", insert);
             Assert.Contains("PARTNUMB=\"NSAMF1FP\" PSEC=\"TEK\" PSMC=\"TST\" PSQT=\"1\"", insert);
             Assert.Contains("LAYERS: 0 PS-2D", output);
             // psAcCommon reads the placed project symbol back from its block reference
             var id = Assert.Single(psAcCommon.Selection.ssGetAllPsInserts().Cast<Autodesk.AutoCAD.DatabaseServices.ObjectId>());
             psAcCommon.psSymbol ps = psAcCommon.getPsSymbolMethods.getPsSymbol(id);
-            Assert.Equal("NSAMF1FP-2D|NSAMF1FP|TEK|TST|(10,10,0)", string.Join("|", ps.blockName, ps.partNumber, ps.enterpriseCode, ps.catalogCode, ps.position));
+            Assert.Equal("NSAMF1FP-2D|NSAMF1FP|TEK|TST|(0,0,0)", string.Join("|", ps.blockName, ps.partNumber, ps.enterpriseCode, ps.catalogCode, ps.position));
         }
 
         [Fact]
@@ -292,7 +292,7 @@ namespace CSharpTests
         [Fact]
         public void PnPlacesThePartChosenInItsDialog()
         {
-            string output = Run(AcadTools.Script(PN("NSAMF1FP", "40,40", "0"), new[] { "40,40", "0" }));
+            string output = Run(PN("NSAMF1FP", "40,40", "0"));
             Assert.Contains("PARTNUMB=\"NSAMF1FP\" PSEC=\"TEK\" PSMC=\"TST\"", Assert.Single(Inserts(output, "NSAMF1FP-2D")));
         }
 
