@@ -56,7 +56,7 @@ namespace prideRa
       ofd.Filter = "SIF|*.sif";
       if (ofd.ShowDialog() == System.Windows.Forms.DialogResult.OK)
       {
-        txtFileName.Text = ofd.SafeFileName;
+        txtFileName.Text = ofd.FileName;
                 psCommon.Methods.zxfPath = ofd.FileName;
             }
     }
@@ -74,6 +74,7 @@ namespace prideRa
                 return;
             }
             this.Hide();
+            psCommon.Methods.zxfPath = txtFileName.Text;
             string mark = "";
             string partNumber = "";
             string manufacture = "";

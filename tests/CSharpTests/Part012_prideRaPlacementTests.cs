@@ -35,5 +35,18 @@ namespace CSharpTests
             Assert.Equal(new[] { "SHELF-2D at=(50,50,0) rot=0", "NSAMF1FP-2D at=(0,0,0) rot=270" },
                 AcadTools.Entities(output).Select(l => l.Split(new[] { "block=" }, StringSplitOptions.None)[1].Split(new[] { " scale" }, StringSplitOptions.None)[0]));
         }
+
+        [Fact]
+        public void SifToDwgReadsTheTypedFileName()
+        {
+            string browsed = Path.Combine(setup.home, "browsed.sif"), typed = Path.Combine(setup.home, "typed.sif");
+            File.WriteAllLines(browsed, new[] { "PN=NSAMF1FP", "MC=TST", "QT=1", "" });
+            File.WriteAllLines(typed, new[] { "PN=SHELF", "MC=TST", "QT=1", "" });
+            // the file an earlier Browse handed on
+            psCommon.Methods.zxfPath = browsed;
+            string output = Run("SIFTODWG", "dlg:txtFileName=" + typed, "dlg:cmbDistance=100", "dlg:click btnOK", "0,0");
+            Assert.Contains("PARTNUMB=\"SHELF\"", Assert.Single(Inserts(output, "SHELF-2D")));
+            Assert.Empty(Inserts(output, "NSAMF1FP-2D"));
+        }
     }
 }

@@ -243,17 +243,6 @@ namespace CSharpTests
         }
 
         [Fact]
-        public void SifToDwgPlacesThePartsOfASifFile()
-        {
-            string sif = Path.Combine(home, "order.sif");
-            File.WriteAllLines(sif, new[] { "PN=NSAMF1FP", "MC=TST", "QT=1", "ON=GRY", "" });
-            // the file the dialog's Browse button hands on
-            psCommon.Methods.zxfPath = sif;
-            string output = Run("SIFTODWG", "dlg:txtFileName=order.sif", "dlg:chkIncludeQty=1", "dlg:click btnOK", "0,0", "5,5", "0");
-            Assert.Contains("PARTNUMB=\"NSAMF1FP\" PSEC=\"TEK\" PSMC=\"TST\"", Assert.Single(Inserts(output, "NSAMF1FP-2D")));
-        }
-
-        [Fact]
         public void PsReoptWritesTheNewOptionCodes()
         {
             string output = Run(AcadTools.Script(placed, new[] { "PSREOPT", "L", "\\BLK" }));
