@@ -221,7 +221,7 @@ namespace prideRa
                 {
                     // Any of these commands running suppresses insertion; they drive the same
                     // catalog reader and only want its data refreshed.
-                    if (!replaceBlockForm.runReplaceBlock && !zxfPnForm.runZXF && !PartPlaceForm.runPN && !PsUpgradeDwg.runPsUpgradeDWG && !LoadXDataToPS.runEQC && !OptionCopy.runOptionCopy && !OptionView.runOptionView)
+                    if (!replaceBlockForm.runReplaceBlock && !zxfPnForm.runZXF && !SifToDWG.runSifToDWG && !PartPlaceForm.runPN && !PsUpgradeDwg.runPsUpgradeDWG && !LoadXDataToPS.runEQC && !OptionCopy.runOptionCopy && !OptionView.runOptionView)
                         BeginBlockInserting?.Invoke(sender, new BeginBlockInsertingEventArgs(psPlacementOptionsValue));
                 }
 

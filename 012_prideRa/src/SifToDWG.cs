@@ -290,6 +290,7 @@ namespace prideRa
                 }
             }
 
+            runSifToDWG = false;
             Cursor.Current = Cursors.Default;
             // checkError is shared and is set while blocks are placed. It is cleared here so the
             // next run starts without the old error.

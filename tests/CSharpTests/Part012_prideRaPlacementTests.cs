@@ -37,6 +37,18 @@ namespace CSharpTests
         }
 
         [Fact]
+        public void SifToDwgPlacesThePartsOfTheFileOnly()
+        {
+            string sif = Path.Combine(setup.home, "order.sif");
+            File.WriteAllLines(sif, new[] { "PN=NSAMF1FP", "MC=TST", "QT=1", "PN=SHELF", "MC=TST", "QT=1", "" });
+            // the points after the command would go to a placement the palette started
+            string output = Run("SIFTODWG", "dlg:txtFileName=" + sif, "dlg:cmbDistance=100", "dlg:click btnOK", "0,0", "20,20", "0");
+            Assert.DoesNotContain("Command: InsBlk", output);
+            Assert.Contains("at=(0,0,0)", Assert.Single(Inserts(output, "NSAMF1FP-2D")));
+            Assert.Contains("at=(100,0,0)", Assert.Single(Inserts(output, "SHELF-2D")));
+        }
+
+        [Fact]
         public void SifToDwgReadsTheTypedFileName()
         {
             string browsed = Path.Combine(setup.home, "browsed.sif"), typed = Path.Combine(setup.home, "typed.sif");
