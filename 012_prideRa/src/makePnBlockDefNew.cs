@@ -228,6 +228,8 @@ namespace prideRa
                             aCommon.Methods.acedCmd(resBuf.UnmanagedObject);
                         }
                     }
+                    // Reset DXF file variable
+                    CatalogPaletteControl.dxf3dFileInfo = null;
                 }   
 
                 // Block resolution check

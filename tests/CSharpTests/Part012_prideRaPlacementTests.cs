@@ -60,5 +60,13 @@ namespace CSharpTests
             Assert.Contains("PARTNUMB=\"SHELF\"", Assert.Single(Inserts(output, "SHELF-2D")));
             Assert.Empty(Inserts(output, "NSAMF1FP-2D"));
         }
+
+        [Fact]
+        public void APartWithNo3DFileTakesNoOtherParts3DFile()
+        {
+            string output = Run(AcadTools.Script(new[] { "psPreferences", "3D", "OUT" }, PN("SHELF", "40,40", "0"), new[] { "psPreferences", "2D" }));
+            Assert.Contains("BLOCK NSAMF1FP-3D-3 (", output);
+            Assert.DoesNotContain("SHELF-3D-3", output);
+        }
     }
 }
