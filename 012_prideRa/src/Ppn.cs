@@ -132,9 +132,10 @@ namespace prideRa
                     {
                         atts[2] = partNum;// insert the block name because the symbol name is not the blockname
                         atts[3] = partNum3;
-                        // Sets the static flags insertPnGuts reads, so it repeats placement and
-                        // runs both the insert and rotate steps.
-                        insertPn.repeat = true;
+                        // Sets the static flags insertPnGuts reads, so it repeats placement (a
+                        // symbol to explode is placed once: the explode needs its reference back)
+                        // and runs both the insert and rotate steps.
+                        insertPn.repeat = !explodeIt;
                         insertPn.skipInserting = false;
                         insertPn.skipRotating = false;
 

@@ -68,5 +68,16 @@ namespace CSharpTests
             Assert.Contains("BLOCK NSAMF1FP-3D-3 (", output);
             Assert.DoesNotContain("SHELF-3D-3", output);
         }
+
+        [Fact]
+        public void PpnExplodesThePlacedSymbolWhenAsked()
+        {
+            string output = Run(AcadTools.Script(placed, PN("SHELF", "10,50", "0"), new[] { "PPN", "SHELF-2D", "Yes", "50,50", "90", "PPN", "NSAMF1FP-2D", "Yes", "100,50", "0" }));
+            // the PPN references are their lines now; PN's stay
+            string[] entities = AcadTools.Entities(output);
+            Assert.Equal(2, entities.Count(l => l.StartsWith("INSERT")));
+            Assert.Contains(entities, l => l.StartsWith("LINE") && l.Contains("from=(50,50,0) to=(50,98,0)"));
+            Assert.Contains(entities, l => l.StartsWith("LINE") && l.Contains("from=(100,50,0) to=(124,50,0)"));
+        }
     }
 }
