@@ -178,11 +178,41 @@ namespace prideRa
         }
 
         /// <summary>
+        /// Places the part named by fPartNum and fCatalogCode: it is looked up in the catalog first,
+        /// as optionView does (the palette places nothing for it), so blockData holds that part.
+        /// </summary>
+        public static ObjectId insertPnMethod()
+        {
+            if (CatalogPaletteControl.catalogReaderControl1 == null)
+            {
+                CatalogPalette.CreateCatalogPalette();
+                CatalogPalette.psPaletteSet.Visible = false;
+            }
+            EnterpriseManagerControl.v8.ManufactureInformation mfgInfo = new EnterpriseManagerControl.v8.ManufactureInformation();
+            mfgInfo.CatalogInfo.Code = fCatalogCode;
+            mfgInfo.PartInformation.Name = fPartNum;
+            bool runOptionView = OptionView.runOptionView;
+            OptionView.runOptionView = true;
+            try
+            {
+                if (CatalogPaletteControl.catalogReaderControl1.GetPartInformation(mfgInfo) == null)
+                    return ObjectId.Null;
+            }
+            finally
+            {
+                OptionView.runOptionView = runOptionView;
+            }
+            CatalogPaletteControl.ReadXMLFile();
+            CatalogPaletteControl.blockData = CatalogPaletteControl.XMLFileToCrossRef(CatalogPaletteControl.blockData);
+            return insertPnMethod(false);
+        }
+
+        /// <summary>
         /// This is the normal palette entry point. blockData is read by fixed index: [0] catalog,
         /// [2] and [3] block numbers, [4] enterprise code. It returns ObjectId.Null when blockData
         /// is null, [2] or [3] is empty, or no block name can be made.
         /// </summary>
-        public static ObjectId insertPnMethod(bool updateBlockDefinition = false)
+        public static ObjectId insertPnMethod(bool updateBlockDefinition)
         {
             brPnId = ObjectId.Null;
             

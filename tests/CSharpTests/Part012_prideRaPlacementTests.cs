@@ -79,5 +79,14 @@ namespace CSharpTests
             Assert.Contains(entities, l => l.StartsWith("LINE") && l.Contains("from=(50,50,0) to=(50,98,0)"));
             Assert.Contains(entities, l => l.StartsWith("LINE") && l.Contains("from=(100,50,0) to=(124,50,0)"));
         }
+
+        [Fact]
+        public void PsCopyRotateCopiesThePickedSymbol()
+        {
+            // OUT's part is the one last looked up when the shelf is copied, and the shelf when OUT's part is
+            string output = Run(AcadTools.Script(PN("SHELF", "10,10", "0"), new[] { "OUT", "psrotcopy", "10,10", "100,0", "45", "", "psCopyRotate", "0,0", "200,0", "0", "" }));
+            Assert.Contains("PARTNUMB=\"SHELF\"", Assert.Single(Inserts(output, "SHELF-2D"), l => l.Contains("at=(100,0,0) rot=45")));
+            Assert.Contains("PARTNUMB=\"NSAMF1FP\"", Assert.Single(Inserts(output, "NSAMF1FP-2D"), l => l.Contains("at=(200,0,0) rot=0")));
+        }
     }
 }
