@@ -25,8 +25,8 @@ namespace psAcCommon
         }
 
         /// <summary>
-        /// The symbol of a block reference (null for any other object); its values are empty when
-        /// the reference carries no ps attributes.
+        /// The symbol of a block reference; its values are empty when the reference carries no ps
+        /// attributes, or when the object is no block reference (a typical may hold any entity).
         /// </summary>
         public static psSymbol getPsSymbol(ObjectId id, Database db = null, bool withPreviewIcon = true)
         {
@@ -36,7 +36,9 @@ namespace psAcCommon
             using (Transaction tr = db.TransactionManager.StartTransaction())
             {
                 psSymbol ps = read(id, tr);
-                if (ps != null)
+                if (ps == null)
+                    ps = new psSymbol { id = id };
+                else
                 {
                     ps.enterpriseName = ps.enterpriseCodeSet ? psCommon.Methods.getPsEnterpriseName(ps.enterpriseCode) : null;
                     if (withPreviewIcon)

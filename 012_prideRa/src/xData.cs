@@ -68,7 +68,7 @@ namespace prideRa
         public static void SetXData(DBObject obj)
         {
             psSymbol ps = getPsSymbolMethods.getPsSymbol(obj.ObjectId, obj.Database, false);
-            if (ps == null) return;
+            if (ps == null || ps.blockName == null) return;
             write(obj,
                 ps.symbol2d, ps.blockName, ps.partNumber, ps.options,
                 ps.iText1, ps.iText2, ps.iText3, ps.iText4, ps.iText5, ps.iText6,

@@ -88,5 +88,31 @@ namespace CSharpTests
             Assert.Contains("PARTNUMB=\"SHELF\"", Assert.Single(Inserts(output, "SHELF-2D"), l => l.Contains("at=(100,0,0) rot=45")));
             Assert.Contains("PARTNUMB=\"NSAMF1FP\"", Assert.Single(Inserts(output, "NSAMF1FP-2D"), l => l.Contains("at=(200,0,0) rot=0")));
         }
+
+        [Fact]
+        public void TypicalIsMadeFromSymbolsAndAText()
+        {
+            Run(AcadTools.Script(placed, PN("SHELF", "100,10", "0"), new[] { "NumInc", "dlg:click btnOK", "150,40", "", "psMakeTypical" }));
+            // the catalog palette made by the run blanks prideRa's settings under Mono (its Upgrade): set back as the typicals test does
+            Part012_prideRaDataLayoutTests.DefaultSettings();
+            Part012_prideRaDataLayoutTests.ViewAroundTheDesks();
+            // the stand-in cannot reopen a drawing whose blocks have previews yet (issue 19): the typical is saved without them
+            using (var tr = AcadTools.Db.TransactionManager.StartTransaction())
+            {
+                foreach (Autodesk.AutoCAD.DatabaseServices.ObjectId id in (Autodesk.AutoCAD.DatabaseServices.BlockTable)tr.GetObject(AcadTools.Db.BlockTableId, Autodesk.AutoCAD.DatabaseServices.OpenMode.ForRead))
+                    ((Autodesk.AutoCAD.DatabaseServices.BlockTableRecord)tr.GetObject(id, Autodesk.AutoCAD.DatabaseServices.OpenMode.ForWrite)).PreviewIcon = null;
+                tr.Commit();
+            }
+            // made in the typicals folder, picked in the tree
+            Part012_prideRaDataLayoutTests.Pick(((System.Windows.Forms.TreeView)prideRa.makeTypical.psPalette.Controls.Find("trVwTypicals", true)[0]).Nodes[0]);
+            Part012_prideRaDataLayoutTests.Click(prideRa.makeTypical.psPalette, "btnMakeTypical", "dlg:txtbxNewTypicalName=Mixed", "dlg:click btnSelect", "10,10", "100,10", "150,40", "",
+                "dlg:click btnInsertionPoint", "10,10", "dlg:click btnApply");
+            var db = new Autodesk.AutoCAD.DatabaseServices.Database(false, true);
+            db.ReadDwgFile(Path.Combine(prideRa.makeTypical.diProjectSymbolsTypicals.FullName, "Mixed.dwg"), FileShare.Read, true, null);
+            string[] entities = AcadTools.Entities(AcadHost.Host.Listing(db));
+            Assert.Single(entities, l => l.StartsWith("INSERT") && l.Contains("block=NSAMF1FP-2D "));
+            Assert.Single(entities, l => l.StartsWith("INSERT") && l.Contains("block=SHELF-2D "));
+            Assert.Single(entities, l => l.StartsWith("TEXT") && l.Contains("text=\"1\""));
+        }
     }
 }
