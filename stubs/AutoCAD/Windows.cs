@@ -120,9 +120,10 @@ namespace Autodesk.AutoCAD.Windows
 
     public class Palette
     {
-        internal Palette(string name, Control c) { Name = name; Control = c; }
+        internal Palette(string name, Control c) { Name = name; Control = c; if (c != null) Need = new Size(Math.Max(c.Width, c.MinimumSize.Width), Math.Max(c.Height, c.MinimumSize.Height)); }
         public string Name { get; set; }
         internal Control Control;
+        internal Size Need;
     }
 
     /// <summary>A dockable palette: a tool window holding the plug-in's user controls, one tab each.</summary>
@@ -131,9 +132,15 @@ namespace Autodesk.AutoCAD.Windows
         internal readonly Form Form = new Form { FormBorderStyle = FormBorderStyle.SizableToolWindow, ShowInTaskbar = false, StartPosition = FormStartPosition.Manual };
         readonly TabControl tabs = new TabControl { Dock = DockStyle.Fill };
         readonly List<Palette> palettes = new List<Palette>();
-        public PaletteSet(string name) { Name = name; Form.Controls.Add(tabs); Form.FormClosing += (s, e) => { e.Cancel = true; Visible = false; }; }
+        public PaletteSet(string name) { Name = name; Form.Controls.Add(tabs); Form.FormClosing += (s, e) => { e.Cancel = true; Visible = false; }; Form.Load += (s, e) => Fit(); }
         public PaletteSet(string name, Guid toolId) : this(name) { Id = toolId; }
         public PaletteSet(string name, string cmd, Guid toolId) : this(name, toolId) { }
+        /// <summary>When first shown, the window grows to show each control whole, at its own size or at least its minimum size.</summary>
+        void Fit()
+        {
+            foreach (var p in palettes.Where(p => p.Control != null))
+                Form.ClientSize += new Size(Math.Max(0, p.Need.Width - p.Control.Parent.ClientSize.Width), Math.Max(0, p.Need.Height - p.Control.Parent.ClientSize.Height));
+        }
         public Guid Id { get; }
         public string Name { get => Form.Text; set => Form.Text = value; }
         public Palette Add(string name, Control control)

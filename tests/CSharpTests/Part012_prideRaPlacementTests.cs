@@ -114,5 +114,13 @@ namespace CSharpTests
             Assert.Single(entities, l => l.StartsWith("INSERT") && l.Contains("block=SHELF-2D "));
             Assert.Single(entities, l => l.StartsWith("TEXT") && l.Contains("text=\"1\""));
         }
+
+        [Fact]
+        public void TypicalsPaletteHoldsItsWholeControl()
+        {
+            Run("psMakeTypical");
+            var palette = prideRa.makeTypical.psPalette;
+            Assert.True(palette.Parent.ClientRectangle.Contains(palette.Bounds), palette.Bounds + " in " + palette.Parent.ClientRectangle);
+        }
     }
 }
