@@ -393,11 +393,6 @@ namespace CSharpTests
             return sb.ToString();
         }
 
-        /// <summary>Mono's ApplicationSettingsBase.Upgrade (run once the catalog palette is made) blanks every setting of
-        /// prideRa's: the defaults back, as a first start on Windows has them.</summary>
-        internal static void DefaultSettings() =>
-            ((System.Configuration.ApplicationSettingsBase)plugin.GetType("prideRa.Properties.Settings").GetProperty("Default").GetValue(null)).Reset();
-
         /// <summary>Picks the node of the typicals palette's tree with the left button.</summary>
         internal static void Pick(TreeNode node)
         {
@@ -419,8 +414,7 @@ namespace CSharpTests
         [Fact]
         public void TypicalIsMadeFromTheSelection()
         {
-            DefaultSettings();
-            // a label beside the desks: the stand-in's crossing window finds no block references
+            // a label beside the desks
             Run(AcadTools.Script(desks, new[] { "NumInc", "dlg:click btnOK", "150,40", "", "psMakeTypical", "Special" }));
             var tree = (TreeView)prideRa.makeTypical.psPalette.Controls.Find("trVwTypicals", true)[0];
             Assert.True(prideRa.makeTypical.psPaletteSet.Visible);

@@ -93,8 +93,6 @@ namespace CSharpTests
         public void TypicalIsMadeFromSymbolsAndAText()
         {
             Run(AcadTools.Script(placed, PN("SHELF", "100,10", "0"), new[] { "NumInc", "dlg:click btnOK", "150,40", "", "psMakeTypical" }));
-            // the catalog palette made by the run blanks prideRa's settings under Mono (its Upgrade): set back as the typicals test does
-            Part012_prideRaDataLayoutTests.DefaultSettings();
             Part012_prideRaDataLayoutTests.ViewAroundTheDesks();
             // the stand-in cannot reopen a drawing whose blocks have previews yet (issue 19): the typical is saved without them
             using (var tr = AcadTools.Db.TransactionManager.StartTransaction())
