@@ -218,6 +218,8 @@ namespace Autodesk.AutoCAD.DatabaseServices
             if (v is float fl) { sb.Append(fl.ToString("R", CultureInfo.InvariantCulture)); return; }
             if (t.IsPrimitive || t.IsEnum || v is decimal) { sb.Append(Convert.ToString(t.IsEnum ? Convert.ChangeType(v, Enum.GetUnderlyingType(t)) : v, CultureInfo.InvariantCulture)); return; }
             if (v is DBObject dbo && dbo.Db != null && dbo.H != 0) { sb.Append('@').Append(dbo.H); return; }
+            if (v is ObjectId id) { sb.Append('#').Append(id.IsNull ? 0 : id.H); return; }
+            if (v is System.Drawing.Image img) { using (var ms = new MemoryStream()) { img.Save(ms, System.Drawing.Imaging.ImageFormat.Png); sb.Append('&').Append(Convert.ToBase64String(ms.ToArray())); } return; }
             if (v is IDictionary dict && t.IsGenericType)
             {
                 var ga = t.GetGenericArguments();
@@ -264,6 +266,15 @@ namespace Autodesk.AutoCAD.DatabaseServices
                 long h = long.Parse(s.Substring(st, i - st)); var db = owner as Database ?? (owner as DBObject)?.Db;
                 pending.Add(() => later?.Invoke(((owner as DBObject)?.Db ?? owner as Database).Resolve(h)));
                 return null;
+            }
+            if (c == '#' || c == '&')
+            {
+                int st = ++i; while (i < s.Length && s[i] != ' ' && s[i] != ']' && s[i] != '}') i++;
+                var word = s.Substring(st, i - st);
+                if (c == '&') return new System.Drawing.Bitmap(new MemoryStream(Convert.FromBase64String(word)));
+                long h = long.Parse(word, CultureInfo.InvariantCulture);
+                if (h != 0) pending.Add(() => later?.Invoke(new ObjectId((owner as DBObject)?.Db ?? owner as Database, h)));
+                return ObjectId.Null;
             }
             if (c == '%')
             {
