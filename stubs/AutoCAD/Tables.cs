@@ -43,13 +43,14 @@ namespace Autodesk.AutoCAD.DatabaseServices
             TextstyleH = ((TextStyleTable)Objects[TextStyleTableH]).Add(new TextStyleTableRecord { Name = "Standard", FileName = "txt" }).H();
             DimstyleH = ((DimStyleTable)Objects[DimStyleTableH]).Add(new DimStyleTableRecord { Name = "Standard" }).H();
             ((RegAppTable)Objects[RegAppTableH]).Add(new RegAppTableRecord { Name = "ACAD" });
-            ((ViewportTable)Objects[ViewportTableH]).Add(new ViewportTableRecord { Name = "*Active" });
+            var active = new ViewportTableRecord { Name = "*Active" }; ((ViewportTable)Objects[ViewportTableH]).Add(active);
             var nod = (DBDictionary)Objects[NodH];
             nod.SetAt("ACAD_GROUP", new DBDictionary());
             var layouts = new DBDictionary(); nod.SetAt("ACAD_LAYOUT", layouts);
             nod.SetAt("ACAD_MATERIAL", new DBDictionary());
             var styles = new DBDictionary(); nod.SetAt("ACAD_VISUALSTYLE", styles);
             foreach (var vs in new[] { "2dWireframe", "Wireframe", "Hidden", "Realistic", "Conceptual", "Shaded" }) styles.SetAt(vs, new DBVisualStyle { Description = vs });
+            active.VisualStyleId = styles.GetAt("2dWireframe");
             var model = new Layout { LayoutName = "Model", TabOrder = 0 }; layouts.SetAt("Model", model); model.BlockTableRecordH = ms.H; ms.LayoutH = model.H;
             var l1 = new Layout { LayoutName = "Layout1", TabOrder = 1 }; layouts.SetAt("Layout1", l1); l1.BlockTableRecordH = ps.H; ps.LayoutH = l1.H;
         }
@@ -323,7 +324,8 @@ namespace Autodesk.AutoCAD.DatabaseServices
         public double ViewTwist { get; set; }
         public double LensLength { get; set; } = 50;
         public bool PerspectiveEnabled { get; set; }
-        public ObjectId VisualStyleId { get; set; }
+        internal long VisualStyleH;
+        public ObjectId VisualStyleId { get => Db?.Id(VisualStyleH) ?? ObjectId.Null; set => VisualStyleH = value.H; }
     }
     public enum OrthographicView { NonOrthoView = 0, TopView = 1, BottomView = 2, FrontView = 3, BackView = 4, LeftView = 5, RightView = 6 }
     public class ViewTableRecord : AbstractViewTableRecord

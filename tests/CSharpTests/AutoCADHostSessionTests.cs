@@ -30,5 +30,14 @@ namespace CSharpTests
                 finally { File.Delete(dwg); }
             }
         }
+
+        [Fact]
+        public void PlanViewInANewDrawingFindsItsViewportIn2dWireframe()
+        {
+            string output = Part012_prideRaDataLayoutTests.Run("PROGRAM", "prjwrksp", "addSysVarAppEvent", "VPOINT", "1,-1,1", "PLAN", "W", "removeSysVarAppEvent");
+
+            Assert.Contains("Command: removeSysVarAppEvent", output);
+            Assert.Equal("2dWireframe", aCommon.VisualStyles.getVisualStyle());
+        }
     }
 }

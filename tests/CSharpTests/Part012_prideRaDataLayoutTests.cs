@@ -64,7 +64,7 @@ namespace CSharpTests
         }
 
         /// <summary>Runs the script behind the sign-in.</summary>
-        static string Run(params string[] script)
+        internal static string Run(params string[] script)
         {
             psCommon.Methods.isValidAccessCode = true;
             prideRa.MyPlugin.isAuthorized = true;
