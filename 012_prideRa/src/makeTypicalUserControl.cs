@@ -559,8 +559,8 @@ namespace prideRa {
                         Vector3d[] nodalVectors = null;
                         if (Common.valid.str(blockName)) {
                             var br1 = (BlockTableRecord)tr.GetObject(bt[blockName], OpenMode.ForRead);
-                            var br1box = br1.Origin;
-                            Vector3d br1CF = new Vector3d(br1box.X, br1box.Y, br1box.Z);
+                            // The typical's base point (its block origin) lands on the picked point itself.
+                            Vector3d br1CF = new Vector3d();
 
                             nodalVectors = blockTools.Methods.getBlockReferenceNodeVectors(br1, tr, br1CF);
                         }

@@ -21,7 +21,7 @@ namespace CSharpTests
         readonly string home = Path.Combine(Path.GetTempPath(), "pr8-" + Guid.NewGuid().ToString("N"));
         readonly string oldConfig = Environment.GetEnvironmentVariable("XDG_CONFIG_HOME");
         readonly string oldFolder = Environment.CurrentDirectory;
-        readonly string[] desks;
+        internal readonly string[] desks;
 
         public Part012_prideRaDataLayoutTests()
         {
@@ -71,7 +71,7 @@ namespace CSharpTests
             return AcadHost.Host.Run(new[] { plugin }, script);
         }
 
-        static string[] Inserts(string output) => output.Substring(output.LastIndexOf("LAYERS:")).Split('\n').Where(l => l.StartsWith("  INSERT")).ToArray();
+        internal static string[] Inserts(string output) => output.Substring(output.LastIndexOf("LAYERS:")).Split('\n').Where(l => l.StartsWith("  INSERT")).ToArray();
 
         /// <summary>Runs the script and collects the texts of the message boxes shown meanwhile (the host closes them).</summary>
         static string RunCatchingMessages(out List<string> messages, Func<string> run)
