@@ -1,6 +1,8 @@
 // Stand-in for AutoCAD's .NET API: the COM preferences (Interop), menu customization, boundary representation and DXF codes that the plug-ins name.
 using System;
 using System.Collections.Generic;
+using System.Linq;
+using System.Xml.Linq;
 using Autodesk.AutoCAD.DatabaseServices;
 
 namespace Autodesk.AutoCAD.Interop
@@ -49,16 +51,56 @@ namespace Autodesk.AutoCAD.Interop
 
 namespace Autodesk.AutoCAD.Customization
 {
-    /// <summary>A menu customization file; the stand-in keeps it in memory.</summary>
+    /// <summary>A menu customization file, in an XML format of the stand-in's own (not the vendor's package): the menu group's
+    /// macros and mouse-button groups. A file of no such content (a new one) starts with the standard mouse buttons.</summary>
     public class CustomizationSection
     {
-        public CustomizationSection() { }
-        public CustomizationSection(string fileName) { CUIFileName = fileName; }
+        public CustomizationSection() { Standard(); }
+        public CustomizationSection(string fileName)
+        {
+            CUIFileName = fileName;
+            XElement root;
+            try { root = XElement.Load(fileName); } catch (System.Xml.XmlException) { Standard(); return; }
+            MenuGroup.Name = (string)root.Attribute("Name") ?? "";
+            foreach (var g in root.Elements("MacroGroup"))
+            {
+                var group = new MacroGroup { Name = (string)g.Attribute("Name") }; MenuGroup.MacroGroups.Add(group);
+                foreach (var m in g.Elements("MenuMacro")) new MenuMacro(group, (string)m.Attribute("Name"), (string)m.Attribute("Command"), (string)m.Attribute("Tag"));
+            }
+            foreach (var b in root.Elements("MouseButton"))
+            {
+                var button = new MouseButton { Name = (string)b.Attribute("Name") }; MenuGroup.MouseButtons.Add(button);
+                foreach (var i in b.Elements("ButtonItem")) button.ButtonItems.Add(new ButtonItem(button, MenuGroup.MacroGroups[(int)i.Attribute("Group")].MenuMacros[(int)i.Attribute("Macro")]));
+            }
+        }
+        /// <summary>A new menu group ACAD: Enter on a right click, the object snap menu with Shift, Ctrl or both.</summary>
+        void Standard()
+        {
+            MenuGroup.Name = "ACAD";
+            var group = new MacroGroup { Name = "ACAD" }; MenuGroup.MacroGroups.Add(group);
+            var enter = new MenuMacro(group, "Enter", ";", "ID_Enter"); var snap = new MenuMacro(group, "Snap Menu", "$P0=SNAP $p0=*", "ID_SnapMenu");
+            foreach (var name in new[] { "Click", "Shift+Click", "Ctrl+Click", "Ctrl+Shift+Click" })
+            {
+                var button = new MouseButton { Name = name }; MenuGroup.MouseButtons.Add(button);
+                button.ButtonItems.Add(new ButtonItem(button, name == "Click" ? enter : snap));
+            }
+        }
         public string CUIFileName { get; } = "";
         public string CUIFileBaseName => System.IO.Path.GetFileNameWithoutExtension(CUIFileName);
         public MenuGroup MenuGroup { get; } = new MenuGroup();
-        public bool Save(bool forceSave) => true;
-        public bool Save() => true;
+        public bool Save(bool forceSave) => Save();
+        public bool Save()
+        {
+            var groups = MenuGroup.MacroGroups;
+            new XElement("MenuGroup", new XAttribute("Name", MenuGroup.Name),
+                groups.Select(g => new XElement("MacroGroup", new XAttribute("Name", g.Name ?? ""), g.MenuMacros.Select(m => new XElement("MenuMacro", new XAttribute("Name", m.macro.Name ?? ""), new XAttribute("Command", m.macro.Command ?? ""), new XAttribute("Tag", m.Tag ?? ""))))),
+                MenuGroup.MouseButtons.Select(b => new XElement("MouseButton", new XAttribute("Name", b.Name ?? ""), b.ButtonItems.Select(i =>
+                {
+                    int g = groups.FindIndex(x => x.MenuMacros.Contains(i.MenuMacroReference));
+                    return new XElement("ButtonItem", new XAttribute("Group", g), new XAttribute("Macro", groups[g].MenuMacros.IndexOf(i.MenuMacroReference)));
+                })))).Save(CUIFileName);
+            return true;
+        }
     }
     public class MenuGroup
     {
@@ -66,12 +108,13 @@ namespace Autodesk.AutoCAD.Customization
         public List<MacroGroup> MacroGroups { get; } = new List<MacroGroup>();
         public string Name { get; set; } = "";
     }
-    public class MouseButton { public List<ButtonItem> ButtonItems { get; } = new List<ButtonItem>(); }
-    public class MacroGroup { public List<MenuMacro> MenuMacros { get; } = new List<MenuMacro>(); }
+    public class MouseButton { internal string Name; public List<ButtonItem> ButtonItems { get; } = new List<ButtonItem>(); }
+    public class MacroGroup { internal string Name; public List<MenuMacro> MenuMacros { get; } = new List<MenuMacro>(); }
     public class MenuMacro
     {
-        public MenuMacro(MacroGroup group, string name, string command, string tag) { macro = new Macro { Name = name, Command = command }; group.MenuMacros.Add(this); }
+        public MenuMacro(MacroGroup group, string name, string command, string tag) { macro = new Macro { Name = name, Command = command }; Tag = tag; group.MenuMacros.Add(this); }
         public Macro macro { get; }
+        internal readonly string Tag;
     }
     public class Macro { public string Name { get; set; } public string Command { get; set; } }
     public class ButtonItem

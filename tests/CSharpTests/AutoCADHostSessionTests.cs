@@ -72,5 +72,34 @@ namespace CSharpTests
                 Assert.Contains(Part012_prideRaDataLayoutTests.Inserts(AcadHost.Host.Listing(AcadTools.Db)), l => l.Contains("block=" + name + " at=(20,20,0) "));
             }
         }
+
+        [Fact]
+        public void DistanceInputOnTheMouseButtonMenuRunsItsDialog()
+        {
+            // in a host of its own, whose aCommon starts with the menu file ACAD.cuix (a new one) in its working folder
+            string folder = Path.Combine(Path.GetTempPath(), "cui-" + Guid.NewGuid().ToString("N"));
+            Directory.CreateDirectory(folder);
+            string menu = Path.Combine(folder, "ACAD.cuix");
+            File.WriteAllText(menu, "");
+            string bin = Path.GetDirectoryName(typeof(aCommon.Methods).Assembly.Location);
+            var start = new System.Diagnostics.ProcessStartInfo("mono", $"\"{Path.Combine(bin, "acadhost.exe")}\" \"{typeof(aCommon.Methods).Assembly.Location}\"") { UseShellExecute = false, RedirectStandardInput = true, RedirectStandardOutput = true, WorkingDirectory = folder };
+            try
+            {
+                string output;
+                using (var host = System.Diagnostics.Process.Start(start))
+                {
+                    host.StandardInput.WriteLine("'distanceInput");
+                    host.StandardInput.Close();
+                    output = host.StandardOutput.ReadToEnd();
+                    Assert.True(host.WaitForExit(60000));
+                }
+                var item = new Autodesk.AutoCAD.Customization.CustomizationSection(menu).MenuGroup.MouseButtons[2].ButtonItems[0].MenuMacroReference.macro;
+
+                Assert.Equal("Distance Input", item.Name);
+                Assert.Equal("'distanceInput", item.Command);
+                Assert.Contains("Command: 'distanceInput\n[dialog inputForm \"Distance Input\"]", output);
+            }
+            finally { Directory.Delete(folder, true); }
+        }
     }
 }
