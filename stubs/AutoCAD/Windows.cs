@@ -34,7 +34,13 @@ namespace Autodesk.AutoCAD.ApplicationServices
                 if (form != seen) { seen = form; if (!Shown.Contains(form.GetType().Name + "#" + form.GetHashCode())) Session.Write("[dialog " + form.GetType().Name + (string.IsNullOrEmpty(form.Text) ? "" : " \"" + form.Text + "\"") + "]\n"); }
                 // acted on from the message loop, not inside the tick: what it opens is driven by the next ticks
                 busy = true;
-                form.BeginInvoke((Action)(() => { busy = false; if (form.Visible && !form.IsDisposed) Drive(form); }));
+                form.BeginInvoke((Action)(() =>
+                {
+                    busy = false;
+                    // what a handler throws is reported, as AutoCAD does; the dialog stays as the handler left it
+                    try { if (form.Visible && !form.IsDisposed) Drive(form); }
+                    catch (Exception x) { Session.Write("\n; error: " + x.GetType().Name + ": " + x.Message + "\n"); if (Environment.GetEnvironmentVariable("ACADHOST_TRACE") != null) Session.Write(x + "\n"); }
+                }));
             };
             timer.Start();
         }

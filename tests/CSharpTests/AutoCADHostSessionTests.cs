@@ -101,5 +101,15 @@ namespace CSharpTests
             }
             finally { Directory.Delete(folder, true); }
         }
+
+        [Fact]
+        public void WallDialogShowsWhatItsApplyThrewAndStaysUp()
+        {
+            string output = AcadHost.Host.Run(new[] { typeof(dordeLin.Commands).Assembly },
+                new[] { "psDrawWall", "dlg:cmbbxWidth=abc", "dlg:click btnApply", "dlg:cmbbxWidth=6", "dlg:click btnApply", "0,0", "240,0", "" });
+
+            Assert.Contains("dlg:click btnApply\n\n; error: Exception: eInvalidInput\ndlg:cmbbxWidth=6", output);
+            Assert.Contains(AcadTools.Entities(output), l => l.StartsWith("LINE") && l.Contains("(1000 wallSegment)"));
+        }
     }
 }
