@@ -19,7 +19,24 @@ namespace Autodesk.AutoCAD.ApplicationServices
         internal static readonly List<string> Shown = new List<string>();
         [ThreadStatic] static Timer timer;
         static Form left, seen;
-        [ThreadStatic] static bool busy;
+        [ThreadStatic] static bool busy, pumping;
+        internal static readonly List<Form> Palettes = new List<Form>();
+        /// <summary>The plug-ins' forms seen up since the last command began and not closed since (hidden ones too).</summary>
+        static readonly List<Form> up = new List<Form>();
+        /// <summary>After a command, as AutoCAD's message loop does: goes on while a form the plug-ins opened is up (driven by the script's
+        /// "dlg:" lines as a modal one is) or while a "dlg:" line waits for one the command hid to come back, until a queued command is to run.</summary>
+        internal static void Pump()
+        {
+            if (timer == null) return;
+            pumping = true;
+            try
+            {
+                while (Session.Pending.Count == 0 && (Visible().Any() || Session.Input.Count > 0 && Session.Input.Peek().StartsWith("dlg:") && up.Any(f => !f.IsDisposed)))
+                { System.Windows.Forms.Application.DoEvents(); System.Threading.Thread.Sleep(10); }
+            }
+            finally { pumping = false; up.Clear(); }
+        }
+        static List<Form> Visible() => System.Windows.Forms.Application.OpenForms.Cast<Form>().Where(f => f.Visible && !f.IsDisposed && !Palettes.Contains(f)).ToList();
         /// <summary>Started by the host (and by each modal dialog): a timer that ticks inside every modal loop of its thread.</summary>
         internal static void Watch()
         {
@@ -29,7 +46,10 @@ namespace Autodesk.AutoCAD.ApplicationServices
             timer = new Timer { Interval = 50 };
             timer.Tick += (s, e) =>
             {
-                var form = System.Windows.Forms.Application.OpenForms.Cast<Form>().LastOrDefault(f => f.Modal && f.Visible && !f.IsDisposed);
+                // a form left to the user is the user's until it hides (a hidden builder shown again is a dialog anew)
+                if (left != null && !left.Visible) left = null;
+                foreach (var f in Visible().Where(f => !up.Contains(f))) { up.Add(f); f.FormClosed += (o, a) => up.Remove(f); }
+                var form = Visible().LastOrDefault(f => f.Modal || pumping);
                 if (form == null || form == left || busy) return;
                 if (form != seen) { seen = form; if (!Shown.Contains(form.GetType().Name + "#" + form.GetHashCode())) Session.Write("[dialog " + form.GetType().Name + (string.IsNullOrEmpty(form.Text) ? "" : " \"" + form.Text + "\"") + "]\n"); }
                 // acted on from the message loop, not inside the tick: what it opens is driven by the next ticks
@@ -69,8 +89,8 @@ namespace Autodesk.AutoCAD.ApplicationServices
             if (Session.Input.Count == 0 || !Session.Input.Peek().StartsWith("dlg:")) { form.DialogResult = DialogResult.Cancel; form.Close(); form.Owner = null; return; }
             var line = Session.Input.Dequeue().Substring(4).Trim();
             Session.Write("dlg:" + line + "\n");
-            if (line.Equals("ok", StringComparison.OrdinalIgnoreCase)) { form.DialogResult = DialogResult.OK; return; }
-            if (line.Equals("cancel", StringComparison.OrdinalIgnoreCase)) { form.DialogResult = DialogResult.Cancel; return; }
+            if (line.Equals("ok", StringComparison.OrdinalIgnoreCase)) { form.DialogResult = DialogResult.OK; if (!form.Modal) form.Close(); return; }
+            if (line.Equals("cancel", StringComparison.OrdinalIgnoreCase)) { form.DialogResult = DialogResult.Cancel; if (!form.Modal) form.Close(); return; }
             if (line.Equals("wait", StringComparison.OrdinalIgnoreCase)) { left = form; return; }
             if (line.StartsWith("click ", StringComparison.OrdinalIgnoreCase)) { (Find(form, line.Substring(6).Trim()) as Button)?.PerformClick(); return; }
             if (line.StartsWith("shot ", StringComparison.OrdinalIgnoreCase)) { Shot(line.Substring(5).Trim()); return; }
@@ -138,7 +158,7 @@ namespace Autodesk.AutoCAD.Windows
         internal readonly Form Form = new Form { FormBorderStyle = FormBorderStyle.SizableToolWindow, ShowInTaskbar = false, StartPosition = FormStartPosition.Manual };
         readonly TabControl tabs = new TabControl { Dock = DockStyle.Fill };
         readonly List<Palette> palettes = new List<Palette>();
-        public PaletteSet(string name) { Name = name; Form.Controls.Add(tabs); Form.FormClosing += (s, e) => { e.Cancel = true; Visible = false; }; Form.Load += (s, e) => Fit(); }
+        public PaletteSet(string name) { Name = name; Dialogs.Palettes.Add(Form); Form.Controls.Add(tabs); Form.FormClosing += (s, e) => { e.Cancel = true; Visible = false; }; Form.Load += (s, e) => Fit(); }
         public PaletteSet(string name, Guid toolId) : this(name) { Id = toolId; }
         public PaletteSet(string name, string cmd, Guid toolId) : this(name, toolId) { }
         /// <summary>When first shown, the window grows to show each control whole, at its own size or at least its minimum size.</summary>

@@ -111,5 +111,51 @@ namespace CSharpTests
             Assert.Contains("dlg:click btnApply\n\n; error: Exception: eInvalidInput\ndlg:cmbbxWidth=6", output);
             Assert.Contains(AcadTools.Entities(output), l => l.StartsWith("LINE") && l.Contains("(1000 wallSegment)"));
         }
+
+        [Fact]
+        public void BuilderHiddenForItsPrintPreviewComesBackOnceThePreviewCloses()
+        {
+            // a saved type (a 30" frame) that the builder opens at start
+            string project = Path.Combine(Path.GetTempPath(), "pb-" + Guid.NewGuid().ToString("N"));
+            Directory.CreateDirectory(project);
+            File.WriteAllText(Path.Combine(project, "T1.pty"), "[PanelBuilder Info]\nName=ProjectPanel for Selrilia Leverage\nPanel Type=T1\n[Panels]\nBase Height=30\nTotal Height=30\n" +
+                "Total Stack Height=0\nCatalogCode=TLE\nTop Trim Special=False\nTop Trim=2\n0_trON_Complete=False\n0_trON_Counter=0\n0_trGtable_Counter=0\n0_Visible=True\n" +
+                "0_pHeightSTR=30\n0_pType=2\n0_pColor=8421504\n0_pPartNumber=KPWT30xx\n0_pFlattened=True\n0_Special=False\n0_pFrameStyle=1\n0_pComplete=False\n" +
+                "0_pONCounter=0\n0_pGtableCounter=0\n1_Visible=False\n2_Visible=False\n3_Visible=False\n");
+            string ini = SelreBex.v8.cComm.iniPath("WELVOVO"), saved = File.ReadAllText(ini);
+            var running = typeof(PBCAD.v8.PBCAD.v8.MyCommands).Assembly.GetType("PBCAD.v8.cDeclare").GetField("InstanceIsRuning", BindingFlags.NonPublic | BindingFlags.Static);
+            bool previewed = false, back = false;
+            string output;
+            try
+            {
+                SelreBex.v8.cComm.INI_Write("WELVOVO", "Project Path", project, ini);
+                SelreBex.v8.cComm.INI_Write("WELVOVO", "Current Selected Type", "T1", ini);
+                Form seen = null;
+                using (var timer = new Timer { Interval = 100 })
+                {
+                    timer.Tick += (s, e) =>
+                    {
+                        // the builder is acted on a tick after the host has seen it, from a message loop, not from inside its own code
+                        // (it draws with DoEvents)
+                        if (new System.Diagnostics.StackTrace().GetFrames().Any(f => f.GetMethod().DeclaringType == typeof(WELVOVO.v8.frmPanelBuilder))) return;
+                        var builder = Application.OpenForms.Cast<Form>().FirstOrDefault(f => f.Visible && f.Text.Contains("Panel Builder"));
+                        if (builder == null || builder != seen) { seen = builder; return; }
+                        seen = null;
+                        if (previewed) { back = true; builder.Close(); return; }
+                        previewed = true;
+                        ((ToolStripItem)builder.GetType().GetProperty("mnuPreviewPanelType", BindingFlags.NonPublic | BindingFlags.Instance).GetValue(builder)).PerformClick();
+                    };
+                    timer.Start();
+                    // the builder left to the user (the timer), its preview closed, the builder back and left to the user
+                    output = AcadHost.Host.Run(new[] { typeof(PBCAD.v8.PBCAD.v8.MyCommands).Assembly }, new[] { "WELVOVO", "dlg:wait", "dlg:cancel", "dlg:wait" });
+                    // the command's watch frees the builder for the next WELVOVO on its next tick
+                    while (back && (bool)running.GetValue(null)) { Application.DoEvents(); System.Threading.Thread.Sleep(10); }
+                }
+            }
+            finally { File.WriteAllText(ini, saved); Directory.Delete(project, true); }
+
+            Assert.Contains("[dialog PrintPreviewDialog \"Panel Type Preview\"]\ndlg:cancel\n[dialog frmPanelBuilder", output);
+            Assert.True(back);
+        }
     }
 }
