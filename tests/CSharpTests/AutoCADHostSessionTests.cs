@@ -141,9 +141,11 @@ namespace CSharpTests
                         var builder = Application.OpenForms.Cast<Form>().FirstOrDefault(f => f.Visible && f.Text.Contains("Panel Builder"));
                         if (builder == null || builder != seen) { seen = builder; return; }
                         seen = null;
-                        if (previewed) { back = true; builder.Close(); return; }
+                        Func<string, ToolStripItem> menu = name => (ToolStripItem)builder.GetType().GetProperty(name, BindingFlags.NonPublic | BindingFlags.Instance).GetValue(builder);
+                        // closed on a new type, so the next builder (whose project is "." again) opens none
+                        if (previewed) { back = true; menu("mnuNew").PerformClick(); builder.Close(); return; }
                         previewed = true;
-                        ((ToolStripItem)builder.GetType().GetProperty("mnuPreviewPanelType", BindingFlags.NonPublic | BindingFlags.Instance).GetValue(builder)).PerformClick();
+                        menu("mnuPreviewPanelType").PerformClick();
                     };
                     timer.Start();
                     // the builder left to the user (the timer), its preview closed, the builder back and left to the user
