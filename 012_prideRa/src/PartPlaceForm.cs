@@ -52,7 +52,7 @@ namespace prideRa
                 PromptDoubleResult pdr = ed.GetAngle(new PromptAngleOptions("\nRotation angle: ") { BasePoint = ppr.Value, UseBasePoint = true });
                 double angle = pdr.Status == PromptStatus.OK ? pdr.Value * 180.0 / Math.PI : 0.0;
                 runPN = true;
-                outPN.outPnMethod(txtEnterprise.Text, txtPartNumber.Text, txtCatalog.Text, ppr.Value.X, ppr.Value.Y, ppr.Value.Z, angle);
+                outPN.outPnMethod(txtEnterprise.Text, txtPartNumber.Text, txtCatalog.Text, ppr.Value.X, ppr.Value.Y, ppr.Value.Z, angle, "", "", "", "", "", "");
                 runPN = false;
             }
             DialogResult = DialogResult.OK;
