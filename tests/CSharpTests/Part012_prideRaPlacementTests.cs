@@ -94,13 +94,6 @@ namespace CSharpTests
         {
             Run(AcadTools.Script(placed, PN("SHELF", "100,10", "0"), new[] { "NumInc", "dlg:click btnOK", "150,40", "", "psMakeTypical" }));
             Part012_prideRaDataLayoutTests.ViewAroundTheDesks();
-            // the stand-in cannot reopen a drawing whose blocks have previews yet (issue 19): the typical is saved without them
-            using (var tr = AcadTools.Db.TransactionManager.StartTransaction())
-            {
-                foreach (Autodesk.AutoCAD.DatabaseServices.ObjectId id in (Autodesk.AutoCAD.DatabaseServices.BlockTable)tr.GetObject(AcadTools.Db.BlockTableId, Autodesk.AutoCAD.DatabaseServices.OpenMode.ForRead))
-                    ((Autodesk.AutoCAD.DatabaseServices.BlockTableRecord)tr.GetObject(id, Autodesk.AutoCAD.DatabaseServices.OpenMode.ForWrite)).PreviewIcon = null;
-                tr.Commit();
-            }
             // made in the typicals folder, picked in the tree
             Part012_prideRaDataLayoutTests.Pick(((System.Windows.Forms.TreeView)prideRa.makeTypical.psPalette.Controls.Find("trVwTypicals", true)[0]).Nodes[0]);
             Part012_prideRaDataLayoutTests.Click(prideRa.makeTypical.psPalette, "btnMakeTypical", "dlg:txtbxNewTypicalName=Mixed", "dlg:click btnSelect", "10,10", "100,10", "150,40", "",
