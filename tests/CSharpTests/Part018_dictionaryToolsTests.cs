@@ -93,34 +93,43 @@ namespace CSharpTests
             Assert.Equal(File.ReadAllBytes(file), File.ReadAllBytes(Path.Combine(saved, Path.GetFileName(file))));
         }
 
-        [Fact]
-        public void FileOfTheSelectedEntityIsShownFromTheTempFolderWithXdgOpen()
+        /// <summary>Runs the script with a recording xdg-open first on PATH; gives the output and the path handed to the opener.</summary>
+        static (string output, string opened) RunWithOpener(string folder, string[] script)
         {
-            string folder = Path.Combine(Path.GetTempPath(), "p018-" + Guid.NewGuid().ToString("N")), file = Payload(folder), opened = Path.Combine(folder, "opened"), path = Environment.GetEnvironmentVariable("PATH");
+            string opened = Path.Combine(folder, "opened"), path = Environment.GetEnvironmentVariable("PATH");
             File.WriteAllText(Path.Combine(folder, "xdg-open"), "#!/bin/sh\nprintf %s \"$*\" > \"$0.tmp\" && mv \"$0.tmp\" '" + opened + "'\n");
             System.Diagnostics.Process.Start("chmod", "+x \"" + Path.Combine(folder, "xdg-open") + "\"").WaitForExit();
             Environment.SetEnvironmentVariable("PATH", folder + ":" + path);
             try
             {
-                string output = AcadTools.Run(AcadTools.Script(AcadTools.Callout, new[] { "AddFileToSelected", "file:" + file, "5,5", "ShowFileFromSelected", "5,5" }));
-
-                Assert.DoesNotContain("; error", output);
-                Assert.True(System.Threading.SpinWait.SpinUntil(() => File.Exists(opened), 20000));
-                Assert.Equal(Path.Combine(Path.GetTempPath(), Path.GetFileName(file)), File.ReadAllText(opened));
-                Assert.Equal(File.ReadAllBytes(file), File.ReadAllBytes(File.ReadAllText(opened)));
+                string output = AcadTools.Run(script);
+                Assert.True(System.Threading.SpinWait.SpinUntil(() => File.Exists(opened), 20000), output);
+                return (output, File.ReadAllText(opened));
             }
             finally { Environment.SetEnvironmentVariable("PATH", path); }
         }
 
         [Fact]
+        public void FileOfTheSelectedEntityIsShownFromTheTempFolderWithXdgOpen()
+        {
+            string folder = Path.Combine(Path.GetTempPath(), "p018-" + Guid.NewGuid().ToString("N")), file = Payload(folder);
+
+            var (output, opened) = RunWithOpener(folder, AcadTools.Script(AcadTools.Callout, new[] { "AddFileToSelected", "file:" + file, "5,5", "ShowFileFromSelected", "5,5" }));
+
+            Assert.DoesNotContain("; error", output);
+            Assert.Equal(Path.Combine(Path.GetTempPath(), Path.GetFileName(file)), opened);
+            Assert.Equal(File.ReadAllBytes(file), File.ReadAllBytes(opened));
+        }
+
+        [Fact]
         public void BinaryFileInTheExtensionDictionaryIsShownFromTheTempFolder()
         {
-            string file = Payload(Path.Combine(Path.GetTempPath(), "p018-" + Guid.NewGuid().ToString("N")));
+            string folder = Path.Combine(Path.GetTempPath(), "p018-" + Guid.NewGuid().ToString("N")), file = Payload(folder);
 
-            string output = AcadTools.Run(AcadTools.Script(AcadTools.Callout, new[] { "AddExtDictionaryBinaryToSel", "file:" + file, "5,5", "ShowExtDictionaryFileSel", "5,5" }));
+            var (output, opened) = RunWithOpener(folder, AcadTools.Script(AcadTools.Callout, new[] { "AddExtDictionaryBinaryToSel", "file:" + file, "5,5", "ShowExtDictionaryFileSel", "5,5" }));
 
             Assert.Contains("extdict=file", AcadTools.Entities(output).Single());
-            Assert.Equal(File.ReadAllBytes(file), File.ReadAllBytes(Path.Combine(Path.GetTempPath(), Path.GetFileName(file))));
+            Assert.Equal(File.ReadAllBytes(file), File.ReadAllBytes(opened));
         }
     }
 }
