@@ -1,4 +1,4 @@
-// Stand-in for AutoCAD's .NET API: cloning between drawings (DeepClone, WblockCloneObjects, Insert, Wblock) and
+// Stand-in for AutoCAD's .NET API: cloning between drawings (DeepClone, WblockCloneObjects, Insert) and
 // Database.SaveAs / ReadDwgFile in the stand-in's own plain text format (not the vendor's file format).
 using System;
 using System.Collections;
@@ -127,28 +127,6 @@ namespace Autodesk.AutoCAD.DatabaseServices
             var ms = Get<BlockTableRecord>(Get<BlockTable>(BlockTableH)[BlockTableRecord.ModelSpace].H);
             var sms = source.Get<BlockTableRecord>(source.Get<BlockTable>(source.BlockTableH)[BlockTableRecord.ModelSpace].H);
             foreach (var h in sms.Entities) if (!source.Objects[h].IsErased) ((Entity)CloneInto(source.Objects[h], ms.H, map, true)).TransformBy(transform);
-        }
-        public Database Wblock() => Wblock(Get<BlockTable>(BlockTableH)[BlockTableRecord.ModelSpace]);
-        /// <summary>A new drawing whose model space holds the block's entities.</summary>
-        public Database Wblock(ObjectId blockId)
-        {
-            var db = new Database(true, true);
-            var btr = Get<BlockTableRecord>(blockId.H);
-            var ids = new ObjectIdCollection(btr.Entities.Where(h => !Objects[h].IsErased).Select(Id).ToArray());
-            WblockCloneObjects(ids, db.Get<BlockTable>(db.BlockTableH)[BlockTableRecord.ModelSpace], new IdMapping(), DuplicateRecordCloning.Ignore, false);
-            db.Insbase = btr.Origin;
-            return db;
-        }
-        public Database Wblock(ObjectIdCollection ids, Point3d basePoint)
-        {
-            var db = new Database(true, true);
-            WblockCloneObjects(ids, db.Get<BlockTable>(db.BlockTableH)[BlockTableRecord.ModelSpace], new IdMapping(), DuplicateRecordCloning.Ignore, false);
-            db.Insbase = basePoint; return db;
-        }
-        public void Wblock(Database output, ObjectIdCollection ids, Point3d basePoint, DuplicateRecordCloning drc)
-        {
-            WblockCloneObjects(ids, output.Get<BlockTable>(output.BlockTableH)[BlockTableRecord.ModelSpace], new IdMapping(), drc, false);
-            output.Insbase = basePoint;
         }
 
         // ---------- the stand-in's drawing file ----------
