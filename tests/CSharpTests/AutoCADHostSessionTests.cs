@@ -45,29 +45,17 @@ namespace CSharpTests
         {
             using (var t = new Part012_prideRaDataLayoutTests())
             {
-                var settings = typeof(prideRa.Commands).Assembly.GetType("prideRa.Properties.Settings");
-                ((System.Configuration.ApplicationSettingsBase)settings.GetProperty("Default").GetValue(null)).Reset();
                 // a label beside the desks, as in the typical's own test
                 Part012_prideRaDataLayoutTests.Run(AcadTools.Script(t.desks, new[] { "NumInc", "dlg:click btnOK", "150,40", "", "psMakeTypical" }));
-                var ed = Autodesk.AutoCAD.ApplicationServices.Core.Application.DocumentManager.MdiActiveDocument.Editor;
-                var view = ed.GetCurrentView();
-                view.CenterPoint = new Autodesk.AutoCAD.Geometry.Point2d(60, 20);
-                view.Width = 200;
-                view.Height = 100;
-                ed.SetCurrentView(view);
+                Part012_prideRaDataLayoutTests.ViewAroundTheDesks();
                 // made in the typicals' root, picked in the tree (the palette is left with its root picked again)
                 var tree = (TreeView)prideRa.makeTypical.psPalette.Controls.Find("trVwTypicals", true)[0];
-                Action<TreeNode> pick = node =>
-                {
-                    tree.SelectedNode = node;
-                    typeof(TreeView).GetMethod("OnNodeMouseClick", BindingFlags.NonPublic | BindingFlags.Instance).Invoke(tree, new object[] { new TreeNodeMouseClickEventArgs(node, MouseButtons.Left, 1, 0, 0) });
-                };
-                pick(tree.Nodes[0]);
+                Part012_prideRaDataLayoutTests.Pick(tree.Nodes[0]);
                 string name = "Pod" + Guid.NewGuid().ToString("N").Substring(0, 8);
                 Part012_prideRaDataLayoutTests.Click(prideRa.makeTypical.psPalette, "btnMakeTypical", "dlg:txtbxNewTypicalName=" + name, "dlg:click btnSelect", "10,10", "100,10", "", "dlg:click btnInsertionPoint", "10,10", "dlg:click btnApply");
-                pick(tree.Nodes.Find(name + ".dwg", true).Single());
+                Part012_prideRaDataLayoutTests.Pick(tree.Nodes.Find(name + ".dwg", true).Single());
                 Part012_prideRaDataLayoutTests.Click(prideRa.makeTypical.psPalette, "btnPlace", "20,20", "0", "^C");
-                pick(tree.Nodes[0]);
+                Part012_prideRaDataLayoutTests.Pick(tree.Nodes[0]);
 
                 Assert.Contains(Part012_prideRaDataLayoutTests.Inserts(AcadHost.Host.Listing(AcadTools.Db)), l => l.Contains("block=" + name + " at=(20,20,0) "));
             }
