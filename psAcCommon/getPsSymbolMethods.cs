@@ -65,7 +65,6 @@ namespace psAcCommon
             psSymbol ps = new psSymbol();
             ps.id = id;
             ps.blockName = br.Name;
-            ps.symbol2d = br.Name.EndsWith("-3") ? br.Name.Substring(0, br.Name.Length - 2) : br.Name;
             ps.position = br.Position;
             ps.rotation = br.Rotation;
             ps.scale = br.ScaleFactors;
@@ -94,12 +93,20 @@ namespace psAcCommon
                 else if (is_(Methods.attDefsIText6, tag)) ps.iText6 = value;
             }
             ps.enterpriseCodeSet = !string.IsNullOrEmpty(ps.enterpriseCode);
-            // the 2D symbol is the catalog's 2D drawing of the part, the block a 2D placement uses
+            return ps;
+        }
+
+        /// <summary>
+        /// The catalog's 2D drawing of the symbol's part, the block a 2D placement uses; for a part no catalog
+        /// holds, the block name less a final "-3".
+        /// </summary>
+        internal static string symbol2dOf(psSymbol ps)
+        {
             ManufactureInformation part = string.IsNullOrEmpty(ps.partNumber) ? null : CatalogReaderControl.LookUpPart(new ManufactureInformation
                 { Code = ps.enterpriseCode ?? "", CatalogInfo = new CatalogInfo { Code = ps.catalogCode ?? "" }, PartInformation = new PartInformation { Name = ps.partNumber } });
             if (part != null && !string.IsNullOrEmpty(part.PartInformation.Drawing2D))
-                ps.symbol2d = part.PartInformation.Drawing2D;
-            return ps;
+                return part.PartInformation.Drawing2D;
+            return ps.blockName.EndsWith("-3") ? ps.blockName.Substring(0, ps.blockName.Length - 2) : ps.blockName;
         }
 
         static bool is_(string[] tags, string tag)

@@ -13,7 +13,16 @@ namespace psAcCommon
     {
         public ObjectId id = ObjectId.Null;
         public string blockName;
-        public string symbol2d;
+        string symbol2dName;
+        /// <summary>
+        /// The 2D symbol, looked up when first read: the catalog's 2D drawing of the part (the block a 2D placement
+        /// uses); for a part no catalog holds, the block name less a final "-3".
+        /// </summary>
+        public string symbol2d
+        {
+            get { return symbol2dName ?? (symbol2dName = blockName == null ? null : getPsSymbolMethods.symbol2dOf(this)); }
+            set { symbol2dName = value; }
+        }
         public string partNumber;
         public string partDescription;
         public string description;
