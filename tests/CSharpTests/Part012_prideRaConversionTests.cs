@@ -42,7 +42,6 @@ namespace CSharpTests
 
         public void Dispose()
         {
-            prideRa.outPN.lstBlockReferences.Clear();
             Environment.SetEnvironmentVariable("XDG_CONFIG_HOME", oldConfig);
             Environment.SetEnvironmentVariable("CONFIGURA_BLOCK_FOLDER", oldBlocks);
             Directory.Delete(home, true);
@@ -51,11 +50,11 @@ namespace CSharpTests
 
         static string Catalog => Path.Combine(CatalogReaderControl.CatalogsFolder, "TEK.xml");
 
-        /// <summary>ZXFLOAD of the given lines (after one that fills its first place) in the current placement.</summary>
+        /// <summary>ZXFLOAD of the given lines in the current placement.</summary>
         string[] ZxfLoad(params string[] lines)
         {
             string plan = Path.Combine(home, Guid.NewGuid().ToString("N") + ".zxf");
-            File.WriteAllLines(plan, new[] { "TEK,NSAMF1FP,TST,100,0,0,0" }.Concat(lines));
+            File.WriteAllLines(plan, lines);
             return new[] { "ZXFLOAD", "dlg:txtFileName=" + plan, "dlg:click btnOK" };
         }
 
