@@ -199,10 +199,11 @@ namespace prideRa
                         }
                         progress.Stop();
                     }
-                    // The flag is cleared only when at least one insert exists; an early return
-                    // from the first selection leaves it set, and an exception escaping the
-                    // transaction also leaves it set.
+                    // The flag and the tags handed to the reinserts are cleared only when at least
+                    // one insert exists; an early return from the first selection leaves them set,
+                    // and an exception escaping the transaction also leaves them set.
                     runPsUpgradeDWG = false;
+                    insertPn.t1 = insertPn.t2 = insertPn.t3 = insertPn.t4 = insertPn.t5 = null;
                 }
             }
         }

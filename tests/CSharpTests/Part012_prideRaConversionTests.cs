@@ -115,7 +115,7 @@ namespace CSharpTests
             try
             {
                 output = Run(AcadTools.Script(ZxfLoad("TEK,WKS6030,TST,200,0,0,0,A1", "TEK,CHR200,TST,300,0,0,0,A2", "TEK,WKS6030,TST,400,0,0,0,A3", "TEK,WKS6030,TST,500,0,0,0,A4"),
-                    new[] { "psUpgradeDwg", "ALL", "" }));
+                    new[] { "psUpgradeDwg", "ALL", "" }, Part012_prideRaTests.PN("WKS6030", "600,0", "0")));
             }
             finally { doc.CommandEnded -= dropChair; }
 
@@ -123,6 +123,8 @@ namespace CSharpTests
             string[] surfaces = Inserts(output, "WKS6030-2D");
             foreach (string at in new[] { "200,0,0", "400,0,0", "500,0,0" })
                 Assert.Contains("PARTNUMB=\"WKS6030\"", At(surfaces, at));
+            // a part placed after it takes none of the upgraded symbols' tags
+            Assert.Contains("PST1=\"\"", At(surfaces, "600,0,0"));
         }
 
         [Fact]
