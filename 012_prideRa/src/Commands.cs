@@ -751,7 +751,9 @@ namespace prideRa
 
             if (psCommon.Methods.isValidAccessCode)
             {
-                Convert2DTo3D.Converting2DTo3D();
+                // the conversion flags are lowered however the conversion ended (cancelled or empty selection, Cancel, a cancelled point)
+                try { Convert2DTo3D.Converting2DTo3D(); }
+                finally { Convert2DTo3D.convert2DTO3D = Convert3DTo2D.convert3DTO2D = false; }
 
                 Convert2DTo3D.VPointNet();
                 Methods.managePs2dPs3dLayers();
@@ -773,7 +775,8 @@ namespace prideRa
         {
             if (psCommon.Methods.isValidAccessCode)
             {
-                Convert3DTo2D.Converting3DTo2D();
+                try { Convert3DTo2D.Converting3DTo2D(); }
+                finally { Convert2DTo3D.convert2DTO3D = Convert3DTo2D.convert3DTO2D = false; }
 
                 Convert3DTo2D.VPointNet();
             }

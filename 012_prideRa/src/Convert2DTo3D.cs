@@ -55,7 +55,7 @@ namespace prideRa
             pso.MessageForAdding = "Select the items to convert to 3D ";
             PromptSelectionResult res = ed.GetSelection(pso);
             // Both conversion flags are raised before the selection status is checked. They are
-            // lowered again once the whole selection is converted.
+            // lowered again once the whole selection is converted, and by the command on every early return.
             Convert2DTo3D.convert2DTO3D = true;
             Convert3DTo2D.convert3DTO2D = true;
             ObjectId[] objectIds = null;

@@ -88,7 +88,7 @@ namespace prideRa
             pOpts.MessageForAdding = "Select the itmes to convert to 2D ";
             PromptSelectionResult selRes = ed.GetSelection(pOpts);
             // Both flags are raised before the selection result is checked. They are lowered again
-            // at the end of the copy and the in-place branch.
+            // at the end of the copy and the in-place branch, and by the command on every early return.
             convert3DTO2D = true;
             Convert2DTo3D.convert2DTO3D = true;
             if (selRes.Status != PromptStatus.OK)

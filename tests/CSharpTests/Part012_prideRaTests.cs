@@ -143,8 +143,11 @@ namespace CSharpTests
             Assert.Equal("NSAMF1FP-2D|NSAMF1FP|TEK|TST|(0,0,0)", string.Join("|", ps.blockName, ps.partNumber, ps.enterpriseCode, ps.catalogCode, ps.position));
         }
 
-        [Fact]
-        public void PsPlaceShowsThePaletteWhosePartIsPlacedOnDoubleClick()
+        [Theory]
+        [InlineData(new object[] { new string[0] })]
+        // a cancelled conversion leaves the palette placing
+        [InlineData(new object[] { new[] { "2DTO3D", "", "3DTO2D", "" } })]
+        public void PsPlaceShowsThePaletteWhosePartIsPlacedOnDoubleClick(string[] before)
         {
             var doc = Autodesk.AutoCAD.ApplicationServices.Core.Application.DocumentManager.MdiActiveDocument;
             bool shown = false;
@@ -159,7 +162,7 @@ namespace CSharpTests
             };
             doc.CommandEnded += pick;
             string output;
-            try { output = Run("PSPLACE", "20,20", "0"); }
+            try { output = Run(AcadTools.Script(before, new[] { "PSPLACE", "20,20", "0" })); }
             finally { doc.CommandEnded -= pick; }
             Assert.True(shown);
             // PSPLACE keeps the 2D/3D layers in step with the view; that handler is taken off again for the other tests
