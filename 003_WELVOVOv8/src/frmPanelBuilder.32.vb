@@ -572,9 +572,12 @@ Partial Public Class frmPanelBuilder
         If selectedPanelIndex <= 0 Then
             'topTrim
             ClearTopTrimSpecials()
+            cPanel(0).TopTrimPartNumber = FindPartNumber_TopTrim(cPanel(0).TopTrim, cPanel(0).SpecialTopTrim.sWidth)
         Else
             'panel special
             ClearAddOnSpecials(selectedPanelIndex)
+            Dim pn = cPanel(selectedPanelIndex)
+            pn.PartNumber = FindPartNumber_Panel(pn.Type, ConvertPanelHeight_PH_STR(pn.pHeight, pn.Type), pn.Special.sWidth)
         End If
         ' This runs for both branches, including index 0 after the top trim specials are cleared.
         AssignPanelPartnumber(selectedPanelIndex)

@@ -578,6 +578,7 @@ Partial Public Class frmPanelBuilder
 #Region "   Event Name: mnuCRemoveSpecial_Click"
     Private Sub mnuCRemoveSpecial_Click(sender As Object, e As System.EventArgs) Handles mnuCRemoveSpecial.Click
         ClearTopTrimSpecials()
+        cPanel(0).TopTrimPartNumber = FindPartNumber_TopTrim(cPanel(0).TopTrim, "xx")
         AssignToptrimPartnumber()
     End Sub
 #End Region

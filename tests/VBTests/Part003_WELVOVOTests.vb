@@ -155,22 +155,49 @@ Public Class Part003_WELVOVOTests
         Assert.Empty(Directory.GetFiles(project, "*BAD NAME*"))
     End Sub
 
+    ''' <summary>
+    ''' Makes a special 30" wide, customer request SP1, through the menu item named menu.
+    ''' </summary>
+    Private Shared Sub MakeSpecial(ByVal f As Form, ByVal menu As String)
+        Answer(Sub() CType(Member(f, menu), ToolStripItem).PerformClick(),
+               Function(d) Upon(TypeOf d Is JalmeVo.v8.frmSpecials, Sub()
+                                                                        Field(d, "txtWidth").Text = "30"
+                                                                        Field(d, "txtcustomerRequest").Text = "SP1"
+                                                                        Press(d, "OK")
+                                                                    End Sub))
+    End Sub
+
     <Fact>
     Public Sub RemoveSpecial_GivesTheTileItsStandardPartNumberAgain()
         Dim project As String = BuildAndSave(Sub(f)
                                                  Dim tiles As Object() = CType(Modul("mDeclare").GetField("cTile").GetValue(Nothing), Object())
                                                  Modul("mTileInfo").GetField("IntcurrentTile").SetValue(Nothing, CShort(Array.FindIndex(tiles, Function(t) t.Placed)))
-                                                 Answer(Sub() CType(Member(f, "mnuMakeSpecials"), ToolStripItem).PerformClick(),
-                                                        Function(d) Upon(TypeOf d Is JalmeVo.v8.frmSpecials, Sub()
-                                                                                                                 Field(d, "txtWidth").Text = "30"
-                                                                                                                 Field(d, "txtcustomerRequest").Text = "SP1"
-                                                                                                                 Press(d, "OK")
-                                                                                                             End Sub))
+                                                 MakeSpecial(f, "mnuMakeSpecials")
                                                  CType(Member(f, "munRemoveSpecials"), ToolStripItem).PerformClick()
                                                  Field(f, "cboTypes").Text = "T2"
                                                  CType(Member(f, "mnuSave"), ToolStripItem).PerformClick()
                                              End Sub)
         Assert.Contains("PN=KESS2424", File.ReadAllLines(Path.Combine(project, "24T2.sif")))
+    End Sub
+
+    <Fact>
+    Public Sub RemoveSpecial_GivesTheAddOnFrameAndTheTopTrimTheirStandardPartNumbersAgain()
+        Dim project As String = BuildAndSave(Sub(f)
+                                                 For Each e As String In {"OnMouseMove", "OnMouseDown"}
+                                                     Raise(Member(f, "Ex_AddFrame_6"), e, New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0))
+                                                 Next
+                                                 ' the 12" add-on placed, then the top trim, is right clicked, made special and the special removed
+                                                 For Each item As String In {"outsidePic_1", "lblTopTrim"}
+                                                     Raise(Member(f, item), "OnMouseMove", New MouseEventArgs(MouseButtons.None, 0, 5, 5, 0))
+                                                     Raise(Member(f, item), "OnMouseDown", New MouseEventArgs(MouseButtons.Right, 1, 5, 5, 0))
+                                                     MakeSpecial(f, "mnuCSpecial")
+                                                     CType(Member(f, "mnuCRemoveSpecial"), ToolStripItem).PerformClick()
+                                                 Next
+                                                 Field(f, "cboTypes").Text = "T2"
+                                                 CType(Member(f, "mnuSave"), ToolStripItem).PerformClick()
+                                             End Sub)
+        Assert.Contains("PN=KPOBW1224", File.ReadAllLines(Path.Combine(project, "24T2.sif")))
+        Assert.Contains("AV=KTRxx", File.ReadAllLines(Path.Combine(project, "T2.msb")))
     End Sub
 
     <Fact>
