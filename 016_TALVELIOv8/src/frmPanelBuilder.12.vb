@@ -206,6 +206,13 @@ Partial Public Class frmPanelBuilder
                             PrintLine(1, "Tile_" & b & "_tLevel=" & .Level)
                             PrintLine(1, "Tile_" & b & "_tLocationSTR=" & .PanelLocation)
                             PrintLine(1, "Tile_" & b & "_tType=" & .Type)
+                            PrintLine(1, "Tile_" & b & "_tONCounter=" & .TileON_Counter)
+                            PrintLine(1, "Tile_" & b & "_tGtableCounter=" & .GTable_Counter)
+                            If .GTable_Counter > 0 Then
+                                For i = 1 To .GTable_Counter
+                                    PrintLine(1, "Tile_" & b & "_" & i & "_tONGtableCounter=" & .TileON_Level(i))
+                                Next
+                            End If
                             PrintLine(1, "Tile_" & b & "_tComplete=" & .Complete)
                         End If
                     End With

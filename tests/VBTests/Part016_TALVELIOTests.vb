@@ -232,4 +232,16 @@ Public Class Part016_TALVELIOTests
                                   End Sub))
         Assert.Equal({open}, checkedTypes)
     End Sub
+
+    <Fact>
+    Public Sub Print_TakesTheOptionsOfTheTilesSaved()
+        Dim rows As String() = Nothing
+        InProject(Sub(prj) Launch(Sub(f)
+                                      Answer(Sub() Click(f, "mnuPrint"), Function(d) Upon(IsPrintSelection(d), Sub() CheckAllAndOk(d)))
+                                      rows = CType(GetType(TALVELIO.v8.cPBTDI).Assembly.GetType("TALVELIO.v8.mPanelBuilder").GetField("PanelOptionPreview").GetValue(Nothing), SelreBex.v8.cPanelBuilder.PanelOptionPreviewType())(0).PN
+                                      Application.OpenForms.OfType(Of PrintPreviewDialog)().Single().Close()
+                                      f.Close()
+                                  End Sub))
+        Assert.Contains("UNEUTR22xx", rows)
+    End Sub
 End Class
