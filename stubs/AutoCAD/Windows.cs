@@ -48,7 +48,9 @@ namespace Autodesk.AutoCAD.ApplicationServices
             {
                 // a form left to the user is the user's until it hides (a hidden builder shown again is a dialog anew)
                 if (left != null && !left.Visible) left = null;
-                foreach (var f in Visible().Where(f => !up.Contains(f))) { up.Add(f); f.FormClosed += (o, a) => up.Remove(f); }
+                // a form closed is let go by its owner, whoever closed it (Mono makes the active window the owner of a modal form or message box;
+                // left undisposed, it would lay that window out when finalized, after its fonts are gone, and end the run)
+                foreach (var f in Visible().Where(f => !up.Contains(f))) { up.Add(f); f.FormClosed += (o, a) => { up.Remove(f); f.Owner = null; }; }
                 var form = Visible().LastOrDefault(f => f.Modal || pumping);
                 if (form == null || form == left || busy) return;
                 if (form != seen) { seen = form; if (!Shown.Contains(form.GetType().Name + "#" + form.GetHashCode())) Session.Write("[dialog " + form.GetType().Name + (string.IsNullOrEmpty(form.Text) ? "" : " \"" + form.Text + "\"") + "]\n"); }
@@ -84,9 +86,7 @@ namespace Autodesk.AutoCAD.ApplicationServices
                 if (cd is FolderBrowserDialog fb) { fb.SelectedPath = path; form.DialogResult = DialogResult.OK; return; }
                 ((ComboBox)Field(cd, "fileNameComboBox")).Text = path; ((Button)Field(cd, "openSaveButton")).PerformClick(); return;
             }
-            // closed with Cancel and let go by its owner (Mono makes the active window the owner of a message box; left undisposed,
-            // it would lay that window out when finalized at exit, after its fonts are gone)
-            if (Session.Input.Count == 0 || !Session.Input.Peek().StartsWith("dlg:")) { form.DialogResult = DialogResult.Cancel; form.Close(); form.Owner = null; return; }
+            if (Session.Input.Count == 0 || !Session.Input.Peek().StartsWith("dlg:")) { form.DialogResult = DialogResult.Cancel; form.Close(); return; }
             var line = Session.Input.Dequeue().Substring(4).Trim();
             Session.Write("dlg:" + line + "\n");
             if (line.Equals("ok", StringComparison.OrdinalIgnoreCase)) { form.DialogResult = DialogResult.OK; if (!form.Modal) form.Close(); return; }

@@ -91,6 +91,29 @@ namespace CSharpTests
         }
 
         [Fact]
+        public void HostEndsCleanlyAfterAMessageBoxClosedWithOk()
+        {
+            // in hosts of their own, several, since the finalizers at exit that ended the run come in no set order
+            string other = Path.Combine(Path.GetTempPath(), "layers-" + Guid.NewGuid().ToString("N") + ".ini");
+            File.WriteAllText(other, "");
+            var start = new System.Diagnostics.ProcessStartInfo("mono", $"\"{Path.Combine(Path.GetDirectoryName(typeof(dordeLin.Commands).Assembly.Location), "acadhost.exe")}\" \"{typeof(dordeLin.Commands).Assembly.Location}\"") { UseShellExecute = false, RedirectStandardInput = true, RedirectStandardOutput = true };
+            try
+            {
+                for (int i = 0; i < 10; i++)
+                    using (var host = System.Diagnostics.Process.Start(start))
+                    {
+                        // the import's message box (not the file it asks for) answered with OK
+                        host.StandardInput.Write("psSetLayers\ndlg:click btnImport\nfile:" + other + "\ndlg:ok\ndlg:cancel\n");
+                        host.StandardInput.Close();
+                        host.StandardOutput.ReadToEnd();
+                        Assert.True(host.WaitForExit(60000));
+                        Assert.Equal(0, host.ExitCode);
+                    }
+            }
+            finally { File.Delete(other); }
+        }
+
+        [Fact]
         public void WallDialogShowsWhatItsApplyThrewAndStaysUp()
         {
             string output = AcadHost.Host.Run(new[] { typeof(dordeLin.Commands).Assembly },
