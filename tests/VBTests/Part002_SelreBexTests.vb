@@ -96,6 +96,17 @@ Friend Module PanelBuilderDialogs
         Return If(Dir(Path.Combine(folder, "*.pty")) = "T1.pty", "T2.pty", "T1.pty")
     End Function
 
+    ''' <summary>
+    ''' Answers the specials dialog: a special 30" wide, customer request SP1.
+    ''' </summary>
+    Public Function Special30(ByVal f As Form) As Action
+        Return Upon(TypeOf f Is JalmeVo.v8.frmSpecials, Sub()
+                                                            Field(f, "txtWidth").Text = "30"
+                                                            Field(f, "txtcustomerRequest").Text = "SP1"
+                                                            Press(f, "OK")
+                                                        End Sub)
+    End Function
+
     Public Function IsFileDialog(ByVal f As Form) As Boolean
         Return f.GetType().GetField("owner", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance) IsNot Nothing
     End Function

@@ -159,12 +159,7 @@ Public Class Part003_WELVOVOTests
     ''' Makes a special 30" wide, customer request SP1, through the menu item named menu.
     ''' </summary>
     Private Shared Sub MakeSpecial(ByVal f As Form, ByVal menu As String)
-        Answer(Sub() CType(Member(f, menu), ToolStripItem).PerformClick(),
-               Function(d) Upon(TypeOf d Is JalmeVo.v8.frmSpecials, Sub()
-                                                                        Field(d, "txtWidth").Text = "30"
-                                                                        Field(d, "txtcustomerRequest").Text = "SP1"
-                                                                        Press(d, "OK")
-                                                                    End Sub))
+        Answer(Sub() CType(Member(f, menu), ToolStripItem).PerformClick(), AddressOf Special30)
     End Sub
 
     <Fact>

@@ -133,12 +133,7 @@ Public Class Part016_TALVELIOTests
     ''' </summary>
     Private Shared Sub MakeSpecial(f As Form)
         GetType(TALVELIO.v8.cPBTDI).Assembly.GetType("TALVELIO.v8.mTileInfo").GetField("IntcurrentTile").SetValue(Nothing, CShort(Array.FindIndex(CType(Declared("cTile"), TALVELIO.v8.TDIPAD()), Function(t) t.Placed)))
-        Answer(Sub() Click(f, "mnuMakeSpecials"),
-               Function(d) Upon(TypeOf d Is JalmeVo.v8.frmSpecials, Sub()
-                                                                        Field(d, "txtWidth").Text = "30"
-                                                                        Field(d, "txtcustomerRequest").Text = "SP1"
-                                                                        Press(d, "OK")
-                                                                    End Sub))
+        Answer(Sub() Click(f, "mnuMakeSpecials"), AddressOf Special30)
     End Sub
 
     <Fact>
