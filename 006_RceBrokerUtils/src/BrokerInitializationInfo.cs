@@ -20,8 +20,8 @@ namespace RceBrokerUtils
         private static int _locale;
         /// <summary>
         /// Changing an already set locale shuts the broker down first. TestLocale throws when
-        /// RcePath is unset, so the setter needs Init to have run; Clear assigns 0 after nulling
-        /// RcePath.
+        /// RcePath is unset, so the setter needs Init to have run for any value but 0; Clear
+        /// assigns 0 after nulling RcePath, which resets the locale without TestLocale.
         /// </summary>
         public static int Locale
         {
@@ -32,7 +32,7 @@ namespace RceBrokerUtils
                 {
                     RceBroker.Shutdown(true);
                 }
-                _locale = TestLocale(RcePath, value);
+                _locale = value == 0 ? 0 : TestLocale(RcePath, value);
             }
 
         }
