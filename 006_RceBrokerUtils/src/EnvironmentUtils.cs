@@ -25,7 +25,7 @@ namespace RceBrokerUtils
 
             try
             {
-                _InitialEnvironmentVariables = new Hashtable();
+                var table = new Hashtable();
 
                 //
                 // loop through flat array reading one string at a time
@@ -47,7 +47,7 @@ namespace RceBrokerUtils
                         try
                         {
                             // A name that is already present keeps its first value.
-                            _InitialEnvironmentVariables.Add(name, value);
+                            table.Add(name, value);
                         }
                         catch (ArgumentException)
                         {
@@ -57,6 +57,8 @@ namespace RceBrokerUtils
                     // Moves past the string and its terminator to the start of the next entry.
                     currEnvironment += curEntryString.Length + 1;
                 }
+
+                _InitialEnvironmentVariables = table;
             }
             catch
             {
