@@ -7,7 +7,7 @@ namespace RceBrokerUtils
     internal static class MD5Utils
     {
         /// <summary>
-        /// One shared MD5 instance is used for all calls, so concurrent calls share its state.
+        /// One shared MD5 instance is used for all calls, so each call locks it while hashing.
         /// </summary>
         static MD5 Md5 { get; } = MD5.Create();
 
@@ -18,7 +18,10 @@ namespace RceBrokerUtils
 
             // Hashing the UTF-16 bytes gives 32 upper-case hex digits.
             byte[] input = Encoding.Unicode.GetBytes(str);
-            return BitConverter.ToString(Md5.ComputeHash(input)).Replace("-", String.Empty);
+            byte[] hash;
+            lock (Md5)
+                hash = Md5.ComputeHash(input);
+            return BitConverter.ToString(hash).Replace("-", String.Empty);
         }
     }
 }
