@@ -29,8 +29,10 @@ namespace FlexGridX
                 break;
             }
 
+            bool seedSkipped = false;
             foreach (RowCol element in source)
             {
+                if (!seedSkipped) { seedSkipped = true; continue; }
                 result = func(result, element);
             }
             return result;
