@@ -88,9 +88,9 @@ namespace FlexGridX
         internal void Execute(ReversibleCommand stackobject)
         {
             // The command is pushed before it runs, so it stays on the undo stack even when its
-            // action throws. The redo stack is left as it is, although the event reports it
-            // cleared.
+            // action throws. The redo stack is cleared, as the event reports.
             UndoStack.Push(stackobject);
+            RedoStack.Clear();
             Perform(stackobject, false);
             OnUndoRedoStackUpdate(UndoRedoEventArgs.Create(UndoRedoUpdateEnum.RedoStackCleared | UndoRedoUpdateEnum.ActionPerformed | UndoRedoUpdateEnum.ActionAdded, stackobject));
         }
@@ -108,6 +108,7 @@ namespace FlexGridX
         public void AddToStack(ReversibleCommand stackobject)
         {
             UndoStack.Push(stackobject);
+            RedoStack.Clear();
             Perform(stackobject, false);
             OnUndoRedoStackUpdate(UndoRedoEventArgs.Create(UndoRedoUpdateEnum.RedoStackCleared | UndoRedoUpdateEnum.ActionPerformed | UndoRedoUpdateEnum.ActionAdded, stackobject));
         }

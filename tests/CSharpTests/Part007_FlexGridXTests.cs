@@ -79,6 +79,21 @@ namespace CSharpTests
         }
 
         [Fact]
+        public void CommandExecutedAfterAnUndoDropsTheRedoHistory()
+        {
+            var grid = NewGrid();
+            Action<object[]> move = values => grid.Cols[Convert.ToInt32(values[0])].Move(Convert.ToInt32(values[1]));
+            grid.ExecuteCommand(ReversibleCommand.CreateCommand(move, move, new object[] { 4, 1 }, new object[] { 1, 4 }));
+            Assert.Equal("D,A,B,C", grid.Names);
+            grid.PerformUndo();
+            grid.ExecuteCommand(ReversibleCommand.CreateCommand(move, move, new object[] { 3, 1 }, new object[] { 1, 3 }));
+            Assert.Equal("C,A,B,D", grid.Names);
+            Assert.Equal(0, grid.UndoRedoManager.RedoStackCount);
+            grid.PerformRedo();
+            Assert.Equal("C,A,B,D", grid.Names);
+        }
+
+        [Fact]
         public void ColumnRemovalIsUndoneAsABlankColumnAtItsPlace()
         {
             var grid = NewGrid();
