@@ -68,7 +68,8 @@ namespace prideRa
                         AttributeReference attRef = (AttributeReference)acTrans.GetObject(id, OpenMode.ForRead);
                         if (attRef != null)
                         {
-                            attRef.UpgradeOpen();
+                            if (!attRef.IsWriteEnabled)
+                                attRef.UpgradeOpen();
                             // The indexer throws if an attribute is not in the dictionary; the
                             // catch below then makes WorldDraw return false.
                             AttInfo attInfo = dictAttInfo[attRef.ObjectId];
