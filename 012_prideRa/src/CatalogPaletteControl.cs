@@ -615,7 +615,8 @@ namespace prideRa
             IEnumerable<BlockData> allBlocks = CatalogPaletteControl.mgBlocksData2D.Concat(CatalogPaletteControl.mgBlocksData3D);
 
             // Database changes from a modeless palette need a document lock.
-            doc.LockDocument();
+            using (doc.LockDocument())
+            {
 
             // Variables
             List<string> tags = new List<string>();
@@ -883,13 +884,14 @@ namespace prideRa
                     }
 
                     // If there is at least one block to insert into the block.
-                    if (allObjects.Length > 0 && !curBlockz.IsNull)
+                    if (allObjects.Length > 0)
                     {
                         ObjectIdCollection Collec = new ObjectIdCollection(allObjects);
                         IdMapping idMap = new IdMapping();
                         // The clones go into the combined definition. The originals in the current
                         // space are erased afterwards, so only the combined block remains.
-                        db.DeepCloneObjects(Collec, curBlockz, idMap, false);
+                        if (!curBlockz.IsNull)
+                            db.DeepCloneObjects(Collec, curBlockz, idMap, false);
                         foreach (ObjectId id in allObjects)
                         {
                             Entity ent2 = tr2.GetObject(id, OpenMode.ForWrite, false) as Entity;
@@ -1134,6 +1136,7 @@ namespace prideRa
                     }
                 }
             } while (repeat == true);
+            }
         }
 
         /// <summary>
@@ -1148,7 +1151,8 @@ namespace prideRa
             Database db = doc.Database;
             Editor ed = doc.Editor;
 
-            doc.LockDocument();
+            using (doc.LockDocument())
+            {
 
             List<ObjectId> mgBlockIds = new List<ObjectId>();
             string combinedBlockName = "";
@@ -1342,9 +1346,9 @@ namespace prideRa
 
                         blkTbl3d = (BlockTable)tr.GetObject(db.BlockTableId, OpenMode.ForWrite);
 
-                        // mgBlockIds is not cleared after the 2D pass, so this array holds the 2D
-                        // reference ids as well as the 3D ones.
-                        allObjects = mgBlockIds.ToArray();
+                        // mgBlockIds is not cleared after the 2D pass, so the 2D reference ids,
+                        // counted by the array from that pass, are skipped here.
+                        allObjects = mgBlockIds.Skip(allObjects.Length).ToArray();
                         curBlockz3d = ObjectId.Null;
                         BlockTableRecord blockzz3d = new BlockTableRecord();
 
@@ -1490,10 +1494,9 @@ namespace prideRa
                         }
                     }
 
-                    // BlockTable.Add throws if a record with this name already exists. The catch
-                    // below then drops this whole transaction, including the erase of the
-                    // temporary references.
-                    if (registry.isPsPlacementOption2D3D(psPlacementOptionsValue))
+                    // An existing parent definition with this name is kept, and the new parent
+                    // parts are discarded.
+                    if (registry.isPsPlacementOption2D3D(psPlacementOptionsValue) && !blkTablezz.Has(combinedBlockName))
                     {
                         // Make the parent block holding the 2d and 3d blocks.
                         parentBlockName = combinedBlockName;
@@ -1526,6 +1529,13 @@ namespace prideRa
                         }
 
                         curBlockzz = (blkTablezz[parentBlockName]);
+                    }
+                    else if (registry.isPsPlacementOption2D3D(psPlacementOptionsValue))
+                    {
+                        foreach (ObjectId id in attributesTextArray2)
+                        {
+                            tr.GetObject(id, OpenMode.ForWrite).Erase();
+                        }
                     }
 
                     // The temporary references are erased only if everything before this point in
@@ -1760,6 +1770,7 @@ namespace prideRa
                     }
                 }
             } while (repeat == true);
+            }
         }
 
         /// <summary>
@@ -2102,7 +2113,7 @@ namespace prideRa
 
                                     RotateJig rotateJig = new RotateJig(ent, insertPn.rotationBasePoint, storedStoredAngle, curUCS);
 
-                                    if (ed.Drag(rotateJig).Status != PromptStatus.OK)
+                                    if (ed.Drag(rotateJig).Status == PromptStatus.OK)
                                     {
                                         rotateJig.Cleanup();
                                         rotateJig.GetEntity().Dispose();

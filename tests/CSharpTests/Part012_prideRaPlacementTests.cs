@@ -36,6 +36,41 @@ namespace CSharpTests
                 AcadTools.Entities(output).Select(l => l.Split(new[] { "block=" }, StringSplitOptions.None)[1].Split(new[] { " scale" }, StringSplitOptions.None)[0]));
         }
 
+        [Theory]
+        [InlineData("2D")]
+        [InlineData("2D3D")]
+        public void AMultiGraphicPartPlacedAgainLeavesOnlyItsCombinedBlocks(string option)
+        {
+            // what the palette reads from a multi-graphic part's export: two 2D symbols and a 3D one, with their offsets
+            var palette = typeof(prideRa.CatalogPaletteControl);
+            string[] names = { "psPlacementOptionsValue", "mgSymbol2D", "mgSymbol3D", "mgBlockPath2D", "mgBlockPath3D", "EnterpriseCode", "CatalogCode", "PartNumber", "optionsMG" };
+            object[] before = names.Select(n => palette.GetField(n).GetValue(null)).ToArray();
+            object[] part = { option, new[] { "NSAMF1FP-2D", "SHELF-2D" }, new[] { "NSAMF1FP-3D" }, data, data, "TEK", "TST", "MG1", "X" };
+            var doc = Autodesk.AutoCAD.ApplicationServices.Core.Application.DocumentManager.MdiActiveDocument;
+            Autodesk.AutoCAD.ApplicationServices.CommandEventHandler pick = (s, e) =>
+            {
+                if (!e.GlobalCommandName.Equals("InsBlk", StringComparison.OrdinalIgnoreCase)) return;
+                for (int i = 0; i < names.Length; i++)
+                    palette.GetField(names[i]).SetValue(null, part[i]);
+                prideRa.CatalogPaletteControl.mgBlocksData2D.Add(new prideRa.CatalogPaletteControl.BlockData { BlockName = "NSAMF1FP-2D.dxf" });
+                prideRa.CatalogPaletteControl.mgBlocksData2D.Add(new prideRa.CatalogPaletteControl.BlockData { BlockName = "SHELF-2D.dxf", InsertionPoint = new Autodesk.AutoCAD.Geometry.Point3d(30, 0, 0) });
+                prideRa.CatalogPaletteControl.mgBlocksData3D.Add(new prideRa.CatalogPaletteControl.BlockData { BlockName = "NSAMF1FP-3D.dxf" });
+            };
+            doc.CommandWillStart += pick;
+            string output;
+            try { output = Run("psPreferences", option, "InsBlk", "100,100", "0", "", "InsBlk", "200,200", "0", "", "psPreferences", "2D"); }
+            finally
+            {
+                doc.CommandWillStart -= pick;
+                for (int i = 0; i < names.Length; i++)
+                    palette.GetField(names[i]).SetValue(null, before[i]);
+            }
+            // the symbols' references made to build the combined block are gone the second time too
+            string[] entities = AcadTools.Entities(output);
+            Assert.Equal(2, entities.Length);
+            Assert.All(entities, l => Assert.Contains("block=TEK_TST_MG1_X", l));
+        }
+
         [Fact]
         public void SifToDwgPlacesThePartsOfTheFileOnly()
         {
