@@ -1175,7 +1175,7 @@ namespace prideRa
         {
 
             // Get the current document and database
-            if ((acActiveDoc == null))
+            if ((acActiveDoc != Application.DocumentManager.MdiActiveDocument))
             {
                 initializeGlobals();
             }
@@ -1466,7 +1466,7 @@ namespace prideRa
 
                 #region Initialize globals
                 // Initialize runs once when the assembly loads. The globals are captured from the
-                // document active at that moment and are never refreshed afterwards.
+                // document active at that moment and are refreshed when the active document changes.
                 if (Commands.acActiveDoc == null)
                     Commands.initializeGlobals();
                 #endregion
