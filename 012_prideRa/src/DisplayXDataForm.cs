@@ -16,6 +16,7 @@ namespace prideRa
     public class DisplayXDataForm : Form
     {
         private DataTable dt;
+        private DataGridView grid;
         private System.ComponentModel.IContainer components;
 
         public DisplayXDataForm()
@@ -120,6 +121,7 @@ namespace prideRa
                             dt.Rows.Add(dr);
                         }
                     }
+                    grid.DataSource = dt;
                     tr.Commit();
                 }
                 catch (Autodesk.AutoCAD.Runtime.Exception ex)
@@ -149,6 +151,10 @@ namespace prideRa
             StartPosition = FormStartPosition.CenterScreen;
 
             Text = "DisplayXDataForm";
+            grid = new DataGridView();
+            grid.Dock = DockStyle.Fill;
+            Controls.Add(grid);
+
             Load += DisplayXDataForm_Load;
 
             ResumeLayout(false);
