@@ -441,9 +441,9 @@ namespace prideRa
             {
                 CatalogPaletteControl.catalogReaderControl1.MfcInformationDataChanged += MfcInformationDataChanged;
                 ManufactureInformation pn = new ManufactureInformation();
-                // The text box updates, flags and sort below run on this new, separate instance,
-                // not on the control shown in the palette.
-                DragDropControl dragDropControl = new DragDropControl();
+                // The text box updates, flags and sort below run on this instance, the control
+                // shown in the palette.
+                DragDropControl dragDropControl = this;
                 // runFromDD stays true if the lookup fails, because the early return skips the
                 // reset.
                 runFromDD = true;
