@@ -98,6 +98,10 @@ namespace prideRa
             {
                 MessageBox.Show("Problems occurred: " + ex.ToString());
             }
+            finally
+            {
+                con.Close();
+            }
         }
 
         public static void SelectXData()
@@ -618,21 +622,21 @@ namespace prideRa
                                             // is inserted per non-empty code. Fields a branch does
                                             // not set keep the values left by the reset at the end
                                             // of the loop.
-                                            if (a < strOptionDescription[a].Count())
+                                            if (a < strOptionDescription.Count())
                                             {
                                                 optionData.Description = strOptionDescription[a].ToString();
                                                 a++;
 
-                                                if (b < strOptionCode[b].Count())
+                                                if (b < strOptionCode.Count())
                                                 {
                                                     optionData.Prompt = strOptionCode[b].ToString();
                                                     b++;
 
-                                                    if (cc < strOptionPrice[cc].Count())
+                                                    if (cc < strOptionPrice.Count())
                                                     {
-                                                        // double.Parse uses the current culture and throws
-                                                        // on an empty or non-numeric price.
-                                                        optionData.Price = double.Parse(strOptionPrice[cc].ToString());
+                                                        // An option without a price is stored with 0. double.Parse
+                                                        // uses the current culture and throws on a non-numeric price.
+                                                        optionData.Price = strOptionPrice[cc] == "" ? 0 : double.Parse(strOptionPrice[cc].ToString());
                                                         cc++;
                                                         spDB.InsertPartOptions(optionData);
                                                     }
@@ -836,6 +840,7 @@ namespace prideRa
             finally
             {
                 tr.Dispose();
+                con.Close();
                 // runEQC is true from the start of the block loop until this point, including on
                 // the early returns.
                 runEQC = false;
@@ -1482,6 +1487,11 @@ namespace prideRa
             catch (System.Exception ex)
             {
                 MessageBox.Show("Problems occurred: " + ex.ToString());
+            }
+            finally
+            {
+                tr.Dispose();
+                con.Close();
             }
         }
     }

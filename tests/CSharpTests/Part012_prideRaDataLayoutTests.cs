@@ -126,6 +126,25 @@ namespace CSharpTests
         }
 
         [Fact]
+        public void EqcStoresEveryOptionWithItsPromptDescriptionAndPrice()
+        {
+            Run("CatInit");
+            prideRa.CatalogPaletteControl.catalogReaderControl1.GetServerInformation();
+            AcadTools.WithLeftForm(f => f is prideRa.DisplayFromDB, f => { }, () => Run(AcadTools.Script(desks, new[] { "EQC", "ALL", "", "dlg:wait" })));
+            using (var con = new SQLiteConnection("Data Source=" + Path.Combine(Path.GetTempPath(), "SimpleDataBase.pmx")))
+            {
+                con.Open();
+                // B's price has one character, as many as its index
+                var cmd = new SQLiteCommand("SELECT CODE, PROMPT, DESCRIPTION, PRICE FROM PART_OPTIONS ORDER BY CODE", con);
+                var rows = new List<string>();
+                using (var reader = cmd.ExecuteReader())
+                    while (reader.Read())
+                        rows.Add(string.Join("|", Enumerable.Range(0, 4).Select(reader.GetValue)));
+                Assert.Equal(new[] { "A|Top|Maple|10", "B|Base|Black|5" }, rows);
+            }
+        }
+
+        [Fact]
         public void SxdWritesTheSymbolsXDataThatGxdPrints()
         {
             string output = Run(AcadTools.Script(desks, new[] { "SXD", "10,10", "GXD", "10,10" }));
