@@ -157,7 +157,7 @@ namespace prideRa
                             psCommon.registry.psPlacementOptionSet("2D");
                             // The recursive call receives CatalogCode and EnterpriseCode in the
                             // enterprise-code and catalog parameter positions respectively.
-                            makePnBlockDefMethod(psPlacementOptionsValue, acActiveDoc, acCurDb, acTrans, acBlkTbl, CatalogPaletteControl.CatalogCode,
+                            makePnBlockDefMethod("2D", acActiveDoc, acCurDb, acTrans, acBlkTbl, CatalogPaletteControl.CatalogCode,
                                 CatalogPaletteControl.EnterpriseCode, psSyladsSymbols, symbol2d, symbol3d, uniqueSpSymbol3D, blockName, updateBlockDefinition);
                             check2D = true;
                             psCommon.registry.psPlacementOptionSet("2D3D");
@@ -234,7 +234,7 @@ namespace prideRa
                 }
             }
 
-            if (psCommon.registry.isPsPlacementOption2D3D(psPlacementOptionsValue))
+            if (psCommon.registry.isPsPlacementOption2D3D(psPlacementOptionsValue) && !acBlkTbl.Has(blockName))
             {
                 // If blockName already exists in the table, Add fails, so the combined block is
                 // only built when that name is new.
