@@ -65,7 +65,7 @@ namespace prideRa
                         newMid = no.Middle;
                         newSuffix = no.Suffix;
                     }
-                    else //increments new text on subsequent tries
+                    else if (ps == PromptStatus.OK) //increments new text on subsequent tries
                     {
                         if (no.PrefixIncrement == true)
                         {
@@ -207,10 +207,10 @@ namespace prideRa
                     GeometryJig entityJig = new GeometryJig(no, reqBorder, borderEntities, dbText);
                     ps = ed.Drag(entityJig).Status;
 
-                    // A Tab keyword result is committed just like a picked point, and the loop
-                    // then goes on to the next label. Any other status skips Commit, so disposing
+                    // Only a picked point is committed. A Tab keyword result restarts the same
+                    // label with the new rotation. Any other status skips Commit, so disposing
                     // the transaction undoes the text and border entities appended for this try.
-                    if (ps == PromptStatus.Keyword || ps == PromptStatus.OK)
+                    if (ps == PromptStatus.OK)
                     {
                         tr.Commit();
                         if (isFirstTry == true)

@@ -325,6 +325,15 @@ namespace CSharpTests
         }
 
         [Fact]
+        public void NumIncTabTurnsTheLabelWithoutPlacingIt()
+        {
+            string output = Run("NumInc", "dlg:txtPrefix=A-", "dlg:nudTextHeight=2", "dlg:click btnOK", "T", "10,10", "");
+
+            string label = Assert.Single(output.Split('\n'), l => l.StartsWith("  TEXT"));
+            Assert.Contains("text=\"A-1\" at=(10,10,0) h=2", label);
+        }
+
+        [Fact]
         public void SetScaleAndPreferencesAreKept()
         {
             string output = Run("SETSCALE", "dlg:cmbScale=48", "dlg:click btnOK", "psPreferences", "2D3D", "psPreferences", "");
