@@ -334,6 +334,17 @@ namespace CSharpTests
         }
 
         [Fact]
+        public void NumIncCarriesALabelsNineIntoItsTensDigit()
+        {
+            string output = Run("NumInc", "dlg:txtPrefix=R-", "dlg:txtMiddle=A09", "dlg:nudTextHeight=2", "dlg:click btnOK", "10,10", "20,10", "");
+
+            string[] labels = output.Split('\n').Where(l => l.StartsWith("  TEXT")).ToArray();
+            Assert.Equal(2, labels.Length);
+            Assert.Contains("text=\"R-A09\" at=(10,10,0)", labels[0]);
+            Assert.Contains("text=\"R-A10\" at=(20,10,0)", labels[1]);
+        }
+
+        [Fact]
         public void SetScaleAndPreferencesAreKept()
         {
             string output = Run("SETSCALE", "dlg:cmbScale=48", "dlg:click btnOK", "psPreferences", "2D3D", "psPreferences", "");

@@ -347,10 +347,10 @@ namespace prideRa.Numinc
                         int increment = Convert.ToUInt16(sb[i]) + incrementVal;
                         if (increment > 'Z')
                         {
-                            sb[i] = 'A';
+                            sb[i] = (char)('A' + (increment - 'A') % 26);
                             if (i - 1 >= 0)
                             {
-                                sb[i - 1] = (char)((Convert.ToUInt16(sb[i - 1]) + incrementVal)); // Next letter!
+                                sb[i - 1] = (char)((Convert.ToUInt16(sb[i - 1]) + (increment - 'A') / 26)); // Next letter!
                             }
                             else
                             {
@@ -366,6 +366,11 @@ namespace prideRa.Numinc
                             if ((sb[i] == 'A') && incrementVal == -1)
                             {
                                 sb[i] = (char)(sb[i] + incrementVal);
+                                if (i - 1 >= 0)
+                                {
+                                    sb[i] = 'Z';
+                                    sb[i - 1] = (char)(sb[i - 1] - 1);
+                                }
                             }
                             else
                             {
@@ -381,11 +386,23 @@ namespace prideRa.Numinc
                             sb[i] = 'A';
                             if (i - 1 >= 0)
                             {
-                                sb[i - 1] = (char)((Convert.ToUInt16(sb[i - 1]) + incrementVal)); // Next letter!
+                                sb[i - 1] = (char)((Convert.ToUInt16(sb[i - 1]) + 1)); // Next letter!
                             }
                             else
                             {
                                 carryOverflow = true;
+                            }
+                        }
+                        else if (sb[i] < 'A' && incrementVal == -1)
+                        {
+                            if (i - 1 >= 0)
+                            {
+                                sb[i] = 'Z';
+                                sb[i - 1] = (char)(sb[i - 1] - 1);
+                            }
+                            else
+                            {
+                                sb.Remove(0, 1);
                             }
                         }
                         else
@@ -430,6 +447,11 @@ namespace prideRa.Numinc
             for (int i = charAr.Length - 1; i >= 0; i--)
             {
                 int j = Convert.ToInt32(charAr[i]);
+                // A carry character with a steppable character to its left passes the carry on.
+                if ((j == 122 || j == 90 || j == 57) && Regex.IsMatch(value.Substring(0, i), "[a-yA-Y0-8]"))
+                {
+                    continue;
+                }
                 // 122, 90 and 57 are 'z', 'Z' and '9', the characters that cannot step in place
                 // and need a carry.
                 if (j == 122 || j == 90 || j == 57)//0-9 or Z or z
@@ -446,6 +468,10 @@ namespace prideRa.Numinc
                             int increment = Convert.ToUInt16(sb[t]) + 1;
                             if (increment > 90)  // 'Z'
                             {
+                                if (charAr[charAr.Length - 1] == 'Z')
+                                {
+                                    return StringHelpers.IncrementAlphaNumericValue(value.ToLower()).ToUpper();
+                                }
                                 if (increment == 91 && charAr[0] != 'z')
                                 {
 
