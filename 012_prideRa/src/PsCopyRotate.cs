@@ -28,13 +28,14 @@ namespace prideRa
 				Document doc = acApp.DocumentManager.MdiActiveDocument;
 				Database db = doc.Database;
 				bool first = true;
-				// Each copy gets its own committed transaction, and the loop ends only when
-				// insertPnMethod returns a null id.
+				// Each copy gets its own committed transaction, and the loop ends when
+				// insertPnMethod returns a null id or no copy is inserted.
 				do
 				{
 					using (Transaction trans = doc.TransactionManager.StartTransaction())
 					{
 						psSymbol ps = new psSymbol();
+						first = false;
 						// Only the first id is read, because the prompt selects a single project
 						// symbol.
 						BlockReference br = (BlockReference)trans.GetObject(ss.GetObjectIds()[0],
@@ -76,6 +77,7 @@ namespace prideRa
 									}
 									else
 									{
+										first = true;
 										BlockReference newBr = (BlockReference)trans.GetObject(id,
 											OpenMode.ForRead);
 										if (newBr != null)
