@@ -98,9 +98,14 @@ namespace prideRa
 							{
 								insertPn.SetSnap();
 								BlockJig jig = new BlockJig(trans, br, attDict, vNodes);
-								// A cancelled move disposes the transaction, and the code below
-								// still uses it.
-								if (jig.Run() != PromptStatus.OK) trans.Dispose();
+								// A cancelled move ends the command without committing the
+								// transaction.
+								if (jig.Run() != PromptStatus.OK)
+								{
+									jig.Cleanup();
+									insertPn.ResetSnap();
+									return;
+								}
 								jig.Cleanup();
 								insertPn.ResetSnap();
 
