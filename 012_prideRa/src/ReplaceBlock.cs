@@ -97,6 +97,7 @@ namespace prideRa
 
             Autodesk.AutoCAD.ApplicationServices.Application.ShowModalDialog(Autodesk.AutoCAD.ApplicationServices.Core.Application.MainWindow.Handle, rbf, false);
             // The replace-blocks button takes priority over the OK result of the dialog.
+            using (DocumentLock acDocLock = Autodesk.AutoCAD.ApplicationServices.Core.Application.DocumentManager.MdiActiveDocument.LockDocument())
             if (replaceBlockForm.blnReplaceBlocksWasClicked) {
                 ReplaceBlock.replaceBlockOneToMany();
             }
@@ -295,6 +296,8 @@ namespace prideRa
             {
                 part.Add(CatalogPaletteControl.PartNumber.ToString());
             }
+            if (part.Count == 0)
+            { return; }
             int i = 0;
             int k = 1;
             while (i < (part5.Length))
@@ -341,6 +344,7 @@ namespace prideRa
             Database acCurDb = Autodesk.AutoCAD.DatabaseServices.HostApplicationServices.WorkingDatabase;
             Transaction acTrans = acCurDb.TransactionManager.StartTransaction();
 
+            using (DocumentLock acDocLock = acDoc.LockDocument())
             try
             {
                 SelectionFilter acSelFltr = new SelectionFilter(new[]
@@ -349,7 +353,12 @@ namespace prideRa
                 });
                 // SelectAll with an INSERT filter returns only block references, so the cast below
                 // matches the selection.
-                ObjectId[] objIds = (acEd.SelectAll(acSelFltr)).Value.GetObjectIds();
+                PromptSelectionResult psrAll = acEd.SelectAll(acSelFltr);
+                if (psrAll.Status != PromptStatus.OK)
+                {
+                    return;
+                }
+                ObjectId[] objIds = psrAll.Value.GetObjectIds();
                 // The name is looked up once, before the reference it comes from can be erased.
                 // Only references with exactly that name are replaced.
                 nameBlock = getNameOfBlockWithoutAttributes(nameBlock);
@@ -397,6 +406,7 @@ namespace prideRa
             Database acCurDb = Autodesk.AutoCAD.DatabaseServices.HostApplicationServices.WorkingDatabase;
             Transaction acTrans = acCurDb.TransactionManager.StartTransaction();
 
+            using (DocumentLock acDocLock = acDoc.LockDocument())
             try
             {
                 SelectionFilter acSelFltr = new SelectionFilter(new[]
@@ -458,6 +468,7 @@ namespace prideRa
             Database acCurDb = Autodesk.AutoCAD.DatabaseServices.HostApplicationServices.WorkingDatabase;
             Transaction acTrans = acCurDb.TransactionManager.StartTransaction();
 
+            using (DocumentLock acDocLock = acDoc.LockDocument())
             try
             {
                 SelectionFilter acSelFltr = new SelectionFilter(new[]
