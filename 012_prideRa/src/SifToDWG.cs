@@ -63,14 +63,20 @@ namespace prideRa
 
         /// <summary>
         /// Reads the file once, then walks it line by line, setting the field for each two-letter
-        /// key. A part is placed when the next "pn=" line appears, and the last part is placed near
-        /// the end of the file.
+        /// key. A part is placed when the next "pn=" line appears, and the last part is placed at
+        /// the last line of the file.
         /// </summary>
         private void btnOK_Click(object sender, EventArgs e)
         {
             if (txtFileName.Text == "")
             {
                 MessageBox.Show("Please select the file for converting");
+                return;
+            }
+            double distanceCheck;
+            if (!double.TryParse(cmbDistance.Text, out distanceCheck))
+            {
+                MessageBox.Show("Please enter the distance between objects");
                 return;
             }
             this.Hide();
@@ -184,9 +190,8 @@ namespace prideRa
                         }
                     }
 
-                    // The end test is true at the second-to-last line, not at the last one, so
-                    // anything on the final line is never used.
-                    if (insertWithPartNumber == true || fileCounter == (loop - 1))
+                    // The end test is true at the last line, after its data has been read.
+                    if (insertWithPartNumber == true || fileCounter == loop)
                     {
                         runSifToDWG = true;
 
@@ -196,6 +201,12 @@ namespace prideRa
                             // relative to this same base point.
                             PromptPointOptions ppo = new PromptPointOptions("Pick Center Point For Inserting: ");
                             PromptPointResult ppr = ed.GetPoint(ppo);
+                            if (ppr.Status != PromptStatus.OK)
+                            {
+                                runSifToDWG = false;
+                                Cursor.Current = Cursors.Default;
+                                return;
+                            }
                             pickedPoint = true;
 
 
@@ -220,8 +231,8 @@ namespace prideRa
                                     outPN.outPnMethod(mark, partNumber, manufacture, xCoordinate, yCoordinate, zCoordinate,
                                             yCoordinate2, code, gc, t3, t4, t5, option);
 
-                                    // Spacing is read from the combo text on every step, so a
-                                    // value that is not a number throws partway through placement.
+                                    // Spacing is read from the combo text on every step. It is
+                                    // checked to be a number before placement starts.
                                     xCoordinate = xCoordinate + double.Parse(cmbDistance.Text);
                                     qty = qty - 1;
                                     tempNumberOfColumns = tempNumberOfColumns + 1;

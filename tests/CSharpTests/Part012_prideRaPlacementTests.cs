@@ -84,6 +84,25 @@ namespace CSharpTests
         }
 
         [Fact]
+        public void SifToDwgPlacesThePartOnTheFilesLastLines()
+        {
+            string sif = Path.Combine(setup.home, "last.sif");
+            File.WriteAllLines(sif, new[] { "PN=SHELF", "MC=TST", "QT=1" });
+            string output = Run("SIFTODWG", "dlg:txtFileName=" + sif, "dlg:cmbDistance=100", "dlg:click btnOK", "0,0");
+            Assert.Contains("at=(0,0,0)", Assert.Single(Inserts(output, "SHELF-2D")));
+        }
+
+        [Fact]
+        public void SifToDwgCancelledAtThePointPlacesNothing()
+        {
+            string sif = Path.Combine(setup.home, "order.sif");
+            File.WriteAllLines(sif, new[] { "PN=NSAMF1FP", "MC=TST", "QT=1", "PN=SHELF", "MC=TST", "QT=1", "" });
+            string output = Run("SIFTODWG", "dlg:txtFileName=" + sif, "dlg:cmbDistance=100", "dlg:click btnOK", "^C");
+            Assert.Empty(Inserts(output, "NSAMF1FP-2D"));
+            Assert.Empty(Inserts(output, "SHELF-2D"));
+        }
+
+        [Fact]
         public void SifToDwgReadsTheTypedFileName()
         {
             string browsed = Path.Combine(setup.home, "browsed.sif"), typed = Path.Combine(setup.home, "typed.sif");
