@@ -120,12 +120,13 @@ namespace prideRa
                                                 }
                                             }
                                             // The nested reference is swapped for one that points
-                                            // at the clone definition. Position and rotation are
-                                            // carried over, then the old reference is erased.
+                                            // at the clone definition. Position, rotation and scale
+                                            // are carried over, then the old reference is erased.
                                             BlockReference blr2 = new BlockReference(blr.Position,acBlkTblRec3.ObjectId);
                                             acBlkTblRec2.AppendEntity(blr2);
                                             acTrans.AddNewlyCreatedDBObject(blr2, true);
                                             blr2.Rotation = blr.Rotation;
+                                            blr2.ScaleFactors = blr.ScaleFactors;
                                             blr.Erase();
                                         }
                                         else
@@ -142,14 +143,16 @@ namespace prideRa
                                     }
                                     
                                     // The new reference to the clone goes into the current space
-                                    // at the original's position and rotation.
+                                    // at the original's position, normal, rotation and scale.
                                     BlockTableRecord acBlkTblRec = acTrans.GetObject(acBlkTbl[tempName], OpenMode.ForRead) as BlockTableRecord;
                                     
                                     BlockTableRecord acBlkTblRec4 = acTrans.GetObject(db.CurrentSpaceId, OpenMode.ForWrite) as BlockTableRecord;
                                     BlockReference blr3 = new BlockReference(refobj.Position,acBlkTblRec.ObjectId);
                                     acBlkTblRec4.AppendEntity(blr3);
                                     acTrans.AddNewlyCreatedDBObject(blr3, true);
+                                    blr3.Normal = refobj.Normal;
                                     blr3.Rotation = refobj.Rotation;
+                                    blr3.ScaleFactors = refobj.ScaleFactors;
                                 }
 
                             }
@@ -473,7 +476,7 @@ namespace prideRa
                                 db.TransactionManager.StartTransaction())
                                {
                                      foreach (ObjectId id in acSSPrompt2.Value.GetObjectIds())
-                                      {if (tr.GetObject(id, OpenMode.ForWrite) as Entity is BlockReference brf)
+                                      {if (tr.GetObject(id, OpenMode.ForWrite, false, true) as Entity is BlockReference brf)
                                               {
                                                    // The name must be longer than the suffix. A block
                                                    // named exactly the suffix is not erased.
@@ -508,7 +511,7 @@ namespace prideRa
                     // means. This is not limited to originals hidden by thruViewMethod.
                     foreach (ObjectId id in acSSPrompt2.Value.GetObjectIds())
                     {
-                            Entity ent = tr.GetObject(id, OpenMode.ForWrite) as Entity;
+                            Entity ent = tr.GetObject(id, OpenMode.ForWrite, false, true) as Entity;
                             if (ent.Visible == false)
                             {
                                 ent.Visible = true;

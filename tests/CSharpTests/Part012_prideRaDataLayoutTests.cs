@@ -303,6 +303,16 @@ namespace CSharpTests
                 Assert.Equal(new[] { true, true }, Visibility(tr));
         }
 
+        [Fact]
+        public void ThruViewsClearCopyTakesTheSymbolsScale()
+        {
+            // the first desk inserted at twice its size
+            string[] scaled = desks.Take(3).Concat(new[] { "2", "2" }).Concat(desks.Skip(5).Take(8)).ToArray();
+            string output = Run(AcadTools.Script(scaled, new[] { "thruView", "10,10", "^C" }));
+
+            Assert.Contains("scale=2,2,", Assert.Single(Inserts(output), l => l.Contains("block=DESK-PsWoAttsAndPnts at=(10,10,0)")));
+        }
+
         static bool[] Visibility(Autodesk.AutoCAD.DatabaseServices.Transaction tr) =>
             ((Autodesk.AutoCAD.DatabaseServices.BlockTableRecord)tr.GetObject(Autodesk.AutoCAD.DatabaseServices.SymbolUtilityServices.GetBlockModelSpaceId(AcadTools.Db), Autodesk.AutoCAD.DatabaseServices.OpenMode.ForRead))
             .Cast<Autodesk.AutoCAD.DatabaseServices.ObjectId>().Select(id => ((Autodesk.AutoCAD.DatabaseServices.Entity)tr.GetObject(id, Autodesk.AutoCAD.DatabaseServices.OpenMode.ForRead)).Visible).ToArray();
