@@ -182,11 +182,10 @@ namespace prideRa
                         {
                             psPlacementOptionSet("2D");
 
-                            // The retry passes the original option string again, so the 2D-only
-                            // behaviour depends on the registry value just set. The retry also
+                            // The retry passes the 2D-only option string. The retry also
                             // swaps in the enterprise code and catalog values from insertPn in
                             // place of the arguments.
-                            makePnBlockDefMethod(psPlacementOptionsValue,
+                            makePnBlockDefMethod("2D",
                                 acActiveDoc,
                                 acCurDb,
                                 acTrans,
