@@ -1908,6 +1908,13 @@ namespace prideRa
                             // builder can fail without throwing.
                             MakePnBlockDefNew.makePnBlockDefMethod(psPlacementOptionsValue, doc, db, tr, blkTable, CatalogCode, EnterpriseCode, insertPn.psSyladsSymbols, Symbol2D, Symbol3D, unique3dBlockName, blockName, false);
 
+                            // With no 3D block, the user's choice to insert in 2D places the 2D
+                            // symbol; the option is set to 2D below.
+                            if (MakePnBlockDefNew.check2D == true)
+                            {
+                                blockName = Symbol2D;
+                            }
+
                             if (!blkTable.Has(blockName))
                             {
                                 doc.Editor.WriteMessage("\nBlock not found.");

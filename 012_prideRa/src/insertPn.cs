@@ -543,6 +543,13 @@ namespace prideRa
                             MakePnBlockDefNew.makePnBlockDefMethod(psPlacementOptionsValue, doc, acCurDb, acTrans, acBlkTbl, fTag1, psEnterpriseCode,
                                 psSyladsSymbols, blockNum2d, blockNum3d, firstUnique3dBlock, blockName, updateBlockDefinition);
 
+                            // With no 3D block, the user's choice to insert in 2D places the 2D symbol.
+                            if (MakePnBlockDefNew.check2D == true)
+                            {
+                                blockName = blockNum2d;
+                                psPlacementOptionsValue = "2D";
+                            }
+
                             // Checked again after the build, because the builder can finish
                             // without adding the name.
                             if (acBlkTbl.Has(blockName) == false)
@@ -1138,6 +1145,13 @@ namespace prideRa
 
                             MakePnBlockDefNew.makePnBlockDefMethod(psPlacementOptionsValue, doc, acCurDb, acTrans, acBlkTbl, fTag1, psEnterpriseCode,
                                 psSyladsSymbols, blockNum2d, blockNum3d, firstUnique3dBlock, blockName, updateBlockDefinition);
+
+                            // With no 3D block, the user's choice to insert in 2D places the 2D symbol.
+                            if (MakePnBlockDefNew.check2D == true)
+                            {
+                                blockName = blockNum2d;
+                                psPlacementOptionsValue = "2D";
+                            }
 
                             if (acBlkTbl.Has(blockName) == false)
                             {

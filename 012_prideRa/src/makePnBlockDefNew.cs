@@ -167,6 +167,7 @@ namespace prideRa
                         // When no 2D file is available, the placeholder block nogra takes its
                         // place, and the name is recorded for the palette.
                         CatalogPaletteControl.Symbol2D = "nogra";
+                        symbol2d = "nogra";
                         db = new Database(false, true);
                         try
                         {
@@ -260,12 +261,12 @@ namespace prideRa
                         {
                             psPlacementOptionSet("2D");
 
-                            // The retry reuses the original option string and the block table. It
+                            // The retry uses the 2D option string and reuses the block table. It
                             // also takes the catalog and enterprise values from
                             // CatalogPaletteControl, which land in the reverse argument slots:
                             // CatalogCode in psActiveEnterpriseCode and EnterpriseCode in
                             // psCatalog.
-                            makePnBlockDefMethod(psPlacementOptionsValue,
+                            makePnBlockDefMethod("2D",
                                 acActiveDoc,
                                 acCurDb,
                                 acTrans,

@@ -263,6 +263,13 @@ namespace prideRa
                                                             insertPn.psSyladsSymbols, sPn, sSy, symbol3d,
                                                             blockName, false);
 
+                    // With no 3D block, the user's choice to insert in 2D places the 2D symbol.
+                    if (MakePnBlockDefNew.check2D == true)
+                    {
+                        blockName = sPn;
+                        psPlacementOptionsValue = "2D";
+                    }
+
                     if (!blockTable.Has(blockName))
                     {
                         acDoc.Editor.WriteMessage("\nBlock not found.");

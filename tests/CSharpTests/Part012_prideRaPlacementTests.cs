@@ -116,6 +116,13 @@ namespace CSharpTests
         }
 
         [Fact]
+        public void APartWithNo3DFileIsPlacedIn2DWhenTheUserSaysSoIn2D3D()
+        {
+            string output = WithMessageBoxAnswers(new[] { "OK", "OK", "OK" }, AcadTools.Script(new[] { "psPreferences", "2D3D" }, PN("SHELF", "40,40", "0"), new[] { "psPreferences", "2D" }));
+            Assert.Contains("at=(40,40,0)", Assert.Single(Inserts(output, "SHELF-2D")));
+        }
+
+        [Fact]
         public void APartWithNo3DFileTakesNoOtherParts3DFile()
         {
             string output = Run(AcadTools.Script(new[] { "psPreferences", "3D", "OUT" }, PN("SHELF", "40,40", "0"), new[] { "psPreferences", "2D" }));
