@@ -105,6 +105,7 @@ namespace prideRa {
         private void editTypicalToolStripMenuItem_Click(object sender, EventArgs e) {
             // Opens the drawing for editing; missing or read-only files are ignored. The node is
             // the one MouseDown selected.
+            if (this.trVwTypicals.SelectedNode == null) return;
             var dwg = new System.IO.FileInfo(this.trVwTypicals.SelectedNode.Tag.ToString());
             if (dwg.Exists && !dwg.IsReadOnly)
                 Autodesk.AutoCAD.ApplicationServices.Core.Application.DocumentManager.Open(dwg.FullName, false);
@@ -147,6 +148,7 @@ namespace prideRa {
             string p = null;
             // Only a lowercase "dwg" ending is treated as a file, and its folder is opened. Any
             // other Tag is opened as a folder if it exists.
+            if (this.trVwTypicals.SelectedNode == null) return;
             var t = this.trVwTypicals.SelectedNode.Tag.ToString();
 
             //check if file or folder
@@ -313,6 +315,7 @@ namespace prideRa {
             var doc = Autodesk.AutoCAD.ApplicationServices.Core.Application.DocumentManager.MdiActiveDocument;
             using (doc.LockDocument()) {
                 var tn = this.trVwTypicals.SelectedNode;
+                if (tn == null) return;
                 string bName = tn.Text;
                 // Drops the four characters of ".dwg", so "A1.dwg" gives block "A1".
                 bName = bName.Substring(0, bName.Length - 4);
@@ -407,7 +410,7 @@ namespace prideRa {
             var tn = this.trVwTypicals.SelectedNode;
             // Same Name rule as double-click. The cursor has already been moved when this check
             // runs.
-            if (Common.valid.str(tn.Name))
+            if (tn != null && Common.valid.str(tn.Name))
                 insertBlock(tn.Name.Substring(0, tn.Name.Length - 4), tn.Tag.ToString());
         }
 
@@ -713,6 +716,8 @@ namespace prideRa {
                 }
             }
 
+            var lastFolderPath = Common.Methods.readLast(makeTypical.regFolder, "lastFolder");
+
             // Nodes[1] exists only when the Specials folder exists, so special mode relies on that
             // folder.
             if (isSpecial) {
@@ -731,7 +736,6 @@ namespace prideRa {
             }
 
             // Last folder processing
-            var lastFolderPath = Common.Methods.readLast(makeTypical.regFolder, "lastFolder");
             var rootPath = makeTypical.diProjectSymbolsTypicals.FullName.ToString();
 
 

@@ -498,6 +498,22 @@ namespace CSharpTests
         }
 
         [Fact]
+        public void TypicalsMenuAfterARightClickOnEmptySpaceDoesNothing()
+        {
+            Run("psMakeTypical");
+            var tree = (TreeView)prideRa.makeTypical.psPalette.Controls.Find("trVwTypicals", true)[0];
+            tree.CollapseAll();
+            // a right-click below the nodes picks none, and the menu shown before comes up again
+            typeof(Control).GetMethod("OnMouseDown", BindingFlags.NonPublic | BindingFlags.Instance).Invoke(tree, new object[] { new MouseEventArgs(MouseButtons.Right, 1, 2, tree.ClientSize.Height - 2, 0) });
+            Assert.Null(tree.SelectedNode);
+            Click(prideRa.makeTypical.psPalette, "placeTypicalToolStripMenuItem");
+            Click(prideRa.makeTypical.psPalette, "editTypicalToolStripMenuItem");
+            Click(prideRa.makeTypical.psPalette, "openFolderToolStripMenuItem");
+            Click(prideRa.makeTypical.psPalette, "updateTypicalToolStripMenuItem");
+            Assert.Null(tree.SelectedNode);
+        }
+
+        [Fact]
         public void LinesOfAWallLieWithinEachOthersEnds()
         {
             psCommon.Methods.isValidAccessCode = true;
