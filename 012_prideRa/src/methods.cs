@@ -1331,7 +1331,7 @@ public class Methods
             var autoEnterpriseCodes = psCommon.Methods.getActiveManufactureCode();
             var selectedEnterpriseCodeIndex = oemPnForm.indexActiveManuf;
             var totalActiveManufactures = Enumerable.Count(autoEnterpriseCodes);
-            var foo = autoEnterpriseCodes[selectedEnterpriseCodeIndex];
+            var foo = selectedEnterpriseCodeIndex >= 0 ? autoEnterpriseCodes[selectedEnterpriseCodeIndex] : null;
 
             crossRefValues = XMLFileToCrossRef(crossRefValues);
             if (crossRefValues != null)
