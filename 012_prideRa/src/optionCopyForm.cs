@@ -260,7 +260,7 @@ namespace prideRa
                 setChkBxTag5To(false);
             }
 
-            if (str(selectedPartPn))
+            if (!str(selectedPartPn))
             {
                 txtbxPartNumberTo.Text = psToCopy.partNumber;
             }

@@ -311,6 +311,17 @@ namespace CSharpTests
         }
 
         [Fact]
+        public void OptionCopyWithThePartNumberFilterGoesOnlyToThePickedSymbolsPart()
+        {
+            string[] filters = new[] { "dlg:chkBxPartNumberTo=1" }.Concat(new[] { "CatalogCode", "Tag1", "Tag2", "Tag3", "Tag4", "Tag5" }.Select(f => "dlg:chkBx" + f + "To=0")).ToArray();
+            string output = Run(AcadTools.Script(placed, PN("SHELF", "200,0", "0"), new[] { "PSREOPT", "10,10", "\\BLK", "optionCopy", "10,10" }, filters, new[] { "dlg:rdBtnEntireDrawing=1", "dlg:click btnApply" }));
+            Run("optionCopyClearRegistry");
+            // with no target part picked, the filter shows the picked symbol's part number
+            Assert.Contains("PSON=\"\\BLK\"", Assert.Single(Inserts(output, "NSAMF1FP-2D")));
+            Assert.DoesNotContain("PSON=\"\\BLK\"", Assert.Single(Inserts(output, "SHELF-2D")));
+        }
+
+        [Fact]
         public void UserTextAndAttributesAreSetOnTheSymbols()
         {
             string output = Run(AcadTools.Script(placed, new[] { "uText", "dlg:cmbBxLabel1=Part Number", "dlg:cmbBxLabel2=Catalog Code", "dlg:cmbBxLabel3=< Blank >", "dlg:click btnOK", "L", "",
