@@ -271,13 +271,19 @@ namespace prideRa
 
                                                   BlockMoveJig blockMoveJig = new BlockMoveJig(tr, singleBr, singleBr.Position, attInfoDict);
 
-                                                  // The drag result is not checked, and the
-                                                  // transaction is committed in all cases. Whatever
-                                                  // the jig wrote to the block and its attributes is
-                                                  // kept.
-                                                  editor.Drag(blockMoveJig);
+                                                  // The transaction is committed only when the drag
+                                                  // ends with OK. Otherwise whatever the jig wrote to
+                                                  // the block and its attributes is rolled back.
+                                                  acEditorInput.PromptResult dragResult = editor.Drag(blockMoveJig);
 
-                                                  tr.Commit();
+                                                  if (dragResult.Status == acEditorInput.PromptStatus.OK)
+                                                  {
+                                                      tr.Commit();
+                                                  }
+                                                  else
+                                                  {
+                                                      tr.Abort();
+                                                  }
                                               }
 
                                               if (dev)
