@@ -82,9 +82,9 @@ namespace prideRa
                 catch { }
 
                 String _incomingPriceString = String.Format("{0:c}", _incomingListPrice);
-                // The first character is taken to be the currency symbol and is swapped for "$",
+                // The current culture's currency symbol is swapped for "$",
                 // so "£12.50" becomes "$12.50" and "$12.50" stays as it is.
-                _incomingPriceString = _incomingPriceString.Replace(_incomingPriceString.Substring(0, 1), "$");
+                _incomingPriceString = _incomingPriceString.Replace(System.Globalization.CultureInfo.CurrentCulture.NumberFormat.CurrencySymbol, "$");
 
                 txtbxListPrice.Text = _incomingPriceString;
             }
@@ -123,57 +123,27 @@ namespace prideRa
             if (Common.valid.notNull(OptionView.currentTagValues[0]) || Common.valid.notNull(OptionView.currentTagValues[1]) || Common.valid.notNull(OptionView.currentTagValues[2]) || Common.valid.notNull(OptionView.currentTagValues[3]) || Common.valid.notNull(OptionView.currentTagValues[4]))
             {
                 // Reached when getCurrentValues saved any tag on an earlier pass, and those values
-                // win over the part's own tags. Empty slots add no row, so later values move up:
-                // with only slots 2 and 4 set, rows 1 and 2 show them.
-                if (Common.valid.notNull(OptionView.currentTagValues[0]))
-                {
-                    AddTagRow(OptionView.currentTagValues[0]);
-                }
-                if (Common.valid.notNull(OptionView.currentTagValues[1]))
-                {
-                    AddTagRow(OptionView.currentTagValues[1]);
-                }
-                if (Common.valid.notNull(OptionView.currentTagValues[2]))
-                {
-                    AddTagRow(OptionView.currentTagValues[2]);
-                }
-                if (Common.valid.notNull(OptionView.currentTagValues[3]))
-                {
-                    AddTagRow(OptionView.currentTagValues[3]);
-                }
-                if (Common.valid.notNull(OptionView.currentTagValues[4]))
-                {
-                    AddTagRow(OptionView.currentTagValues[4]);
-                }
+                // win over the part's own tags. Every slot gets a row, so the row index equals the
+                // slot index even when a value is empty.
+                AddTagRow(OptionView.currentTagValues[0]);
+                AddTagRow(OptionView.currentTagValues[1]);
+                AddTagRow(OptionView.currentTagValues[2]);
+                AddTagRow(OptionView.currentTagValues[3]);
+                AddTagRow(OptionView.currentTagValues[4]);
             }
             else
             {
-                if (Common.valid.notNull(OptionView.ps.tag1))
-                {
-                    AddTagRow(OptionView.ps.tag1);
-                }
-                if (Common.valid.notNull(OptionView.ps.tag2))
-                {
-                    AddTagRow(OptionView.ps.tag2);
-                }
-                if (Common.valid.notNull(OptionView.ps.tag3))
-                {
-                    AddTagRow(OptionView.ps.tag3);
-                }
-                if (Common.valid.notNull(OptionView.ps.tag4))
-                {
-                    AddTagRow(OptionView.ps.tag4);
-                }
-                if (Common.valid.notNull(OptionView.ps.tag5))
-                {
-                    AddTagRow(OptionView.ps.tag5);
-                }
+                AddTagRow(OptionView.ps.tag1);
+                AddTagRow(OptionView.ps.tag2);
+                AddTagRow(OptionView.ps.tag3);
+                AddTagRow(OptionView.ps.tag4);
+                AddTagRow(OptionView.ps.tag5);
             }
 
             //this puts the "last used" iText values into the datagrid
             if (Common.valid.notNull(OptionView.currentITextValues[0]) || Common.valid.notNull(OptionView.currentITextValues[1]) || Common.valid.notNull(OptionView.currentITextValues[2]) || Common.valid.notNull(OptionView.currentITextValues[3]) || Common.valid.notNull(OptionView.currentITextValues[4]) || Common.valid.notNull(OptionView.currentITextValues[5]))
             {
-                // Unlike tags, all six slots always get a row, so the row index equals the slot
+                // As for tags, all six slots always get a row, so the row index equals the slot
                 // index even when a value is empty.
                 AddiTextRow(OptionView.currentITextValues[0]);
                 AddiTextRow(OptionView.currentITextValues[1]);
@@ -382,7 +352,7 @@ namespace prideRa
 
             _mfgInformation.PartInformation.PartOptions = new List<EnterpriseManagerControl.v8.PartOptions>();
 
-            for (int i = 0; i < OptionView.returnedMfg.PartInformation.PartOptions.Count; i++)
+            for (int i = 0; OptionView.returnedMfg.PartInformation.PartOptions != null && i < OptionView.returnedMfg.PartInformation.PartOptions.Count; i++)
             {
                 EnterpriseManagerControl.v8.PartOptions _partOption = new EnterpriseManagerControl.v8.PartOptions();
 
@@ -577,7 +547,7 @@ namespace prideRa
                 OptionView.newITextValues[5] = setString;
             }
 
-            for (int i = 0; i < OptionView.returnedMfg.PartInformation.PartOptions.Count; i++)
+            for (int i = 0; OptionView.returnedMfg.PartInformation.PartOptions != null && i < OptionView.returnedMfg.PartInformation.PartOptions.Count; i++)
             {
                 setString = getOptionsValue(i);
                 // Options with an empty code add nothing, so newOptionsValues can be shorter than
@@ -658,8 +628,8 @@ namespace prideRa
         {
             for (int i = 0; i < OptionView.currentTagValues.Length; i++)
             {
-                // The tag grid can hold fewer than five rows, hence the count check. Values are
-                // copied back by row, not by original slot, and a null cell leaves the earlier
+                // The count check guards each row read. Values are copied back by row, which
+                // matches the slot, and a null cell leaves the earlier
                 // saved value in place.
                 if (dataGridTags.Rows.Count > i && dataGridTags.Rows[i].Cells[0].Value != null)
                 {

@@ -154,6 +154,17 @@ namespace CSharpTests
         }
 
         [Fact]
+        public void OptionViewKeepsTheSecondTagOfASymbolWithoutAFirstTag()
+        {
+            Run("CatInit");
+            prideRa.CatalogPaletteControl.catalogReaderControl1.GetServerInformation();
+            string dxf = Symbol("desk2", "PARTNUMB", "PSEC", "PSMC", "PSQT", "PSON", "PSDESC", "PST2");
+            string output = Run("INSERT", "DESK2=" + dxf, "10,10", "1", "1", "0", "DESK-60", "ACM", "CAT1", "1", "\\A\\B", "Desk", "T2",
+                "optionView", "L", "dlg:click grphbtnApply");
+            Assert.Contains("PST2=\"T2\"", Assert.Single(Inserts(output)));
+        }
+
+        [Fact]
         public void DxdShowsTheXDataColumnsAndSavesThemBackOnEveryRun()
         {
             // the grid shows the table's columns; in the second run the part number of the second desk is typed over
