@@ -535,6 +535,7 @@ namespace prideRa
                 }
                 for (int i = 0; i < lstBlockReferences.Count; i++)
                 {
+                    lstBlockReferences[i] = tr.GetObject(lstBlockReferences[i].ObjectId, OpenMode.ForWrite) as BlockReference;
                     lstBlockReferences[i].Explode(explodeEntities[i]);
                 }
 
@@ -614,6 +615,7 @@ namespace prideRa
                                     // definitions; constant ones show their block value and take
                                     // no reference.
                                     acAttRef.SetAttributeFromBlock(acAtt, brefblk.BlockTransform);
+                                    acAttRef.TextString = getPlacedAttributeText(acAtt.Tag, acAttRef.TextString);
                                     brefblk.AttributeCollection.AppendAttribute(acAttRef);
                                     tr.AddNewlyCreatedDBObject(acAttRef, true);
                                 }
@@ -621,11 +623,12 @@ namespace prideRa
                         }
                     }
                     // The stored references were opened in the placement transaction, which has
-                    // since been committed. They are opened again here for write, because Erase
-                    // needs a write-open object.
+                    // since been committed. They were opened again for write before the explode,
+                    // because Erase needs a write-open object.
                     for (int i = 0; i < lstBlockReferences.Count; i++)
                     {
-                        lstBlockReferences[i] = tr.GetObject(lstBlockReferences[i].ObjectId, OpenMode.ForWrite) as BlockReference;
+                        if (!lstBlockReferences[i].IsWriteEnabled)
+                            lstBlockReferences[i] = tr.GetObject(lstBlockReferences[i].ObjectId, OpenMode.ForWrite) as BlockReference;
                     }
                     for (int i = 0; i < lstBlockReferences.Count; i++)
                     {
@@ -638,6 +641,28 @@ namespace prideRa
                 lstBlockReferences.Clear();
                 explodeEntities.Clear();
             }
+        }
+
+        private static string getPlacedAttributeText(string tag, string defaultText)
+        {
+            using (OpenCloseTransaction atr = new OpenCloseTransaction())
+            {
+                foreach (BlockReference bref in lstBlockReferences)
+                {
+                    foreach (ObjectId attId in bref.AttributeCollection)
+                    {
+                        AttributeReference attRef = atr.GetObject(attId, OpenMode.ForRead) as AttributeReference;
+                        if (attRef != null && attRef.Tag == tag)
+                        {
+                            string text = attRef.TextString;
+                            atr.Commit();
+                            return text;
+                        }
+                    }
+                }
+                atr.Commit();
+            }
+            return defaultText;
         }
 
     }
