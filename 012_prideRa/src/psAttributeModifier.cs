@@ -38,8 +38,8 @@ namespace prideRa {
     public class PsAttributeModifier
     {
         /// <summary>
-        /// Static, so the collection from the last run stays in place. When a run finds no usable
-        /// symbol, the earlier collection can still pass the check below.
+        /// Static, so the collection from the last run stays in place. Each run clears it before
+        /// selecting, so the check below only sees symbols from the current run.
         /// </summary>
         public static psSymbolHITCollection pss;
         public static void psAttributeModifierMethod()
@@ -51,6 +51,7 @@ namespace prideRa {
 
             // Symbols already selected before the command take priority. Otherwise the user is
             // asked to pick one.
+            pss = null;
             PromptSelectionResult selRes = doc.Editor.SelectImplied();
             if (selRes.Status == PromptStatus.OK)
             {
