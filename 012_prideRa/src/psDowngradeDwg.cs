@@ -56,6 +56,7 @@ namespace prideRa
 					foreach (ObjectId id in psIdCollection)
 					{
 						psSymbol ps = new psSymbol();
+						BlockReference newBr = null;
 						try
 						{
 							BlockReference br = (BlockReference)trans.GetObject(id, OpenMode.ForRead);
@@ -76,7 +77,7 @@ namespace prideRa
 										OpenMode.ForRead);
 
 									//The new block that represents the Project Symbol
-									BlockReference newBr = new BlockReference(ps.position, btrSymbol.ObjectId);
+									newBr = new BlockReference(ps.position, btrSymbol.ObjectId);
 
 									//apply the rotation
 									newBr.Rotation = ps.rotation;
@@ -109,8 +110,13 @@ namespace prideRa
 								}
 							}
 						}
-						catch
+						catch (System.Exception ex)
 						{
+							if (newBr != null && !newBr.ObjectId.IsNull && !newBr.IsErased)
+							{
+								newBr.Erase();
+							}
+							doc.Editor.WriteMessage("\nSymbol could not be downgraded: " + ex.Message);
 						}
 					}
 					// One commit for the whole batch, so symbols that were skipped leave the rest
