@@ -159,6 +159,11 @@ namespace prideRa
                 if (newJigPosition == newP) return SamplerStatus.NoChange;
                 newJigPosition = newP;
             }
+            else
+            {
+                if (newJigPosition == result.Value) return SamplerStatus.NoChange;
+                newJigPosition = result.Value;
+            }
             //saving point to rotate block about
             insertPn.rotationBasePoint = result.Value;
             return SamplerStatus.OK;
