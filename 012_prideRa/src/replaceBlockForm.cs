@@ -315,6 +315,7 @@ namespace prideRa
                 insertPn.hideBlock = true;
 
                 replaceWithId = insertPn.insertPnMethod(false);
+                insertPn.hideBlock = false;
 
                 if (replaceWithId.IsNull == false)
                 {
