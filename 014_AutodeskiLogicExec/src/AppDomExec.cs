@@ -61,9 +61,9 @@ namespace Autodesk.iLogic.Exec
                 m_applicationBase = m_applicationBase,
                 m_checkUnsafeCode = m_checkUnsafeCode
             };
-            exec.CompileCodeHere();
-            // GetData is read from otherDomain, so this assumes the compile ran in that domain; a
-            // missing "CurrentAssem" entry would make ToString throw.
+            otherDomain.DoCallBack(exec.CompileCodeHere);
+            // GetData is read from otherDomain, where the compile ran; a missing "CurrentAssem"
+            // entry would make ToString throw.
             return otherDomain.GetData("CurrentAssem").ToString();
         }
 
@@ -74,7 +74,7 @@ namespace Autodesk.iLogic.Exec
             if (string.IsNullOrEmpty(assemName))
                 return;
             var exec = new AppDomExec { HostInterface = HostInterface, AssemblyName = assemName };
-            exec.ExecCodeHere();
+            otherDomain.DoCallBack(exec.ExecCodeHere);
         }
 
         private void WriteTempSourceFile(string filename, string text, IList<string> sourceFiles)
