@@ -83,7 +83,7 @@ namespace Autodesk.iLogic.Exec
                 // Only the Windows directory, the .NET system directories and the debug Inventor dll are allowed
                 // when safe load mode is enabled.
                 if (OurDomainManager.SafeLoadAssemblyMode &&   // only works when dll check is enabled
-                    !fullPath.StartsWith(Environment.GetFolderPath(Environment.SpecialFolder.Windows), StringComparison.OrdinalIgnoreCase) &&
+                    !IsInFolder(fullPath, Environment.GetFolderPath(Environment.SpecialFolder.Windows)) &&
                     !ExternalReferences.IsDotNetSystemDll(fullPath) &&
                     !IsDebugInventorDll(fullPath))
                 {
@@ -142,6 +142,30 @@ namespace Autodesk.iLogic.Exec
                 return string.Equals(ext, ".exe", StringComparison.OrdinalIgnoreCase) || string.Equals(ext, DefaultAssemblyExtension, StringComparison.OrdinalIgnoreCase);
             }
             catch
+            {
+                return false;
+            }
+        }
+
+        /// <summary>
+        /// Determines whether the rooted path, once normalised, lies inside the given folder.
+        /// </summary>
+        /// <param name="dllPath">The DLL path.</param>
+        /// <param name="folder">The folder.</param>
+        /// <returns><c>true</c> if the path is inside the folder; otherwise, <c>false</c>.</returns>
+        internal static bool IsInFolder(string dllPath, string folder)
+        {
+            try
+            {
+                if (string.IsNullOrEmpty(dllPath) || !Path.IsPathRooted(dllPath))
+                {
+                    return false;
+                }
+                string folderDir = Path.GetFullPath(folder)
+                    .TrimEnd(Path.DirectorySeparatorChar, Path.AltDirectorySeparatorChar) + Path.DirectorySeparatorChar;
+                return Path.GetFullPath(dllPath).StartsWith(folderDir, StringComparison.OrdinalIgnoreCase);
+            }
+            catch (Exception)
             {
                 return false;
             }
