@@ -23,8 +23,8 @@ namespace blockTools
 
         /// <summary>
         /// These fields are read once when the class is first touched, so they keep the document
-        /// active at that moment; commands run later in another drawing still write to this one's
-        /// editor.
+        /// active at that moment; commands that use them set them again from the current document
+        /// first.
         /// </summary>
         public static Document acActiveDoc = Autodesk.AutoCAD.ApplicationServices.Core.Application.DocumentManager.MdiActiveDocument;
         public static Editor acDocEd = acActiveDoc.Editor;
@@ -37,6 +37,9 @@ namespace blockTools
         [CommandMethod("listAllBlockNames")]
         public static void testAllBlocks()
         {
+            acActiveDoc = Autodesk.AutoCAD.ApplicationServices.Core.Application.DocumentManager.MdiActiveDocument;
+            acDocEd = acActiveDoc.Editor;
+            acCurDb = acActiveDoc.Database;
             string[] blockNames = Methods.allBlocks(true);
 
             foreach (string blockName in blockNames)
