@@ -241,6 +241,7 @@ namespace blockTools
                     solidHatch.Associative = false;
 
                     solidHatch.AppendLoop(HatchLoopTypes.External, boundaryIds);
+                    solidHatch.EvaluateHatch(true);
                     acTrans.Commit();
                 }
             }
