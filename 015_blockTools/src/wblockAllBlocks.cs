@@ -69,7 +69,7 @@ namespace blockTools {
                   IdMapping mapping = new IdMapping();
                   // Replace means a same-named definition already in the new database is
                   // overwritten by the cloned one.
-                  sourceDB.WblockCloneObjects(ids, btr.ObjectId, mapping, DuplicateRecordCloning.Replace, false);
+                  db.WblockCloneObjects(ids, btr.ObjectId, mapping, DuplicateRecordCloning.Replace, false);
 
                   t.Commit();
                   // AC1015 is the AutoCAD 2000 drawing format.
