@@ -273,7 +273,7 @@ namespace dictionaryTools
                     rb.Add(new TypedValue(1002, "{"));
 
                     //break file into strings in byte
-                    BinaryReader objBinReader = new BinaryReader(file.Open(FileMode.Open));
+                    BinaryReader objBinReader = new BinaryReader(file.Open(FileMode.Open, FileAccess.Read, FileShare.ReadWrite));
                     byte[] data = null;
                     data = objBinReader.ReadBytes(127);
                     while (data.Length != 0)
@@ -416,7 +416,7 @@ namespace dictionaryTools
                 rb.Add(new TypedValue(Convert.ToInt16(DxfCode.ControlString), "{"));
 
                 //break file into strings in byte
-                BinaryReader objBinReader = new BinaryReader(file.Open(FileMode.Open));
+                BinaryReader objBinReader = new BinaryReader(file.Open(FileMode.Open, FileAccess.Read, FileShare.ReadWrite));
 
                 byte[] data = null;
                 data = objBinReader.ReadBytes(127);

@@ -93,6 +93,18 @@ namespace CSharpTests
             Assert.Equal(File.ReadAllBytes(file), File.ReadAllBytes(Path.Combine(saved, Path.GetFileName(file))));
         }
 
+        [Fact]
+        public void FileThatAnotherProgramHasOpenIsAddedToTheSelectedEntity()
+        {
+            string folder = Path.Combine(Path.GetTempPath(), "p018-" + Guid.NewGuid().ToString("N")), file = Payload(folder);
+
+            string output;
+            using (new FileStream(file, FileMode.Open, FileAccess.ReadWrite, FileShare.Read))
+                output = AcadTools.Run(AcadTools.Script(AcadTools.Callout, new[] { "AddFileToSelected", "file:" + file, "5,5" }));
+
+            Assert.Contains("(1001 file)(1000 " + Path.GetFileName(file) + ")(1002 {)", AcadTools.Entities(output).Single());
+        }
+
         /// <summary>Runs the script with a recording xdg-open first on PATH; gives the output and the path handed to the opener.</summary>
         static (string output, string opened) RunWithOpener(string folder, string[] script)
         {
