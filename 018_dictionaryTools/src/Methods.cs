@@ -39,10 +39,14 @@ namespace dictionaryTools
                 try { dBObject.CreateExtensionDictionary(); } catch { };
                 DBDictionary ExtDict = dBObject.ExtensionDictionary.GetObject(OpenMode.ForWrite) as DBDictionary;
 
-                DBDictionary NewDict = new DBDictionary();
-                // The new dictionary is never passed to AddNewlyCreatedDBObject, and an existing
-                // entry with the same name is replaced by this empty dictionary.
-                ExtDict.SetAt(DictionaryName, NewDict);
+                // An existing entry with the same name is kept; otherwise a new dictionary is
+                // added and registered with the transaction.
+                if (!ExtDict.Contains(DictionaryName))
+                {
+                    DBDictionary NewDict = new DBDictionary();
+                    ExtDict.SetAt(DictionaryName, NewDict);
+                    tr.AddNewlyCreatedDBObject(NewDict, true);
+                }
 
                 tr.Commit();
             }
@@ -72,8 +76,9 @@ namespace dictionaryTools
                 {
                     dBDictionary = new DBDictionary();
                     // The new sub-dictionary is owned by the extension dictionary through SetAt
-                    // but is not added to the transaction, unlike the Xrecord below.
+                    // and is added to the transaction, like the Xrecord below.
                     ExtDict.SetAt(DictionaryName, dBDictionary);
+                    tr.AddNewlyCreatedDBObject(dBDictionary, true);
                 }
 
                 // Create a new x-record
