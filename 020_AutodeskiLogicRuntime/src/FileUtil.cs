@@ -113,7 +113,7 @@ namespace Autodesk.iLogic.Runtime
 
       foreach (string fullPathOfFileName in GetRelativeFileNames(fileNameA, doc, server))
       {
-        if (System.IO.File.Exists(fullPathOfFileName))
+        if (InventorFileExists(fullPathOfFileName))
         {
           return fullPathOfFileName;
         }
