@@ -141,7 +141,7 @@ namespace Autodesk.iLogic.Runtime
             var matrix = new Autodesk.iLogic.Types.DocumentUnitsMatrix(m_app, m_doc.UnitsOfMeasure);
             matrix.SetCoordinateSystem(origPt, xDir, yDir, zDir);
             var rotationMatrix = new Autodesk.iLogic.Types.DocumentUnitsMatrix(this.m_app, this.m_doc.UnitsOfMeasure);
-            rotationMatrix.SetToRotation(rotationAngle, zDirection, origPt);
+            rotationMatrix.SetToRotation(rotationAngle, zDir, origPt);
             // The frame is built at the world origin and the rotation is pre-multiplied while the
             // translation is still zero. The rotation turns the axes about their own origin and
             // cannot shift originPt.

@@ -208,6 +208,17 @@ namespace CSharpTests
         }
 
         [Fact]
+        public void TurnedFrameKeepsItsZAxisWhenTheGivenZIsNotPerpendicular()
+        {
+            var part = (PartDocument)m_server.Documents.Add(DocumentTypeEnum.kPartDocumentObject);
+            IGeometry geometry = new CadDoc(part, m_server).Geometry;
+
+            Matrix turned = geometry.Matrix(geometry.Point(0, 0, 0), geometry.Vector(1, 0, 0), geometry.Vector(1, 0, 1), Math.PI / 2).InDatabaseUnits;
+            Assert.Equal(new[] { 0.0, 1.0, 0.0 }, new[] { turned.get_Cell(1, 1), turned.get_Cell(2, 1), turned.get_Cell(3, 1) }.Select(c => Math.Round(c, 9)));
+            Assert.Equal(new[] { 0.0, 0.0, 1.0 }, new[] { turned.get_Cell(1, 3), turned.get_Cell(2, 3), turned.get_Cell(3, 3) }.Select(c => Math.Round(c, 9)));
+        }
+
+        [Fact]
         public void RuleErrorsNameWhatTheirCallersPass()
         {
             string[] lines = { "ThisDoc.ActiveModelState = \"Long\"", "Dim s = ThisDrawing.Sheet(\"Sheet:9\")", "MathString.RoundToFraction(1, 0.3, RoundingMethod.Round)",
