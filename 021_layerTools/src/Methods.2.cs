@@ -384,7 +384,7 @@ namespace layerTools
                 {
                     foreach (ObjectId id in psr.Value.GetObjectIds())
                     {
-                        Entity e = (Entity)tr.GetObject(id, OpenMode.ForWrite);
+                        Entity e = (Entity)tr.GetObject(id, OpenMode.ForWrite, false, true);
                         if (!e.Visible)
                         {
                             e.Visible = true;
@@ -1364,7 +1364,7 @@ namespace layerTools
                     {
                         // Every entity in every block record, model space and paper space
                         // included, is opened for write. The target layer name must already exist.
-                        Entity e = (Entity)tr.GetObject(id, OpenMode.ForWrite);
+                        Entity e = (Entity)tr.GetObject(id, OpenMode.ForWrite, false, true);
                         if (e.Layer == layerToBeMerged)
                         {
                             e.Layer = layerToMergeTo;
