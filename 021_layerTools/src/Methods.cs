@@ -22,13 +22,12 @@ namespace layerTools
     public class Commands
     {
         /// <summary>
-        /// Static fields are set once, when the class is first used, so they keep the document that
-        /// was active then. Later calls still use that document even after the user switches
-        /// drawings.
+        /// These static properties read the active document each time they are used, so they
+        /// follow the document that is active when the user switches drawings.
         /// </summary>
-        public static Autodesk.AutoCAD.ApplicationServices.Document  acActiveDoc = Application.DocumentManager.MdiActiveDocument;
-        public static Editor    acDocEd     = acActiveDoc.Editor;
-        public static Database  acCurDb    = acActiveDoc.Database;
+        public static Autodesk.AutoCAD.ApplicationServices.Document  acActiveDoc => Application.DocumentManager.MdiActiveDocument;
+        public static Editor    acDocEd     => acActiveDoc.Editor;
+        public static Database  acCurDb    => acActiveDoc.Database;
 
 
         [CommandMethod("layersAllOn")]
@@ -204,7 +203,7 @@ namespace layerTools
                     }
                 }       
         
-            } while (results.Status == PromptStatus.Cancel || (createLayerName == null));      // Happens when user hits cancel or things aren't great
+            } while (results.Status == PromptStatus.OK && (createLayerName == null));      // Happens when the entered name was rejected
         }
 
 

@@ -53,6 +53,16 @@ namespace CSharpTests
         }
 
         [Fact]
+        public void CancelAtTheNewLayerNameEndsCreateLayer()
+        {
+            string output = AcadTools.Run(AcadTools.Script(walls, new[] { "testCreateLayer", "^C", "testAllLayers" }));
+
+            // the line after the cancel runs as a command, not as the name of a new layer
+            Assert.Contains("Command: testAllLayers\n\n0\nDOORS\nWALLS\n", output);
+            Assert.Equal("LAYERS: 0 WALLS DOORS", AcadTools.Layers(output));
+        }
+
+        [Fact]
         public void CurrentLayerIsShown()
         {
             string output = AcadTools.Run(AcadTools.Script(walls, new[] { "CLAYER", "DOORS", "testCurrentLayer" }));
