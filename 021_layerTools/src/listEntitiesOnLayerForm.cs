@@ -16,9 +16,8 @@ namespace layerTools
         // I'm using the full namespace references to mitigate this.
         private static Autodesk.AutoCAD.ApplicationServices.Document acActiveDoc = Autodesk.AutoCAD.ApplicationServices.Core.Application.DocumentManager.MdiActiveDocument;
         /// <summary>
-        /// These static fields are set once, when the class is first used. They keep pointing at
-        /// the document that was active then, even if a later dialog is opened over another
-        /// drawing.
+        /// These static fields are set again each time a dialog is built, so they point at the
+        /// document that is active when that dialog opens.
         /// </summary>
         private static Editor acActiveDocEd = acActiveDoc.Editor;
         private static Database acCurDb = acActiveDoc.Database;
@@ -36,6 +35,9 @@ namespace layerTools
         string[] layerNames = Methods.allLayerNames(true, null);
         public listEntitiesOnLayerForm()
         {
+            acActiveDoc = Autodesk.AutoCAD.ApplicationServices.Core.Application.DocumentManager.MdiActiveDocument;
+            acActiveDocEd = acActiveDoc.Editor;
+            acCurDb = acActiveDoc.Database;
             InitializeComponent();
         }
         private void listEntitiesOnLayerForm_Load(object sender, EventArgs e)
@@ -103,6 +105,7 @@ namespace layerTools
             if (purgeBox != null && purgeBox=="1")
             {
                 this.chkBxPurge.Checked = true;
+                this.purgeYesNo = true;
             }
 
             // default = Do nothing after

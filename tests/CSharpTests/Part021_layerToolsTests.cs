@@ -134,6 +134,17 @@ namespace CSharpTests
         }
 
         [Fact]
+        public void ListDialogPurgesWhenThePurgeBoxWasSavedChecked()
+        {
+            SelectInListDialog("WALLS");
+            Common.Methods.saveLast(layerTools.ListEntitiesOnLayer.regFolder, "chkBxPurge", "1");
+            string output = AcadTools.Run(AcadTools.Script(walls, new[] { "listEntitiesOnLayer", "dlg:rdBtnErase=1", "dlg:click btnOK" }));
+
+            Assert.Contains("Deleting layer \"WALLS\".", output);
+            Assert.Equal("LAYERS: 0", AcadTools.Layers(output));
+        }
+
+        [Fact]
         public void MergeDialogMovesTheEntitiesToTheChosenLayer()
         {
             AcadTools.Run(walls);
