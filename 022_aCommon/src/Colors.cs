@@ -42,8 +42,9 @@ namespace aCommon {
             return myNewColor;
         }
         public static bool isValidColorNumber(string colorNumber) {
-            // Convert.ToInt16 throws on text that is not a whole number within short range.
-            if (valid.str(colorNumber) == true && isValidColorNumber(System.Convert.ToInt16(colorNumber)) == true) {
+            // Text that is not a whole number within short range is rejected.
+            short parsedNumber;
+            if (valid.str(colorNumber) == true && short.TryParse(colorNumber, out parsedNumber) == true && isValidColorNumber(parsedNumber) == true) {
                 return true;
             }
             return false;
