@@ -206,7 +206,7 @@ namespace aCommon
 		/// <returns></returns>
 		public static Point3d midPoint(Point3d p1, Point3d p2)
         {
-			return p1.Polar(getAngle(p1, p2), p1.DistanceTo(p2) / 2);
+			return new Point3d((p1.X + p2.X) / 2.0, (p1.Y + p2.Y) / 2.0, (p1.Z + p2.Z) / 2.0);
         }
 
 		public static Point2d Polar(this Point2d org, double angle, double distance)
@@ -329,7 +329,7 @@ namespace aCommon
 							m = ed.UCS2WCS();
 							break;
 						case CoordSystem.DCS:
-							m = ed.UCS2WCS() * ed.WCS2DCS();
+							m = ed.WCS2DCS() * ed.UCS2WCS();
 							break;
 						case CoordSystem.PSDCS:
 							throw new Autodesk.AutoCAD.Runtime.Exception(Autodesk.AutoCAD.Runtime.ErrorStatus.InvalidInput, "To be used only with DCS");
@@ -345,7 +345,7 @@ namespace aCommon
 							m = ed.DCS2WCS();
 							break;
 						case CoordSystem.UCS:
-							m = ed.DCS2WCS() * ed.WCS2UCS();
+							m = ed.WCS2UCS() * ed.DCS2WCS();
 							break;
 						case CoordSystem.PSDCS:
 							m = ed.DCS2PSDCS();
