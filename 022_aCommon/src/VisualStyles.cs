@@ -69,14 +69,17 @@ namespace aCommon
                         }
                     }
 
-                    // If no description matches, rs holds the last style enumerated and that one
-                    // is applied.
-                    vptr.VisualStyleId = rs.Id;
+                    // If no description matches, nothing is applied or committed and the viewport
+                    // keeps its current style.
+                    if (rs != null && visualStyle.ToUpper() == rs.Description.ToUpper())
+                    {
+                        vptr.VisualStyleId = rs.Id;
 
-                    // Redraws the tiled viewports from the record changed above so the new style
-                    // shows.
-                    Application.DocumentManager.MdiActiveDocument.Editor.UpdateTiledViewportsFromDatabase();
-                    tr.Commit();
+                        // Redraws the tiled viewports from the record changed above so the new style
+                        // shows.
+                        Application.DocumentManager.MdiActiveDocument.Editor.UpdateTiledViewportsFromDatabase();
+                        tr.Commit();
+                    }
                 }
             }
         }
