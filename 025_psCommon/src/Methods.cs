@@ -29,13 +29,13 @@ namespace psCommon
         public const string psSymbolsPointerFilename = "PSSymbolsPointer.ini";
         public static string psSymbolsPointerPathFilename = getPsSymbolsPointerPathFilename();
         /// <summary>
-        /// This starts as null, and no initialiser in this class fills it. Every
-        /// getPsProgramFiles*, getPsEnterpriseSupportFiles and getPsCatalogsInstalledINI call
-        /// returns null until something assigns it, for example from readPSSymbolsPointerIni. The
-        /// att.ini paths and the folder fields that are built from it during type initialisation
-        /// are therefore null unless it was set first.
+        /// This is read from PSSymbolsPointer.ini during type initialisation when that file
+        /// exists, and stays null otherwise. Every getPsProgramFiles*, getPsEnterpriseSupportFiles
+        /// and getPsCatalogsInstalledINI call returns null while it is null. The att.ini paths and
+        /// the folder fields that are built from it during type initialisation are therefore null
+        /// when the file is missing.
         /// </summary>
-        public static string[] psSymbolsPointerIni = null;
+        public static string[] psSymbolsPointerIni = existPsSymbolsPointerIni() ? readPSSymbolsPointerIni() : null;
         public const string psSymbolsActiveFilename = "PSSymbolsActive.ini";
         public static string psSymbolsActivePathFilename = getPsSymbolsActivePathFilename();
         /// <summary>
@@ -1176,10 +1176,9 @@ namespace psCommon
                 for (int i = 0; i < checked((int)strArrays.Length); i = checked(i + 1))
                 {
                     string str = strArrays[i];
-                    // Substring throws on any line shorter than three characters, such as a blank
-                    // line, unless its second character is '='. The file must therefore contain no
-                    // such lines.
-                    if (str.Substring(1, 1) == "=" || str.Substring(2, 1) == "=")
+                    // Lines too short to hold '=' at index 1 or 2, such as a blank line, are
+                    // skipped.
+                    if ((str.Length > 1 && str.Substring(1, 1) == "=") || (str.Length > 2 && str.Substring(2, 1) == "="))
                     {
                         numArray = (string[])Common.Methods.ResizeArray(numArray, checked((int)numArray.Length + 1));
                         if (str.Substring(1, 1) == "=")
@@ -1417,8 +1416,8 @@ namespace psCommon
                 {
                     string str = strArrays[i];
                     // This uses the same rule as readActiveCatalogs. Keys of one or two characters
-                    // become entries, and lines shorter than three characters throw.
-                    if (str.Substring(1, 1) == "=" || str.Substring(2, 1) == "=")
+                    // become entries, and lines too short to hold such a key are skipped.
+                    if ((str.Length > 1 && str.Substring(1, 1) == "=") || (str.Length > 2 && str.Substring(2, 1) == "="))
                     {
                         numArray = (string[])Common.Methods.ResizeArray(numArray, checked((int)numArray.Length + 1));
                         if (str.Substring(1, 1) == "=")
