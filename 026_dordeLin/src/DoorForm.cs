@@ -61,7 +61,8 @@ namespace dordeLin
 
         private void btnApply_Click(object sender, EventArgs e)
         {
-            if (Methods.validateValue(cmbbxWidth.Text, "door width") &&
+            if (Methods.validateValue(cmbbxHeight.Text, "door height") &&
+                Methods.validateValue(cmbbxWidth.Text, "door width") &&
                 Methods.validateValue(cmbbxJambWidth.Text, "jamb width") &&
                 Methods.validateValue(cmbbxJambDepth.Text, "jamb depth"))
             {
