@@ -112,7 +112,7 @@ namespace dordeLin
             jambWidth = _jambWidth;
             jambDepth = _jambDepth;
             basePoint = Point3d.Origin;
-            // This constructor leaves jambLayer null, yet createJamb2d reads jambLayer.Name.
+            // This constructor leaves jambLayer null, so the outline keeps its default layer.
             jamb2d = createJamb2d(basePoint);
             setPoints();
         }
@@ -133,7 +133,8 @@ namespace dordeLin
                 pline.AddVertexAt(2, pline.GetPoint2dAt(1).Polar(Common.Angles.Degrees_Radians_Conversion(90, false), jambDepth), 0, 0, 0);
                 pline.AddVertexAt(3, pline.GetPoint2dAt(0).Polar(Common.Angles.Degrees_Radians_Conversion(90, false), jambDepth), 0, 0, 0);
                 pline.Closed = true;
-                pline.Layer = jambLayer.Name;
+                if (jambLayer != null)
+                    pline.Layer = jambLayer.Name;
                 return pline;
             }
             return null;
