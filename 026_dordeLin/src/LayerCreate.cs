@@ -87,6 +87,10 @@ namespace dordeLin
         {
             //check layer existance
             string layerName = txtBxLayerName.Text;
+            if (layerName == "")
+            {
+                return;
+            }
             // An existing layer of the same name is overwritten with the chosen colour and
             // linetype instead of being refused.
             if (layerTools.Methods.getLayer(layerName) == null)
