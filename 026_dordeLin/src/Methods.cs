@@ -524,8 +524,8 @@ namespace dordeLin
         }
 
         /// <summary>
-        /// Repeats until the user selects exactly maxWallLines objects. Selected objects are not
-        /// checked for wall data.
+        /// Repeats until the user selects exactly maxWallLines objects or cancels. Selected objects
+        /// are not checked for wall data.
         /// </summary>
         public static PromptSelectionResult getWallLinesPsrMax(int maxWallLines)
         {
@@ -545,10 +545,13 @@ namespace dordeLin
                 {
                     tryAgain = false;
                 }
+                else if (wallPSR.Status != PromptStatus.OK)
+                {
+                    tryAgain = false;
+                }
                 else
                 {
-                    // On a cancel, Value is null, so reading Count here throws and the loop never
-                    // ends normally.
+                    // A selection of the wrong size is reported and the prompt repeats.
                     aCommon.Methods.pln(string.Format("\nThis command needs you to select {0} wall lines and you selected {1}.\nPlease select again.", maxWallLines, wallPSR.Value.Count));
                 }
             } while (tryAgain);
@@ -646,8 +649,11 @@ namespace dordeLin
             ObjectId wallId = getWallLine();
             Document acActiveDoc = Application.DocumentManager.MdiActiveDocument;
 
-            // A cancelled pick gives a Null wallId, which is still passed on to the handle lookup
-            // and GetObject below.
+            // A cancelled pick gives a Null wallId and ends the command here.
+            if (wallId.IsNull)
+            {
+                return;
+            }
             ObjectId otherWallLineId = aCommon.Methods.objectIDFromHandle(acActiveDoc.Database, getOtherWallLineHandle(wallId));
 
             // The document is locked because this may run outside a command context.
@@ -1378,12 +1384,14 @@ namespace dordeLin
                                 pLine.AddVertexAt(1, line.EndPoint.Convert2d(plane), 0, lineThickness, lineThickness);
                                 pLine.Highlight();
                                 e.Context.DrawContext.Geometry.Draw(pLine);
+                                pLine.Dispose();
 
                                 Polyline pLine2 = new Polyline(2);
                                 pLine2.AddVertexAt(0, otherLine.StartPoint.Convert2d(plane), 0, lineThickness, lineThickness);
                                 pLine2.AddVertexAt(1, otherLine.EndPoint.Convert2d(plane), 0, lineThickness, lineThickness);
                                 pLine2.Highlight();
                                 e.Context.DrawContext.Geometry.Draw(pLine2);
+                                pLine2.Dispose();
                             }
                         }
                     }
@@ -1787,6 +1795,7 @@ namespace dordeLin
             {
                 PromptSelectionResult allLinePSR = selectionSetTools.Methods.ssGetWithFilter(filter, prompt);
                 wallIds = new ObjectIdCollection();
+                tryAgain = false;
                 if (allLinePSR.Status == PromptStatus.OK)
                 {
                     SelectionSet ss = allLinePSR.Value;
