@@ -237,8 +237,9 @@ namespace dordeLin
                             }
 
                             // A zero-length side means the new point matched the previous one, or
-                            // the segment folded back onto it. Such a segment is skipped, so
-                            // nothing is appended and the arrays stay one entry per point pair.
+                            // the segment folded back onto it. Such a segment is skipped and its
+                            // point dropped, so nothing is appended and the arrays stay one entry
+                            // per point pair.
                             if (!Comparer.Equals(wc.leftLength, 0) && !Comparer.Equals(wc.rightLength, 0)) //Not a duplicate wall
                             {
                                 Line leftLineFinal = wc.leftLine;
@@ -297,8 +298,8 @@ namespace dordeLin
                                             // new one alone.
                                             if (lineArrLeft.Length - 3 >= 0 && lineArrRight.Length - 3 >= 0 && ptCol.Count - 3 >= 0)
                                             {
-                                                leftLineOld = lineArrLeft[lineArrLeft.Length - 2];
-                                                rightLineOld = lineArrRight[lineArrRight.Length - 2];
+                                                leftLineOld = lineArrLeft[lineArrLeft.Length - 3];
+                                                rightLineOld = lineArrRight[lineArrRight.Length - 3];
                                             }
 
                                             // It is safe to index Count - 3 here. leftLine is
@@ -331,6 +332,10 @@ namespace dordeLin
                                         myT.Commit();
                                     }
                                 }
+                            }
+                            else
+                            {
+                                ptCol.RemoveAt(ptCol.Count - 1);
                             }
                         }
                     }
@@ -437,16 +442,17 @@ namespace dordeLin
 
                             using (Transaction myT = doc.TransactionManager.StartTransaction())
                             {
-                                // Only the last wall entity found under the end point is cut. This
-                                // differs from the start, where every hit is processed.
-                                processLinePrev = (Line)myT.GetObject(idsEndCursor[idsEndCursor.Length - 1], OpenMode.ForRead);
+                                // Only the first entity found under the end point, the one checked
+                                // as a wall, is cut. This differs from the start, where every hit
+                                // is processed.
+                                processLinePrev = (Line)myT.GetObject(idsEndCursor[0], OpenMode.ForRead);
                                 myT.Commit();
                             }
 
                             intersEndLeft = aCommon.Methods.inters(processLinePrev.StartPoint, processLinePrev.EndPoint, lastLineLeft.StartPoint, lastLineLeft.EndPoint, false);
                             intersEndRight = aCommon.Methods.inters(processLinePrev.StartPoint, processLinePrev.EndPoint, lastLineRight.StartPoint, lastLineRight.EndPoint, false);
 
-                            if (processLinePrev != null && intersEndLeft.Length > 0 && intersEndRight.Length > 0)
+                            if (processLinePrev != null && intersEndLeft != null && intersEndRight != null && intersEndLeft.Length > 0 && intersEndRight.Length > 0)
                             {
                                 breakLine(processLinePrev, intersEndLeft[0], intersEndRight[0], wallLayer);
 
