@@ -182,8 +182,8 @@ namespace dordeLin
                                 Plane plane = new Plane(new Point3d(0, 0, 0), Vector3d.ZAxis);
                                 // Compares lA's own direction with the direction from its start
                                 // toward insertA. When they match, each parallel line is cut at
-                                // its own intersection with the base. Otherwise the two
-                                // intersection points are swapped between the lines.
+                                // its own intersection with the base. Otherwise each line is
+                                // also cut at its own intersection.
                                 if (lA.Angle == lA.StartPoint.GetVectorTo(insertA).AngleOnPlane(plane))
                                 {
                                     // The endpoint nearer the intersection is moved, so the part
@@ -207,21 +207,21 @@ namespace dordeLin
                                 }
                                 else
                                 {
-                                    if (lA.StartPoint.DistanceTo(insertB) < lA.EndPoint.DistanceTo(insertB))
+                                    if (lA.StartPoint.DistanceTo(insertA) < lA.EndPoint.DistanceTo(insertA))
                                     {
-                                        lA.StartPoint = insertB;
+                                        lA.StartPoint = insertA;
                                     }
                                     else
                                     {
-                                        lA.EndPoint = insertB;
+                                        lA.EndPoint = insertA;
                                     }
-                                    if (lB.StartPoint.DistanceTo(insertA) < lB.EndPoint.DistanceTo(insertA))
+                                    if (lB.StartPoint.DistanceTo(insertB) < lB.EndPoint.DistanceTo(insertB))
                                     {
-                                        lB.StartPoint = insertA;
+                                        lB.StartPoint = insertB;
                                     }
                                     else
                                     {
-                                        lB.EndPoint = insertA;
+                                        lB.EndPoint = insertB;
                                     }
                                 }
                             }
@@ -496,8 +496,8 @@ namespace dordeLin
                                 Line[] posts = new Line[2];  // two line segments that are posts that could need trimming depending on face of wall
                                 Line[] interiors = new Line[2]; //the two long line segments that are collinear on either side of the short lines that make up the corner pairs
 
-                                Line l6 = t.GetObject(filletIds[0], OpenMode.ForRead) as Line;
-                                Line l7 = t.GetObject(filletIds[1], OpenMode.ForRead) as Line;
+                                Line l6 = filletIds[0] != ObjectId.Null ? t.GetObject(filletIds[0], OpenMode.ForRead) as Line : null;
+                                Line l7 = filletIds[1] != ObjectId.Null ? t.GetObject(filletIds[1], OpenMode.ForRead) as Line : null;
                                 if (l6 != null && l7 != null)
                                 {
                                     Database db = doc.Database;
@@ -587,12 +587,12 @@ namespace dordeLin
                     {
                         PromptPointOptions ppo = new PromptPointOptions(pickInsidePointPrompt);
                         PromptPointResult ppr = doc.Editor.GetPoint(ppo);
-                        // If the prompt is not OK, insidePoint keeps whatever value the last
-                        // command stored and the trim still runs with it.
-                        if (ppr.Status == PromptStatus.OK)
+                        // If the prompt is not OK, the command stops without changing anything.
+                        if (ppr.Status != PromptStatus.OK)
                         {
-                            insidePoint = ppr.Value;
+                            return;
                         }
+                        insidePoint = ppr.Value;
                         Line l0 = t.GetObject(idsParallel[0], OpenMode.ForRead) as Line;
                         Line l1 = t.GetObject(idsParallel[1], OpenMode.ForRead) as Line;
                         Line l2 = t.GetObject(idsParallel[2], OpenMode.ForRead) as Line;

@@ -110,6 +110,24 @@ namespace CSharpTests
         }
 
         [Fact]
+        public void OpenTeeTrimCutsEachLineAtItsOwnCrossingWhenTheLinesPointAway()
+        {
+            // the second wall is drawn from near the base outward, so its lines start next to the base
+            string output = Run(AcadTools.Script(wall, settings, new[] { "120,20", "120,100", "", "wallTrimOpenT", "50,6", "120,50", "114,50", "" }));
+            HasSegment(output, "120,6", "120,100");
+            HasSegment(output, "114,6", "114,100");
+        }
+
+        [Fact]
+        public void ClosedCornerTrimCancelledAtTheInsidePointChangesNothing()
+        {
+            string output = Run(AcadTools.Script(settings, new[] { "0,0", "100,0", "" }, settings, new[] { "94,100", "94,-3", "" }, settings, new[] { "94,3", "94,-100", "", "wallTrimCloseL", "50,0", "50,6", "94,50", "100,50", "94,-50", "100,-50", "", "^C" }));
+            HasSegment(output, "0,0", "100,0");
+            HasSegment(output, "94,100", "94,-3");
+            HasSegment(output, "100,3", "100,-100");
+        }
+
+        [Fact]
         public void QueriesAnswerForWallLines()
         {
             string output = Run(AcadTools.Script(wall, new[] { "isWall", "50,0", "isWallSegment", "50,0", "isWallEndCap", "50,0", "getWallHeight", "50,0", "getWallWidth", "50,0", "listWallHeights", "isWindow", "50,0" }));
