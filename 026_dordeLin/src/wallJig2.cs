@@ -262,7 +262,8 @@ namespace dordeLin {
                         Angles.Degrees_Radians_Conversion(wallAngle, true);
                         // The cursor's side of the wall line decides which perpendicular of the
                         // end-wall angle is used to find the corner point.
-                        if ( cutAngle > wallAngle && cutAngle < wallAngle + Angles.radians180 ) { 
+                        if ( ( cutAngle > wallAngle && cutAngle < wallAngle + Angles.radians180 )
+                            || cutAngle < wallAngle - Angles.radians180 ) { 
                             acadGeometry.Point3d endAlphaOriginal = GeomExt.Polar(rightEndPoint, Wall2.endWallLineAngle + Angles.radians090 , 1 );
                             acadGeometry.Point3d intersectionAlphaOriginal = GeomExt.Polar(basePoint, Wall2.endWallLineAngle + Angles.radians180, 1);
                             intersectionPoint = aCommon.Methods.inters(rightEndPoint, endAlphaOriginal, basePoint, intersectionAlphaOriginal, false);

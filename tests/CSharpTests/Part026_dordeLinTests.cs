@@ -47,6 +47,16 @@ namespace CSharpTests
         }
 
         [Fact]
+        public void RightEndCornerFollowsTheCursorPastTheWrapOfTheWallAngle()
+        {
+            // from the base 0,0 the right end 100,100 gives a wall angle of 225 degrees; the cursor
+            // at 200,110 (about 6 degrees from the right end) lies below the diagonal
+            string output = Run(AcadTools.Script(settings, new[] { "-50,0", "0,0", "RightEnd", "100,100", "200,110" }));
+            HasSegment(output, "0,0", "100,0");
+            HasSegment(output, "100,0", "100,100");
+        }
+
+        [Fact]
         public void DoorCutsTheWallAndIsDrawnInTheOpening()
         {
             string output = Run(AcadTools.Script(wall, door));
