@@ -48,8 +48,8 @@ namespace scaleTools
                 // One prompt serves all selected blocks; the answer is read once and reused in the
                 // loop.
                 PromptDoubleResult pdr = ed.GetDouble(opts);
-                // newScale is declared outside the loop, so if an entry's curScale is 0, the
-                // factor left from the previous block is applied to it again.
+                // newScale is declared outside the loop; for an absolute entry it is reset for
+                // each block, so an entry whose curScale is 0 gets no factor.
                 double newScale = 0;
                 for (int i = 0; i < ids.Length; i++)
                 {
@@ -71,6 +71,7 @@ namespace scaleTools
                     }
                     if (pdr.Status == PromptStatus.OK)
                     {
+                        newScale = 0;
                         // curScale stays 0 when the object is not a BlockReference or could not be
                         // read, and such ids are skipped here.
                         if (curScale > 0)
@@ -99,7 +100,7 @@ namespace scaleTools
                             newScale = 0.25;
                         }
                     }
-                    // Zero means no factor was set (cancelled prompt or no earlier block), so
+                    // Zero means no factor was set (cancelled prompt, or an id skipped above), so
                     // nothing is changed.
                     if (newScale > 0)
                     {
