@@ -6,6 +6,7 @@ using Autodesk.AutoCAD.Colors;
 using Autodesk.AutoCAD.Runtime;
 using psCommon;
 using System;
+using System.Globalization;
 
 namespace scaleTools
 {
@@ -34,7 +35,11 @@ namespace scaleTools
             string stemp = Common.Ini.IniReadValue(psCommon.Methods.psPlaceAPathFilename, "PSPlace", "PSInsertionScale").Trim();
             if (Common.valid.str(stemp))
             {
-                retval = Convert.ToDouble(stemp);
+                if (!double.TryParse(stemp, NumberStyles.Float, CultureInfo.InvariantCulture, out retval)
+                    && !double.TryParse(stemp, NumberStyles.Float, CultureInfo.CurrentCulture, out retval))
+                {
+                    retval = 1;
+                }
             }
             return retval;
         }

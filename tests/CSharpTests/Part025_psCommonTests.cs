@@ -22,6 +22,22 @@ namespace CSharpTests
         }
 
         [Fact]
+        public void DefaultInsertionScaleReadsAsOneWhereTheDecimalSeparatorIsAComma()
+        {
+            var culture = System.Threading.Thread.CurrentThread.CurrentCulture;
+            System.Threading.Thread.CurrentThread.CurrentCulture = new System.Globalization.CultureInfo("de-DE");
+            try
+            {
+                Assert.Equal("1.0", Common.Ini.IniReadValue(psCommon.Methods.psPlaceAPathFilename, "PSPlace", "PSInsertionScale"));
+                Assert.Equal(1.0, scaleTools.Methods.GetScaleFactor());
+            }
+            finally
+            {
+                System.Threading.Thread.CurrentThread.CurrentCulture = culture;
+            }
+        }
+
+        [Fact]
         public void PlacementOptionIsSavedUpperCasedAndReadBack()
         {
             psCommon.registry.psPlacementOptionSet("2d3d");
