@@ -249,16 +249,16 @@ namespace Autodesk.iLogic.Exec
 
         internal static bool IsDotNetSystemDll(string fullPath)
         {
-            // Prefix matching on paths, so a sibling folder whose name begins with the runtime
-            // path also passes.
-            if (fullPath.StartsWith(DotNetRuntimeDirectory, StringComparison.OrdinalIgnoreCase))
+            // Paths are compared normalised and folder by folder, so neither a sibling folder whose
+            // name begins with the runtime path nor parent steps out of it pass.
+            if (AssemblyFinder.IsInFolder(fullPath, DotNetRuntimeDirectory))
                 return true;
 
             if (DotNetMajorVersion > 4)
             {
                 // The desktop dlls are found in a different directory
                 if (!string.IsNullOrEmpty(_dotNetWindowsDesktopDirectory) &&
-                    fullPath.StartsWith(_dotNetWindowsDesktopDirectory, StringComparison.OrdinalIgnoreCase))
+                    AssemblyFinder.IsInFolder(fullPath, _dotNetWindowsDesktopDirectory))
                     return true;
             }
             return false;
