@@ -580,7 +580,8 @@ namespace prideRa
             BlockReference brOut = null;
             CatalogPaletteControl.psPlacementOptionsValue = psPlacementOptionsValue;
             // Lock the document for the transaction to avoid any problem
-            doc.LockDocument();             
+            using (doc.LockDocument())
+            {
                
             List<String> blockNames = new List<string>();
             List<ObjectId> idColl = new List<ObjectId>();
@@ -761,6 +762,7 @@ namespace prideRa
                 ed.WriteMessage(ex.Message);
             }
             return brOut != null ? brOut.Id : ObjectId.Null;
+            }
         }
 
         // This insert process is the same as within 2D
