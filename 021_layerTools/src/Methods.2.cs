@@ -1446,7 +1446,7 @@ namespace layerTools
                                         // such as layers, linetypes and block definitions. Replace
                                         // overwrites records that already exist under the same
                                         // name in the new database.
-                                        newDb.WblockCloneObjects(acObjIdColl, btr.ObjectId, iMap, DuplicateRecordCloning.Replace, false);
+                                        db.WblockCloneObjects(acObjIdColl, btr.ObjectId, iMap, DuplicateRecordCloning.Replace, false);
                                         trans.Commit();
                                         newDb.SaveAs(blockPath, DwgVersion.AC1015);
                                         newDb.Dispose();
