@@ -815,7 +815,7 @@ namespace dordeLin
                 }
 
                 // A segment whose left or right side has no length, such as a repeated point, is
-                // dropped without being added to the lists.
+                // dropped without being added to the lists, and its point is dropped with it.
                 if (wall != null && wall.leftLength > 0 && wall.rightLength > 0)
                 {
                     Line wallDiagLineA = wall.leftLine;
@@ -889,6 +889,10 @@ namespace dordeLin
                             tr.Commit();
                         }
                     }
+                }
+                else if (wall != null)
+                {
+                    cursorPoints.RemoveAt(cursorPoints.Count - 1);
                 }
             }
             catch (Exception ex)
