@@ -864,8 +864,8 @@ namespace dordeLin
                                 // mitred at both ends.
                                 if (leftLines.Length - 3 >= 0 && rightLines.Length - 3 >= 0 && cursorPoints.Count - 3 >= 0)
                                 {
-                                    previousLineA = leftLines[leftLines.Length - 2];
-                                    previousLineB = rightLines[rightLines.Length - 2];
+                                    previousLineA = leftLines[leftLines.Length - 3];
+                                    previousLineB = rightLines[rightLines.Length - 3];
                                 }
                                 // Reads the third-last point, which exists whenever an earlier
                                 // pair exists, because each pair came from two points and the
