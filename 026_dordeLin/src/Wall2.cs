@@ -604,9 +604,9 @@ namespace dordeLin
                             Line selectedWall;
                             using (Transaction tr = acActiveDoc.TransactionManager.StartTransaction())
                             {
-                                // Only the last wall found at the end point is split, unlike the
-                                // start, where all are.
-                                selectedWall = (Line)tr.GetObject(idsEndCursor[idsEndCursor.Length - 1], OpenMode.ForRead);
+                                // Only the first entity found at the end point, the one checked
+                                // as a wall, is split, unlike the start, where all are.
+                                selectedWall = (Line)tr.GetObject(idsEndCursor[0], OpenMode.ForRead);
                                 tr.Commit();
                             }
 
