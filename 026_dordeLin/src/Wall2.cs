@@ -613,9 +613,9 @@ namespace dordeLin
                             inters3 = aCommon.Methods.inters(selectedWall.StartPoint, selectedWall.EndPoint, leftWallLast.StartPoint, leftWallLast.EndPoint, false);
                             inters4 = aCommon.Methods.inters(selectedWall.StartPoint, selectedWall.EndPoint, rightWallLast.StartPoint, rightWallLast.EndPoint, false);
 
-                            // This tests Length, so a null result from inters throws here and is
-                            // reported by the outer handler.
-                            if (selectedWall != null && inters3.Length != 0 && inters4.Length != 0) //has intersections
+                            // A null result from inters, as for a parallel wall, leaves the end
+                            // as it is.
+                            if (selectedWall != null && inters3 != null && inters4 != null && inters3.Length != 0 && inters4.Length != 0) //has intersections
                             {
                                 breakLine(selectedWall, inters3[0], inters4[0], wallLayer);
 
