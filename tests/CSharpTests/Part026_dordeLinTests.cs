@@ -47,6 +47,15 @@ namespace CSharpTests
         }
 
         [Fact]
+        public void RepeatedPointIsDroppedSoUndoStepsBackOverThePickedCorners()
+        {
+            // 240,0 picked twice; two undos leave only the start point 0,0
+            string output = Run(AcadTools.Script(settings, new[] { "0,0", "240,0", "240,0", "240,120", "U", "U", "100,100", "" }));
+            Assert.Equal(2, Segments(output).Length);
+            HasSegment(output, "0,0", "100,100");
+        }
+
+        [Fact]
         public void RightEndCornerFollowsTheCursorPastTheWrapOfTheWallAngle()
         {
             // from the base 0,0 the right end 100,100 gives a wall angle of 225 degrees; the cursor
