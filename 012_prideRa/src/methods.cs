@@ -907,6 +907,7 @@ public class Methods
                             0, pixelWidth, pixelWidth);
                         polyline1.Highlight();
                         e.Context.DrawContext.Geometry.Draw((Drawable)polyline1);
+                        polyline1.Dispose();
 
                         var polyline2 = new Polyline(2);
                         polyline2.AddVertexAt(0,
@@ -917,6 +918,7 @@ public class Methods
                             0, pixelWidth, pixelWidth);
                         polyline2.Highlight();
                         e.Context.DrawContext.Geometry.Draw((Drawable)polyline2);
+                        polyline2.Dispose();
                     }
                 }
             }
