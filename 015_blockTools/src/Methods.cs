@@ -539,7 +539,7 @@ namespace blockTools
                                     // DuplicateRecordCloning.Replace overwrites a same-named
                                     // definition in the target rather than keeping the existing
                                     // one.
-                                    Database.WblockCloneObjects(tmpObjIdCol, blockTable.ObjectId, tmpIdMap, DuplicateRecordCloning.Replace, false);
+                                    blkDb.WblockCloneObjects(tmpObjIdCol, blockTable.ObjectId, tmpIdMap, DuplicateRecordCloning.Replace, false);
 
                                     IdPair idPair = tmpIdMap[blkBlockTableRecord.ObjectId];
 
