@@ -691,7 +691,7 @@ namespace prideRa
                     IdMapping acIDMap = new IdMapping();
                     // With DuplicateRecordCloning.Ignore, an existing "CombinedBlock" in the
                     // drawing is kept, and the copy from the file is discarded.
-                    destDb.WblockCloneObjects(blocksIds, destDb.BlockTableId, acIDMap,
+                    sourceDb.WblockCloneObjects(blocksIds, destDb.BlockTableId, acIDMap,
                         DuplicateRecordCloning.Ignore, false);
                 }
             }
