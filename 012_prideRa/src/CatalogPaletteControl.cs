@@ -385,6 +385,11 @@ namespace prideRa
             Options = ReadXML.blockInfoXML.OptionCode;
             Quantity = ReadXML.blockInfoXML.PartQuantity;
 
+            // The block files of an earlier part are not this part's: without a file of its own a
+            // symbol is not built from them.
+            dxf2dFileInfo = null;
+            dxf3dFileInfo = null;
+
             // A new downloader is made on each call with its own handlers, so finished events from
             // an earlier pick go to their own downloader instance.
             BlockDownloader blockDownloader = new BlockDownloader();

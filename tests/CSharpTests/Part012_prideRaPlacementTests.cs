@@ -118,8 +118,9 @@ namespace CSharpTests
         [Fact]
         public void APartWithNo3DFileIsPlacedIn2DWhenTheUserSaysSoIn2D3D()
         {
-            // OK at the two messages that SHELF has no 3D block file, then at "This part does not have 3D / Press OK to insert in 2D"
-            string output = Run(AcadTools.Script(new[] { "psPreferences", "2D3D" }, PN("SHELF", "40,40", "0"), new[] { "dlg:ok", "dlg:ok", "dlg:ok", "psPreferences", "2D" }));
+            // after a part placed in 2D, whose 3D file is not SHELF's: OK at the two messages that SHELF has no 3D block
+            // file, then at "This part does not have 3D / Press OK to insert in 2D"
+            string output = Run(AcadTools.Script(placed, new[] { "psPreferences", "2D3D" }, PN("SHELF", "40,40", "0"), new[] { "dlg:ok", "dlg:ok", "dlg:ok", "psPreferences", "2D" }));
             Assert.Contains("at=(40,40,0)", Assert.Single(Inserts(output, "SHELF-2D")));
         }
 
