@@ -325,11 +325,11 @@ namespace psCommon
                     string[] str = SifContent[Array.IndexOf(SifContent, "---CAT---") + 1].Split(new char[] { ',' });
                     // A CAT line is used only when it has exactly five comma-separated fields. The
                     // line just before "---OPT---" must also have five fields.
-                    if (str != null && checked((int)str.Length) == 5 && SifContent.Contains("---OPT---") == true)
+                    if (str != null && str.Length == 5 && SifContent.Contains("---OPT---") == true)
                     {
                         // Assign this array as the index of before the ---OPT--- across the split as a string array.
                         string[] OPT = SifContent[Array.IndexOf(SifContent, "---OPT---") - 1].Split(new char[] { ',' });
-                        if (OPT != null && checked((int)OPT.Length) == 5)
+                        if (OPT != null && OPT.Length == 5)
                         {
                             // Assign an Integer (org_num_parts) to the first split, 5th item as an integer
                             int org_num_parts = Convert.ToInt16(str[4]);
@@ -357,19 +357,19 @@ namespace psCommon
         public static string getPsActiveEnterpriseName()
         {
             string[] numArray = readPsPlaceAIni();
-            if (numArray != null && checked((int)numArray.Length) != 0)
+            if (numArray != null && numArray.Length != 0)
             {
                 string str = null;
                 string str1 = "ActiveMfgLongName=";
                 string[] strArrays = numArray;
-                for (int i = 0; i < checked((int)strArrays.Length); i = checked(i + 1))
+                for (int i = 0; i < strArrays.Length; i = checked(i + 1))
                 {
                     string str2 = strArrays[i];
                     if (str2 == "[PSPlace]")
                     {
                         str = str2;
                     }
-                    else if (str != null && str2.Contains("=") == true && checked((int)str2.Length) > checked((int)str1.Length) && str2.Substring(0, checked((int)str1.Length)) == str1)
+                    else if (str != null && str2.Contains("=") == true && str2.Length > str1.Length && str2.Substring(0, str1.Length) == str1)
                     {
                         return str2.Substring(checked(str2.IndexOf("=") + 1));
                     }
@@ -381,20 +381,20 @@ namespace psCommon
         public static string[] getActiveManufactureName()
         {
             string[] numArray = readPSSymbolsActiveIni();
-            if (numArray != null && checked((int)numArray.Length) != 0)
+            if (numArray != null && numArray.Length != 0)
             {
                 string iss = null;
                 List<string> strs = new List<string>();
                 string str1 = "1=";
                 string[] strArrays = numArray;
-                for (int i = 0; i < checked((int)strArrays.Length); i = checked(i + 1))
+                for (int i = 0; i < strArrays.Length; i = checked(i + 1))
                 {
                     string str = strArrays[i];
                     if (str == "[Active Enterprises]")
                     {
                         iss = str;
                     }
-                    else if (iss != null && str.Contains("=") == true && checked((int)str.Length) > checked((int)str1.Length))
+                    else if (iss != null && str.Contains("=") == true && str.Length > str1.Length)
                     {
                         // Entries are collected until the first line containing "NumEntries=", so
                         // that key must follow the numbered entries. If it never appears, the
@@ -420,20 +420,20 @@ namespace psCommon
         public static string[] getActiveManufactureCode()
         {
             string[] numArray = readPSSymbolsActiveIni();
-            if (numArray != null && checked((int)numArray.Length) != 0)
+            if (numArray != null && numArray.Length != 0)
             {
                 string iss = null;
                 List<string> strs = new List<string>();
                 string str1 = "1=";
                 string[] strArrays = numArray;
-                for (int i = 0; i < checked((int)strArrays.Length); i = checked(i + 1))
+                for (int i = 0; i < strArrays.Length; i = checked(i + 1))
                 {
                     string str = strArrays[i];
                     if (str == "[Active Enterprises]")
                     {
                         iss = str;
                     }
-                    else if (iss != null && str.Contains("=") == true && checked((int)str.Length) > checked((int)str1.Length))
+                    else if (iss != null && str.Contains("=") == true && str.Length > str1.Length)
                     {
                         if (str.Contains("NumEntries=") == false)
                         {
@@ -455,19 +455,19 @@ namespace psCommon
         public static string getPsActiveEnterpriseCode()
         {
             string[] numArray = readPsPlaceAIni();
-            if (numArray != null && checked((int)numArray.Length) != 0)
+            if (numArray != null && numArray.Length != 0)
             {
                 string str = null;
                 string str1 = "ActiveMfg=";
                 string[] strArrays = numArray;
-                for (int i = 0; i < checked((int)strArrays.Length); i = checked(i + 1))
+                for (int i = 0; i < strArrays.Length; i = checked(i + 1))
                 {
                     string str2 = strArrays[i];
                     if (str2 == "[PSPlace]")
                     {
                         str = str2;
                     }
-                    else if (str != null && str2.Contains("=") == true && checked((int)str2.Length) >= checked((int)str1.Length) && str2.Substring(0, checked((int)str1.Length)) == str1)
+                    else if (str != null && str2.Contains("=") == true && str2.Length >= str1.Length && str2.Substring(0, str1.Length) == str1)
                     {
                         return str2.Substring(checked(str2.IndexOf("=") + 1));
                     }
@@ -603,11 +603,11 @@ namespace psCommon
 
         public static string getPsCatalogsInstalledINI()
         {
-            if (psSymbolsPointerIni != null && checked((int)psSymbolsPointerIni.Length) != 0)
+            if (psSymbolsPointerIni != null && psSymbolsPointerIni.Length != 0)
             {
                 string str = null;
                 string[] strArrays = psSymbolsPointerIni;
-                for (int i = 0; i < checked((int)strArrays.Length); i = checked(i + 1))
+                for (int i = 0; i < strArrays.Length; i = checked(i + 1))
                 {
                     string str1 = strArrays[i];
                     if (str1 == "[PSCatalogsInstalledINI]")
@@ -652,7 +652,7 @@ namespace psCommon
                 {
                     string[] strArrays = str1.Split((char)0);
                     string strArrays1 = strArrays[0];
-                    if (strArrays1 != null && checked((int)strArrays1.Length) > 0)
+                    if (strArrays1 != null && strArrays1.Length > 0)
                     {
                         // A count N reads keys "1" to "N". Zero gives an empty array, and a
                         // non-numeric count throws FormatException.
@@ -661,8 +661,8 @@ namespace psCommon
                         {
                             // Read each numbered entry of the section.
                             string[] variantTypeToStringArray1 = Common.Ini.IniReadValue(str, iss, i.ToString()).Split((char)0);
-                            variantTypeToStringArray = (string[])Common.Methods.ResizeArray(variantTypeToStringArray, checked((int)variantTypeToStringArray.Length + 1));
-                            variantTypeToStringArray[checked((int)variantTypeToStringArray.Length - 1)] = variantTypeToStringArray1[0];
+                            variantTypeToStringArray = (string[])Common.Methods.ResizeArray(variantTypeToStringArray, checked(variantTypeToStringArray.Length + 1));
+                            variantTypeToStringArray[checked(variantTypeToStringArray.Length - 1)] = variantTypeToStringArray1[0];
                         }
                     }
                 }
@@ -692,8 +692,8 @@ namespace psCommon
                 {
                     // Read each numbered entry of the section.
                     string[] variantTypeToStringArray1 = Common.Ini.IniReadValue(str, "Installed Manufacturers", i.ToString()).Split((char)0);
-                    variantTypeToStringArray = (string[])Common.Methods.ResizeArray(variantTypeToStringArray, checked((int)variantTypeToStringArray.Length + 1));
-                    variantTypeToStringArray[checked((int)variantTypeToStringArray.Length - 1)] = variantTypeToStringArray1[0];
+                    variantTypeToStringArray = (string[])Common.Methods.ResizeArray(variantTypeToStringArray, checked(variantTypeToStringArray.Length + 1));
+                    variantTypeToStringArray[checked(variantTypeToStringArray.Length - 1)] = variantTypeToStringArray1[0];
                 }
             }
             return variantTypeToStringArray;
@@ -791,11 +791,11 @@ namespace psCommon
 
         public static string getPsEnterpriseSupportFiles()
         {
-            if (psSymbolsPointerIni != null && checked((int)psSymbolsPointerIni.Length) != 0)
+            if (psSymbolsPointerIni != null && psSymbolsPointerIni.Length != 0)
             {
                 string str = null;
                 string[] strArrays = psSymbolsPointerIni;
-                for (int i = 0; i < checked((int)strArrays.Length); i = checked(i + 1))
+                for (int i = 0; i < strArrays.Length; i = checked(i + 1))
                 {
                     string str1 = strArrays[i];
                     if (str1 == "[MfgSupportFiles]")
@@ -842,11 +842,11 @@ namespace psCommon
 
         public static string getPsProgramFiles2007()
         {
-            if (psSymbolsPointerIni != null && checked((int)psSymbolsPointerIni.Length) != 0)
+            if (psSymbolsPointerIni != null && psSymbolsPointerIni.Length != 0)
             {
                 string str = null;
                 string[] strArrays = psSymbolsPointerIni;
-                for (int i = 0; i < checked((int)strArrays.Length); i = checked(i + 1))
+                for (int i = 0; i < strArrays.Length; i = checked(i + 1))
                 {
                     string str1 = strArrays[i];
                     if (str1 == "[ProgramFiles2007]")
@@ -864,11 +864,11 @@ namespace psCommon
 
         public static string getPsProgramFiles2010()
         {
-            if (psSymbolsPointerIni != null && checked((int)psSymbolsPointerIni.Length) != 0)
+            if (psSymbolsPointerIni != null && psSymbolsPointerIni.Length != 0)
             {
                 string str = null;
                 string[] strArrays = psSymbolsPointerIni;
-                for (int i = 0; i < checked((int)strArrays.Length); i = checked(i + 1))
+                for (int i = 0; i < strArrays.Length; i = checked(i + 1))
                 {
                     string str1 = strArrays[i];
                     if (str1 == "[ProgramFiles2010]")
@@ -886,11 +886,11 @@ namespace psCommon
 
         public static string getPsProgramFiles2013()
         {
-            if (psSymbolsPointerIni != null && checked((int)psSymbolsPointerIni.Length) != 0)
+            if (psSymbolsPointerIni != null && psSymbolsPointerIni.Length != 0)
             {
                 string str = null;
                 string[] strArrays = psSymbolsPointerIni;
-                for (int i = 0; i < checked((int)strArrays.Length); i = checked(i + 1))
+                for (int i = 0; i < strArrays.Length; i = checked(i + 1))
                 {
                     string str1 = strArrays[i];
                     if (str1 == "[ProgramFiles2013]")
@@ -908,11 +908,11 @@ namespace psCommon
 
         public static string getPsProgramFilesOEM2013()
         {
-            if (psSymbolsPointerIni != null && checked((int)psSymbolsPointerIni.Length) != 0)
+            if (psSymbolsPointerIni != null && psSymbolsPointerIni.Length != 0)
             {
                 string str = null;
                 string[] strArrays = psSymbolsPointerIni;
-                for (int i = 0; i < checked((int)strArrays.Length); i = checked(i + 1))
+                for (int i = 0; i < strArrays.Length; i = checked(i + 1))
                 {
                     string str1 = strArrays[i];
                     if (str1 == "[ProgramFilesOEM2013]")
@@ -930,11 +930,11 @@ namespace psCommon
 
         public static string getPsProgramFiles2015()
         {
-            if (psSymbolsPointerIni != null && checked((int)psSymbolsPointerIni.Length) != 0)
+            if (psSymbolsPointerIni != null && psSymbolsPointerIni.Length != 0)
             {
                 string str = null;
                 string[] strArrays = psSymbolsPointerIni;
-                for (int i = 0; i < checked((int)strArrays.Length); i = checked(i + 1))
+                for (int i = 0; i < strArrays.Length; i = checked(i + 1))
                 {
                     string str1 = strArrays[i];
                     if (str1 == "[ProgramFiles2015]")
@@ -952,11 +952,11 @@ namespace psCommon
 
         public static string getPsProgramFilesOEM2015()
         {
-            if (psSymbolsPointerIni != null && checked((int)psSymbolsPointerIni.Length) != 0)
+            if (psSymbolsPointerIni != null && psSymbolsPointerIni.Length != 0)
             {
                 string str = null;
                 string[] strArrays = psSymbolsPointerIni;
-                for (int i = 0; i < checked((int)strArrays.Length); i = checked(i + 1))
+                for (int i = 0; i < strArrays.Length; i = checked(i + 1))
                 {
                     string str1 = strArrays[i];
                     if (str1 == "[ProgramFilesOEM2015]")
@@ -974,11 +974,11 @@ namespace psCommon
 
         public static string getPsProgramFiles2017()
         {
-            if (psSymbolsPointerIni != null && checked((int)psSymbolsPointerIni.Length) != 0)
+            if (psSymbolsPointerIni != null && psSymbolsPointerIni.Length != 0)
             {
                 string str = null;
                 string[] strArrays = psSymbolsPointerIni;
-                for (int i = 0; i < checked((int)strArrays.Length); i = checked(i + 1))
+                for (int i = 0; i < strArrays.Length; i = checked(i + 1))
                 {
                     string str1 = strArrays[i];
                     if (str1 == "[ProgramFiles2017]")
@@ -996,11 +996,11 @@ namespace psCommon
 
         public static string getPsProgramFilesOEM2017()
         {
-            if (psSymbolsPointerIni != null && checked((int)psSymbolsPointerIni.Length) != 0)
+            if (psSymbolsPointerIni != null && psSymbolsPointerIni.Length != 0)
             {
                 string str = null;
                 string[] strArrays = psSymbolsPointerIni;
-                for (int i = 0; i < checked((int)strArrays.Length); i = checked(i + 1))
+                for (int i = 0; i < strArrays.Length; i = checked(i + 1))
                 {
                     string str1 = strArrays[i];
                     if (str1 == "[ProgramFilesOEM2017]")
@@ -1018,11 +1018,11 @@ namespace psCommon
 
         public static string getPsProgramFiles2018()
         {
-            if (psSymbolsPointerIni != null && checked((int)psSymbolsPointerIni.Length) != 0)
+            if (psSymbolsPointerIni != null && psSymbolsPointerIni.Length != 0)
             {
                 string str = null;
                 string[] strArrays = psSymbolsPointerIni;
-                for (int i = 0; i < checked((int)strArrays.Length); i = checked(i + 1))
+                for (int i = 0; i < strArrays.Length; i = checked(i + 1))
                 {
                     string str1 = strArrays[i];
                     if (str1 == "[ProgramFiles2018]")
@@ -1040,11 +1040,11 @@ namespace psCommon
 
         public static string getPsProgramFilesOEM2018()
         {
-            if (psSymbolsPointerIni != null && checked((int)psSymbolsPointerIni.Length) != 0)
+            if (psSymbolsPointerIni != null && psSymbolsPointerIni.Length != 0)
             {
                 string str = null;
                 string[] strArrays = psSymbolsPointerIni;
-                for (int i = 0; i < checked((int)strArrays.Length); i = checked(i + 1))
+                for (int i = 0; i < strArrays.Length; i = checked(i + 1))
                 {
                     string str1 = strArrays[i];
                     if (str1 == "[ProgramFilesOEM2018]")
@@ -1169,25 +1169,25 @@ namespace psCommon
             // an entry when its key has one or two characters. For example, "5=ABC" gives "ABC"
             // and "12=ABC" gives "ABC". "NumEntries=..." and section headers are skipped because
             // neither has '=' at index 1 or 2.
-            if (psSymbolsActiveIni != null && checked((int)psSymbolsActiveIni.Count()) > 0)
+            if (psSymbolsActiveIni != null && psSymbolsActiveIni.Count() > 0)
             {
                 string[] numArray = new string[0];
                 string[] strArrays = psSymbolsActiveIni;
-                for (int i = 0; i < checked((int)strArrays.Length); i = checked(i + 1))
+                for (int i = 0; i < strArrays.Length; i = checked(i + 1))
                 {
                     string str = strArrays[i];
                     // Lines too short to hold '=' at index 1 or 2, such as a blank line, are
                     // skipped.
                     if ((str.Length > 1 && str.Substring(1, 1) == "=") || (str.Length > 2 && str.Substring(2, 1) == "="))
                     {
-                        numArray = (string[])Common.Methods.ResizeArray(numArray, checked((int)numArray.Length + 1));
+                        numArray = (string[])Common.Methods.ResizeArray(numArray, checked(numArray.Length + 1));
                         if (str.Substring(1, 1) == "=")
                         {
-                            numArray[checked((int)numArray.Length - 1)] = str.Substring(2, checked((int)str.Length - 2));
+                            numArray[checked(numArray.Length - 1)] = str.Substring(2, checked(str.Length - 2));
                         }
                         else if (str.Substring(2, 1) == "=")
                         {
-                            numArray[checked((int)numArray.Length - 1)] = str.Substring(3, checked((int)str.Length - 3));
+                            numArray[checked(numArray.Length - 1)] = str.Substring(3, checked(str.Length - 3));
                         }
                     }
                 }
@@ -1212,7 +1212,7 @@ namespace psCommon
                     string[] strArrays = new string[0];
                     while ((str1 = streamReader.ReadLine()) != null)
                     {
-                        strArrays = (string[])Common.Methods.ResizeArray(strArrays, checked((int)strArrays.Length + 1));
+                        strArrays = (string[])Common.Methods.ResizeArray(strArrays, checked(strArrays.Length + 1));
                         strArrays[num] = str1;
                         num = checked(num + 1);
                     }
@@ -1243,7 +1243,7 @@ namespace psCommon
                     string[] strArrays = new string[0];
                     while ((str1 = streamReader.ReadLine()) != null)
                     {
-                        strArrays = (string[])Common.Methods.ResizeArray(strArrays, checked((int)strArrays.Length + 1));
+                        strArrays = (string[])Common.Methods.ResizeArray(strArrays, checked(strArrays.Length + 1));
                         strArrays[num] = str1;
                         num = checked(num + 1);
                     }
@@ -1337,7 +1337,7 @@ namespace psCommon
                     string[] strArrays = new string[0];
                     while ((str1 = streamReader.ReadLine()) != null)
                     {
-                        strArrays = (string[])Common.Methods.ResizeArray(strArrays, checked((int)strArrays.Length + 1));
+                        strArrays = (string[])Common.Methods.ResizeArray(strArrays, checked(strArrays.Length + 1));
                         strArrays[num] = str1;
                         num = checked(num + 1);
                     }
@@ -1377,7 +1377,7 @@ namespace psCommon
                     else
                     {
                         string[] array = str.Split(new char[] { ',' });
-                        if (checked((int)array.Count()) == 4)
+                        if (array.Count() == 4)
                         {
                             // Only the first two fields are kept, with a trailing comma. For
                             // example, "A,B,C,D" gives "A,B,".
@@ -1388,8 +1388,8 @@ namespace psCommon
                             }
                             else
                             {
-                                strArrays = (string[])Common.Methods.ResizeArray(strArrays, checked(checked((int)strArrays.Count()) + 1));
-                                strArrays[checked((int)strArrays.Count()) - 1] = str;
+                                strArrays = (string[])Common.Methods.ResizeArray(strArrays, checked(strArrays.Count() + 1));
+                                strArrays[strArrays.Count() - 1] = str;
                             }
                         }
                     }
@@ -1408,25 +1408,25 @@ namespace psCommon
             DataTable dataTable = new DataTable("XrfData");
             // Only the cached psSymbolsActiveIni is used, so changes to the file after type
             // initialisation are not seen here.
-            if (psSymbolsActiveIni != null && checked((int)psSymbolsActiveIni.Count()) > 0)
+            if (psSymbolsActiveIni != null && psSymbolsActiveIni.Count() > 0)
             {
                 string[] numArray = new string[0];
                 string[] strArrays = psSymbolsActiveIni;
-                for (int i = 0; i < checked((int)strArrays.Length); i = checked(i + 1))
+                for (int i = 0; i < strArrays.Length; i = checked(i + 1))
                 {
                     string str = strArrays[i];
                     // This uses the same rule as readActiveCatalogs. Keys of one or two characters
                     // become entries, and lines too short to hold such a key are skipped.
                     if ((str.Length > 1 && str.Substring(1, 1) == "=") || (str.Length > 2 && str.Substring(2, 1) == "="))
                     {
-                        numArray = (string[])Common.Methods.ResizeArray(numArray, checked((int)numArray.Length + 1));
+                        numArray = (string[])Common.Methods.ResizeArray(numArray, checked(numArray.Length + 1));
                         if (str.Substring(1, 1) == "=")
                         {
-                            numArray[checked((int)numArray.Length - 1)] = str.Substring(2, checked((int)str.Length - 2));
+                            numArray[checked(numArray.Length - 1)] = str.Substring(2, checked(str.Length - 2));
                         }
                         else if (str.Substring(2, 1) == "=")
                         {
-                            numArray[checked((int)numArray.Length - 1)] = str.Substring(3, checked((int)str.Length - 3));
+                            numArray[checked(numArray.Length - 1)] = str.Substring(3, checked(str.Length - 3));
                         }
                     }
                 }
