@@ -60,9 +60,9 @@ namespace blockTools {
               using (Transaction tr = HostApplicationServices.WorkingDatabase.TransactionManager.StartTransaction()) {
                 string fileDest = @"C:\Users\cadUser\Documents\My Dwgs\" + name + ".dwg";
 
-                Database sourceDB = new Database(true, true);
-                using (Transaction t = sourceDB.TransactionManager.StartTransaction()) {
-                  BlockTable bt = (BlockTable)t.GetObject(sourceDB.BlockTableId, OpenMode.ForRead);
+                Database destDb = new Database(true, true);
+                using (Transaction t = destDb.TransactionManager.StartTransaction()) {
+                  BlockTable bt = (BlockTable)t.GetObject(destDb.BlockTableId, OpenMode.ForRead);
                   BlockTableRecord btr =
                     (BlockTableRecord)t.GetObject(bt[BlockTableRecord.ModelSpace], OpenMode.ForWrite);
 
@@ -73,9 +73,9 @@ namespace blockTools {
 
                   t.Commit();
                   // AC1015 is the AutoCAD 2000 drawing format.
-                  sourceDB.SaveAs(fileDest, DwgVersion.AC1015);
+                  destDb.SaveAs(fileDest, DwgVersion.AC1015);
 
-                  sourceDB.Dispose();
+                  destDb.Dispose();
                 }
                 tr.Commit();
               }
