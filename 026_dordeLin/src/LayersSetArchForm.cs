@@ -43,27 +43,27 @@ namespace dordeLin
         /// Combined names such as door plus jambs are used as registry subkeys and INI section
         /// names, so renaming a setting orphans values saved under the old name.
         /// </summary>
-        private static string doorJambs = string.Format("{0}{1}", (object)sDoor, (object)sJambs);
+        private static string doorJambs = string.Format("{0}{1}", sDoor, sJambs);
 
-        private static string windowJambs = string.Format("{0}{1}", (object)sWindow, (object)sJambs);
+        private static string windowJambs = string.Format("{0}{1}", sWindow, sJambs);
 
-        private static string windowGlass = string.Format("{0}{1}", (object)sWindow, (object)sGlass);
+        private static string windowGlass = string.Format("{0}{1}", sWindow, sGlass);
 
-        private static string windowSill = string.Format("{0}{1}", (object)sWindow, (object)sSill);
+        private static string windowSill = string.Format("{0}{1}", sWindow, sSill);
 
         /// <summary>
         /// Default layer names are the setting prefixed with "Ar"; a wall setting of "Wall" gives
         /// the layer "ArWall".
         /// </summary>
-        private static string defaultWallLayer = string.Format("Ar{0}", (object)sWall);
+        private static string defaultWallLayer = string.Format("Ar{0}", sWall);
 
-        private static string defaultDoorLayer = string.Format("Ar{0}", (object)sDoor);
+        private static string defaultDoorLayer = string.Format("Ar{0}", sDoor);
 
-        private static string defaultWindowLayer = string.Format("Ar{0}", (object)sWindow);
+        private static string defaultWindowLayer = string.Format("Ar{0}", sWindow);
 
-        private static string defaultWindowGlassLayer = string.Format("Ar{0}", (object)windowGlass);
+        private static string defaultWindowGlassLayer = string.Format("Ar{0}", windowGlass);
 
-        private static string defaultWindowSillLayer = string.Format("Ar{0}", (object)windowSill);
+        private static string defaultWindowSillLayer = string.Format("Ar{0}", windowSill);
 
         /// <summary>
         /// defaultLayers, defaultLayerColors and defaultLayerDescriptions are parallel arrays read
@@ -100,11 +100,11 @@ namespace dordeLin
         {
             sWall,
             sDoor,
-            string.Format("{0}{1}", (object)sDoor, (object)sJambs),
-            string.Format("{0}{1}", (object)sWindow, (object)sJambs),
+            string.Format("{0}{1}", sDoor, sJambs),
+            string.Format("{0}{1}", sWindow, sJambs),
             sWindow,
-            string.Format("{0}{1}", (object)sWindow, (object)sGlass),
-            string.Format("{0}{1}", (object)sWindow, (object)sSill)
+            string.Format("{0}{1}", sWindow, sGlass),
+            string.Format("{0}{1}", sWindow, sSill)
         };
 
         private bool apply;
@@ -247,12 +247,12 @@ namespace dordeLin
 
         private void doorJambsUC_Load(object sender, EventArgs e)
         {
-            setLayerUC(doorJambsUC, string.Format("{0} {1}", (object)sDoor, (object)sJambs), doorJambs, defaultDoorLayer);
+            setLayerUC(doorJambsUC, string.Format("{0} {1}", sDoor, sJambs), doorJambs, defaultDoorLayer);
         }
 
         private void windowJambsUC_Load(object sender, EventArgs e)
         {
-            setLayerUC(windowJambsUC, string.Format("{0} {1}", (object)sWindow, (object)sJambs), windowJambs, defaultWindowLayer);
+            setLayerUC(windowJambsUC, string.Format("{0} {1}", sWindow, sJambs), windowJambs, defaultWindowLayer);
         }
 
         private void windowLinesUC_Load(object sender, EventArgs e)
@@ -262,12 +262,12 @@ namespace dordeLin
 
         private void windowGlassUC_Load(object sender, EventArgs e)
         {
-            setLayerUC(windowGlassUC, string.Format("{0} {1}", (object)sWindow, (object)sGlass), windowGlass, defaultWindowGlassLayer);
+            setLayerUC(windowGlassUC, string.Format("{0} {1}", sWindow, sGlass), windowGlass, defaultWindowGlassLayer);
         }
 
         private void windowSillUC_Load(object sender, EventArgs e)
         {
-            setLayerUC(windowSillUC, string.Format("{0} {1}", (object)sWindow, (object)sSill), windowSill, defaultWindowSillLayer);
+            setLayerUC(windowSillUC, string.Format("{0} {1}", sWindow, sSill), windowSill, defaultWindowSillLayer);
         }
 
         /// <summary>
@@ -301,7 +301,7 @@ namespace dordeLin
         private void btnImport_Click(object sender, EventArgs e)
         {
             string text = "dordeLinLayers.ini";
-            Autodesk.AutoCAD.Windows.OpenFileDialog openFileDialog = new Autodesk.AutoCAD.Windows.OpenFileDialog(string.Format("Select {0} import file", (object)text), text, "ini", "Export Architectural Layers", Autodesk.AutoCAD.Windows.OpenFileDialog.OpenFileDialogFlags.NoTestFileCreate);
+            Autodesk.AutoCAD.Windows.OpenFileDialog openFileDialog = new Autodesk.AutoCAD.Windows.OpenFileDialog(string.Format("Select {0} import file", text), text, "ini", "Export Architectural Layers", Autodesk.AutoCAD.Windows.OpenFileDialog.OpenFileDialogFlags.NoTestFileCreate);
             if (openFileDialog.ShowDialog() != DialogResult.OK)
             {
                 return;
@@ -311,12 +311,11 @@ namespace dordeLin
             {
                 if (fileInfo.Name.ToUpper() != text.ToUpper())
                 {
-                    MessageBox.Show(string.Format("The file selected was not {0} so the Import is being canceled.", (object)text));
+                    MessageBox.Show(string.Format("The file selected was not {0} so the Import is being canceled.", text));
                     return;
                 }
                 IniFile iniFile = new IniFile(fileInfo.FullName);
-                layerUC[] array = allUCs;
-                foreach (layerUC layerUC in array)
+                foreach (layerUC layerUC in allUCs)
                 {
                     // Keys missing from a section fall back to the wall default layer, ACI color 1
                     // and Continuous.
@@ -336,29 +335,28 @@ namespace dordeLin
         /// </summary>
         private void txtbtnExport_Click(object sender, EventArgs e)
         {
-            Autodesk.AutoCAD.Windows.OpenFileDialog openFileDialog = new Autodesk.AutoCAD.Windows.OpenFileDialog(string.Format("Select folder to Export {0} file to", (object)psLayerIO), psLayerIO, "ini", "Export Architectural Layers", Autodesk.AutoCAD.Windows.OpenFileDialog.OpenFileDialogFlags.DefaultIsFolder);
+            Autodesk.AutoCAD.Windows.OpenFileDialog openFileDialog = new Autodesk.AutoCAD.Windows.OpenFileDialog(string.Format("Select folder to Export {0} file to", psLayerIO), psLayerIO, "ini", "Export Architectural Layers", Autodesk.AutoCAD.Windows.OpenFileDialog.OpenFileDialogFlags.DefaultIsFolder);
             if (openFileDialog.ShowDialog() != DialogResult.OK)
             {
                 return;
             }
-            string text = string.Format("{0}\\{1}", (object)openFileDialog.Filename, (object)psLayerIO);
+            string text = string.Format("{0}\\{1}", openFileDialog.Filename, psLayerIO);
             System.IO.FileInfo fileInfo = new System.IO.FileInfo(text);
             if (fileInfo.Exists)
             {
                 fileInfo.Delete();
             }
             System.IO.StreamWriter streamWriter = new System.IO.StreamWriter(text);
-            layerUC[] array = allUCs;
-            foreach (layerUC layerUC in array)
+            foreach (layerUC layerUC in allUCs)
             {
-                streamWriter.WriteLine("[{0}]", (object)layerUC.regSubKey);
-                streamWriter.WriteLine("layerName={0}", (object)layerUC.cmbBxLayerName.Text);
-                streamWriter.WriteLine("colorMethod={0}", (object)layerUC.clr.ColorMethod);
-                streamWriter.WriteLine("colorIndex={0}", (object)layerUC.clr.ColorIndex);
-                streamWriter.WriteLine("colorR={0}", (object)layerUC.clr.ColorValue.R);
-                streamWriter.WriteLine("colorG={0}", (object)layerUC.clr.ColorValue.G);
-                streamWriter.WriteLine("colorB={0}", (object)layerUC.clr.ColorValue.B);
-                streamWriter.WriteLine("linetypeName={0}", (object)layerUC.ltr.Name);
+                streamWriter.WriteLine("[{0}]", layerUC.regSubKey);
+                streamWriter.WriteLine("layerName={0}", layerUC.cmbBxLayerName.Text);
+                streamWriter.WriteLine("colorMethod={0}", layerUC.clr.ColorMethod);
+                streamWriter.WriteLine("colorIndex={0}", layerUC.clr.ColorIndex);
+                streamWriter.WriteLine("colorR={0}", layerUC.clr.ColorValue.R);
+                streamWriter.WriteLine("colorG={0}", layerUC.clr.ColorValue.G);
+                streamWriter.WriteLine("colorB={0}", layerUC.clr.ColorValue.B);
+                streamWriter.WriteLine("linetypeName={0}", layerUC.ltr.Name);
             }
             streamWriter.Close();
         }
@@ -385,9 +383,9 @@ namespace dordeLin
             updateLayer(windowJambsUC);
             saveLayerUC(windowLinesUC, sWindow);
             updateLayer(windowLinesUC);
-            saveLayerUC(windowGlassUC, string.Format("{0}{1}", (object)sWindow, (object)sGlass));
+            saveLayerUC(windowGlassUC, string.Format("{0}{1}", sWindow, sGlass));
             updateLayer(windowGlassUC);
-            saveLayerUC(windowSillUC, string.Format("{0}{1}", (object)sWindow, (object)sSill));
+            saveLayerUC(windowSillUC, string.Format("{0}{1}", sWindow, sSill));
             updateLayer(windowSillUC);
             Close();
         }
@@ -413,7 +411,7 @@ namespace dordeLin
         private void setLayerUC(layerUC uc, string lbl, string regSubKey, string defaultLyrName)
         {
             uc.regSubKey = regSubKey;
-            uc.lblContent.Text = string.Format("{0} Lines", (object)lbl);
+            uc.lblContent.Text = string.Format("{0} Lines", lbl);
             string value = Common.Methods.readLast(regFolder, $"{regSubKey}LinesLayerName");
             if (value == "" || value == null)
             {
