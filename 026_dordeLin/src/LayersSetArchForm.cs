@@ -426,7 +426,7 @@ namespace dordeLin
             if (layerColorsResolved.Contains(value))
             {
                 layerUC layerUC = findLayerNameUC(allUCs, value);
-                if (layerUC != null && (Autodesk.AutoCAD.Colors.Color)null != layerUC.clr)
+                if (layerUC != null && null != layerUC.clr)
                 {
                     setColor(uc, ltr, layerUC.clr.ColorMethod.ToString(), layerUC.clr.ColorIndex.ToString(), layerUC.clr.ColorValue.R.ToString(), layerUC.clr.ColorValue.G.ToString(), layerUC.clr.ColorValue.B.ToString());
                 }
@@ -449,7 +449,7 @@ namespace dordeLin
             if (layerLinetypesResolved.Contains(value))
             {
                 layerUC layerUC2 = findLayerNameUC(allUCs, value);
-                if (layerUC2 != null && (DisposableWrapper)layerUC2.ltr != (DisposableWrapper)null)
+                if (layerUC2 != null && layerUC2.ltr != null)
                 {
                     setLinetype(uc, ltr, layerUC2.ltr.Name);
                 }
@@ -481,7 +481,7 @@ namespace dordeLin
             {
                 uc.clr = aCommon.Colors.createColor(colorMethod, colorIndex, colorR, colorG, colorB);
             }
-            if ((Autodesk.AutoCAD.Colors.Color)null != uc.clr)
+            if (null != uc.clr)
             {
                 // Each row compares against the layer's color, not against other rows.
                 if (ltr.Color != uc.clr && !applyColorResolutionToAll)
@@ -512,7 +512,7 @@ namespace dordeLin
                 // No stored color and no earlier one gives ACI color 1.
                 uc.clr = Autodesk.AutoCAD.Colors.Color.FromColorIndex(Autodesk.AutoCAD.Colors.ColorMethod.ByAci, 1);
             }
-            if ((Autodesk.AutoCAD.Colors.Color)null != uc.clr)
+            if (null != uc.clr)
             {
                 aFormControls.setButtonColorText(uc.btnColor, uc.clr);
             }
@@ -532,7 +532,7 @@ namespace dordeLin
             {
                 uc.clr = Autodesk.AutoCAD.Colors.Color.FromColorIndex(Autodesk.AutoCAD.Colors.ColorMethod.ByAci, 1);
             }
-            if ((Autodesk.AutoCAD.Colors.Color)null != uc.clr)
+            if (null != uc.clr)
             {
                 aFormControls.setButtonColorText(uc.btnColor, uc.clr);
             }
@@ -548,7 +548,7 @@ namespace dordeLin
             {
                 uc.ltr = aCommon.Linetypes.getLinetype(linetypeName, true);
             }
-            if ((DisposableWrapper)uc.ltr != (DisposableWrapper)null && (DisposableWrapper)ltr != (DisposableWrapper)null)
+            if (uc.ltr != null && ltr != null)
             {
                 LinetypeTableRecord linetype = aCommon.Linetypes.getLinetype(ltr.LinetypeObjectId);
                 // Compares by name with the stored value, so a null linetypeName always counts as
@@ -563,11 +563,11 @@ namespace dordeLin
                     applyLinetypeResolutionToAll = layerLinetype.chkBxApplyToAll.Checked;
                 }
             }
-            else if ((DisposableWrapper)uc.ltr == (DisposableWrapper)null)
+            else if (uc.ltr == null)
             {
                 uc.ltr = aCommon.Linetypes.getLinetype("Continuous");
             }
-            if ((DisposableWrapper)uc.ltr != (DisposableWrapper)null)
+            if (uc.ltr != null)
             {
                 aFormControls.setButtonLinetypeText(uc.btnLinetype, uc.ltr);
             }
@@ -586,7 +586,7 @@ namespace dordeLin
             {
                 uc.ltr = aCommon.Linetypes.getLinetype("Continuous");
             }
-            if ((DisposableWrapper)uc.ltr != (DisposableWrapper)null)
+            if (uc.ltr != null)
             {
                 aFormControls.setButtonLinetypeText(uc.btnLinetype, uc.ltr);
             }
@@ -648,7 +648,7 @@ namespace dordeLin
         {
             for (int i = 0; i < allUCs.Length; i++)
             {
-                if (allUCs[i] != null && allUCs[i].cmbBxLayerName.Text != "" && allUCs[i].cmbBxLayerName.Text == layerName && (Autodesk.AutoCAD.Colors.Color)null != allUCs[i].clr && (DisposableWrapper)allUCs[i].ltr != (DisposableWrapper)null)
+                if (allUCs[i] != null && allUCs[i].cmbBxLayerName.Text != "" && allUCs[i].cmbBxLayerName.Text == layerName && null != allUCs[i].clr && allUCs[i].ltr != null)
                 {
                     return allUCs[i];
                 }

@@ -39,7 +39,7 @@ namespace dordeLin
             {
                 if (uc == from) continue;
                 if (chkBxLayer.Checked) uc.cmbBxLayerName.SelectedItem = from.cmbBxLayerName.SelectedItem;
-                if (chkBxColor.Checked && (Autodesk.AutoCAD.Colors.Color)null != from.clr) LayersSetArchForm.setColor(uc, from.clr.ColorMethod.ToString(), from.clr.ColorIndex.ToString(), from.clr.ColorValue.R.ToString(), from.clr.ColorValue.G.ToString(), from.clr.ColorValue.B.ToString());
+                if (chkBxColor.Checked && null != from.clr) LayersSetArchForm.setColor(uc, from.clr.ColorMethod.ToString(), from.clr.ColorIndex.ToString(), from.clr.ColorValue.R.ToString(), from.clr.ColorValue.G.ToString(), from.clr.ColorValue.B.ToString());
                 if (chkBxLinetype.Checked && from.ltr != null) LayersSetArchForm.setLinetype(uc, from.ltr.Name);
             }
             DialogResult = DialogResult.OK;
