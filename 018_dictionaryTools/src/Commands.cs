@@ -216,37 +216,37 @@ namespace dictionaryTools
             ResultBuffer rb = new ResultBuffer();
             //testcases all xdata types
             //app name
-            rb.Add(new TypedValue(1001, "AppName"));
+            rb.Add(new TypedValue((int)DxfCode.ExtendedDataRegAppName, "AppName"));
             //string
-            rb.Add(new TypedValue(1000, "Text"));
+            rb.Add(new TypedValue((int)DxfCode.ExtendedDataAsciiString, "Text"));
             //layer name
-            rb.Add(new TypedValue(1003, "Roads"));
+            rb.Add(new TypedValue((int)DxfCode.ExtendedDataLayerName, "Roads"));
             //hex
-            rb.Add(new TypedValue(1004, new byte[5] { 1, 2, 3, 4, 5}));
+            rb.Add(new TypedValue((int)DxfCode.ExtendedDataBinaryChunk, new byte[5] { 1, 2, 3, 4, 5}));
             //database handle
-            rb.Add(new TypedValue(1005, "188"));
+            rb.Add(new TypedValue((int)DxfCode.ExtendedDataHandle, "188"));
             //position x2
-            rb.Add(new TypedValue(1010, new Point3d(0, 0, 0)));
+            rb.Add(new TypedValue((int)DxfCode.ExtendedDataXCoordinate, new Point3d(0, 0, 0)));
             //world x2
-            rb.Add(new TypedValue(1011, new Point3d(0, 0, 0)));
+            rb.Add(new TypedValue((int)DxfCode.ExtendedDataWorldXCoordinate, new Point3d(0, 0, 0)));
             //3d displacement x2
-            rb.Add(new TypedValue(1012, new Point3d(1, 1, 0)));
+            rb.Add(new TypedValue((int)DxfCode.ExtendedDataWorldXDisp, new Point3d(1, 1, 0)));
             //3d direction x2
-            rb.Add(new TypedValue(1013, new Point3d(-3,-3,0)));
+            rb.Add(new TypedValue((int)DxfCode.ExtendedDataWorldXDir, new Point3d(-3,-3,0)));
             //real
-            rb.Add(new TypedValue(1040, Math.PI));
+            rb.Add(new TypedValue((int)DxfCode.ExtendedDataReal, Math.PI));
             //Distance
-            rb.Add(new TypedValue(1041, 2));
+            rb.Add(new TypedValue((int)DxfCode.ExtendedDataDist, 2));
             //Scale factor
-            rb.Add(new TypedValue(1042, 4));
+            rb.Add(new TypedValue((int)DxfCode.ExtendedDataScale, 4));
             //signed 16bit min
-            rb.Add(new TypedValue(1070, -32768));
+            rb.Add(new TypedValue((int)DxfCode.ExtendedDataInteger16, -32768));
             //signed 16bit max
-            rb.Add(new TypedValue(1070, 32767));
+            rb.Add(new TypedValue((int)DxfCode.ExtendedDataInteger16, 32767));
             //long 4byte signed min
-            rb.Add(new TypedValue(1071, -2147483648L));
+            rb.Add(new TypedValue((int)DxfCode.ExtendedDataInteger32, -2147483648L));
             //long 4byte signed max
-            rb.Add(new TypedValue(1071, 2147483647));
+            rb.Add(new TypedValue((int)DxfCode.ExtendedDataInteger32, 2147483647));
 
 
             Methods.AddXData(Autodesk.AutoCAD.ApplicationServices.Application.DocumentManager.MdiActiveDocument.Editor.GetEntity("Select:").ObjectId, rb);
@@ -266,11 +266,11 @@ namespace dictionaryTools
                 else
                 {
                     ResultBuffer rb = new ResultBuffer();
-                    rb.Add(new TypedValue(1001, "file")); //registered app needed first
+                    rb.Add(new TypedValue((int)DxfCode.ExtendedDataRegAppName, "file")); //registered app needed first
                     //string
-                    rb.Add(new TypedValue(1000, file.Name));
+                    rb.Add(new TypedValue((int)DxfCode.ExtendedDataAsciiString, file.Name));
                     //begin list
-                    rb.Add(new TypedValue(1002, "{"));
+                    rb.Add(new TypedValue((int)DxfCode.ExtendedDataControlString, "{"));
 
                     //break file into strings in byte
                     BinaryReader objBinReader = new BinaryReader(file.Open(FileMode.Open, FileAccess.Read, FileShare.ReadWrite));
@@ -279,11 +279,11 @@ namespace dictionaryTools
                     while (data.Length != 0)
                     {
                         //hex
-                        rb.Add(new TypedValue(1004, data));
+                        rb.Add(new TypedValue((int)DxfCode.ExtendedDataBinaryChunk, data));
                         data = objBinReader.ReadBytes(127);
                     }
                     //end list
-                    rb.Add(new TypedValue(1002, "}"));
+                    rb.Add(new TypedValue((int)DxfCode.ExtendedDataControlString, "}"));
                     objBinReader.Close();
                     Methods.AddXData(Autodesk.AutoCAD.ApplicationServices.Application.DocumentManager.MdiActiveDocument.Editor.GetEntity("Select:").ObjectId, rb);
 
@@ -364,14 +364,14 @@ namespace dictionaryTools
             if (Methods.GetXData(sel1, "child") == null)
             {
                 ResultBuffer rb = new ResultBuffer();
-                rb.Add(new TypedValue(1001, "child")); //registered app needed first
+                rb.Add(new TypedValue((int)DxfCode.ExtendedDataRegAppName, "child")); //registered app needed first
                 //handle
-                rb.Add(new TypedValue(1005, sel2Handle));
+                rb.Add(new TypedValue((int)DxfCode.ExtendedDataHandle, sel2Handle));
                 Methods.AddXData(sel1, rb);
             }
             else
             {
-                Methods.AppendXData(sel1, "child", new TypedValue(1005, sel2Handle));
+                Methods.AppendXData(sel1, "child", new TypedValue((int)DxfCode.ExtendedDataHandle, sel2Handle));
             }
         }
 
@@ -390,7 +390,7 @@ namespace dictionaryTools
         [CommandMethod("AppendSelXData")]
         public void AppendSelXData()
         {
-            Methods.AppendXData(Autodesk.AutoCAD.ApplicationServices.Application.DocumentManager.MdiActiveDocument.Editor.GetEntity("Select:").ObjectId, "AppName", new TypedValue(1000, "Text2"));
+            Methods.AppendXData(Autodesk.AutoCAD.ApplicationServices.Application.DocumentManager.MdiActiveDocument.Editor.GetEntity("Select:").ObjectId, "AppName", new TypedValue((int)DxfCode.ExtendedDataAsciiString, "Text2"));
         }
     [CommandMethod("AddExtDictionaryToSel")]
         public void AddExtDictionaryToSel()

@@ -466,7 +466,7 @@ namespace dictionaryTools
                 foreach (TypedValue tDum in rb)
                 {
                     // Once we find the beginning of the binary appdata start writing
-                    if (tDum.TypeCode == 1002)
+                    if (tDum.TypeCode == (int)DxfCode.ExtendedDataControlString)
                     {
                         switch (tDum.Value.ToString())
                         {
@@ -484,7 +484,7 @@ namespace dictionaryTools
 
                     // Now that we have found the binary data and are in the proper
                     // section it means it is binary data, so write it.
-                    if (FoundData && tDum.TypeCode == 1004)
+                    if (FoundData && tDum.TypeCode == (int)DxfCode.ExtendedDataBinaryChunk)
                         iWriter.Write((byte[])tDum.Value);
                 }
 
