@@ -443,7 +443,7 @@ namespace dordeLin
             {
                 foreach (TypedValue tv in rb)
                 {
-                    if (tv.TypeCode == 1000)
+                    if (tv.TypeCode == (int)DxfCode.ExtendedDataAsciiString)
                     {
                         return tv.Value.ToString();
                     }

@@ -403,8 +403,8 @@ namespace dordeLin
             ResultBuffer rb = new ResultBuffer();
             // Application name group (1001) must come before the string (1000) so the xdata is
             // registered under this software's name.
-            rb.Add(new TypedValue((int)1001, Commands.psDrawWindowsSoftwareName));
-            rb.Add(new TypedValue((int)1000, xDataTitle));
+            rb.Add(new TypedValue((int)DxfCode.ExtendedDataRegAppName, Commands.psDrawWindowsSoftwareName));
+            rb.Add(new TypedValue((int)DxfCode.ExtendedDataAsciiString, xDataTitle));
             dictionaryTools.Methods.AddXData(id, rb);
         }
 
