@@ -928,8 +928,8 @@ namespace aCommon {
 				= new Autodesk.AutoCAD.DatabaseServices.ResultBuffer()) {
 				// Group code 5005 marks each item as a string argument to acedCmd. The command and
 				// the block name go in that order.
-				args.Add(new Autodesk.AutoCAD.DatabaseServices.TypedValue(5005, "._BLOCKICON"));
-				args.Add(new Autodesk.AutoCAD.DatabaseServices.TypedValue(5005, blockName));
+				args.Add(new Autodesk.AutoCAD.DatabaseServices.TypedValue((int)Autodesk.AutoCAD.Runtime.LispDataType.Text, "._BLOCKICON"));
+				args.Add(new Autodesk.AutoCAD.DatabaseServices.TypedValue((int)Autodesk.AutoCAD.Runtime.LispDataType.Text, blockName));
 				Methods.acedCmd(args.UnmanagedObject);
 			}
 		}
