@@ -227,14 +227,14 @@ namespace blockTools {
         foreach (TypedValue tv in rb)
         {
           if (thisApp == true) {
-            if (tv.TypeCode == (short)kRotCode)
+            if (tv.TypeCode == kRotCode)
               offset = (double)tv.Value;
             // Only the value directly after the application name is looked at.
             thisApp = false;
           }
 
           // Tested after the rotation check, so the 1001 entry itself is never read as a rotation.
-          if (tv.TypeCode == (short)kAppCode)
+          if (tv.TypeCode == kAppCode)
             thisApp = true;
         }
         rb.Dispose();
