@@ -431,7 +431,7 @@ namespace selectionSetTools
             {
                 // The document is locked because the command may run from a context that does not
                 // hold the lock, and writing to the database needs it.
-                DocumentLock ddd = Application.DocumentManager.MdiActiveDocument.LockDocument();
+                DocumentLock docLock = Application.DocumentManager.MdiActiveDocument.LockDocument();
                 using (Transaction trans = doc.TransactionManager.StartTransaction())
                 {
                     // The current space is opened for write so the marker lands where the user is
@@ -464,7 +464,7 @@ namespace selectionSetTools
 
                     trans.Commit();
                 }
-                ddd.Dispose();
+                docLock.Dispose();
             }
             // The selection runs after the commit, so the new marker lies on the square's edges
             // and can itself be in the returned set.
