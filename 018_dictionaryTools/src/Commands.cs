@@ -103,15 +103,15 @@ namespace dictionaryTools
                         //check for "test" xRecord and erase
                         if (nod.Contains(xrecName))
                         {
-                            Xrecord oldPersonInfo = (Xrecord)currTrans.GetObject(nod.GetAt(xrecName), OpenMode.ForWrite);
-                            oldPersonInfo.Erase();
+                            Xrecord oldXrecord = (Xrecord)currTrans.GetObject(nod.GetAt(xrecName), OpenMode.ForWrite);
+                            oldXrecord.Erase();
                         }
                         ResultBuffer data = new ResultBuffer();
-                        Xrecord newPersonInfo = new Xrecord();
+                        Xrecord newXrecord = new Xrecord();
                         data.Add(new TypedValue((int)DxfCode.Text, xrecValue));
-                        newPersonInfo.Data = data;
-                        nod.SetAt(xrecName, newPersonInfo);
-                        currTrans.AddNewlyCreatedDBObject(newPersonInfo, true);
+                        newXrecord.Data = data;
+                        nod.SetAt(xrecName, newXrecord);
+                        currTrans.AddNewlyCreatedDBObject(newXrecord, true);
                     }
 
                 }
@@ -190,15 +190,15 @@ namespace dictionaryTools
                         //check for "test" xRecord and erase
                         if (nod.Contains(xrecName))
                         {
-                            Xrecord oldPersonInfo = (Xrecord)currTrans.GetObject(nod.GetAt(xrecName), OpenMode.ForWrite);
-                            oldPersonInfo.Erase();
+                            Xrecord oldXrecord = (Xrecord)currTrans.GetObject(nod.GetAt(xrecName), OpenMode.ForWrite);
+                            oldXrecord.Erase();
                         }
                         ResultBuffer data = new ResultBuffer();
-                        Xrecord newPersonInfo = new Xrecord();
+                        Xrecord newXrecord = new Xrecord();
                         data.Add(new TypedValue((int)DxfCode.Int16 , xrecValue));
-                        newPersonInfo.Data = data;
-                        nod.SetAt(xrecName, newPersonInfo);
-                        currTrans.AddNewlyCreatedDBObject(newPersonInfo, true);
+                        newXrecord.Data = data;
+                        nod.SetAt(xrecName, newXrecord);
+                        currTrans.AddNewlyCreatedDBObject(newXrecord, true);
                     }
 
                 }
@@ -437,8 +437,8 @@ namespace dictionaryTools
         {
             ObjectId id = Autodesk.AutoCAD.ApplicationServices.Application.DocumentManager.MdiActiveDocument.Editor.GetEntity("Select:").ObjectId;
             DirectoryInfo TempDI = InternetCache();
-            FileInfo myPpath = Methods.WriteBinaryExtDictinoary(id, "file", TempDI);
-            Open(myPpath);
+            FileInfo writtenFile = Methods.WriteBinaryExtDictinoary(id, "file", TempDI);
+            Open(writtenFile);
         }
         [CommandMethod("AddDictionaryToSel")]
         public void AddDictionaryToSel()
