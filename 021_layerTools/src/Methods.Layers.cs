@@ -1144,7 +1144,7 @@ namespace layerTools
                 string[] layersString = commaStrToArray(layerSelected);
                 string[] typesOfEnts = new string[1];
                 int[] countOfTotalsOfTypeOfEnts = new int[1];
-                int zia = 0;
+                int typeIndex = 0;
                 foreach (string thisLayer in layersString)
                 {
                     // commaStrToArray can return null entries, which are skipped here.
@@ -1183,15 +1183,15 @@ namespace layerTools
                                             {
                                                 // Both arrays start with one slot and grow by one
                                                 // only when full. They stay the same length, so
-                                                // index zia lines up a type with its count.
-                                                if (typesOfEnts.Length == zia)
+                                                // index typeIndex lines up a type with its count.
+                                                if (typesOfEnts.Length == typeIndex)
                                                 {
                                                     typesOfEnts = (string[])Common.Methods.ResizeArray(typesOfEnts, (typesOfEnts.Length + 1));
                                                     countOfTotalsOfTypeOfEnts = (int[])Common.Methods.ResizeArray(countOfTotalsOfTypeOfEnts, (countOfTotalsOfTypeOfEnts.Length + 1));
                                                 }
-                                                typesOfEnts[zia] = dxfName;
-                                                countOfTotalsOfTypeOfEnts[zia] = 1;
-                                                zia++;
+                                                typesOfEnts[typeIndex] = dxfName;
+                                                countOfTotalsOfTypeOfEnts[typeIndex] = 1;
+                                                typeIndex++;
                                             }
                                             else
                                             {
@@ -1218,14 +1218,14 @@ namespace layerTools
                     }
                 }
                 if (listType == "rdBtnSummary" || listType == "rdBtnBoth") { 
-                    zia = 0;
+                    typeIndex = 0;
                     foreach (string s in typesOfEnts)
                     {
                         // Null slots (never filled) are skipped in the printout.
                         if (s != null)
                         {
-                            ed.WriteMessage("\n" + s + ": " + countOfTotalsOfTypeOfEnts[zia].ToString());
-                            zia++;
+                            ed.WriteMessage("\n" + s + ": " + countOfTotalsOfTypeOfEnts[typeIndex].ToString());
+                            typeIndex++;
                         }
                     }
                 }
@@ -1290,16 +1290,16 @@ namespace layerTools
         /// </summary>
         public static int findStringInStringArray(string[] strArray, string strToFind)
         {
-            int zia = 0;
+            int typeIndex = 0;
             foreach (string s in strArray)
             {
                 if (strToFind == s)
                 {
-                    return zia;
+                    return typeIndex;
                 }
                 else
                 {
-                    zia++;
+                    typeIndex++;
                 }
             }
             return -1;
