@@ -8,38 +8,38 @@ namespace aCommon {
         /// strings are valid. ByAci with a bad index still uses the RGB values if they are valid.
         /// </summary>
         public static Color createColor(string colorMethod, string colorIndex, string colorR, string colorG, string colorB) {
-            Color myNewColor;
+            Color newColor;
             if (colorMethod != null) {
                 if (colorMethod == ColorMethod.ByAci.ToString() && isValidColorNumber(colorIndex) == true) {
-                    myNewColor = Color.FromColorIndex(ColorMethod.ByAci, System.Convert.ToInt16(colorIndex));
+                    newColor = Color.FromColorIndex(ColorMethod.ByAci, System.Convert.ToInt16(colorIndex));
                 } else if (isValidColorNumber(colorR) == true && isValidColorNumber(colorG) == true && isValidColorNumber(colorB) == true) {
                     // Each channel must pass isValidColorNumber (1–255), so a 0 channel falls
                     // through to ACI 1.
-                    myNewColor = Color.FromRgb(System.Convert.ToByte(colorR), System.Convert.ToByte(colorG), System.Convert.ToByte(colorB));
+                    newColor = Color.FromRgb(System.Convert.ToByte(colorR), System.Convert.ToByte(colorG), System.Convert.ToByte(colorB));
                 } else {
-                    myNewColor = Color.FromColorIndex(ColorMethod.ByAci, 1);
+                    newColor = Color.FromColorIndex(ColorMethod.ByAci, 1);
                 }
             } else {
-                myNewColor = Color.FromColorIndex(ColorMethod.ByAci, 1);
+                newColor = Color.FromColorIndex(ColorMethod.ByAci, 1);
             }
-            return myNewColor;
+            return newColor;
         }
         /// <summary>
         /// Returns null for an index outside 1–255.
         /// </summary>
         public static Color createColor(string colorIndex) {
-            Color myNewColor = null;
+            Color newColor = null;
             if (isValidColorNumber(colorIndex) == true) {
-                myNewColor = Color.FromColorIndex(ColorMethod.ByAci, System.Convert.ToInt16(colorIndex));
+                newColor = Color.FromColorIndex(ColorMethod.ByAci, System.Convert.ToInt16(colorIndex));
             }
-            return myNewColor;
+            return newColor;
         }
         public static Color createColor(short colorIndex) {
-            Color myNewColor = null;
+            Color newColor = null;
             if (isValidColorNumber(colorIndex) == true) {
-                myNewColor = Color.FromColorIndex(ColorMethod.ByAci, System.Convert.ToInt16(colorIndex));
+                newColor = Color.FromColorIndex(ColorMethod.ByAci, System.Convert.ToInt16(colorIndex));
             }
-            return myNewColor;
+            return newColor;
         }
         public static bool isValidColorNumber(string colorNumber) {
             // Text that is not a whole number within short range is rejected.

@@ -113,10 +113,10 @@ namespace aCommon {
         [Autodesk.AutoCAD.Runtime.CommandMethod("getSupportPaths")]
         public void getSupportPaths() {
             // An empty entry, such as one after a trailing ';', is printed as a blank line.
-            string[] cdrw = Options.getSupportPaths().Split(';');
+            string[] supportPaths = Options.getSupportPaths().Split(';');
             Application.DocumentManager.MdiActiveDocument.Editor.WriteMessage("Support Paths:");
-            for (int i = 0; i < cdrw.Length; i++) {
-                Application.DocumentManager.MdiActiveDocument.Editor.WriteMessage("\n\t{0}", cdrw[i]);
+            for (int i = 0; i < supportPaths.Length; i++) {
+                Application.DocumentManager.MdiActiveDocument.Editor.WriteMessage("\n\t{0}", supportPaths[i]);
             }
         }
         [Autodesk.AutoCAD.Runtime.CommandMethod("isBackgroundColorModelSpaceBlack")]

@@ -18,7 +18,7 @@ namespace aCommon
 			Document doc = Autodesk.AutoCAD.ApplicationServices.Core.Application.DocumentManager.MdiActiveDocument;
 
 			// Doe the while loop
-			bool gelmoreEnts = true;
+			bool getMoreEnts = true;
 			// Keeps prompting so several entities can be checked in turn; cancelling or any other
 			// non-OK status ends the loop.
 			do
@@ -30,7 +30,7 @@ namespace aCommon
 				// If not OK.
 				if (prEntRes.Status != PromptStatus.OK)
 				{
-					gelmoreEnts = false;
+					getMoreEnts = false;
 					break;
 				}
 
@@ -41,7 +41,7 @@ namespace aCommon
 					MessageBoxEx.Show(string.Format("It is a {0}.",eType),600);
 				}
 			}
-			while (gelmoreEnts);
+			while (getMoreEnts);
 		}
 
 		public static string getEntityType(ObjectId id)
