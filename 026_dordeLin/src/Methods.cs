@@ -509,15 +509,15 @@ namespace dordeLin
             ObjectIdCollection allLineIds = selectionSetTools.Methods.selectAllWithFilter("LINE");
             if (allLineIds != null && allLineIds.Count > 0)
             {
-                ObjectIdCollection ifPlolyIds = new ObjectIdCollection();
+                ObjectIdCollection wallLineIds = new ObjectIdCollection();
                 for (int i = 0; i < allLineIds.Count; i++)
                 {
                     if (isWall(allLineIds[i]))
                     {
-                        ifPlolyIds.Add(allLineIds[i]);
+                        wallLineIds.Add(allLineIds[i]);
                     }
                 }
-                return ifPlolyIds;
+                return wallLineIds;
             }
 
             return null;
