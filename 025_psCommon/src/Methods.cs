@@ -287,27 +287,27 @@ namespace psCommon
 
         public static string[] getAttIniAttributes(bool doesFileExist, string attIniPathFilename, string category)
         {
-            string[] numArray1;
+            string[] result;
             if (doesFileExist == false)
             {
                 return null;
             }
             else
             {
-                string[] numArray = new string[0];
+                string[] attributes = new string[0];
                 // This always returns seven entries, for keys "1" to "7". A missing key gives
                 // whatever IniReadValue returns for it.
                 for (int i = 1; i <= 7; i = checked(i + 1))
                 {
                     // Only the text before the first NUL character is kept, which trims the
                     // padding of the raw INI buffer.
-                    string[] variantTypeToStringArray = Common.Ini.IniReadValue(attIniPathFilename, category, i.ToString()).Split((char)0);
-                    numArray = (string[])Common.Methods.ResizeArray(numArray, numArray.Length + 1);
-                    numArray[numArray.Length - 1] = variantTypeToStringArray[0];
+                    string[] valueParts = Common.Ini.IniReadValue(attIniPathFilename, category, i.ToString()).Split((char)0);
+                    attributes = (string[])Common.Methods.ResizeArray(attributes, attributes.Length + 1);
+                    attributes[attributes.Length - 1] = valueParts[0];
                 }
-                numArray1 = numArray;
+                result = attributes;
             }
-            return numArray1;
+            return result;
         }
 
         public static int[] getDefCatPnLengthAndOverall(string fileNameAndPath)
@@ -356,12 +356,11 @@ namespace psCommon
 
         public static string getPsActiveEnterpriseName()
         {
-            string[] numArray = readPsPlaceAIni();
-            if (numArray != null && numArray.Length != 0)
+            string[] strArrays = readPsPlaceAIni();
+            if (strArrays != null && strArrays.Length != 0)
             {
                 string str = null;
                 string str1 = "ActiveMfgLongName=";
-                string[] strArrays = numArray;
                 for (int i = 0; i < strArrays.Length; i = checked(i + 1))
                 {
                     string str2 = strArrays[i];
@@ -380,13 +379,12 @@ namespace psCommon
 
         public static string[] getActiveManufactureName()
         {
-            string[] numArray = readPSSymbolsActiveIni();
-            if (numArray != null && numArray.Length != 0)
+            string[] strArrays = readPSSymbolsActiveIni();
+            if (strArrays != null && strArrays.Length != 0)
             {
                 string iss = null;
                 List<string> strs = new List<string>();
                 string str1 = "1=";
-                string[] strArrays = numArray;
                 for (int i = 0; i < strArrays.Length; i = checked(i + 1))
                 {
                     string str = strArrays[i];
@@ -419,13 +417,12 @@ namespace psCommon
 
         public static string[] getActiveManufactureCode()
         {
-            string[] numArray = readPSSymbolsActiveIni();
-            if (numArray != null && numArray.Length != 0)
+            string[] strArrays = readPSSymbolsActiveIni();
+            if (strArrays != null && strArrays.Length != 0)
             {
                 string iss = null;
                 List<string> strs = new List<string>();
                 string str1 = "1=";
-                string[] strArrays = numArray;
                 for (int i = 0; i < strArrays.Length; i = checked(i + 1))
                 {
                     string str = strArrays[i];
@@ -454,12 +451,11 @@ namespace psCommon
 
         public static string getPsActiveEnterpriseCode()
         {
-            string[] numArray = readPsPlaceAIni();
-            if (numArray != null && numArray.Length != 0)
+            string[] strArrays = readPsPlaceAIni();
+            if (strArrays != null && strArrays.Length != 0)
             {
                 string str = null;
                 string str1 = "ActiveMfg=";
-                string[] strArrays = numArray;
                 for (int i = 0; i < strArrays.Length; i = checked(i + 1))
                 {
                     string str2 = strArrays[i];
@@ -627,7 +623,7 @@ namespace psCommon
 
         public static string[] getEnterpriseCatalogs(string enterpriseCode, bool shortVersion)
         {
-            string[] variantTypeToStringArray = new string[0];
+            string[] catalogs = new string[0];
             // Check for enterpriseName, return a string
             string iss;
 
@@ -660,14 +656,14 @@ namespace psCommon
                         for (int i = 1; i < num; i = checked(i + 1))
                         {
                             // Read each numbered entry of the section.
-                            string[] variantTypeToStringArray1 = Common.Ini.IniReadValue(str, iss, i.ToString()).Split((char)0);
-                            variantTypeToStringArray = (string[])Common.Methods.ResizeArray(variantTypeToStringArray, checked(variantTypeToStringArray.Length + 1));
-                            variantTypeToStringArray[checked(variantTypeToStringArray.Length - 1)] = variantTypeToStringArray1[0];
+                            string[] valueParts = Common.Ini.IniReadValue(str, iss, i.ToString()).Split((char)0);
+                            catalogs = (string[])Common.Methods.ResizeArray(catalogs, checked(catalogs.Length + 1));
+                            catalogs[checked(catalogs.Length - 1)] = valueParts[0];
                         }
                     }
                 }
             }
-            return variantTypeToStringArray;
+            return catalogs;
         }
 
         // Read the value in PSSymbolsInstalled.ini at the Installed Manufacturers Header under the "NumEntries" value.
@@ -677,7 +673,7 @@ namespace psCommon
         public static string[] getEnterprisesInstalled()
         {
             string str = psSymbolsInstalledPathFilename;
-            string[] variantTypeToStringArray = new string[0];
+            string[] enterprises = new string[0];
             // The count is read from the "Installed Manufacturers" section. Keys "1" to
             // "NumEntries" are then read in order.
             string[] strArrays = Common.Ini.IniReadValue(str, "Installed Manufacturers", "NumEntries").Split(new char[] { (char)0 });
@@ -691,12 +687,12 @@ namespace psCommon
                 for (int i = 1; i < num; i = checked(i + 1))
                 {
                     // Read each numbered entry of the section.
-                    string[] variantTypeToStringArray1 = Common.Ini.IniReadValue(str, "Installed Manufacturers", i.ToString()).Split((char)0);
-                    variantTypeToStringArray = (string[])Common.Methods.ResizeArray(variantTypeToStringArray, checked(variantTypeToStringArray.Length + 1));
-                    variantTypeToStringArray[checked(variantTypeToStringArray.Length - 1)] = variantTypeToStringArray1[0];
+                    string[] valueParts = Common.Ini.IniReadValue(str, "Installed Manufacturers", i.ToString()).Split((char)0);
+                    enterprises = (string[])Common.Methods.ResizeArray(enterprises, checked(enterprises.Length + 1));
+                    enterprises[checked(enterprises.Length - 1)] = valueParts[0];
                 }
             }
-            return variantTypeToStringArray;
+            return enterprises;
         }
 
         /// <summary>
@@ -824,10 +820,10 @@ namespace psCommon
         {
             string str = getPsmBaseFilenameNew(enterpriseCode, smt);
             // partNumber must have at least one character, or Substring throws.
-            string moreMiddleStuff = partNumber.Substring(0, 1);
+            string firstChar = partNumber.Substring(0, 1);
             // For example, code "ABC", part "7X" and smt true give "7ABCSMT". The 2D and 3D
             // variants append "2" or "3", giving "7ABCSMT2".
-            return string.Format("{0}{1}", moreMiddleStuff, str);
+            return string.Format("{0}{1}", firstChar, str);
         }
 
         public static string getPsm2dFilename(string enterpriseCode, string partNumber, bool smt)
@@ -1171,7 +1167,7 @@ namespace psCommon
             // neither has '=' at index 1 or 2.
             if (psSymbolsActiveIni != null && psSymbolsActiveIni.Count() > 0)
             {
-                string[] numArray = new string[0];
+                string[] entries = new string[0];
                 string[] strArrays = psSymbolsActiveIni;
                 for (int i = 0; i < strArrays.Length; i = checked(i + 1))
                 {
@@ -1180,18 +1176,18 @@ namespace psCommon
                     // skipped.
                     if ((str.Length > 1 && str.Substring(1, 1) == "=") || (str.Length > 2 && str.Substring(2, 1) == "="))
                     {
-                        numArray = (string[])Common.Methods.ResizeArray(numArray, checked(numArray.Length + 1));
+                        entries = (string[])Common.Methods.ResizeArray(entries, checked(entries.Length + 1));
                         if (str.Substring(1, 1) == "=")
                         {
-                            numArray[checked(numArray.Length - 1)] = str.Substring(2, checked(str.Length - 2));
+                            entries[checked(entries.Length - 1)] = str.Substring(2, checked(str.Length - 2));
                         }
                         else if (str.Substring(2, 1) == "=")
                         {
-                            numArray[checked(numArray.Length - 1)] = str.Substring(3, checked(str.Length - 3));
+                            entries[checked(entries.Length - 1)] = str.Substring(3, checked(str.Length - 3));
                         }
                     }
                 }
-                return numArray;
+                return entries;
             }
             return null;
         }
@@ -1219,9 +1215,8 @@ namespace psCommon
                     streamReader.Close();
                     return strArrays;
                 }
-                catch (FileNotFoundException fileNotFoundException1)
+                catch (FileNotFoundException fileNotFoundException)
                 {
-                    FileNotFoundException fileNotFoundException = fileNotFoundException1;
                     MessageBox.Show(fileNotFoundException.Message, string.Format("{0} Error", psName), MessageBoxButtons.OK, MessageBoxIcon.Hand);
                 }
             }
@@ -1250,9 +1245,8 @@ namespace psCommon
                     streamReader.Close();
                     return strArrays;
                 }
-                catch (FileNotFoundException fileNotFoundException1)
+                catch (FileNotFoundException fileNotFoundException)
                 {
-                    FileNotFoundException fileNotFoundException = fileNotFoundException1;
                     MessageBox.Show(fileNotFoundException.Message, string.Format("{0} Error", psName), MessageBoxButtons.OK, MessageBoxIcon.Hand);
                     return null;
                 }
@@ -1344,9 +1338,8 @@ namespace psCommon
                     streamReader.Close();
                     return strArrays;
                 }
-                catch (FileNotFoundException fileNotFoundException1)
+                catch (FileNotFoundException fileNotFoundException)
                 {
-                    FileNotFoundException fileNotFoundException = fileNotFoundException1;
                     MessageBox.Show(fileNotFoundException.Message, string.Format("{0} Error", psName), MessageBoxButtons.OK, MessageBoxIcon.Hand);
                 }
             }
@@ -1410,7 +1403,7 @@ namespace psCommon
             // initialisation are not seen here.
             if (psSymbolsActiveIni != null && psSymbolsActiveIni.Count() > 0)
             {
-                string[] numArray = new string[0];
+                string[] entries = new string[0];
                 string[] strArrays = psSymbolsActiveIni;
                 for (int i = 0; i < strArrays.Length; i = checked(i + 1))
                 {
@@ -1419,18 +1412,18 @@ namespace psCommon
                     // become entries, and lines too short to hold such a key are skipped.
                     if ((str.Length > 1 && str.Substring(1, 1) == "=") || (str.Length > 2 && str.Substring(2, 1) == "="))
                     {
-                        numArray = (string[])Common.Methods.ResizeArray(numArray, checked(numArray.Length + 1));
+                        entries = (string[])Common.Methods.ResizeArray(entries, checked(entries.Length + 1));
                         if (str.Substring(1, 1) == "=")
                         {
-                            numArray[checked(numArray.Length - 1)] = str.Substring(2, checked(str.Length - 2));
+                            entries[checked(entries.Length - 1)] = str.Substring(2, checked(str.Length - 2));
                         }
                         else if (str.Substring(2, 1) == "=")
                         {
-                            numArray[checked(numArray.Length - 1)] = str.Substring(3, checked(str.Length - 3));
+                            entries[checked(entries.Length - 1)] = str.Substring(3, checked(str.Length - 3));
                         }
                     }
                 }
-                return numArray;
+                return entries;
             }
             return null;
         }
