@@ -48,10 +48,10 @@ namespace aCommon {
             } else {
                 // LookUpRgb packs the index colour into one int. 0x00FF8000, for example, splits
                 // into red 255, green 128 and blue 0.
-                int full = (int)EntityColor.LookUpRgb(Convert.ToByte((int)clr.ColorIndex));
+                int full = EntityColor.LookUpRgb(Convert.ToByte(clr.ColorIndex));
                 long blue = full & 0x0ff;
                 long green = (full & 0x0ff00) >> 8;
-                int red = Convert.ToInt32((long)(full >> 16));
+                int red = Convert.ToInt32(full >> 16);
                 int g2 = Convert.ToInt32(green);
                 int b2 = Convert.ToInt32(blue);
                 // FromArgb accepts only 0–255 per channel, so negative results are clamped to 0
