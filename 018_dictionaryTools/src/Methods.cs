@@ -463,12 +463,12 @@ namespace dictionaryTools
                 // bytes from surviving when the new data is shorter.
                 System.IO.BinaryWriter iWriter = new System.IO.BinaryWriter(iFile.OpenWrite());
 
-                foreach (TypedValue tDum in rb)
+                foreach (TypedValue tv in rb)
                 {
                     // Once we find the beginning of the binary appdata start writing
-                    if (tDum.TypeCode == (int)DxfCode.ExtendedDataControlString)
+                    if (tv.TypeCode == (int)DxfCode.ExtendedDataControlString)
                     {
-                        switch (tDum.Value.ToString())
+                        switch (tv.Value.ToString())
                         {
                             case "{":
                                 FoundData = true;
@@ -484,8 +484,8 @@ namespace dictionaryTools
 
                     // Now that we have found the binary data and are in the proper
                     // section it means it is binary data, so write it.
-                    if (FoundData && tDum.TypeCode == (int)DxfCode.ExtendedDataBinaryChunk)
-                        iWriter.Write((byte[])tDum.Value);
+                    if (FoundData && tv.TypeCode == (int)DxfCode.ExtendedDataBinaryChunk)
+                        iWriter.Write((byte[])tv.Value);
                 }
 
                 iWriter.Flush();
@@ -517,12 +517,12 @@ namespace dictionaryTools
 
                 System.IO.BinaryWriter iWriter = new System.IO.BinaryWriter(iFile.OpenWrite());
 
-                foreach (TypedValue tDum in rb)
+                foreach (TypedValue tv in rb)
                 {
                     // Once we find the beginning of the binary appdata start writing
-                    if (tDum.TypeCode == Convert.ToInt16(DxfCode.ControlString))
+                    if (tv.TypeCode == Convert.ToInt16(DxfCode.ControlString))
                     {
-                        switch (tDum.Value.ToString())
+                        switch (tv.Value.ToString())
                         {
                             case "{":
                                 FoundData = true;
@@ -538,8 +538,8 @@ namespace dictionaryTools
 
                     // Now that we have found the binary data and are in the proper
                     // section it means it is binary data, so write it.
-                    if (FoundData && tDum.TypeCode == Convert.ToInt16(DxfCode.BinaryChunk))
-                        iWriter.Write((byte[])tDum.Value);
+                    if (FoundData && tv.TypeCode == Convert.ToInt16(DxfCode.BinaryChunk))
+                        iWriter.Write((byte[])tv.Value);
                 }
 
                 iWriter.Flush();
