@@ -1068,16 +1068,12 @@ namespace psCommon
                 }
                 else
                 {
-                    Exception exception;
-                    exception = new Exception(string.Format("The {0} folder path for {1} is invalid.", psName, psSymbolsInstalledFilename));
-                    Common.Methods.Message(exception);
+                    Common.Methods.Message(new Exception(string.Format("The {0} folder path for {1} is invalid.", psName, psSymbolsInstalledFilename)));
                 }
             }
             else
             {
-                Exception exception1;
-                exception1 = new Exception(string.Format("The {0} code file name for psSymbolsInstalled.ini is invalid.", psName));
-                Common.Methods.Message(exception1);
+                Common.Methods.Message(new Exception(string.Format("The {0} code file name for psSymbolsInstalled.ini is invalid.", psName)));
             }
             return null;
         }
