@@ -37,7 +37,7 @@ namespace selectionSetTools
             {
                 // Size 9 goes through the pickSize switch, and true leaves a closed polyline
                 // marking the tested square in the drawing.
-                SelectionSet ss = Methods.ssGetAtPoint(pRes.Value, 9, true);
+                SelectionSet ss = Methods.ssGetAtPoint(pRes.Value, (int)SSCommonMethods.pickboxSizes.Suprs, true);
                 // The helper returns null when nothing crosses the square or the pick fails, so
                 // only a real set is counted.
                 if (ss != null)
