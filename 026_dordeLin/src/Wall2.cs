@@ -438,7 +438,7 @@ namespace dordeLin
                                             // When more than one entity, or a non-wall entity,
                                             // sits at the point the user is asked to pick the
                                             // line; a single wall segment is used directly.
-                                            pointSS = Methods.ssGetWallSegmentLineAtPoint(rightEndPoint, 9);
+                                            pointSS = Methods.ssGetWallSegmentLineAtPoint(rightEndPoint, (int)SSCommonMethods.pickboxSizes.Suprs);
                                             ObjectId selectedLineId = ObjectId.Null;
                                             if (pointSS != null && pointSS.Count > 0)
                                             {
@@ -584,7 +584,7 @@ namespace dordeLin
                         {
                             // End-cap values: 0 none, 1 start, 2 end, 3 both, 4 closed; 1, 3 and 4
                             // put a cap across the start.
-                            if (wallEndCap == 1 || wallEndCap == 3 || wallEndCap == 4)
+                            if (wallEndCap == (int)endCap.Horizontal || wallEndCap == (int)endCap.Both || wallEndCap == (int)endCap.Connect)
                             {
                                 capStartLine = new Line(leftWallStartPt, rightWallStartPt);
                             }
@@ -630,7 +630,7 @@ namespace dordeLin
                         else // if wallCap chosen just to end - start is not selected wall end - do not change start and add cap
                         {
                             // Values 2, 3 and 4 put a cap across the end.
-                            if (wallEndCap == 2 || wallEndCap == 3 || wallEndCap == 4)
+                            if (wallEndCap == (int)endCap.Vertical || wallEndCap == (int)endCap.Both || wallEndCap == (int)endCap.Connect)
                             {
                                 capEndLine = new Line(leftWallLastPt, rightWallLastPt);
                             }//end if endcap

@@ -146,11 +146,11 @@ namespace dordeLin
                 if (m.Msg == WM_KEYDOWN)  //Is this a KeyDown event?
                 {
                     // The values 32 and 9 are the Windows virtual-key codes for Space and Tab.
-                    if ((int)m.WParam == 32)  //Is this a SpaceBar press?
+                    if ((int)m.WParam == (int)Keys.Space)  //Is this a SpaceBar press?
                     {
                         return true;   //Swallow the message (it doesn't feed through to the jig)
                     }
-                    if ((int)m.WParam == 9)  //Is this a Tab press?
+                    if ((int)m.WParam == (int)Keys.Tab)  //Is this a Tab press?
                     {
                         return true;   //Swallow the message (it doesn't feed through to the jig)
                     }
