@@ -1,6 +1,6 @@
 // Stand-in for AutoCAD's .NET API: members that 012_prideRa calls and the rest of the stand-in lacks
 // (PlanarEntity, WorldGeometry, ObjectIdCollection.Add of an array, RXObject.CopyFrom on a
-// transaction, ShowModelessDialog with a window handle, SubDMesh from a solid). Added by issue 7.
+// transaction, ShowModelessDialog with a window handle, SubDMesh from a solid).
 using System;
 using System.Collections.Generic;
 using System.Linq;
@@ -38,7 +38,7 @@ namespace Autodesk.AutoCAD.GraphicsInterface
 
 namespace Autodesk.AutoCAD.DatabaseServices
 {
-    public static class Issue7Extensions
+    public static class IdCollectionAndTransactionExtensions
     {
         public static void Add(this ObjectIdCollection ids, ObjectId[] values) { foreach (var id in values) ids.Add(id); }
         /// <summary>RXObject.CopyFrom as a transaction has it: a transaction takes nothing from an entity.</summary>
@@ -48,7 +48,7 @@ namespace Autodesk.AutoCAD.DatabaseServices
 
 namespace Autodesk.AutoCAD.ApplicationServices
 {
-    public static class Issue7ApplicationExtensions
+    public static class ModelessDialogExtensions
     {
         extension(Application)
         {
