@@ -105,8 +105,7 @@ namespace RceBrokerUtils
         {
             // UserState is always a string here, because the output handler reports either the
             // text before the percentage or the whole line.
-            var progress = e.UserState.ToString();
-            Progress = progress;
+            Progress = e.UserState.ToString();
 #if WPF
             if (RceBroker.ProgressBarExists && System.Windows.Application.Current.Dispatcher != null)
             {

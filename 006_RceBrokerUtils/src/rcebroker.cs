@@ -217,8 +217,7 @@ namespace RceBrokerUtils
         }
         public static bool ImageAndCountAreAvailable(string fileName, long viewId, List<long> excludedCats, out string imageFile, out int elementsCount)
         {
-            bool retVal = ListBrokersImageCount.IsAllCached(fileName, viewId, excludedCats, out imageFile, out elementsCount);
-            return retVal;
+            return ListBrokersImageCount.IsAllCached(fileName, viewId, excludedCats, out imageFile, out elementsCount);
         }
 
         /// <summary>
