@@ -8,11 +8,11 @@ namespace InventorServerChecker
     /// </summary>
     internal class ConsoleForegroundColor : IDisposable
     {
-        private readonly ConsoleColor _color;
+        private readonly ConsoleColor _previousColor;
         
         private ConsoleForegroundColor(ConsoleColor color)
         {
-            _color = Console.ForegroundColor;
+            _previousColor = Console.ForegroundColor;
             Console.ForegroundColor = color;
         }
 
@@ -25,7 +25,7 @@ namespace InventorServerChecker
 
         public void Dispose()
         {
-            Console.ForegroundColor = _color;
+            Console.ForegroundColor = _previousColor;
         }
     }
 }
