@@ -300,11 +300,10 @@ namespace InventorServerChecker
 
             // No install folder means no engine: there is no server to load.
             if (path == null) return null;
-            var server = InventorUtilities.LoadInventorServer(
+            return InventorUtilities.LoadInventorServer(
                 "Autodesk Inventor iTestBridge",
                 path,
                 LangEnum.ENU);
-            return server;
         }
 
         private static InventorServerObject CreateInventorServer(string fileName)
@@ -322,11 +321,10 @@ namespace InventorServerChecker
 
             // No install folder means no engine: there is no server to load.
             if (path == null) return null;
-            var server = InventorUtilities.LoadInventorServer(
+            return InventorUtilities.LoadInventorServer(
                 "Autodesk Inventor iTestBridge",
                 path,
                 LangEnum.ENU);
-            return server;
         }
 
         /// <summary>
