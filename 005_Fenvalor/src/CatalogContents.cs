@@ -180,13 +180,13 @@ namespace Fenvalor
                                         {
                                             foreach(XmlNode priceNode in priceinfNodes)
                                             {
-                                                string priceInfo = "";
                                                 string priceListCode = "";
+                                                string price = "";
                                                 if (priceNode.Name == "PriceInfo")
                                                 {
                                                     // Throws when a PriceInfo element has no PriceList
                                                     // attribute.
-                                                    priceInfo = priceNode.Attributes["PriceList"].Value;
+                                                    priceListCode = priceNode.Attributes["PriceList"].Value;
                                                     XmlNodeList prclstNodes = priceNode.ChildNodes;
                                                     if(prclstNodes.Count > 0)
                                                     {
@@ -195,7 +195,7 @@ namespace Fenvalor
                                                             switch (prNode.Name)
                                                             {
                                                                 case "Price":
-                                                                    priceListCode = prNode.InnerText;
+                                                                    price = prNode.InnerText;
                                                                     break;
                                                             }
                                                         }
@@ -205,8 +205,8 @@ namespace Fenvalor
                                                 // even one not named PriceInfo, so PriceListCode and
                                                 // price always stay index-aligned with empty strings
                                                 // as filler.
-                                                prod1.PriceListCode.Add(priceInfo);
-                                                prod1.price.Add(priceListCode);
+                                                prod1.PriceListCode.Add(priceListCode);
+                                                prod1.price.Add(price);
                                             }
                                         }
                                         break;
