@@ -53,9 +53,9 @@ namespace Fenvalor
         /// Get Catalog List from the XML catalog
         /// </summary>
         /// <param name="showRestrictedCatalog"></param>
-        /// <param name="showFeatureCatalog"></param>
+        /// <param name="showFutureCatalog"></param>
         /// <returns></returns>
-        public static List<CatalogData> GetCatalogList(bool showRestrictedCatalog = false, bool showFeatureCatalog = false)
+        public static List<CatalogData> GetCatalogList(bool showRestrictedCatalog = false, bool showFutureCatalog = false)
         {
             List<CatalogData> catalogDataList = new List<CatalogData>();
             if (File.Exists(CatalogListFileName))
@@ -69,22 +69,22 @@ namespace Fenvalor
                 {
                     // Casting each match to XmlElement is safe because GetElementsByTagName only
                     // returns elements.
-                    foreach (XmlElement prod in catNodes)
+                    foreach (XmlElement catalogNode in catNodes)
                     {
                         // Values input in to the data model
                         CatalogData catlg = new CatalogData();
                         // Only the exact string "true" hides a catalog; any other value, or a
                         // missing attribute, leaves it shown.
-                        if (prod.HasAttribute("Restricted"))
+                        if (catalogNode.HasAttribute("Restricted"))
                         {
-                            catlg.Restricted = prod.Attributes["Restricted"].Value;
+                            catlg.Restricted = catalogNode.Attributes["Restricted"].Value;
                         }
                         if(!showRestrictedCatalog)
                             if(catlg.Restricted == "true")
                             {
                                 continue;
                             }
-                        foreach (XmlNode pNode in prod.ChildNodes)
+                        foreach (XmlNode pNode in catalogNode.ChildNodes)
                         {
                             switch (pNode.Name)
                             {
@@ -135,9 +135,9 @@ namespace Fenvalor
                     // The region and type filter runs after every entry is built, so restricted
                     // catalogs are skipped before it but other entries are dropped only here.
                     catalogDataList = catalogDataList.Where(cat => cat.FenvalorRegion == "AMER" && cat.Type == "OCD").ToList();
-                    // Despite the parameter name, this controls whether catalogs with Status
+                    // showFutureCatalog controls whether catalogs with Status
                     // "Future" are kept.
-                    if(!showFeatureCatalog)
+                    if(!showFutureCatalog)
                         catalogDataList = catalogDataList.Where(cat => cat.Status != "Future").ToList();
                 }
                 return catalogDataList;
@@ -243,9 +243,9 @@ namespace Fenvalor
             }
             return filteredCatalogList;
         }
-        public static List<CatalogData> GetActiveCatalogList(bool showRestrictedCatalog = false, bool showFeatureCatalog = false)
+        public static List<CatalogData> GetActiveCatalogList(bool showRestrictedCatalog = false, bool showFutureCatalog = false)
         {
-            List<CatalogData> filteredCatalogData = GetCatalogList(showRestrictedCatalog, showFeatureCatalog);
+            List<CatalogData> filteredCatalogData = GetCatalogList(showRestrictedCatalog, showFutureCatalog);
             if (filteredCatalogData != null && filteredCatalogData.Count > 0)
             {
                 // Reading and then rewriting the same file means calling this with
