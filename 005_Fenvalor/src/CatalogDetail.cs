@@ -241,14 +241,14 @@ namespace Fenvalor
                     // A code outside the mapping gives an empty zone, and Substring(1) on it
                     // throws.
                     string priceZone = PriceList.mapPriceZone(pr.PriceListCode);
-                    // Turns the price zone into a money zone number, e.g. P3 becomes Z3, so strint
+                    // Turns the price zone into a money zone number, e.g. P3 becomes Z3, so zoneNumber
                     // is "3" and the lines are ZD3 and CU3.
                     priceZone = priceZone.Replace("P", "Z");
-                    string strint = priceZone.Substring(1);
+                    string zoneNumber = priceZone.Substring(1);
                     // priceList is built and sorted but never written.
                     priceList.Add(priceZone + "=" + pr.PriceListCode);
-                    moneyZoneList.Add("ZD" + strint + "=" + pr.PriceListCode + " " + pr.Currency + " EFFECTIVE " + pr.BeginDate);
-                    currCodeList.Add("CU" + strint + "=" + pr.Currency);
+                    moneyZoneList.Add("ZD" + zoneNumber + "=" + pr.PriceListCode + " " + pr.Currency + " EFFECTIVE " + pr.BeginDate);
+                    currCodeList.Add("CU" + zoneNumber + "=" + pr.Currency);
                 }
                 // Sorting is by plain string, which keeps numeric order only while zone numbers
                 // stay single digits.
