@@ -139,12 +139,12 @@ namespace FlexGridX
                     int newPosition = Convert.ToInt32(values[1]);
                     Rows[oldPosition].Move(newPosition);
                 };
-                ReversibleCommand column = ReversibleCommand.CreateCommand(command, command, oldValues, newValues, ReversibleCommandTypeEnum.Layout,
+                ReversibleCommand row = ReversibleCommand.CreateCommand(command, command, oldValues, newValues, ReversibleCommandTypeEnum.Layout,
                    string.Format("Drag Row {0} to  {1}", e.Row, e.Position),
                    string.Format("Drag Row {0} to  {1}", e.Position, e.Row),
                    "Operation Performed"
                 );
-                UndoRedoManager.UpdateRedo(column);
+                UndoRedoManager.UpdateRedo(row);
             }
         }
 
@@ -234,8 +234,8 @@ namespace FlexGridX
                 Action<object[]> command = (values) =>
                 {
                     int index = Convert.ToInt32(values[0]);
-                    bool isRemoving = Convert.ToBoolean(values[1]);
-                    if (isRemoving) { Cols.Insert(index); }
+                    bool isAdding = Convert.ToBoolean(values[1]);
+                    if (isAdding) { Cols.Insert(index); }
                     else { Cols.Remove(index); }
                 };
                 ReversibleCommand column = ReversibleCommand.CreateCommand(command, command, oldValue, newValue, ReversibleCommandTypeEnum.Layout,
