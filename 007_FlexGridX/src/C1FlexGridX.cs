@@ -299,7 +299,7 @@ namespace FlexGridX
             int index = Cols["RECORD_LOCKED"].Index;
             // An edit to the column the grid is sorted by stores the row, column, old text, editor
             // text, LINE_NUMBER and ID in the statics. It then returns without copying the row.
-            if (((RowColCollection)Cols).Grid.SortColumn != null && ((RowColCollection)Cols).Grid.SortColumn.Name == colName)
+            if (Cols.Grid.SortColumn != null && Cols.Grid.SortColumn.Name == colName)
             {
                 string ID = this.GetData(e.Row, "ID").ToString();
                 string lineNumber = this.GetData(e.Row, "LINE_NUMBER").ToString();
@@ -360,8 +360,7 @@ namespace FlexGridX
                 // The cast requires DataSource to be a DataTable. Otherwise the exception reaches
                 // the catch below.
                 DataTable dt= (DataTable)this.DataSource;
-                DataTable dtData = new DataTable();
-                dtData = dt.Clone();
+                DataTable dtData = dt.Clone();
 
                 if (ID !="")
                 {
