@@ -76,11 +76,11 @@ namespace Autodesk.iLogic.Exec
                 sourceType = RuleSourceType.EXTERNAL_SOURCE;
                 return externSourceFiles[fileNum - 1];
             }
-            int nrules = externSourceFiles.Count;
-            if ((fileNum >= 1 + nrules) && (fileNum <= nrules + externRuleNames.Count))
+            int sourceFileCount = externSourceFiles.Count;
+            if ((fileNum >= 1 + sourceFileCount) && (fileNum <= sourceFileCount + externRuleNames.Count))
             {
                 sourceType = RuleSourceType.EXTERNAL_RULE;
-                return externRuleNames[fileNum - 1 - nrules];
+                return externRuleNames[fileNum - 1 - sourceFileCount];
             }
             return string.Empty;
         }
