@@ -13,10 +13,10 @@ namespace Autodesk.iLogic.Exec
         /// Name and ReadOnly are set only here; the parameterless constructor leaves them at their
         /// defaults.
         /// </summary>
-        public NameWithReadOnlySetting(string name, bool readonlyA)
+        public NameWithReadOnlySetting(string name, bool readOnly)
         {
             Name = name;
-            ReadOnly = readonlyA;
+            ReadOnly = readOnly;
         }
 
         public string Name { get; private set; }
