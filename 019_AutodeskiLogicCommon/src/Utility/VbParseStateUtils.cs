@@ -11,7 +11,7 @@ namespace Autodesk.iLogic.Common.Utility
 
         public static bool IsUnicodeDoubleQuote(char ch)
         {
-            return IsUnicodeDoubleQuote((int)Convert.ToInt32(ch));
+            return IsUnicodeDoubleQuote(Convert.ToInt32(ch));
         }
 
         /// <summary>
