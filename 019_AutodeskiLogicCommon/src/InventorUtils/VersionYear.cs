@@ -32,8 +32,7 @@ namespace Autodesk.iLogic.Common.InventorUtils
         {
             SoftwareVersion version = inventorServer.SoftwareVersion;
             string displayVersion = version.DisplayVersion;
-            string year = GetYear(displayVersion);
-            return year;
+            return GetYear(displayVersion);
         }
     }
 }

@@ -14,16 +14,12 @@ namespace Autodesk.iLogic.Common.Utility
         /// </summary>
         public static string GetLocalizedSetName(string setName)
         {
-            string localizedSetName = PropertySetNames.ResourceManager.GetString(setName);
-
-            return localizedSetName;
+            return PropertySetNames.ResourceManager.GetString(setName);
         }
 
         public static string GetLocalizedName(string propertyName)
         {
-            string localizedPropertyName = PropertyNames.ResourceManager.GetString(PrepareName(propertyName));
-
-            return localizedPropertyName;
+            return PropertyNames.ResourceManager.GetString(PrepareName(propertyName));
         }
 
         /// <summary>
