@@ -56,7 +56,7 @@ namespace Autodesk.iLogic.Runtime
             {
                 // Then a depth-first search of each child in order; the first match found is
                 // returned.
-                ComponentOccurrence foundOccurrence = FindComponentOccurrenceB(occ, name);
+                ComponentOccurrence foundOccurrence = FindComponentOccurrence(occ, name);
                 if (foundOccurrence != null)
                 {
                     return foundOccurrence;
@@ -66,7 +66,7 @@ namespace Autodesk.iLogic.Runtime
             return null;
         }
 
-        private static ComponentOccurrence FindComponentOccurrenceB(
+        private static ComponentOccurrence FindComponentOccurrence(
             ComponentOccurrence compOcc, string compoName)
         {
             // The occurrence itself is tested before its suppression state so a suppressed
@@ -98,7 +98,7 @@ namespace Autodesk.iLogic.Runtime
                         compOcc.Definition as AssemblyComponentDefinition;
                     foreach (ComponentOccurrence occurrence in asmDef.Occurrences)
                     {
-                        foundOccrncToFind = FindComponentOccurrenceB(occurrence, compoName);
+                        foundOccrncToFind = FindComponentOccurrence(occurrence, compoName);
                         if (foundOccrncToFind != null)
                         {
                             return foundOccrncToFind;

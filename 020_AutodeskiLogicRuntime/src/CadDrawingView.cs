@@ -201,8 +201,8 @@ namespace Autodesk.iLogic.Runtime
             // of the distance.
             GVector2d distWanted = new GVector2d(Math.Abs(distanceX), Math.Abs(distanceY));
             double[] move = GetMoveToCorner(distWanted, corner);
-            GVector2d uncompromised = new GVector2d(move[0], move[1]);
-            if (uncompromised.Length < m_eps)
+            GVector2d moveVector = new GVector2d(move[0], move[1]);
+            if (moveVector.Length < m_eps)
             {
                 return; // spacing as required
             }
@@ -210,7 +210,7 @@ namespace Autodesk.iLogic.Runtime
             /* Calculate new position */
             Point2d oldPos = View.Position;
             View.Position = m_app.TransientGeometry.CreatePoint2d(
-                oldPos.X + uncompromised.X, oldPos.Y + uncompromised.Y);
+                oldPos.X + moveVector.X, oldPos.Y + moveVector.Y);
         }
 
         /// <summary>
@@ -388,7 +388,7 @@ namespace Autodesk.iLogic.Runtime
             GBox2d sheetBox = DrawingUtil.SheetRangeBox(m_sheet);
             GVector2d distFromSheetCenter = new GPoint2d(m_view.Center) - sheetBox.Center;
             GBox2d viewRange = DrawingUtil.ViewRangeBox(m_view);
-            double[] compromised = new double[2];
+            double[] move = new double[2];
             int[] quadIndex = new int[2]; // index 0 = x axis; index 1 = y axis; 0 = -; 1 = +;
             // determine quadrant
             if (corner == SheetCorner.Default)
@@ -426,16 +426,16 @@ namespace Autodesk.iLogic.Runtime
                 {
                     // Move needed to put the view's min edge distWanted inside the sheet's min
                     // edge. Example: sheet min x 0, wanted 2, view min x 5 gives a move of -3.
-                    compromised[i] = sheetBox[0][i] + distWanted[i] - viewRange[0][i];
+                    move[i] = sheetBox[0][i] + distWanted[i] - viewRange[0][i];
                 }
                 else
                 {
                     // Move needed to put the view's max edge distWanted inside the sheet's max
                     // edge. Example: sheet max x 40, wanted 2, view max x 30 gives a move of +8.
-                    compromised[i] = sheetBox[1][i] - (viewRange[1][i] + distWanted[i]);
+                    move[i] = sheetBox[1][i] - (viewRange[1][i] + distWanted[i]);
                 }
             }
-            return compromised;
+            return move;
         }
 
         /// <summary>
@@ -791,9 +791,9 @@ namespace Autodesk.iLogic.Runtime
                 m_curveGeom[curve] = geom;
             }
 
-            double foundParam;
-            GPoint2d foundPoint = geom.GetClosePoint(new GPoint2d(pos), out foundParam);
-            return new GPoint2dOnCurve(foundPoint, curve, foundParam);
+            double distanceSquared;
+            GPoint2d foundPoint = geom.GetClosePoint(new GPoint2d(pos), out distanceSquared);
+            return new GPoint2dOnCurve(foundPoint, curve, distanceSquared);
         }
 
         private GPoint2dOnCurve FindPointOnCurve(Point2d pos, DrawingCurve curve)
@@ -1197,9 +1197,9 @@ namespace Autodesk.iLogic.Runtime
     {
         public readonly HoleTable HoleTable;
 
-        public MovableHoleTable(HoleTable pList)
+        public MovableHoleTable(HoleTable table)
         {
-            HoleTable = pList;
+            HoleTable = table;
         }
 
         public void TranslateBy(GVector2d vector, InventorServerObject app)

@@ -126,12 +126,12 @@ namespace Autodesk.iLogic.Runtime
          }
 
          float maxWidth = 0;
-         using (var LB = ListBox1.CreateGraphics())
+         using (var graphics = ListBox1.CreateGraphics())
          {
             foreach (var item in ListBox1.Items)
             {
                string s = item.ToString();
-               var stringSize = LB.MeasureString(s, ListBox1.Font);
+               var stringSize = graphics.MeasureString(s, ListBox1.Font);
                if (stringSize.Width > maxWidth)
                {
                   maxWidth = stringSize.Width;

@@ -239,17 +239,17 @@ namespace Autodesk.iLogic.Runtime.InventorEntities
 			// A null document or a non-model document leaves all three planes null.
 			if (doc == null)
 				return;
-			WorkPlanes systems;
+			WorkPlanes planes;
 			if (doc.DocumentType == DocumentTypeEnum.kPartDocumentObject)
-				systems = (doc as PartDocument).ComponentDefinition.WorkPlanes;
+				planes = (doc as PartDocument).ComponentDefinition.WorkPlanes;
 			else if (doc.DocumentType == DocumentTypeEnum.kAssemblyDocumentObject)
-				systems = (doc as AssemblyDocument).ComponentDefinition.WorkPlanes;
+				planes = (doc as AssemblyDocument).ComponentDefinition.WorkPlanes;
 			else
 				return;
 			 // default origin order is (yz,xz,xy), but our order is (xy, xz, yz)
-			Workplanes[0] = systems[3];
-			Workplanes[1] = systems[2];
-			Workplanes[2] = systems[1];
+			Workplanes[0] = planes[3];
+			Workplanes[1] = planes[2];
+			Workplanes[2] = planes[1];
 		}
 
 		public WorkPlane GetWorkPlane(int index)
