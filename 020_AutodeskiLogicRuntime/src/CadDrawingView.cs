@@ -1010,8 +1010,8 @@ namespace Autodesk.iLogic.Runtime
             int t = (int)view.ViewType;
             switch (t)
             {
-             case 10499:
-             case 10501:
+             case (int)DrawingViewTypeEnum.kStandardDrawingViewType:
+             case (int)DrawingViewTypeEnum.kProjectedDrawingViewType:
              case 10503:
              case 10504:
              return true;
