@@ -82,7 +82,7 @@ namespace Autodesk.iLogic.Runtime
         {
             // Truncates toward zero rather than rounding: 10 DIP at 120 DPI is 12.5, which becomes
             // 12.
-            return (int)(((double)dip) * (dotsPerInch / StandardDpi));
+            return (int)(dip * (dotsPerInch / StandardDpi));
         }
 
         /// <summary>

@@ -148,8 +148,7 @@ namespace Autodesk.iLogic.Runtime
     }
     public void TranslateBy(GVector2d delta, InventorServerObject app)
     {
-      GVector2d marking = FilterMove(delta);
-      m_drawingObj.TranslateBy(marking, app);
+      m_drawingObj.TranslateBy(FilterMove(delta), app);
     }
     public GVector2d FilterMove(GVector2d delta)
     {
