@@ -104,7 +104,7 @@ namespace Autodesk.iLogic.Common.Utility
 
             }
 
-            for (i = 0; i < 20; i++)
+            for (i = 0; i < SHA1Context.SHA1HashSize; i++)
             {
                 // Each word is written big-endian: byte i takes word i/4 shifted by 24, 16, 8 or
                 // 0. E.g. i = 5 takes word 1 shifted right by 16.
