@@ -67,8 +67,7 @@ namespace Autodesk.iLogic.Runtime
     {
       try
       {
-        string fullPathOfFileName = GetFullPathName(folderName, fileName, lodSuffix);
-        names.Add(fullPathOfFileName);
+        names.Add(GetFullPathName(folderName, fileName, lodSuffix));
       }
       catch (System.IO.PathTooLongException)  // Ignore; we can't use it anyway
       {
@@ -138,8 +137,7 @@ namespace Autodesk.iLogic.Runtime
         if (!string.IsNullOrEmpty(doc.FullFileName))  // It has a document path
         {
           string pathA = System.IO.Path.GetDirectoryName(doc.FullFileName);
-          string fullPathOfFileName = System.IO.Path.Combine(pathA, fileNameBareA + lodSuffixA);
-          return fullPathOfFileName;
+          return System.IO.Path.Combine(pathA, fileNameBareA + lodSuffixA);
         }
       }
 
