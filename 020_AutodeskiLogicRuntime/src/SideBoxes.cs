@@ -154,9 +154,9 @@ namespace Autodesk.iLogic.Runtime
     {
       // These flags are inverted: true means the box was not on that edge, so that part of delta
       // is zeroed. Example: OnTop alone with delta (17.4, 12.3) gives (0, 12.3).
-      bool right = (m_just & Justifications.OnRight) != Justifications.OnRight;
-      bool top = (m_just & Justifications.OnTop) != Justifications.OnTop;
-      return new GVector2d(right ? 0 : delta.X, top ? 0 : delta.Y);
+      bool notOnRight = (m_just & Justifications.OnRight) != Justifications.OnRight;
+      bool notOnTop = (m_just & Justifications.OnTop) != Justifications.OnTop;
+      return new GVector2d(notOnRight ? 0 : delta.X, notOnTop ? 0 : delta.Y);
     }
   }
 }
