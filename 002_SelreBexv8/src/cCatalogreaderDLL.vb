@@ -93,13 +93,13 @@ Public Class cCatalogReader
         Dim i As Integer
         Dim str2 As String
         Dim sr As New StreamReader(sTempfilenameX)
-        Dim strXXXX As String
+        Dim lineStart As String
 
         Do While sr.Peek <> -1
             str2 = sr.ReadLine
 
-            strXXXX = Trim(UCase(str2.Substring(0, 3)))
-            If (strXXXX = "PO=") Then
+            lineStart = Trim(UCase(str2.Substring(0, 3)))
+            If (lineStart = "PO=") Then
                 i += 1
             End If
         Loop
@@ -116,14 +116,14 @@ Public Class cCatalogReader
         Dim i As Integer
         Dim str2 As String
         Dim sr As New StreamReader(sTempfilenameX)
-        Dim strXXXX As String
+        Dim lineStart As String
 
         Do While sr.Peek <> -1
             str2 = sr.ReadLine
 
-            strXXXX = Trim(UCase(str2.Substring(0, 3)))
+            lineStart = Trim(UCase(str2.Substring(0, 3)))
             For iTemp As Integer = 0 To 9
-                If (strXXXX = "G" + iTemp.ToString + "=") Then
+                If (lineStart = "G" + iTemp.ToString + "=") Then
                     i += 1
                 End If
             Next
