@@ -49,11 +49,11 @@ Public Class frmSpecials
         cSelriliaSpecials.Cancel = Not Ok
         If cSelriliaSpecials.Cancel Then Exit Sub
         If cSelriliaSpecials.specialWidth <> "" And cSelriliaSpecials.specialWidth <> txtWidth.Text Then
-            Dim aa = MsgBox("This width is different from the special width you made previously." & vbCr & vbCr _
+            Dim response = MsgBox("This width is different from the special width you made previously." & vbCr & vbCr _
                 & "Do you wish to replace the width " & cSelriliaSpecials.specialWidth & Chr(34) & " with " _
                 & txtWidth.Text & Chr(34) & " ? ", MsgBoxStyle.Exclamation Or MsgBoxStyle.YesNo, Me.Text)
             ' Answering No puts the earlier width back, so the copy below keeps it.
-            If aa = MsgBoxResult.No Then
+            If response = MsgBoxResult.No Then
                 txtWidth.Text = cSelriliaSpecials.specialWidth
             End If
         End If
