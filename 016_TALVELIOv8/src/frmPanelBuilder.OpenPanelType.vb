@@ -81,12 +81,12 @@ Partial Public Class frmPanelBuilder
             ' The glass option is only read for this top trim, and a missing value falls back to
             ' "2".
             If .TopTrim = cTDIPanel.TopTrims.UYTT Then
-                Dim zzString As String
-                zzString = cmm.INI_Read("Panels", "pTopTrimGlass", FilePath, "")
-                If zzString = "" Then
-                    zzString = "2"
+                Dim strTopTrimGlass As String
+                strTopTrimGlass = cmm.INI_Read("Panels", "pTopTrimGlass", FilePath, "")
+                If strTopTrimGlass = "" Then
+                    strTopTrimGlass = "2"
                 End If
-                .TopTrimWithInsertGlass = zzString
+                .TopTrimWithInsertGlass = strTopTrimGlass
             End If
             ' The stored text is converted to Boolean. An empty value cannot convert, so under
             ' Resume Next the assignment is skipped.

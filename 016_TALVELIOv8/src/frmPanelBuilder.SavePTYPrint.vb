@@ -338,23 +338,23 @@ Err_Handler:
 	''' True shows the option markers and False hides them. Only placed tiles, visible outside
 	''' panels and a set top trim are touched, and the rest keep their visibility.
 	''' </summary>
-	Private Sub OptionCheckMarkerOff(ByVal taking As Boolean)
+	Private Sub OptionCheckMarkerOff(ByVal showMarkers As Boolean)
 		Dim i As Integer
 		
 		For i = 0 To 11
             If cTile(i).Placed Then
-                cTile(i).picOption.Visible = taking
+                cTile(i).picOption.Visible = showMarkers
             End If
         Next i
 
         For i = 0 To 1
             If Outsidepanel(i).Visible Then
-                outsidePic(i).Visible = taking
+                outsidePic(i).Visible = showMarkers
             End If
         Next i
 
         If cPanel(0).TopTrim <> 0 Then
-            picTopTrimOption.Visible = taking
+            picTopTrimOption.Visible = showMarkers
         End If
 
     End Sub

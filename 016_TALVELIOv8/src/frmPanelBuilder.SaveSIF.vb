@@ -318,11 +318,11 @@ Partial Public Class frmPanelBuilder
         Next
     End Sub
 
-    Private Sub SaveFrameSif(theWidth As Double, fileNumber As Integer, tag4 As String, mycounter As Integer)
+    Private Sub SaveFrameSif(theWidth As Double, fileNumber As Integer, tag4 As String, panelIndex As Integer)
 
         ' An invisible frame writes nothing at all, not even an empty item.
-        If Insidepanel(mycounter).Visible Then
-            With cPanel(mycounter)
+        If Insidepanel(panelIndex).Visible Then
+            With cPanel(panelIndex)
                 Dim tempPartnumber As String = FindPartNumber_Full(.PartNumber, CStr(theWidth))
                 Cursor = Cursors.WaitCursor
                 If .Special.special Then
@@ -337,7 +337,7 @@ Partial Public Class frmPanelBuilder
                 End If
                 PrintLine(fileNumber, "GC=")
                 PrintLine(fileNumber, "T4=" & tag4)
-                PrintLine(fileNumber, "T5=" & ConvertePanelTypeToString(cPanel(mycounter).Type))
+                PrintLine(fileNumber, "T5=" & ConvertePanelTypeToString(cPanel(panelIndex).Type))
                 PrintLine(fileNumber, "MC=" & CatalogCode)
                 PrintLine(fileNumber, "QT=" & "1")
             End With

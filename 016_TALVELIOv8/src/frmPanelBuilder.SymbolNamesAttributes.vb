@@ -244,14 +244,14 @@ Partial Public Class frmPanelBuilder
 
     ''' <summary>
     ''' File number 1 must already be open for output. Each call appends one section headed
-    ''' [Comp_iSym_MyComp], so iSym 2 and MyComp 5 give [Comp_2_5]. Values are written exactly as
+    ''' [Comp_iSym_MyComp], so iSym 2 and iComp 5 give [Comp_2_5]. Values are written exactly as
     ''' passed, with no quoting.
     ''' </summary>
-    Private Sub WriteSymbol(ByVal MyComp As Integer, ByVal iSym As Integer, ByVal SymType As String, ByVal SymName As String, ByVal LC As String, ByVal IP As String, ByVal RT As String)
+    Private Sub WriteSymbol(ByVal iComp As Integer, ByVal iSym As Integer, ByVal SymType As String, ByVal SymName As String, ByVal LC As String, ByVal IP As String, ByVal RT As String)
         '   Purpose:        Write the Sysmbol Information to the SIF
 
         PrintLine(1, "")
-        PrintLine(1, "[Comp_" & iSym & "_" & MyComp & "]")
+        PrintLine(1, "[Comp_" & iSym & "_" & iComp & "]")
         PrintLine(1, "CT=" & SymType)
         PrintLine(1, "LC=" & LC)
         PrintLine(1, "SN=" & SymName) '---This SymName will just be the Country's Part Number (NOT the internal part number. They are now the same thing)

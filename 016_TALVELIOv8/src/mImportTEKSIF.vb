@@ -94,15 +94,15 @@ FinishUp:
         Loop
         inputstream.Close()
 
-        Dim mystringcompare As New SelreBex.v8.cComm
+        Dim cmm As New SelreBex.v8.cComm
 
         ' Add-ons exist only when the panel amount is greater than the add-on amount. THT=2 with
         ' TTH=5 gives True, and equal amounts give False.
-        If panelamount <> addonamount And mystringcompare.ConvertStrToInt(panelamount) > mystringcompare.ConvertStrToInt(addonamount) Then
+        If panelamount <> addonamount And cmm.ConvertStrToInt(panelamount) > cmm.ConvertStrToInt(addonamount) Then
             AddOnExist = True
             GoTo finishasap
         End If
-        mystringcompare = Nothing
+        cmm = Nothing
 
 start:
 finishasap:
@@ -277,7 +277,7 @@ start:
     End Function
 
     Public Sub GetElementOptionsFromTekSif(ByVal filename As String, ByVal index As Integer, ByVal typename As String)
-        Dim mypanelelement As Integer
+        Dim gtableindex As Integer
         Dim optioncount As Integer
         Dim gtablecount As Integer
         Dim optionlevel As Integer
@@ -322,22 +322,22 @@ start:
                     Select Case TheCharacters
                         Case "ISL="
                             If TheData = "0" Then
-                                mypanelelement += 1
+                                gtableindex += 1
                                 optionlevel = 0
                             End If
                             optionlevel += 1
                             ' ISL=0 opens a new group and restarts the level, and every ISL line
                             ' then raises the level. So ISL=0, ISL=1, ISL=0 leaves
                             ' GTableLevel(1)=2 and GTableLevel(2)=1.
-                            GTableLevel(mypanelelement) = optionlevel
+                            GTableLevel(gtableindex) = optionlevel
                         Case "IOG="
-                            ONP(mypanelelement, optionlevel) = TheData
+                            ONP(gtableindex, optionlevel) = TheData
                         Case "ION="
-                            textstring(mypanelelement, optionlevel) = TheData
+                            textstring(gtableindex, optionlevel) = TheData
                         Case "IOD="
-                            ONG(mypanelelement, optionlevel) = TheData
+                            ONG(gtableindex, optionlevel) = TheData
                         Case "IOP="
-                            ONOne(mypanelelement, optionlevel) = TheData
+                            ONOne(gtableindex, optionlevel) = TheData
                         Case "END="
                             If TheData = "IT" Then
                                 finish = True
