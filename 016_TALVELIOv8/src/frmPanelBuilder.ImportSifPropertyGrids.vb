@@ -173,7 +173,7 @@ Partial Public Class frmPanelBuilder
     Private Sub PanelTypeTooBar_ItemClicked(sender As Object, e As System.Windows.Forms.ToolStripItemClickedEventArgs) Handles tlbPanelType.ItemClicked
         Dim n As Integer = 0
         ' Toolbar buttons are told apart by their Tag text, not by the item itself.
-        Select Case CType(e.ClickedItem.Tag.ToString(), String)
+        Select Case e.ClickedItem.Tag.ToString()
             Case "Save"
                 SaveFiles(False)
             Case "Open"
@@ -370,7 +370,7 @@ Partial Public Class frmPanelBuilder
             ' the selected frame.
             If Not e.NewSelection.Label = "Panel Frame" Then
                 If e.NewSelection.PropertyDescriptor.Name = "Options" Then
-                    CatalogView_Panel(CInt(mDeclare.selectedPanelIndex), True, True)
+                    CatalogView_Panel(mDeclare.selectedPanelIndex, True, True)
                     PanelPropertyGrid.SelectedGridItem.Select()
                 End If
             End If
@@ -403,7 +403,7 @@ Partial Public Class frmPanelBuilder
 
             ' The tile is looked up before the property check so that a colour change can redraw
             ' it at once.
-            Dim tile As TDIPAD = mDeclare.cTile(CInt(mTileInfo.IntcurrentTile))
+            Dim tile As TDIPAD = mDeclare.cTile(mTileInfo.IntcurrentTile)
             Dim propName As String
             With e.ChangedItem.PropertyDescriptor
                 propName = .Name
@@ -431,11 +431,11 @@ Partial Public Class frmPanelBuilder
     End Sub
 
     Private Sub GetTileCatalogView()
-        Dim tileCount = mDeclare.cTile(CInt(mTileInfo.IntcurrentTile)).TileON_Counter
+        Dim tileCount = mDeclare.cTile(mTileInfo.IntcurrentTile).TileON_Counter
 
         ' A tile whose TileON_Counter is zero or less is marked not complete.
-        If mDeclare.cTile(CInt(mTileInfo.IntcurrentTile)).TileON_Counter <= 0 Then
-            mDeclare.cTile(CInt(mTileInfo.IntcurrentTile)).Complete = False
+        If mDeclare.cTile(mTileInfo.IntcurrentTile).TileON_Counter <= 0 Then
+            mDeclare.cTile(mTileInfo.IntcurrentTile).Complete = False
         End If
 
     End Sub
@@ -452,13 +452,13 @@ Partial Public Class frmPanelBuilder
                             Exit Sub
 
                         Case "Color"
-                            Dim tag As String = mDeclare.cTile(CInt(mTileInfo.IntcurrentTile)).Tag.ToString()
+                            Dim tag As String = mDeclare.cTile(mTileInfo.IntcurrentTile).Tag.ToString()
 
                             ' Only tiles tagged "Fabric" open the colour editor from the Color
                             ' row.
                             If tag = "Fabric" Then
 
-                                EditTileColor(mDeclare.cTile(CInt(mTileInfo.IntcurrentTile)).ButtonColor, True)
+                                EditTileColor(mDeclare.cTile(mTileInfo.IntcurrentTile).ButtonColor, True)
 
                                 ElementPropertyGrid.SelectedGridItem.Select()
 
@@ -559,7 +559,7 @@ Partial Public Class frmPanelBuilder
     End Sub
 
     Private Sub txtPanelTypeDiscription_MouseLeave(sender As System.Object, e As System.EventArgs) Handles txtPanelTypeDescription.MouseLeave
-        SetToolTips(CType(sender, Control), "", "", ToolTipIcon.None)
+        SetToolTips(sender, "", "", ToolTipIcon.None)
 
     End Sub
 
@@ -570,7 +570,7 @@ Partial Public Class frmPanelBuilder
     End Sub
 
     Private Sub txtPanelTypeDiscription_MouseHover(sender As System.Object, e As System.EventArgs) Handles txtPanelTypeDescription.MouseHover
-        SetToolTips(CType(sender, Control), txtPanelTypeDescription.Text, "", ToolTipIcon.None)
+        SetToolTips(sender, txtPanelTypeDescription.Text, "", ToolTipIcon.None)
     End Sub
 
     Private Sub cboTypes_TextChanged(sender As System.Object, e As System.EventArgs) Handles cboTypes.TextChanged

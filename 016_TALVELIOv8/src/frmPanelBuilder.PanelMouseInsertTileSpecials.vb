@@ -139,7 +139,7 @@ Partial Public Class frmPanelBuilder
 
         Status_Text_Icon("", Nothing)
 
-        SetToolTips(CType(sender, Control), "", "", ToolTipIcon.None)
+        SetToolTips(sender, "", "", ToolTipIcon.None)
 
     End Sub
 #End Region

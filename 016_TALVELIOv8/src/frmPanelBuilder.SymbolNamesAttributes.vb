@@ -495,30 +495,30 @@ Partial Public Class frmPanelBuilder
                 '------------------------------------------------------
             Case 3                '------Center funciton point  (Baseform Only)
                 ' Width 48 and depth 24 give X 24 and Y 29.
-                X = CDbl(iWidth / 2) : Y = CDbl(iDepth) + 5 : Z = 0
+                X = iWidth / 2 : Y = iDepth + 5 : Z = 0
                 '------------------------------------------------------
             Case 16                '------Top                     (Baseform Only)
                 ' tempP holds the same 5 that Case 3 adds. Width 48 and depth 24 give X 25.5 and Y
                 ' 29.
-                X = CDbl(iWidth / 2) + 1.5 : Y = CDbl(iDepth) + tempP : Z = 0
+                X = iWidth / 2 + 1.5 : Y = iDepth + tempP : Z = 0
                 '------------------------------------------------------
             Case 17            '------This should only occur in a width or cable management accessory         (Baseform Only)
                 ' Y is made negative by prefixing a minus sign to the text, so depth 24 gives -29.
-                X = CDbl(iWidth / 2) + 1.5 : Y = "-" & (CDbl(iDepth) + tempP) : Z = 0
+                X = iWidth / 2 + 1.5 : Y = "-" & (iDepth + tempP) : Z = 0
                 '------------------------------------------------------
             Case 11        '------This should only occur in a depth or cable management accessory     (Baseform Only)
                 ' Cases 11 to 14 put the four tags at the corners of a box offset by half the
                 ' depth. Width 48 and depth 24 give (12,-12), (12,12), (60,12) and (60,-12).
-                X = CDbl(iDepth / 2) : Y = -CDbl(iDepth / 2) : Z = 0
+                X = iDepth / 2 : Y = -iDepth / 2 : Z = 0
                 '------------------------------------------------------
             Case 12        '------This should only occur in a depth or cable management accessory     (Baseform Only)
-                X = CDbl(iDepth / 2) : Y = CDbl(iDepth / 2) : Z = 0
+                X = iDepth / 2 : Y = iDepth / 2 : Z = 0
                 '------------------------------------------------------
             Case 13        '------This should only occur in a depth or cable management accessory     (Baseform Only)
-                X = CDbl(iDepth / 2) + CDbl(iWidth) : Y = CDbl(iDepth / 2) : Z = 0
+                X = iDepth / 2 + iWidth : Y = iDepth / 2 : Z = 0
                 '------------------------------------------------------
             Case 14        '------This should only occur in a depth or cable management accessory     (Baseform Only)
-                X = CDbl(iDepth / 2) + CDbl(iWidth) : Y = -CDbl(iDepth / 2) : Z = 0
+                X = iDepth / 2 + iWidth : Y = -iDepth / 2 : Z = 0
                 '------------------------------------------------------
         End Select
 

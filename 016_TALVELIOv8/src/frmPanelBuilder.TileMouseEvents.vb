@@ -414,7 +414,7 @@ Partial Public Class frmPanelBuilder
 
     Private Sub cTile_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs)
         Cursor = Cursors.Default
-        SetToolTips(CType(sender, Control), "", "", ToolTipIcon.None)
+        SetToolTips(sender, "", "", ToolTipIcon.None)
     End Sub
 
     Private Sub cTile_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
