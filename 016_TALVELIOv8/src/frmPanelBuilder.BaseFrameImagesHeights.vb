@@ -313,7 +313,7 @@ Partial Public Class frmPanelBuilder
             'bottom panel
             If (cul) Then
                 ' The compare uses the stored height value, not the reduced pixel height.
-                If cPanel(0).pHeight > 87 Then
+                If cPanel(0).pHeight > cTDIPanel.PanelHeights.PH_29 Then
                     Me.lblOutMark3.Visible = True
                     Me.lblInMark3.Visible = True
                 Else

@@ -24,7 +24,7 @@ Partial Public Class frmPanelBuilder
 
         'We will clear all inside tiles except for doors
         For intIndex = 0 To 11
-            If cTile(intIndex).PanelLocation = 0 Then
+            If cTile(intIndex).PanelLocation = TDIPAD.PanelLocations.PanelOutside Then
                 If cTile(intIndex).Placed = True Then
                     If Not cTile(intIndex).Type = TDIPAD.TileTypes.WindowDoubleD_UNEWDR And Not cTile(intIndex).Type = TDIPAD.TileTypes.WindowDoubleL_UNELWD And Not cTile(intIndex).Type = TDIPAD.TileTypes.WindowSingleD_UNEWSR And Not cTile(intIndex).Type = TDIPAD.TileTypes.WindowSingleL_UNELWS Then
                         ClearTile(intIndex)

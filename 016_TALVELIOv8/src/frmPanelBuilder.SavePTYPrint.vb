@@ -353,7 +353,7 @@ Err_Handler:
             End If
         Next i
 
-        If cPanel(0).TopTrim <> 0 Then
+        If cPanel(0).TopTrim <> cTDIPanel.TopTrims.None Then
             picTopTrimOption.Visible = showMarkers
         End If
 
@@ -398,7 +398,7 @@ Err_Handler:
 
         ' *** Set Panel Top Trim for count ***
 
-        If (cPanel(0).TopTrimON_Counter > 0) And (cPanel(0).TopTrim <> 0) Then
+        If (cPanel(0).TopTrimON_Counter > 0) And (cPanel(0).TopTrim <> cTDIPanel.TopTrims.None) Then
             ReDim Preserve mPanelBuilder.PanelOptionPreview(m)
             ReDim Preserve mPanelBuilder.PanelOptionPreview(m).PN(j)
             ReDim Preserve mPanelBuilder.PanelOptionPreview(m).OC(j)

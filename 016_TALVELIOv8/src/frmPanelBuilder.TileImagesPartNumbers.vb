@@ -533,7 +533,7 @@ Partial Public Class frmPanelBuilder
                     Bottom2 = cTile(Index).Top + cTile(Index).Height
 
                     'Check to see if dragged tile is over another tile
-                    If Top2 >= Top And Top2 <= Bottom - 3 Then
+                    If Top2 >= Top And Top2 <= Bottom - TILEDRIFTALLOWANCE Then
                         If Left2 >= Left And Left2 <= Right Then
                             CheckIfTileOverTile = True
                             Exit Function
@@ -541,7 +541,7 @@ Partial Public Class frmPanelBuilder
                             CheckIfTileOverTile = True
                             Exit Function
                         End If
-                    ElseIf Bottom2 >= Top + 3 And Bottom2 <= Bottom Then
+                    ElseIf Bottom2 >= Top + TILEDRIFTALLOWANCE And Bottom2 <= Bottom Then
                         If Left2 >= Left And Left2 <= Right Then
                             CheckIfTileOverTile = True
                             Exit Function

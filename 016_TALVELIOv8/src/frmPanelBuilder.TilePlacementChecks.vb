@@ -99,11 +99,11 @@ Partial Public Class frmPanelBuilder
                 Y3 = cTile(X).Top
                 Y4 = cTile(X).Top + cTile(X).Height
                 'check if tile is next to each other.
-                If Y1 <= Y4 - 3 And Y2 >= Y4 Then
+                If Y1 <= Y4 - TILEDRIFTALLOWANCE And Y2 >= Y4 Then
                     Return X
                 ElseIf Y1 >= Y3 And Y2 <= Y4 Then
                     Return X
-                ElseIf Y2 >= Y3 + 3 And Y2 <= Y4 Then
+                ElseIf Y2 >= Y3 + TILEDRIFTALLOWANCE And Y2 <= Y4 Then
                     Return X
                 End If
             End If
