@@ -32,8 +32,6 @@ Public Class cCatalogReader
         FileClose(1)
     End Sub
     Public Shared Sub GetCatalogReaderStringBuilder(ByVal Pm As StringBuilder, ByVal Pp As StringBuilder, ByVal sTempFileNameX As StringBuilder, ByVal sTempFileNameY As StringBuilder, Optional isProjectSpec As Boolean = False)
-        Dim pT1N As StringBuilder = New StringBuilder()
-        Dim pT2N As StringBuilder = New StringBuilder()
         ' This always uses the 32-bit library, whatever the operating system.
         cCatalogreaderdll32.CatReaderStringBuilder(Pm, Pp, sTempFileNameX, sTempFileNameY, pID)
         ' Processes pending window messages before returning.
