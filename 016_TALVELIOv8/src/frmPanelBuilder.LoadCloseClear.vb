@@ -11,7 +11,7 @@ Partial Public Class frmPanelBuilder
     ''' in the control names.
     ''' </summary>
     Private Sub SetControlArray()
-        Dim i As Integer, j As Integer
+        Dim j As Integer
         For j = 0 To 11
             _TDIPAd = New TALVELIO.v8.TDIPAD
 
