@@ -1,4 +1,0 @@
-Partial Class frmPanelBuilder
-    Inherits System.Windows.Forms.Form
-
-End Class
