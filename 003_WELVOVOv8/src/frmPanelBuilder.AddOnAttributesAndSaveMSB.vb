@@ -122,8 +122,8 @@ Partial Public Class frmPanelBuilder
                 ' type is not 0. With a base panel, a stack count of 2 lists three heights, any
                 ' other positive count lists two, and 0 lists only the base. Heights 30 and 12 at
                 ' width 36 give "30+12/36".
-                If cPanel(0).Type = 0 Then
-                    If cPanel(2).Type <> 0 Then
+                If cPanel(0).Type = cTLEPanel.PanelTypes.PT_None Then
+                    If cPanel(2).Type <> cTLEPanel.PanelTypes.PT_None Then
                         sAttrVal = cPanel(1).pHeightSTR & "+" & cPanel(2).pHeightSTR & "/" & iWid
                     Else
                         sAttrVal = cPanel(1).pHeightSTR & "/" & iWid
@@ -301,7 +301,7 @@ Partial Public Class frmPanelBuilder
                         ' When the base panel type is 0, no base component is written and
                         ' numbering starts from the stacked panels. In either case the first
                         ' written component is number 1.
-                        If cPanel(0).Type = 0 Then
+                        If cPanel(0).Type = cTLEPanel.PanelTypes.PT_None Then
                             C = 0
                         Else
                             C = 1
@@ -323,7 +323,7 @@ Partial Public Class frmPanelBuilder
                             WriteSymbol(C, c1, ComponentType & "Top Trim", "-TE" & WidthPointer & "TS", Symbol2DFolder, IP0, RT0, False)
                         End If
                     Else
-                        If cPanel(0).Type = 0 Then
+                        If cPanel(0).Type = cTLEPanel.PanelTypes.PT_None Then
                             W = 0
                         Else
                             W = 1
@@ -346,7 +346,7 @@ Partial Public Class frmPanelBuilder
                         For i = 0 To 6
                             If boolFoundInside(i) Then
 
-                                If Not cTile(intTileInside(i)).Type = 0 _
+                                If Not cTile(intTileInside(i)).Type = TLEPAD.TileTypes.None_PT _
                                         And Not cTile(intTileInside(i)).Type = TLEPAD.TileTypes.Glazed_Back _
                                         And Not cTile(intTileInside(i)).Type = TLEPAD.TileTypes.Glazed_Corridor_Back _
                                         And Not cTile(intTileInside(i)).Type = TLEPAD.TileTypes.Double_Glazed_Back _
@@ -485,7 +485,7 @@ Partial Public Class frmPanelBuilder
         NumberOfComp += 1
 
         Component = "Frame"
-        If cPanel(0).Type <> 0 Then
+        If cPanel(0).Type <> cTLEPanel.PanelTypes.PT_None Then
             ' Frame styles other than E, X, W and U write no frame component.
             Select Case cPanel(0).panelFrameStyle
                 Case cTLEPanel.PanelFrameStyles.E

@@ -39,7 +39,7 @@ Partial Public Class frmPanelBuilder
                 End If
                 ' PanelLocation 0 is treated as the outside face here, so a tile is listed under
                 ' exactly one side.
-                If cTile(LabelIndex).PanelLocation = 0 Then
+                If cTile(LabelIndex).PanelLocation = TLEPAD.PanelLocations.PanelOutside Then
                     FilterTextLabeltop(index) = FindTileColorLabel(cTile(LabelIndex).ButtonColor, LabelIndex)
                     If TextLabeltopString = "" Then
                         TextLabeltopString = FilterTextLabeltop(index)

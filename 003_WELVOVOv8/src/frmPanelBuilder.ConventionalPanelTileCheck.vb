@@ -182,7 +182,7 @@ Partial Public Class frmPanelBuilder
                                         ' changes which types it covers. Here those types are
                                         ' refused only in this upper band; level 1 still accepts
                                         ' them.
-                                        Case CType(16, TLEPAD.TileTypes) To CType(23, TLEPAD.TileTypes)
+                                        Case TLEPAD.TileTypes.Glazed To TLEPAD.TileTypes.Double_Architectural_Glazed_Corridor
                                             CheckTilePlacedOnConventionalPanel = False
                                         Case Else
                                             CheckTilePlacedOnConventionalPanel = True
@@ -202,7 +202,7 @@ Partial Public Class frmPanelBuilder
                                 ' any position; Exit Function returns the same False that Exit
                                 ' Select would.
                                 Select Case cTile(index).Type
-                                    Case CType(16, TLEPAD.TileTypes) To CType(23, TLEPAD.TileTypes)
+                                    Case TLEPAD.TileTypes.Glazed To TLEPAD.TileTypes.Double_Architectural_Glazed_Corridor
                                         CheckTilePlacedOnConventionalPanel = False
                                         Exit Function
                                 End Select
@@ -234,7 +234,7 @@ Partial Public Class frmPanelBuilder
                                 Select Case cTile(index).Type
                                     ' Types 16 to 23 are refused at any position on a
                                     ' segmented-rail panel.
-                                    Case CType(16, TLEPAD.TileTypes) To CType(23, TLEPAD.TileTypes)
+                                    Case TLEPAD.TileTypes.Glazed To TLEPAD.TileTypes.Double_Architectural_Glazed_Corridor
                                         CheckTilePlacedOnConventionalPanel = False
                                         Exit Function
                                 End Select

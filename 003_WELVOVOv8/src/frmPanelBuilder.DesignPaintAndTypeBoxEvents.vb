@@ -39,7 +39,7 @@ Partial Public Class frmPanelBuilder
         'if visible = true means that it is standard.. or special order
         Dim intIndex_for_pHeight As Integer = 0
         ' For type 0, the visibility of panel 1 decides whether any dimension is drawn.
-        If cPanel(0).Type = 0 Then intIndex_for_pHeight = 1
+        If cPanel(0).Type = cTLEPanel.PanelTypes.PT_None Then intIndex_for_pHeight = 1
         If Outsidepanel(intIndex_for_pHeight).Visible = True Then
             ' Bottom of the stack: the top of panel 0 plus its height plus the raceway height,
             ' less 1.
@@ -50,7 +50,7 @@ Partial Public Class frmPanelBuilder
 
             ' Type 0 gets no full-height dimension on the left. Only the tick at the bottom of
             ' panel 1 is drawn, in the Else branch.
-            If cPanel(0).Type <> 0 Then
+            If cPanel(0).Type <> cTLEPanel.PanelTypes.PT_None Then
                 If cPanel(0).Type = cTLEPanel.PanelTypes.Door Then
                     ' Door dimensions end 17 pixels above the stack bottom. Each vertical line
                     ' breaks 5 pixels on either side of the panel midpoint to leave room for the
@@ -527,7 +527,7 @@ Partial Public Class frmPanelBuilder
 
         If selectedPanelIndex = 0 Then
             If TopTrimOption Then
-                If cPanel(0).TopTrim = 0 Then
+                If cPanel(0).TopTrim = cTLEPanel.PanelTopTrim.N Then
                     mnuCSpecial.Enabled = False
                     mnuCRemoveSpecial.Enabled = False
 

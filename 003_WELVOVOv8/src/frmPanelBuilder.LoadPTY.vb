@@ -65,7 +65,7 @@ Partial Public Class frmPanelBuilder
                     .SpecialTopTrim.sPartnumber = cmm.INI_Read("Panels", "Top Trim Special CustomerRequest", FilePath, "")
                 End If
                 .TopTrim = cmm.INI_Read("Panels", "Top Trim", FilePath, "")
-                If .TopTrim <> 0 Then
+                If .TopTrim <> cTLEPanel.PanelTopTrim.N Then
                     .TopTrimON_Counter = cmm.ConvertStrToInt(cmm.INI_Read("Panels", 0 & "_trON_Counter", FilePath, ""))
                     .TopTrim_Gtable_Counter = cmm.ConvertStrToInt(cmm.INI_Read("Panels", 0 & "_trGtable_Counter", FilePath, ""))
                     If .TopTrim_Gtable_Counter > 0 Then

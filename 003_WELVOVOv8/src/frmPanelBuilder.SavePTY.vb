@@ -101,7 +101,7 @@ Partial Public Class frmPanelBuilder
                     PrintLine(1, "Top Trim Special CustomerRequest=" & .SpecialTopTrim.sPartnumber)
                 End If
                 PrintLine(1, "Top Trim=" & .TopTrim)
-                If .TopTrim <> 0 Then
+                If .TopTrim <> cTLEPanel.PanelTopTrim.N Then
                     PrintLine(1, 0 & "_trON_Complete=" & .TopTrimOptionComplete.ToString)
                     PrintLine(1, 0 & "_trON_Counter=" & .TopTrimON_Counter.ToString)
                     PrintLine(1, 0 & "_trGtable_Counter=" & .TopTrim_Gtable_Counter.ToString)

@@ -180,7 +180,7 @@ Partial Public Class frmPanelBuilder
         With cPanel(0)
             ' A TopTrim of 0 means no trim, so no trim entry is written, and only panel 0's trim
             ' is exported.
-            If .TopTrim <> 0 Then
+            If .TopTrim <> cTLEPanel.PanelTopTrim.N Then
                 ' This number only feeds the status bar, and the PN lines below use
                 ' FindPartNumber_TopTrim instead.
                 Dim full_part_number As String = FindPartNumber_Full(.TopTrimPartNumber, theWidth)

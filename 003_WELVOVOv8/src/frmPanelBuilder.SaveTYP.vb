@@ -113,7 +113,7 @@ Partial Public Class frmPanelBuilder
 
         ' Type 0 is a door. It writes only add-on slot 2, and its slot 1 panel instead supplies
         ' TFR, THT and TTH in Save_TYP_Parts.
-        If cPanel(0).Type <> 0 Then 'if this isn't a door
+        If cPanel(0).Type <> cTLEPanel.PanelTypes.PT_None Then 'if this isn't a door
             i = 1
         Else    'this is a door
             i = 2
@@ -164,7 +164,7 @@ Partial Public Class frmPanelBuilder
             PrintLine(fileNumber, "TME=")
             ' A door takes frame and height values from add-on slot 1. Other panels use slot 0 and
             ' write TTH as an integer.
-            If cPanel(0).Type = 0 Then
+            If cPanel(0).Type = cTLEPanel.PanelTypes.PT_None Then
                 PrintLine(fileNumber, "TFR=" & cPanel(1).TFR)
                 PrintLine(fileNumber, "THT=" & cPanel(1).pHeightSTR)
                 PrintLine(fileNumber, "TTH=" & cPanel(1).pHeightTotalSTR)
@@ -220,7 +220,7 @@ Partial Public Class frmPanelBuilder
                     ' Non-door panels get a closing item above the stack. With no add-ons it sits
                     ' one level over the base top. Otherwise it sits one level over the last
                     ' add-on and carries that add-on's height.
-                    If .Type <> 0 Then
+                    If .Type <> cTLEPanel.PanelTypes.PT_None Then
                         PrintLine(fileNumber, "IT=ITEM")
                         If .StackOnCount = 0 Then
                             PrintLine(fileNumber, "IOR=" & FindBaseTopLevel() + 1)
@@ -240,7 +240,7 @@ Partial Public Class frmPanelBuilder
                         ' The top trim item sits two levels above the top add-on and is 4.00 high.
                         ' With no top trim, a "~" placeholder takes the same slot with fixed IMG
                         ' and ICG codes.
-                        If .TopTrim <> 0 Then
+                        If .TopTrim <> cTLEPanel.PanelTopTrim.N Then
                             PrintLine(fileNumber, "IT=ITEM")
 
                             PrintLine(fileNumber, "ITP=" & FindPartNumber_Full(.TopTrimPartNumber, theWidth))
@@ -288,7 +288,7 @@ Partial Public Class frmPanelBuilder
                 PrintLine(fileNumber, "")
                 ' A visible door is treated like a panel and saves frames from slot 1. A hidden
                 ' door starts at slot 2.
-                If cPanel(0).Type <> 0 Or cPanel(0).Visible = True Then 'if this isn't a door
+                If cPanel(0).Type <> cTLEPanel.PanelTypes.PT_None Or cPanel(0).Visible = True Then 'if this isn't a door
                     itStart = 1
                 Else    'this is a door
                     itStart = 2
@@ -400,7 +400,7 @@ Partial Public Class frmPanelBuilder
                     If cTile(intCounter).Type = TLEPAD.TileTypes.BaseBoard Or cTile(intCounter).Type = TLEPAD.TileTypes.BaseBoard_Corridor Then
                         ' Outside baseboards are found by panel location 0, whatever side flag
                         ' they carry.
-                        If cTile(intCounter).PanelLocation = 0 Then
+                        If cTile(intCounter).PanelLocation = TLEPAD.PanelLocations.PanelOutside Then
                             Return True
                         End If
                     End If

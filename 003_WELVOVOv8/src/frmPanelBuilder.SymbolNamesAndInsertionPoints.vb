@@ -177,7 +177,7 @@ Partial Public Class frmPanelBuilder
         Dim j As Short
 
         '1 if glazing
-        If cPanel(0).Type <> 0 Then
+        If cPanel(0).Type <> cTLEPanel.PanelTypes.PT_None Then
             ' j starts at 0, and any non-zero panel type adds 1.
             j = 1
         End If

@@ -14,7 +14,7 @@ Partial Public Class frmPanelBuilder
 
         Dim panelindex As Integer = 0
         ' When the panel Type is 0, the frames at index 1 are checked instead of index 0.
-        If cPanel(0).Type = 0 Then panelindex = 1
+        If cPanel(0).Type = cTLEPanel.PanelTypes.PT_None Then panelindex = 1
 
         ' If either frame at that index is hidden, the tile is refused before any tile rule is
         ' tested.
@@ -47,7 +47,7 @@ Partial Public Class frmPanelBuilder
 
         If cTile(Index).PanelLocation = TLEPAD.PanelLocations.PanelInside Then
             If Not (StatusBar.Items(1).Text = "Inside") Then StatusBar.Items(1).Text = "Inside"
-        ElseIf cTile(Index).PanelLocation = 0 Then
+        ElseIf cTile(Index).PanelLocation = TLEPAD.PanelLocations.PanelOutside Then
             If Not (StatusBar.Items(1).Text = "Outside") Then StatusBar.Items(1).Text = "Outside"
         End If
 
@@ -165,7 +165,7 @@ Partial Public Class frmPanelBuilder
     Private Function CheckTilePlacement(ByVal index As Integer) As Boolean
         ' A Type 0 panel is routed by tile height, using the stack level. Every other panel type
         ' is routed by frame style. An unlisted height or frame style refuses the tile.
-        If cPanel(0).Type = 0 Then
+        If cPanel(0).Type = cTLEPanel.PanelTypes.PT_None Then
             Select Case cTile(index).TileHeight
                 Case TLEPAD.TileHeights.TH_24
                     CheckTilePlacement = Check24HeightTilePlacement(index, cTile(index).StackOnLevel)
@@ -304,7 +304,7 @@ Partial Public Class frmPanelBuilder
             panelLevelTop = Outsidepanel(SL).Top + panelTop
             panelLevelBottom = panelLevelTop + Outsidepanel(SL).Height
 
-            If Not (cPanel(0).Type = 0) Then
+            If Not (cPanel(0).Type = cTLEPanel.PanelTypes.PT_None) Then
                 panelLevelBottom = panelLevelBottom - 18
             End If
 
