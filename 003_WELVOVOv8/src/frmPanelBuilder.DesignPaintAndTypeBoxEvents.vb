@@ -250,10 +250,10 @@ Partial Public Class frmPanelBuilder
 
 
     Private Sub txtPanelTypeDescription_MouseHover(sender As Object, e As EventArgs) Handles txtPanelTypeDescription.MouseHover
-        SetToolTips(CType(sender, TextBox), txtPanelTypeDescription.Text, "", ToolTipIcon.None)
+        SetToolTips(sender, txtPanelTypeDescription.Text, "", ToolTipIcon.None)
     End Sub
     Private Sub txtPanelTypeDescription_Leave(sender As Object, e As EventArgs) Handles txtPanelTypeDescription.Leave
-        SetToolTips(CType(sender, Control), "", "", ToolTipIcon.None)
+        SetToolTips(sender, "", "", ToolTipIcon.None)
     End Sub
     Private Sub cboTypes_MouseMove(sender As Object, e As MouseEventArgs) Handles cboTypes.MouseMove
         ' Below 20 characters the hint is shown. At 20 or more, KeyDown shows the length rule
@@ -353,7 +353,7 @@ Partial Public Class frmPanelBuilder
             End If
         End With
 
-        SetToolTips(CType(sender, Control), ShowPanelColorOption, Title, ToolTipIcon.Info)
+        SetToolTips(sender, ShowPanelColorOption, Title, ToolTipIcon.Info)
         Status_Text_Icon(StatusBar, "Right click for Options", Nothing, 0)
     End Function
     Private Sub picStatusBarColor_MouseHover(sender As Object, e As EventArgs) Handles picStatusBarColor.MouseHover
@@ -428,7 +428,7 @@ Partial Public Class frmPanelBuilder
             ShowPanelColorOption(0, sender, cPanel(0).TopTrimPartNumber, True)
             Exit Sub
         End If
-        SetToolTips(CType(sender, Control), "", "", ToolTipIcon.None)
+        SetToolTips(sender, "", "", ToolTipIcon.None)
     End Sub
     Private Sub lblTopTrim_MouseMove(sender As Object, e As MouseEventArgs) Handles lblTopTrim.MouseMove
         selectedPanelIndex = 0
@@ -456,7 +456,7 @@ Partial Public Class frmPanelBuilder
             ShowPanelColorOption(0, sender, cPanel(0).TopTrimPartNumber, True)
             Exit Sub
         End If
-        SetToolTips(CType(sender, Control), "", "", ToolTipIcon.None)
+        SetToolTips(sender, "", "", ToolTipIcon.None)
     End Sub
 
 

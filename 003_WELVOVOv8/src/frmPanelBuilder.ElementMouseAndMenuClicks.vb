@@ -206,7 +206,7 @@ Partial Public Class frmPanelBuilder
         ' and tooltip even during a drag. The drag does not follow the mouse over it.
         If CatalogCode = "TQL" Then
             CType(sender, System.Windows.Forms.Control).Cursor = cCursors.customCursors(4)
-            SetToolTips(CType(sender, System.Windows.Forms.Control), "Unavailable for TQL Express", "", ToolTipIcon.None)
+            SetToolTips(sender, "Unavailable for TQL Express", "", ToolTipIcon.None)
 
         ElseIf Dragging Then
             TileMouseMove(mTileInfo.IntcurrentTile)

@@ -464,7 +464,7 @@ End Sub
 Private Sub TabG_MouseLeave(sender As Object, e As EventArgs) Handles TabG_0.MouseLeave, TabG_1.MouseLeave, TabG_2.MouseLeave, TabG_3.MouseLeave, TabG_4.MouseLeave, TabG_5.MouseLeave, TabG_6.MouseLeave, TabG_7.MouseLeave, TabG_8.MouseLeave, TabG_9.MouseLeave, TabG_10.MouseLeave, TabG_11.MouseLeave, TabG_12.MouseLeave, TabG_13.MouseLeave, TabG_14.MouseLeave, TabG_15.MouseLeave, TabG_16.MouseLeave, TabG_17.MouseLeave
     CType(sender, Control).Cursor = Cursors.Default
     ' Clears any tip left by the hover or TQL unavailable message.
-    SetToolTips(CType(sender, Control), "", "", ToolTipIcon.None)
+    SetToolTips(sender, "", "", ToolTipIcon.None)
 End Sub
 
     ''' <summary>
@@ -477,7 +477,7 @@ End Sub
         If CatalogCode = "TQL" Then
             If indexTab = 8 Or indexTab = 4 Or indexTab = 10 Then
                 CType(sender, Control).Cursor = cCursors.customCursors(6)
-                SetToolTips(CType(sender, Control), "Unavailable for TQL Express", "", ToolTipIcon.None)
+                SetToolTips(sender, "Unavailable for TQL Express", "", ToolTipIcon.None)
             Else
                 CType(sender, Control).Cursor = Cursors.Hand
             End If
@@ -490,7 +490,7 @@ End Sub
 
 #Region "pnlDesign"
     Private Sub Panel_MouseLeave(sender As Object, e As EventArgs) Handles OutsidePanel_0.MouseLeave, OutsidePanel_1.MouseLeave, OutsidePanel_2.MouseLeave, OutsidePanel_3.MouseLeave, InsidePanel_0.MouseLeave, InsidePanel_1.MouseLeave, InsidePanel_2.MouseLeave, InsidePanel_3.MouseLeave, pnlDesign.MouseLeave, outsidePic_0.MouseLeave, outsidePic_1.MouseLeave, outsidePic_2.MouseLeave, outsidePic_3.MouseLeave, lblPanelPartnumber0.MouseLeave, lblPanelPartnumber1.MouseLeave, lblPanelPartnumber2.MouseLeave, lblPanelPartnumber3.MouseLeave
-        SetToolTips(CType(sender, Control), "", "", ToolTipIcon.None)
+        SetToolTips(sender, "", "", ToolTipIcon.None)
     End Sub
 #End Region
 
