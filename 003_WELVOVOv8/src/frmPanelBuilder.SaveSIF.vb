@@ -11,7 +11,7 @@ Partial Public Class frmPanelBuilder
     ''' </summary>
     Private Function Save_SIF_Parts(ByVal fileNumber As Integer, ByVal FileToSave As String, ByVal theWidth As Double, ByVal mc As String) As Boolean
         Try
-            Dim myCounter As Integer
+            Dim panelIndex As Integer
             Dim Tag4 As String = ""
 
             If bool_TAG4 Then
@@ -37,11 +37,11 @@ Partial Public Class frmPanelBuilder
             PrintLine(fileNumber, "ST" & "=ProjectPanel for Selrilia Leverage - " & cPanel(0).TypeDescription)
 
             'save the frames
-            For myCounter = 0 To 3
+            For panelIndex = 0 To 3
                 ' Only visible frames among the four are written, and SaveFrameSif also requires
                 ' the matching inside panel to be visible.
-                If cPanel(myCounter).Visible Then
-                    If Not SaveFrameSif(theWidth, fileNumber, Tag4, myCounter) Then
+                If cPanel(panelIndex).Visible Then
+                    If Not SaveFrameSif(theWidth, fileNumber, Tag4, panelIndex) Then
                         Return False
                     End If
                 End If
@@ -63,12 +63,12 @@ Partial Public Class frmPanelBuilder
         Return True
     End Function
 
-    Private Function SaveFrameSif(ByVal theWidth As Double, ByVal filenumber As Integer, ByVal Tag4 As String, ByVal myCounter As Integer) As Boolean
+    Private Function SaveFrameSif(ByVal theWidth As Double, ByVal filenumber As Integer, ByVal Tag4 As String, ByVal panelIndex As Integer) As Boolean
         Try
 
-            Dim thePanel As cTLEPanel = cPanel(myCounter)
+            Dim thePanel As cTLEPanel = cPanel(panelIndex)
             'Frame
-            If Insidepanel(myCounter).Visible Then
+            If Insidepanel(panelIndex).Visible Then
 
                 Dim full_part_number As String = FindPartNumber_Full(thePanel.PartNumber, theWidth)
                 Status_Text_Icon(StatusBar, full_part_number, My.Resources.Button_Green, 1)
@@ -123,9 +123,9 @@ Partial Public Class frmPanelBuilder
     End Function
 
     Private Sub SaveTileSif(ByVal theWidth As Double, ByVal fileNumber As Integer, ByVal tag4 As String, ByVal mc As String)
-        Dim myCounter As Integer
-        For myCounter = 0 To 14
-            Dim atile As TLEPAD = cTile(myCounter)
+        Dim tileIndex As Integer
+        For tileIndex = 0 To 14
+            Dim atile As TLEPAD = cTile(tileIndex)
             If atile.Placed Then
                 ' Glazed back tiles of every kind are left out of the file.
                 If Not (atile.Type = TLEPAD.TileTypes.Architectural_Glazed_Corridor_Back) And
@@ -153,7 +153,7 @@ Partial Public Class frmPanelBuilder
                     PrintLine(fileNumber, "GC=")
                     PrintLine(fileNumber, "T4" & "=" & tag4)
                     If bool_TAG5_IsColor Then
-                        PrintLine(fileNumber, "T5" & "=" & FindTileColorLabel(atile.ButtonColor, myCounter))
+                        PrintLine(fileNumber, "T5" & "=" & FindTileColorLabel(atile.ButtonColor, tileIndex))
                     Else
                         If atile.PanelLocation = TLEPAD.PanelLocations.PanelInside Then
                             PrintLine(fileNumber, "T5" & "=" & strPanelTypeName & "I" & atile.Level)
@@ -218,7 +218,7 @@ Partial Public Class frmPanelBuilder
     ''' </summary>
     Private Function Save_SIF(ByVal FilePath As String) As Boolean
         Dim ReturnVal As Boolean
-        Dim myCounter As Integer
+        Dim standardWidth As Integer
         Dim FileToSave As String
         Dim fileNumber As Integer = FreeFile()
         Try
@@ -234,11 +234,11 @@ Partial Public Class frmPanelBuilder
                 FileClose(fileNumber)
             Else
                 'Not a special
-                For myCounter = 24 To 60 Step 6
-                    If WidthOK(myCounter) Then
-                        FileToSave = FilePath & "\" & myCounter.ToString & strPanelTypeName & ".sif"
+                For standardWidth = 24 To 60 Step 6
+                    If WidthOK(standardWidth) Then
+                        FileToSave = FilePath & "\" & standardWidth.ToString & strPanelTypeName & ".sif"
                         Status_Text_Icon(StatusBar, "Saving " & IO.Path.GetFileName(FileToSave), My.Resources.Button_Green, 0)
-                        ReturnVal = Save_SIF_Parts(fileNumber, FileToSave, myCounter, CatalogCode)
+                        ReturnVal = Save_SIF_Parts(fileNumber, FileToSave, standardWidth, CatalogCode)
                     End If
                     ' Runs for every width step, including ones WidthOK rejects, so the shared
                     ' file number is closed before the next width.
