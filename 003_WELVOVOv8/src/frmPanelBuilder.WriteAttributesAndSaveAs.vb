@@ -195,12 +195,12 @@ Partial Public Class frmPanelBuilder
         Dim i As Short
         Dim LC_Name1 As String
         Dim LC_Name2 As String
-        Dim MySpecAttr As String
+        Dim LC_SpecAttr As String
 
         'Declare attributes
         LC_Name1 = "A-FURN-P-PNLS-T1-003"
         LC_Name2 = "A-FURN-P-PNLS-T2-003"
-        MySpecAttr = "Specattr-003"
+        LC_SpecAttr = "Specattr-003"
 
         ' Records 1 to 11 (or 1 to 15) use the hidden spec-attribute locator. Record 3 uses the
         ' caller's locator, and the last two use the visible T1 and T2 locators.
@@ -228,7 +228,7 @@ Partial Public Class frmPanelBuilder
                     PrintLine(1, "TW=0.5")                                  'Text Width
                     PrintLine(1, "VI=1")                                 '1=Visible,0=Invisible
                 Else
-                    PrintLine(1, "LC=" + MySpecAttr)                              'Locator Name
+                    PrintLine(1, "LC=" + LC_SpecAttr)                              'Locator Name
                     PrintLine(1, "TH=0.7171")                               'Text Height
                     PrintLine(1, "TW=0.625")                                  'Text Width
                     PrintLine(1, "VI=0")                                 '1=Visible,0=Invisible
@@ -278,7 +278,7 @@ Partial Public Class frmPanelBuilder
                     PrintLine(1, "TW=0.5")                                  'Text Width
                     PrintLine(1, "VI=1")                                 '1=Visible,0=Invisible
                 Else
-                    PrintLine(1, "LC=" + MySpecAttr)                              'Locator Name
+                    PrintLine(1, "LC=" + LC_SpecAttr)                              'Locator Name
                     PrintLine(1, "TH=0.7171")                               'Text Height
                     PrintLine(1, "TW=0.625")                                  'Text Width
                     PrintLine(1, "VI=0")                                 '1=Visible,0=Invisible
