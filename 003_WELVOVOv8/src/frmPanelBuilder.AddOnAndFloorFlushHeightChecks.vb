@@ -13,13 +13,13 @@ Partial Public Class frmPanelBuilder
         ' Without a return on a path, a VB Boolean function yields False. A tile is refused if it
         ' fails any test, when sl is 0 or less, or when its height differs from the add-on's
         ' height.
-        Dim TestTileJump As Integer
+        Dim testTop As Integer
         If sl > 0 Then
             ' Outsidepanel tops are relative to panelTop, so adding it puts the add-on band in the
             ' same coordinates as cTile(index).Top. For example, Top 100, panelTop 40 and Height
             ' 120 give a band starting at 140.
-            TestTileJump = Outsidepanel(sl).Top + panelTop 'get the top of the TestPanel 
-            Dim testbottom As Integer = TestTileJump + Outsidepanel(sl).Height
+            testTop = Outsidepanel(sl).Top + panelTop 'get the top of the TestPanel 
+            Dim testbottom As Integer = testTop + Outsidepanel(sl).Height
             ' The 18 trim depends on the base panel cPanel(0), while the symmetric checks below
             ' use the add-on cPanel(sl). In the example above the band becomes 140 to 242 instead
             ' of 140 to 260.
@@ -39,7 +39,7 @@ Partial Public Class frmPanelBuilder
                 Else
                     ' The lower edge is inclusive and the trimmed bottom is exclusive, so a tile
                     ' starting at 242 in the example is refused.
-                    If cTile(index).Top >= TestTileJump And cTile(index).Top < testbottom Then
+                    If cTile(index).Top >= testTop And cTile(index).Top < testbottom Then
                         Return True
                     End If
                 End If
@@ -51,15 +51,15 @@ Partial Public Class frmPanelBuilder
     '***Function/Sub*** : Checking Tile placement at 30 height
     '---------------------------------------------------------------------------------------------------------------------
     Private Function Check30HeightTilePlacement_AddOn(ByVal index As Integer, ByVal sl As Int16) As Boolean
-        Dim TestTileJump As Integer
+        Dim testTop As Integer
         ' Same band calculation as the 9 height check. Any path without an explicit return refuses
         ' the tile with no status message.
         If sl > 0 Then
-            TestTileJump = Outsidepanel(sl).Top + panelTop 'get the top of the TestPanel 
-            Dim testbottom As Integer = TestTileJump + Outsidepanel(sl).Height
+            testTop = Outsidepanel(sl).Top + panelTop 'get the top of the TestPanel 
+            Dim testbottom As Integer = testTop + Outsidepanel(sl).Height
             If (cPanel(0).Type <> PanelTypes.Non_Symmetric) Then testbottom -= 18  'get the bottom of the TestPanel
             If cTile(index).Height = Outsidepanel(sl).Height Then
-                If cTile(index).Top >= TestTileJump And cTile(index).Top < testbottom Then
+                If cTile(index).Top >= testTop And cTile(index).Top < testbottom Then
                     ' Tiles outside the band or of another height never reach this Select and are
                     ' refused without a message.
                     Select Case cTile(index).Type
@@ -111,17 +111,17 @@ Partial Public Class frmPanelBuilder
     '***Function/Sub*** : Checking Tile placement at 15 height
     '---------------------------------------------------------------------------------------------------------------------
     Private Function Check15HeightTilePlacement_AddOn(ByVal index As Integer, ByVal sl As Int16) As Boolean
-        Dim TestTileJump As Integer
+        Dim testTop As Integer
         ' The rules match the 30 height check: same band, PowerComm only on symmetric add-ons, and
         ' W glazing only on symmetric add-ons.
         If sl > 0 Then
-            TestTileJump = Outsidepanel(sl).Top + panelTop 'get the top of the TestPanel 
-            Dim testbottom As Integer = TestTileJump + Outsidepanel(sl).Height
+            testTop = Outsidepanel(sl).Top + panelTop 'get the top of the TestPanel 
+            Dim testbottom As Integer = testTop + Outsidepanel(sl).Height
             If (cPanel(0).Type <> PanelTypes.Non_Symmetric) Then testbottom -= 18      'get the bottom of the TestPanel
 
             ' Types not listed in the Select below pass whenever height and band match.
             If cTile(index).Height = Outsidepanel(sl).Height Then
-                If cTile(index).Top >= TestTileJump And cTile(index).Top < testbottom Then
+                If cTile(index).Top >= testTop And cTile(index).Top < testbottom Then
                     Select Case cTile(index).Type
                         Case TileTypes.Acoustic_PowerComm, TileTypes.Fabric_PowerComm, TileTypes.International_PowerComm, TileTypes.Laminate_PowerComm, TileTypes.Metal_PowerComm, TileTypes.Wood_PowerComm, TileTypes.Metal_PowerComm_CW, TileTypes.Acoustic_PowerComm_CW, TileTypes.Laminate_PowerComm_CW
                             If (cPanel(sl).Type = PanelTypes.Symmetric) Then
@@ -267,12 +267,12 @@ Partial Public Class frmPanelBuilder
     '***Function/Sub*** : Checking Tile placement at 12 height
     '---------------------------------------------------------------------------------------------------------------------
     Private Function Check12HeightTilePlacement(ByVal index As Integer, ByVal sl As Integer) As Boolean
-        Dim TestTileJump As Integer
+        Dim testTop As Integer
         ' sl above 0 tests an add-on band. sl of 0 only allows SegmentedRail base panels, and
         ' every other base type is refused.
         If sl > 0 Then      'Outside Panel
-            TestTileJump = Outsidepanel(sl).Top + panelTop 'get the top of the TestPanel 
-            Dim testbottom As Integer = TestTileJump + Outsidepanel(sl).Height
+            testTop = Outsidepanel(sl).Top + panelTop 'get the top of the TestPanel 
+            Dim testbottom As Integer = testTop + Outsidepanel(sl).Height
             If (cPanel(0).Type <> PanelTypes.Non_Symmetric) Then testbottom -= 18           'get the bottom of the TestPanel
 
             ' Architectural glazed tiles of any kind are refused on add-ons without a message.
@@ -280,7 +280,7 @@ Partial Public Class frmPanelBuilder
                 ' Both the add-on height and the tile height are compared against the panel at
                 ' index cPanel(0).StackOnCount, not against cPanel(sl).
                 If cPanel(cPanel(0).StackOnCount).pHeight = Outsidepanel(sl).Height Then
-                    If cTile(index).Top >= TestTileJump And cTile(index).Top < testbottom Then
+                    If cTile(index).Top >= testTop And cTile(index).Top < testbottom Then
                         If cTile(index).TileHeight = cPanel(cPanel(0).StackOnCount).pHeight Then
                             If cPanel(sl).Type = PanelTypes.Non_Symmetric Then
                                 ' On a non-symmetric add-on, glazed tiles need a frame style other
@@ -357,17 +357,17 @@ Partial Public Class frmPanelBuilder
     '***Function/Sub*** : Checking Tile placement at 21 height
     '---------------------------------------------------------------------------------------------------------------------
     Private Function Check21HeightTilePlacement(ByVal index As Integer, ByVal sl As Integer) As Boolean
-        Dim TestTileJump As Integer
+        Dim testTop As Integer
         ' The add-on branch follows the 12 height rules, except that the tile height is compared
         ' directly with the panel at cPanel(0).StackOnCount.
         If sl > 0 Then    'Outside Panel
-            TestTileJump = Outsidepanel(sl).Top + panelTop 'get the top of the TestPanel 
-            Dim testbottom As Integer = TestTileJump + Outsidepanel(sl).Height
+            testTop = Outsidepanel(sl).Top + panelTop 'get the top of the TestPanel 
+            Dim testbottom As Integer = testTop + Outsidepanel(sl).Height
             If cPanel(0).Type <> PanelTypes.Non_Symmetric Then testbottom -= 18  'get the bottom of the TestPanel
 
             If cTile(index).Type <> TileTypes.Architectural_Glazed And cTile(index).Type <> TileTypes.Architectural_Glazed_Corridor And cTile(index).Type <> TileTypes.Double_Architectural_Glazed And cTile(index).Type <> TileTypes.Double_Architectural_Glazed_Corridor Then
                 If cPanel(cPanel(0).StackOnCount).pHeight = cTile(index).TileHeight Then
-                    If cTile(index).Top >= TestTileJump And cTile(index).Top < testbottom Then
+                    If cTile(index).Top >= testTop And cTile(index).Top < testbottom Then
                         If cPanel(sl).Type = PanelTypes.Non_Symmetric Then
                             If cTile(index).Type = TileTypes.Glazed Or cTile(index).Type = TileTypes.Double_Glazed Then
                                 If Not cTile(index).TileFrameStyle = TileFrameStyles.W And Not cTile(index).TileFrameStyle = TileFrameStyles.W Then
