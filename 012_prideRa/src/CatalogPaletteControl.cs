@@ -754,10 +754,10 @@ namespace prideRa
                                         // blockRefNodes later.
                                         if (attributes == false)
                                         {
-                                            BlockTableRecord blockz = (BlockTableRecord)tr.GetObject(blkTbl[blockD.BlockName], OpenMode.ForRead);
+                                            BlockTableRecord blockDef = (BlockTableRecord)tr.GetObject(blkTbl[blockD.BlockName], OpenMode.ForRead);
 
-                                            Vector3d ptz = new Vector3d(blockz.Origin.X, blockz.Origin.Y, blockz.Origin.Z);
-                                            blockRefNodes = blockTools.Methods.getBlockReferenceNodeVectors(blockz, tr, ptz);
+                                            Vector3d ptz = new Vector3d(blockDef.Origin.X, blockDef.Origin.Y, blockDef.Origin.Z);
+                                            blockRefNodes = blockTools.Methods.getBlockReferenceNodeVectors(blockDef, tr, ptz);
 
                                             attributes = true;
                                             blockName = blockD.BlockName;
@@ -819,11 +819,11 @@ namespace prideRa
                                         // Write the correct block name for 3d
                                         if (!isFirstBlock)
                                         {
-                                            BlockTableRecord blockz = (BlockTableRecord)tr.GetObject(blkTbl3d[blockD.BlockName], OpenMode.ForRead);
+                                            BlockTableRecord blockDef = (BlockTableRecord)tr.GetObject(blkTbl3d[blockD.BlockName], OpenMode.ForRead);
 
                                             // Handle Z-Offset.
-                                            Vector3d ptz = new Vector3d(blockz.Origin.X, blockz.Origin.Y, blockz.Origin.Z + blockD.Default3DHt);
-                                            blockRefNodes = blockTools.Methods.getBlockReferenceNodeVectors(blockz, tr, ptz);
+                                            Vector3d ptz = new Vector3d(blockDef.Origin.X, blockDef.Origin.Y, blockDef.Origin.Z + blockD.Default3DHt);
+                                            blockRefNodes = blockTools.Methods.getBlockReferenceNodeVectors(blockDef, tr, ptz);
 
                                             isFirstBlock = true;
                                             blockName = blockD.BlockName;
@@ -873,30 +873,30 @@ namespace prideRa
                 // Used to take the blocks created above and combine them to a new block.
                 using (Transaction tr2 = db.TransactionManager.StartTransaction())
                 {
-                    BlockTable blkTablezz = (BlockTable)tr2.GetObject(db.BlockTableId, OpenMode.ForWrite);
+                    BlockTable blkTable = (BlockTable)tr2.GetObject(db.BlockTableId, OpenMode.ForWrite);
 
                     ObjectId[] allObjects = mgBlockIds.ToArray();
-                    ObjectId curBlockz = new ObjectId();
-                    BlockTableRecord blockzz = new BlockTableRecord();
+                    ObjectId curBlock = new ObjectId();
+                    BlockTableRecord combinedBlock = new BlockTableRecord();
 
                     // If Block name does not exist, makes a new block.
-                    if (!blkTablezz.Has(combinedBlockName))
+                    if (!blkTable.Has(combinedBlockName))
                     {
-                        blockzz.Name = combinedBlockName;
-                        blkTablezz.Add(blockzz);
-                        tr2.AddNewlyCreatedDBObject(blockzz, true);
-                        curBlockz = blkTablezz[combinedBlockName];
+                        combinedBlock.Name = combinedBlockName;
+                        blkTable.Add(combinedBlock);
+                        tr2.AddNewlyCreatedDBObject(combinedBlock, true);
+                        curBlock = blkTable[combinedBlockName];
                     }
 
                     // If there is at least one block to insert into the block.
                     if (allObjects.Length > 0)
                     {
-                        ObjectIdCollection Collec = new ObjectIdCollection(allObjects);
+                        ObjectIdCollection idsToClone = new ObjectIdCollection(allObjects);
                         IdMapping idMap = new IdMapping();
                         // The clones go into the combined definition. The originals in the current
                         // space are erased afterwards, so only the combined block remains.
-                        if (!curBlockz.IsNull)
-                            db.DeepCloneObjects(Collec, curBlockz, idMap, false);
+                        if (!curBlock.IsNull)
+                            db.DeepCloneObjects(idsToClone, curBlock, idMap, false);
                         foreach (ObjectId id in allObjects)
                         {
                             Entity ent2 = tr2.GetObject(id, OpenMode.ForWrite, false) as Entity;
@@ -922,10 +922,10 @@ namespace prideRa
             {
                 using (Transaction tr2 = db.TransactionManager.StartTransaction())
                 {
-                    BlockTable blkTablezz = (BlockTable)tr2.GetObject(db.BlockTableId, OpenMode.ForWrite);
+                    BlockTable blkTable = (BlockTable)tr2.GetObject(db.BlockTableId, OpenMode.ForWrite);
 
                     // This checks to see if the name exists, and if it doesn't then returns nothing.
-                    if (!blkTablezz.Has(combinedBlockName))
+                    if (!blkTable.Has(combinedBlockName))
                     {
                         ed.WriteMessage("\nBlock not found.");
                         break;
@@ -936,12 +936,12 @@ namespace prideRa
                         BlockTableRecord curSpace2 = (BlockTableRecord)tr2.GetObject(db.CurrentSpaceId, OpenMode.ForWrite);
 
                         // Created at the origin; the jig moves it.
-                        BlockReference rbr = new BlockReference(new Point3d(), blkTablezz[combinedBlockName]);
+                        BlockReference rbr = new BlockReference(new Point3d(), blkTable[combinedBlockName]);
                         curSpace2.AppendEntity(rbr);
                         tr2.AddNewlyCreatedDBObject(rbr, true);
 
                         // Gets the definition table of the block we just inserted.
-                        BlockTableRecord prev = (BlockTableRecord)tr2.GetObject(blkTablezz[combinedBlockName], OpenMode.ForWrite);
+                        BlockTableRecord prev = (BlockTableRecord)tr2.GetObject(blkTable[combinedBlockName], OpenMode.ForWrite);
 
                         // Gets the attribute information of the block we just inserted.
                         Dictionary<ObjectId, AttInfo> attribs = null;
@@ -1013,7 +1013,7 @@ namespace prideRa
                             Matrix3d curUCS = ed.CurrentUserCoordinateSystem;
 
                             // Get storedAngle and store
-                            double storedStoredAngle = insertPn.GetStoredRotation(blck2);
+                            double storedAngle = insertPn.GetStoredRotation(blck2);
 
                             // If the block entity exists, go on to the rotation jig.
                             if (ent != null)
@@ -1024,7 +1024,7 @@ namespace prideRa
                                     // Ortho is restored only when the rotate jig is going to run.
                                     Autodesk.AutoCAD.ApplicationServices.Core.Application.SetSystemVariable("ORTHOMODE", UserOrtho);
 
-                                    RotateJig rotateJig = new RotateJig(ent, rotationBasePoint, storedStoredAngle, curUCS);
+                                    RotateJig rotateJig = new RotateJig(ent, rotationBasePoint, storedAngle, curUCS);
 
                                     if (ed.Drag(rotateJig).Status == PromptStatus.OK)
                                     {
@@ -1035,7 +1035,7 @@ namespace prideRa
                                 }
 
                                 // Rotate the block based on how much the rotation jig calculates.
-                                Matrix3d BlockMat = Matrix3d.Rotation(insertPn.rotationAngle - storedStoredAngle, curUCS.CoordinateSystem3d.Zaxis, rotationBasePoint);
+                                Matrix3d BlockMat = Matrix3d.Rotation(insertPn.rotationAngle - storedAngle, curUCS.CoordinateSystem3d.Zaxis, rotationBasePoint);
                                 blck2.UpgradeOpen();
                                 ent.TransformBy(BlockMat);
                             }
@@ -1167,8 +1167,8 @@ namespace prideRa
             Boolean isFirstBlock = false;
             Boolean isFirstBlock3d = false;
             ObjectId[] allObjects = { };
-            ObjectId curBlockz = ObjectId.Null;
-            ObjectId curBlockz3d = ObjectId.Null;
+            ObjectId curBlock = ObjectId.Null;
+            ObjectId curBlock3d = ObjectId.Null;
             col.Clear();
             BlockTableRecord defaultBlock = null;
 
@@ -1246,10 +1246,10 @@ namespace prideRa
 
                                     if (isFirstBlock == false)
                                     {
-                                        BlockTableRecord blockz = (BlockTableRecord)tr.GetObject(blkTbl[blockD.BlockName], OpenMode.ForRead);
+                                        BlockTableRecord blockDef = (BlockTableRecord)tr.GetObject(blkTbl[blockD.BlockName], OpenMode.ForRead);
 
-                                        Vector3d ptz = new Vector3d(blockz.Origin.X, blockz.Origin.Y, blockz.Origin.Z);
-                                        blockRefNodes = blockTools.Methods.getBlockReferenceNodeVectors(blockz, tr, ptz);
+                                        Vector3d ptz = new Vector3d(blockDef.Origin.X, blockDef.Origin.Y, blockDef.Origin.Z);
+                                        blockRefNodes = blockTools.Methods.getBlockReferenceNodeVectors(blockDef, tr, ptz);
 
                                         isFirstBlock = true;
                                         blockName = blockD.BlockName;
@@ -1275,19 +1275,19 @@ namespace prideRa
                             defaultBlock.Name = blockName;
                             blkTbl.Add(defaultBlock);
                             tr.AddNewlyCreatedDBObject(defaultBlock, true);
-                            curBlockz = blkTbl[blockName];
+                            curBlock = blkTbl[blockName];
                         }
 
-                        // curBlockz is taken from the table either way. If a definition with this
+                        // curBlock is taken from the table either way. If a definition with this
                         // name already existed, the clones are appended to it, next to its
                         // existing content.
-                        curBlockz = (blkTbl[blockName]);
+                        curBlock = (blkTbl[blockName]);
 
                         if (allObjects.Length > 0)
                         {
-                            ObjectIdCollection Collec = new ObjectIdCollection(allObjects);
+                            ObjectIdCollection idsToClone = new ObjectIdCollection(allObjects);
                             IdMapping idMap = new IdMapping();
-                            db.DeepCloneObjects(Collec, curBlockz, idMap, false);
+                            db.DeepCloneObjects(idsToClone, curBlock, idMap, false);
                         }
                     }
                     if (registry.isPsPlacementOption3D(psPlacementOptionsValue) || registry.isPsPlacementOption2D3D(psPlacementOptionsValue))
@@ -1332,10 +1332,10 @@ namespace prideRa
                                     // Write the correct block name for 3d
                                     if (isFirstBlock3d == false)
                                     {
-                                        BlockTableRecord blockz = (BlockTableRecord)tr.GetObject(blkTbl3d[blockD.BlockName], OpenMode.ForRead);
+                                        BlockTableRecord blockDef = (BlockTableRecord)tr.GetObject(blkTbl3d[blockD.BlockName], OpenMode.ForRead);
 
-                                        Vector3d ptz = new Vector3d(blockz.Origin.X, blockz.Origin.Y, blockz.Origin.Z);
-                                        blockRefNodes = blockTools.Methods.getBlockReferenceNodeVectors(blockz, tr, ptz);
+                                        Vector3d ptz = new Vector3d(blockDef.Origin.X, blockDef.Origin.Y, blockDef.Origin.Z);
+                                        blockRefNodes = blockTools.Methods.getBlockReferenceNodeVectors(blockDef, tr, ptz);
 
                                         isFirstBlock3d = true;
                                         block3dName = blockD.BlockName;
@@ -1354,25 +1354,25 @@ namespace prideRa
                         // mgBlockIds is not cleared after the 2D pass, so the 2D reference ids,
                         // counted by the array from that pass, are skipped here.
                         allObjects = mgBlockIds.Skip(allObjects.Length).ToArray();
-                        curBlockz3d = ObjectId.Null;
-                        BlockTableRecord blockzz3d = new BlockTableRecord();
+                        curBlock3d = ObjectId.Null;
+                        BlockTableRecord newBlock3d = new BlockTableRecord();
 
                         { // If the block name does not exist, make a new block.
                             if (!blkTbl3d.Has(block3dName))
                             {
-                                blockzz3d.Name = block3dName;
-                                blkTbl3d.Add(blockzz3d);
-                                tr.AddNewlyCreatedDBObject(blockzz3d, true);
-                                curBlockz3d = blkTbl3d[block3dName];
+                                newBlock3d.Name = block3dName;
+                                blkTbl3d.Add(newBlock3d);
+                                tr.AddNewlyCreatedDBObject(newBlock3d, true);
+                                curBlock3d = blkTbl3d[block3dName];
                             }
 
-                            curBlockz3d = (blkTbl3d[block3dName]);
+                            curBlock3d = (blkTbl3d[block3dName]);
 
                             if (allObjects.Length > 0)
                             {
-                                ObjectIdCollection Collec = new ObjectIdCollection(allObjects);
+                                ObjectIdCollection idsToClone = new ObjectIdCollection(allObjects);
                                 IdMapping idMap = new IdMapping();
-                                db.DeepCloneObjects(Collec, curBlockz3d, idMap, false);
+                                db.DeepCloneObjects(idsToClone, curBlock3d, idMap, false);
                             }
                         }
                     }
@@ -1386,7 +1386,7 @@ namespace prideRa
             }
 
             ObjectIdCollection attributesTextArray = new ObjectIdCollection();
-            ObjectIdCollection attributesTextArray2 = new ObjectIdCollection();
+            ObjectIdCollection attributesTextClones = new ObjectIdCollection();
 
             try
             {
@@ -1408,11 +1408,10 @@ namespace prideRa
                 using (Transaction tr = db.TransactionManager.StartTransaction())
                 {
                     // Used to take the blocks created above and combine them to a new block.
-                    BlockTable blkTablezz = (BlockTable)tr.GetObject(db.BlockTableId, OpenMode.ForWrite);
+                    BlockTable blkTable = (BlockTable)tr.GetObject(db.BlockTableId, OpenMode.ForWrite);
 
                     allObjects = mgBlockIds.ToArray();
-                    ObjectId curBlockzz = new ObjectId();
-                    BlockTableRecord blockzz = new BlockTableRecord();
+                    ObjectId parentBlockId = new ObjectId();
                     BlockTableRecord curSpace = (BlockTableRecord)tr.GetObject(db.CurrentSpaceId, OpenMode.ForWrite);
 
                     BlockTableRecord defaultBlock2D;
@@ -1425,9 +1424,9 @@ namespace prideRa
                     // attributes.
                     if (registry.isPsPlacementOption2D3D(psPlacementOptionsValue))
                     {
-                        if (blkTablezz.Has(blockName))
+                        if (blkTable.Has(blockName))
                         {
-                            defaultBlock2D = (BlockTableRecord)tr.GetObject(blkTablezz[blockName], OpenMode.ForRead);
+                            defaultBlock2D = (BlockTableRecord)tr.GetObject(blkTable[blockName], OpenMode.ForRead);
                             parentBlock2D = new BlockReference(new Point3d(), defaultBlock2D.ObjectId);
 
                             if (layerTools.Methods.existLayer(ps2dLayerName))
@@ -1464,14 +1463,14 @@ namespace prideRa
 
                     if (registry.isPsPlacementOption3D(psPlacementOptionsValue) || registry.isPsPlacementOption2D3D(psPlacementOptionsValue))
                     {
-                        if (blkTablezz.Has(block3dName))
+                        if (blkTable.Has(block3dName))
                         {
-                            defaultBlock3D = (BlockTableRecord)tr.GetObject(blkTablezz[block3dName], OpenMode.ForRead);
+                            defaultBlock3D = (BlockTableRecord)tr.GetObject(blkTable[block3dName], OpenMode.ForRead);
 
                             // GetBlockId if unable to get an object id from a handle.
-                            ObjectId mySomething = MakePnBlockDefNew.getNonErasedTableRecordId(blkTablezz.Id, block3dName);
+                            ObjectId block3dId = MakePnBlockDefNew.getNonErasedTableRecordId(blkTable.Id, block3dName);
 
-                            parentBlock3D = new BlockReference(new Point3d(), mySomething);
+                            parentBlock3D = new BlockReference(new Point3d(), block3dId);
 
                             if (layerTools.Methods.existLayer(ps3dLayerName))
                             {
@@ -1492,7 +1491,7 @@ namespace prideRa
 
                                     if (ent != null)
                                     {
-                                        attributesTextArray2.Add(ent.ObjectId);
+                                        attributesTextClones.Add(ent.ObjectId);
                                     }
                                 }
                             }
@@ -1501,7 +1500,7 @@ namespace prideRa
 
                     // An existing parent definition with this name is kept, and the new parent
                     // parts are discarded.
-                    if (registry.isPsPlacementOption2D3D(psPlacementOptionsValue) && !blkTablezz.Has(combinedBlockName))
+                    if (registry.isPsPlacementOption2D3D(psPlacementOptionsValue) && !blkTable.Has(combinedBlockName))
                     {
                         // Make the parent block holding the 2d and 3d blocks.
                         parentBlockName = combinedBlockName;
@@ -1512,7 +1511,7 @@ namespace prideRa
 
                         parentBlockTR.Origin = new Point3d(0, 0, 0);
 
-                        blkTablezz.Add(parentBlockTR);
+                        blkTable.Add(parentBlockTR);
                         tr.AddNewlyCreatedDBObject(parentBlockTR, true);
 
                         if (parentBlock2D != null)
@@ -1528,16 +1527,16 @@ namespace prideRa
                             // Moves the cloned attribute definitions from the current space into
                             // the parent definition. This must come after the parent has been
                             // added to the table.
-                            parentBlockTR.AssumeOwnershipOf(attributesTextArray2);
+                            parentBlockTR.AssumeOwnershipOf(attributesTextClones);
 
                             tr.AddNewlyCreatedDBObject(parentBlock3D, true);
                         }
 
-                        curBlockzz = (blkTablezz[parentBlockName]);
+                        parentBlockId = (blkTable[parentBlockName]);
                     }
                     else if (registry.isPsPlacementOption2D3D(psPlacementOptionsValue))
                     {
-                        foreach (ObjectId id in attributesTextArray2)
+                        foreach (ObjectId id in attributesTextClones)
                         {
                             tr.GetObject(id, OpenMode.ForWrite).Erase();
                         }
@@ -1569,10 +1568,10 @@ namespace prideRa
             {
                 using (Transaction tr2 = db.TransactionManager.StartTransaction())
                 {
-                    BlockTable blkTablezz = (BlockTable)tr2.GetObject(db.BlockTableId, OpenMode.ForWrite);
+                    BlockTable blkTable = (BlockTable)tr2.GetObject(db.BlockTableId, OpenMode.ForWrite);
 
                     // This checks to see if the name exists, and if it doesn't then returns nothing.
-                    if (!blkTablezz.Has(combinedBlockName))
+                    if (!blkTable.Has(combinedBlockName))
                     {
                         ed.WriteMessage("\nBlock non found.");
                         break;
@@ -1582,12 +1581,12 @@ namespace prideRa
                         // Insert the default block to the current space.
                         BlockTableRecord curSpace2 = (BlockTableRecord)tr2.GetObject(db.CurrentSpaceId, OpenMode.ForWrite);
 
-                        BlockReference rbr = new BlockReference(new Point3d(), blkTablezz[combinedBlockName]);
+                        BlockReference rbr = new BlockReference(new Point3d(), blkTable[combinedBlockName]);
                         curSpace2.AppendEntity(rbr);
                         tr2.AddNewlyCreatedDBObject(rbr, true);
 
                         // Gets the definition table of the block we just inserted.
-                        BlockTableRecord prev = (BlockTableRecord)tr2.GetObject(blkTablezz[combinedBlockName], OpenMode.ForWrite);
+                        BlockTableRecord prev = (BlockTableRecord)tr2.GetObject(blkTable[combinedBlockName], OpenMode.ForWrite);
 
                         // Gets the attribute information of the block we just inserted.
                         Dictionary<ObjectId, AttInfo> attribs = null;
@@ -1651,7 +1650,7 @@ namespace prideRa
                             Matrix3d curUCS = ed.CurrentUserCoordinateSystem;
 
                             // Get storedAngle and store
-                            double storedStoredAngle = insertPn.GetStoredRotation(blck2);
+                            double storedAngle = insertPn.GetStoredRotation(blck2);
 
                             // If the block entity exists, go on to the rotation jig.
                             if (ent != null)
@@ -1661,7 +1660,7 @@ namespace prideRa
                                 {
                                     Autodesk.AutoCAD.ApplicationServices.Core.Application.SetSystemVariable("ORTHOMODE", UserOrtho);
 
-                                    RotateJig rotateJig = new RotateJig(ent, rotationBasePoint, storedStoredAngle, curUCS);
+                                    RotateJig rotateJig = new RotateJig(ent, rotationBasePoint, storedAngle, curUCS);
 
                                     if (ed.Drag(rotateJig).Status == PromptStatus.OK)
                                     {
@@ -1672,7 +1671,7 @@ namespace prideRa
                                 }
 
                                 // Rotate the block based on how much the rotation jig calculates.
-                                Matrix3d BlockMat = Matrix3d.Rotation(insertPn.rotationAngle - storedStoredAngle, curUCS.CoordinateSystem3d.Zaxis, rotationBasePoint);
+                                Matrix3d BlockMat = Matrix3d.Rotation(insertPn.rotationAngle - storedAngle, curUCS.CoordinateSystem3d.Zaxis, rotationBasePoint);
                                 blck2.UpgradeOpen();
                                 ent.TransformBy(BlockMat);
                             }
@@ -2113,7 +2112,7 @@ namespace prideRa
                             Matrix3d curUCS = ed.CurrentUserCoordinateSystem;
 
                             // Angle we are rotating block by.
-                            double storedStoredAngle = insertPn.GetStoredRotation(blck2);
+                            double storedAngle = insertPn.GetStoredRotation(blck2);
 
                             // If the block entity exists, go on to the rotation jig.
                             if (ent != null)
@@ -2123,7 +2122,7 @@ namespace prideRa
                                 {
                                     Autodesk.AutoCAD.ApplicationServices.Core.Application.SetSystemVariable("ORTHOMODE", UserOrtho);
 
-                                    RotateJig rotateJig = new RotateJig(ent, insertPn.rotationBasePoint, storedStoredAngle, curUCS);
+                                    RotateJig rotateJig = new RotateJig(ent, insertPn.rotationBasePoint, storedAngle, curUCS);
 
                                     if (ed.Drag(rotateJig).Status == PromptStatus.OK)
                                     {
@@ -2134,7 +2133,7 @@ namespace prideRa
                                 }
 
                                 // This is the rotation amount we will insert at.
-                                Matrix3d BlockMat = Matrix3d.Rotation(insertPn.rotationAngle - storedStoredAngle, curUCS.CoordinateSystem3d.Zaxis, insertPn.rotationBasePoint);
+                                Matrix3d BlockMat = Matrix3d.Rotation(insertPn.rotationAngle - storedAngle, curUCS.CoordinateSystem3d.Zaxis, insertPn.rotationBasePoint);
                                 blck2.UpgradeOpen();
                                 ent.TransformBy(BlockMat);
                             }
