@@ -519,9 +519,9 @@ namespace prideRa
             {
                 BlockTableRecord btr = (BlockTableRecord)tr.GetObject(db.CurrentSpaceId, OpenMode.ForWrite);
                 // Obtain reference to block to delete
-                foreach (ObjectId objectIdder in objectIds)
+                foreach (ObjectId objectId in objectIds)
                 {
-                    Entity ents = (Entity)tr.GetObject(objectIdder, OpenMode.ForWrite, false);
+                    Entity ents = (Entity)tr.GetObject(objectId, OpenMode.ForWrite, false);
                     ents.Erase(true);
                 }
                 tr.Commit();

@@ -142,19 +142,19 @@ namespace prideRa
                         // The placement option in the registry chooses the block: the plain name
                         // for 2D, the "-3" name for 3D, and a "pb_" prefix otherwise. Only the 2D
                         // and 3D names were checked above, so the "pb_" block may not exist.
-                        var placeArounMpoint = psCommon.registry.psPlacementOptionGet();
+                        var placementOption = psCommon.registry.psPlacementOptionGet();
 
                         ObjectId bId = ObjectId.Null;
-                        if (psCommon.registry.isPsPlacementOption2D(placeArounMpoint)) {
-                            bId = prideRa.insertPn.insertPnGuts(placeArounMpoint,partNum, null, atts);
+                        if (psCommon.registry.isPsPlacementOption2D(placementOption)) {
+                            bId = prideRa.insertPn.insertPnGuts(placementOption,partNum, null, atts);
                         }
 
-                        else if (psCommon.registry.isPsPlacementOption3D(placeArounMpoint))
+                        else if (psCommon.registry.isPsPlacementOption3D(placementOption))
                         {
-                            bId = prideRa.insertPn.insertPnGuts(placeArounMpoint, partNum3, null, atts);
+                            bId = prideRa.insertPn.insertPnGuts(placementOption, partNum3, null, atts);
                         }
                         else {
-                            bId = prideRa.insertPn.insertPnGuts(placeArounMpoint, string.Format("pb_{0}",partNum), null, atts);
+                            bId = prideRa.insertPn.insertPnGuts(placementOption, string.Format("pb_{0}",partNum), null, atts);
                         }
                         
 

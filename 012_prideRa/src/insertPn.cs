@@ -753,7 +753,7 @@ namespace prideRa
                                                     
 
                             var ent = acTrans.GetObject(brPnId, OpenMode.ForRead);
-                            var brPntity = ent as Entity;
+                            var brEntity = ent as Entity;
 
                             mgInsertionPoint3d = rotationBasePoint;
                             var rotationBasePoint3d = rotationBasePoint;
@@ -761,14 +761,14 @@ namespace prideRa
                             double rotationValue = GetStoredRotation(ent);
                             Matrix3d inputWorldMatrix = ed.CurrentUserCoordinateSystem;
 
-                            if (brPntity != null)
+                            if (brEntity != null)
                             {
                                 if (!skipRotating)
                                 {
                                     // The rotate jig runs with the user's own ORTHOMODE, not the 0
                                     // forced for the drag.
                                     SetSystemVariable("ORTHOMODE", CatalogPaletteControl.UserOrtho);
-                                    RotateJig newRotateJig = new RotateJig(brPntity, rotationBasePoint3d, rotationValue, inputWorldMatrix);
+                                    RotateJig newRotateJig = new RotateJig(brEntity, rotationBasePoint3d, rotationValue, inputWorldMatrix);
                                     PromptResult pr1 = ed.Drag(newRotateJig);
                                     if (pr1.Status == PromptStatus.OK)
                                     {
@@ -790,8 +790,8 @@ namespace prideRa
                                 // a target of 1.5 rad and a stored 0.5 rad rotate the reference by
                                 // 1.0 rad.
                                 var curmpt = Matrix3d.Rotation(rotationAngle - rotationValue, inputWorldMatrix.CoordinateSystem3d.Zaxis, rotationBasePoint3d);
-                                brPntity.UpgradeOpen();
-                                brPntity.TransformBy(curmpt);
+                                brEntity.UpgradeOpen();
+                                brEntity.TransformBy(curmpt);
                             }
 
                         }
@@ -1325,7 +1325,7 @@ namespace prideRa
 
 
                             var ent = acTrans.GetObject(brPnId, OpenMode.ForRead);
-                            var brPntity = ent as Entity;
+                            var brEntity = ent as Entity;
 
                             // Unlike insertPnGuts, this method does not copy the base point into
                             // mgInsertionPoint3d.
@@ -1334,14 +1334,14 @@ namespace prideRa
                             double rotationValue = GetStoredRotation(ent);
                             Matrix3d inputWorldMatrix = ed.CurrentUserCoordinateSystem;
 
-                            if (brPntity != null)
+                            if (brEntity != null)
                             {
                                 if (!skipRotating)
                                 {
                                     
                                     SetSystemVariable("ORTHOMODE", CatalogPaletteControl.UserOrtho);
                                     
-                                    RotateJig newRotateJig = new RotateJig(brPntity, rotationBasePoint3d, rotationValue, inputWorldMatrix);
+                                    RotateJig newRotateJig = new RotateJig(brEntity, rotationBasePoint3d, rotationValue, inputWorldMatrix);
                                     PromptResult pr1 = ed.Drag(newRotateJig);
                                     if (pr1.Status == PromptStatus.OK)
                                     {
@@ -1356,8 +1356,8 @@ namespace prideRa
                                 }
 
                                 var curmpt = Matrix3d.Rotation(rotationAngle - rotationValue, inputWorldMatrix.CoordinateSystem3d.Zaxis, rotationBasePoint3d);
-                                brPntity.UpgradeOpen();
-                                brPntity.TransformBy(curmpt);
+                                brEntity.UpgradeOpen();
+                                brEntity.TransformBy(curmpt);
                             }
 
                         }

@@ -770,18 +770,18 @@ public class Methods
     {
         var ps2dLayerName = Layers.ps2dLayerName;
         var ps3dLayerName = Layers.ps3dLayerName;
-        var ps2domankyExists = layerTools.Methods.existLayer(ps2dLayerName);
-        var ps3domankyExists = layerTools.Methods.existLayer(ps3dLayerName);
+        var ps2dLayerExists = layerTools.Methods.existLayer(ps2dLayerName);
+        var ps3dLayerExists = layerTools.Methods.existLayer(ps3dLayerName);
         if (aCommon.Methods.isPlanView())
         {
-            if (ps2domankyExists) Layers.thawPs2dLayer();
-            if (ps3domankyExists) Layers.freezePs3dLayer();
+            if (ps2dLayerExists) Layers.thawPs2dLayer();
+            if (ps3dLayerExists) Layers.freezePs3dLayer();
             SysVarsSet.setAttModeNormal();
         }
         else
         {
-            if (ps2domankyExists) Layers.freezePs2dLayer();
-            if (ps3domankyExists) Layers.thawPs3dLayer();
+            if (ps2dLayerExists) Layers.freezePs2dLayer();
+            if (ps3dLayerExists) Layers.thawPs3dLayer();
             SysVarsSet.setAttModeOff();
         }
     }
@@ -1165,7 +1165,7 @@ public class Methods
             var selectedEnterpriseCodeIndex = oemPnForm.indexActiveManuf;
             var totalActiveManufactures = Enumerable.Count(autoEnterpriseCodes);
             var windows64Bit = Window.Is64BitOperatingSystem;
-            string foo = "";
+            string enterpriseCode = "";
             if (selectedEnterpriseCodeIndex == -1)
             {
 
@@ -1173,7 +1173,7 @@ public class Methods
                 selectedEnterpriseCodeIndex = 0;
                 do
                 {
-                    foo = autoEnterpriseCodes[selectedEnterpriseCodeIndex];
+                    enterpriseCode = autoEnterpriseCodes[selectedEnterpriseCodeIndex];
                     if (Common.valid.str(crossRefValues[0]) && Common.valid.str(crossRefValues[1]) && Common.valid.str(crossRefValues[4]))
                     {
                         searchingPartnumber(partNumber, acActiveDocEd, crossRefValues, cmboxPartNumber);
@@ -1195,7 +1195,7 @@ public class Methods
                         partNumber = partNumber + "*";
                         do
                         {
-                            foo = autoEnterpriseCodes[selectedEnterpriseCodeIndex];
+                            enterpriseCode = autoEnterpriseCodes[selectedEnterpriseCodeIndex];
                             if (Common.valid.str(crossRefValues[0]) && Common.valid.str(crossRefValues[1]) && Common.valid.str(crossRefValues[4]))
                             {
                                 searchingPartnumber(partNumber, acActiveDocEd, crossRefValues, cmboxPartNumber);
@@ -1218,12 +1218,12 @@ public class Methods
             }
             else
             {
-                foo = autoEnterpriseCodes[selectedEnterpriseCodeIndex];
+                enterpriseCode = autoEnterpriseCodes[selectedEnterpriseCodeIndex];
                 if (dev)
                 {
                     acActiveDocEd.WriteMessage("\n" + "ActiveEnterpriseCode string variable (from psCommon.Methods.getPsActiveEnterpriseCode()) value:" + "\n\t");
-                    if (foo != null)
-                        acActiveDocEd.WriteMessage(foo);
+                    if (enterpriseCode != null)
+                        acActiveDocEd.WriteMessage(enterpriseCode);
                     else
                         acActiveDocEd.WriteMessage("NULL");
 
@@ -1238,7 +1238,7 @@ public class Methods
 
                 if (dev)
                 {
-                    if (foo != null)
+                    if (enterpriseCode != null)
                     {
                         acActiveDocEd.WriteMessage("\n" + "Total number of strings in \"crossRefValues\" string array variable:" + "\n\t" + crossRefValues.Length.ToString());
                         acActiveDocEd.WriteMessage("\n" + "Individual string value in \"crossRefValues\" string array variable (from psCommon.LookupCrossRef.CrossRef()) value:");
@@ -1273,7 +1273,7 @@ public class Methods
                         selectedEnterpriseCodeIndex = oemPnForm.indexActiveManuf;
                         var selectedEnterpriseName = autoEnterpriseCodes[selectedEnterpriseCodeIndex];
                         
-                        var result = MessageBox.Show("Part Number " + partNumber + " was not found in " + selectedEnterpriseName + " (" + foo + ") Enterprise Catalogs. Would you like to perform a wild card search on this part number?", "CI Library", MessageBoxButtons.YesNo, MessageBoxIcon.Error);
+                        var result = MessageBox.Show("Part Number " + partNumber + " was not found in " + selectedEnterpriseName + " (" + enterpriseCode + ") Enterprise Catalogs. Would you like to perform a wild card search on this part number?", "CI Library", MessageBoxButtons.YesNo, MessageBoxIcon.Error);
                         if (result == DialogResult.Yes)
                         {
                             partNumber = partNumber + "*";
@@ -1286,14 +1286,14 @@ public class Methods
 
                                 else
                                 {
-                                    MessageBox.Show("Part Number " + partNumber + " was not found in " + selectedEnterpriseName + " (" + foo + ") Enterprise Catalogs.", "CI Library", MessageBoxButtons.OK, MessageBoxIcon.Information);
+                                    MessageBox.Show("Part Number " + partNumber + " was not found in " + selectedEnterpriseName + " (" + enterpriseCode + ") Enterprise Catalogs.", "CI Library", MessageBoxButtons.OK, MessageBoxIcon.Information);
                                     return null;
                                 }
                             }
                             else
                             {
 
-                                var result2 = MessageBox.Show("Performing a wild card search on the Part Number " + partNumber + " was not found in " + selectedEnterpriseName + " (" + foo + ") Enterprise Catalogs.", "CI Library", MessageBoxButtons.OK, MessageBoxIcon.Information);
+                                var result2 = MessageBox.Show("Performing a wild card search on the Part Number " + partNumber + " was not found in " + selectedEnterpriseName + " (" + enterpriseCode + ") Enterprise Catalogs.", "CI Library", MessageBoxButtons.OK, MessageBoxIcon.Information);
                                 return null;
                             }
                         }
@@ -1305,7 +1305,7 @@ public class Methods
                 }
                 else
                 {
-                    MessageBox.Show("There was an issue with the call to CrossRef with the Enterprise Code of " + foo + " the part number " + partNumber + " and no catalog code", "CI Library", MessageBoxButtons.OK, MessageBoxIcon.Error);
+                    MessageBox.Show("There was an issue with the call to CrossRef with the Enterprise Code of " + enterpriseCode + " the part number " + partNumber + " and no catalog code", "CI Library", MessageBoxButtons.OK, MessageBoxIcon.Error);
 
                     return null;
                 }
@@ -1333,7 +1333,7 @@ public class Methods
             var autoEnterpriseCodes = psCommon.Methods.getActiveManufactureCode();
             var selectedEnterpriseCodeIndex = oemPnForm.indexActiveManuf;
             var totalActiveManufactures = Enumerable.Count(autoEnterpriseCodes);
-            var foo = selectedEnterpriseCodeIndex >= 0 ? autoEnterpriseCodes[selectedEnterpriseCodeIndex] : null;
+            var enterpriseCode = selectedEnterpriseCodeIndex >= 0 ? autoEnterpriseCodes[selectedEnterpriseCodeIndex] : null;
 
             crossRefValues = XMLFileToCrossRef(crossRefValues);
             if (crossRefValues != null)

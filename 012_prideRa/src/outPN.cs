@@ -601,9 +601,9 @@ namespace prideRa
                     BlockReference brefblk = new BlockReference(lstBlockReferences[0].Position, newBlockId);
                     cs.AppendEntity(brefblk);
                     tr.AddNewlyCreatedDBObject(brefblk, true);
-                    foreach (ObjectId attz in btr)
+                    foreach (ObjectId id in btr)
                     {
-                        DBObject obj = tr.GetObject(attz, OpenMode.ForRead);
+                        DBObject obj = tr.GetObject(id, OpenMode.ForRead);
                         if (obj is AttributeDefinition)
                         {
                             AttributeDefinition acAtt = obj as AttributeDefinition;
