@@ -90,7 +90,7 @@ namespace prideRa
                     objectIds = new ObjectId[newobjectIds.Count];                    
                     for (int i = 0; i < newobjectIds.Count; i++)
                     {
-                        objectIds[i] = (ObjectId)newobjectIds[i];
+                        objectIds[i] = newobjectIds[i];
                     }
                 }
                 catch (System.Exception ex)

@@ -480,11 +480,11 @@ namespace prideRa
                                               {
                                                    // The name must be longer than the suffix. A block
                                                    // named exactly the suffix is not erased.
-                                                   if (brf.Name.ToString().Length > cloneSuffix.Length)
+                                                   if (brf.Name.Length > cloneSuffix.Length)
                                                   {
                                                     // The ordinal comparison is case-sensitive, so only
                                                     // names ending in the exact suffix match.
-                                                    if (brf. Name.Substring(brf.Name.ToString().Length - cloneSuffix.Length) == cloneSuffix)
+                                                    if (brf. Name.Substring(brf.Name.Length - cloneSuffix.Length) == cloneSuffix)
                                                         {
                                                             // The copies are erased. Their clone definitions
                                                             // stay in the block table and are reused on the next

@@ -1234,8 +1234,6 @@ public class Methods
                         acActiveDocEd.WriteMessage("NULL");
                 }
 
-                var xyz = Window.Is64BitOperatingSystem;
-
                 if (dev)
                 {
                     if (enterpriseCode != null)

@@ -346,7 +346,7 @@ namespace prideRa
             _mfgInformation.Code = OptionView.returnedMfg.Code;
             _mfgInformation.CatalogInfo.Code = OptionView.returnedMfg.CatalogInfo.Code;
 
-            _mfgInformation.PartInformation.Name = (string)OptionView.returnedMfg.PartInformation.Name;
+            _mfgInformation.PartInformation.Name = OptionView.returnedMfg.PartInformation.Name;
 
             _mfgInformation.PartInformation.UpdateDescription = true;
 
@@ -361,10 +361,10 @@ namespace prideRa
                 _partOption.OptionGroup = "";
                 _partOption.SubOption = "";          
                 _partOption.OptionID = 0;
-                _partOption.Code = (string)OptionView.returnedMfg.PartInformation.PartOptions[i].Code;
-                _partOption.Description = (string)OptionView.returnedMfg.PartInformation.PartOptions[i].Description;
-                _partOption.Prompt = (string)OptionView.returnedMfg.PartInformation.PartOptions[i].Prompt;
-                _partOption.Price = (string)OptionView.returnedMfg.PartInformation.PartOptions[i].Price;
+                _partOption.Code = OptionView.returnedMfg.PartInformation.PartOptions[i].Code;
+                _partOption.Description = OptionView.returnedMfg.PartInformation.PartOptions[i].Description;
+                _partOption.Prompt = OptionView.returnedMfg.PartInformation.PartOptions[i].Prompt;
+                _partOption.Price = OptionView.returnedMfg.PartInformation.PartOptions[i].Price;
 
                 _partOption.Layer = "";
                 _partOption.Material = "";
