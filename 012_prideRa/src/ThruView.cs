@@ -32,7 +32,7 @@ namespace prideRa
         #region thruViewMethod
         public static void thruViewMethod()
         {
-            if (!zzExistMaterial(materialName))
+            if (!existMaterial(materialName))
             {
                 createMaterialPsClear(materialOpacity, materialReflectivity);
             }
@@ -78,8 +78,8 @@ namespace prideRa
                                 // An existing clone definition is reused as it is, so picking the
                                 // same symbol again does not rebuild it. The material is then only
                                 // re-set where it differs.
-                                if (zzExistBlockClone(refobj, cloneSuffix) == false)
-                                { zzBlockClone(db, acBlkTbl, acTrans, refobj, tempName); }
+                                if (existBlockClone(refobj, cloneSuffix) == false)
+                                { blockClone(db, acBlkTbl, acTrans, refobj, tempName); }
                                 if (acBlkTbl.Has(tempName) == true)
                                 {
                                     BlockTableRecord acBlkTblRec2;
@@ -97,8 +97,8 @@ namespace prideRa
                                             // is used directly, so no clone of a clone is made.
                                             if (blr.Name.EndsWith(cloneSuffix) == false)
                                             {
-                                                if (zzExistBlockClone(blr, cloneSuffix) == false)
-                                                { zzBlockClone(db, acBlkTbl, acTrans, blr, refName); }
+                                                if (existBlockClone(blr, cloneSuffix) == false)
+                                                { blockClone(db, acBlkTbl, acTrans, blr, refName); }
                                             }
                                             else { refName = blr.Name; }
                                             BlockTableRecord acBlkTblRec3 = acTrans.GetObject(acBlkTbl[refName], OpenMode.ForRead) as BlockTableRecord;
@@ -220,7 +220,7 @@ namespace prideRa
 
                 // The existence check is repeated here. Returning at this point writes nothing,
                 // because the material is not yet in the database.
-                if (zzExistMaterial(mat.Name))
+                if (existMaterial(mat.Name))
                 { return; }
 
                 // Open the Material dictionary for write
@@ -256,7 +256,7 @@ namespace prideRa
         /// <summary>
         /// This returns true only when the dictionary holds the name with a non-null id.
         /// </summary>
-        public static bool zzExistMaterial(string matname)
+        public static bool existMaterial(string matname)
         {
 
             Document doc = Autodesk.AutoCAD.ApplicationServices.Core.Application.DocumentManager.MdiActiveDocument;
@@ -280,7 +280,7 @@ namespace prideRa
             }
             return targetExist;
         }
-        public static ObjectId zzGetMaterialID(string matname)
+        public static ObjectId getMaterialID(string matname)
         {
 
             Document doc = Autodesk.AutoCAD.ApplicationServices.Core.Application.DocumentManager.MdiActiveDocument;
@@ -305,7 +305,7 @@ namespace prideRa
         /// Only the names are compared, as the reference name plus the suffix against every
         /// non-layout record. No objects are changed, even though the table is opened for write.
         /// </summary>
-        public static bool zzExistBlockClone(Autodesk.AutoCAD.DatabaseServices.BlockReference blr, string cloneSuffix) //("PSCLEAR")
+        public static bool existBlockClone(Autodesk.AutoCAD.DatabaseServices.BlockReference blr, string cloneSuffix) //("PSCLEAR")
         {
             Document doc = Autodesk.AutoCAD.ApplicationServices.Core.Application.DocumentManager.MdiActiveDocument;
             Database db = doc.Database;
@@ -349,7 +349,7 @@ namespace prideRa
         /// because Add needs it. Points, attribute definitions and polyface meshes are left out of
         /// the clone.
         /// </summary>
-        public static void zzBlockClone(Database acCurDb, BlockTable acBlkTbl, Transaction tr, BlockReference blockToBeCloned , string cloneName)
+        public static void blockClone(Database acCurDb, BlockTable acBlkTbl, Transaction tr, BlockReference blockToBeCloned , string cloneName)
         {
             BlockTableRecord sourceBlock = tr.GetObject(blockToBeCloned.BlockTableRecord, OpenMode.ForRead) as BlockTableRecord;
             BlockTableRecord destBlock = new BlockTableRecord();
@@ -432,7 +432,7 @@ namespace prideRa
         /// <summary>
         /// This returns ObjectId.Null when the drawing has no style named "Realistic".
         /// </summary>
-        public static ObjectId zzGetCurrentVisualStyleID()
+        public static ObjectId getRealisticVisualStyleID()
         {
 
             Document doc = Autodesk.AutoCAD.ApplicationServices.Core.Application.DocumentManager.MdiActiveDocument;
