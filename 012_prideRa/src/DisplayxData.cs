@@ -42,7 +42,7 @@ namespace prideRa
             try
             {
                 //This filter for block references
-                SelectionFilter blockOnly = new SelectionFilter(new TypedValue[] { new TypedValue(0, "INSERT") });
+                SelectionFilter blockOnly = new SelectionFilter(new TypedValue[] { new TypedValue((int)DxfCode.Start, "INSERT") });
                 PromptSelectionOptions pso = new PromptSelectionOptions();
                 pso.MessageForAdding = "Select block references: ";
                 PromptSelectionResult psr = ed.GetSelection(pso, blockOnly);
@@ -152,7 +152,7 @@ namespace prideRa
             try
             {
                 //This filter for block references
-                SelectionFilter blockOnly = new SelectionFilter(new TypedValue[] { new TypedValue(0, "INSERT") });
+                SelectionFilter blockOnly = new SelectionFilter(new TypedValue[] { new TypedValue((int)DxfCode.Start, "INSERT") });
                 PromptSelectionOptions pso = new PromptSelectionOptions();
                 pso.MessageForAdding = "Select block references: ";
                 PromptSelectionResult psr = ed.GetSelection(pso, blockOnly);
@@ -243,38 +243,38 @@ namespace prideRa
                     }
                     string[] msg = messages.ToArray();
                     ResultBuffer rb = new ResultBuffer(
-                     new TypedValue(1001, "XData"),
-                     new TypedValue(1000, msg[0]),
-                     new TypedValue(1000, msg[1]),
-                     new TypedValue(1000, msg[2]),
-                     new TypedValue(1000, msg[3]),
-                     new TypedValue(1000, msg[4]),
-                     new TypedValue(1000, msg[5]),
-                     new TypedValue(1000, msg[6]),
-                     new TypedValue(1000, msg[7]),
-                     new TypedValue(1000, msg[8]),
-                     new TypedValue(1000, msg[9]),
-                     new TypedValue(1000, msg[10]),
-                     new TypedValue(1000, msg[11]),
-                     new TypedValue(1000, msg[12]),
-                     new TypedValue(1000, msg[13]),
-                     new TypedValue(1000, msg[14]),
-                     new TypedValue(1000, msg[15]),
-                     new TypedValue(1000, msg[16]),
-                     new TypedValue(1000, msg[17]),
-                     new TypedValue(1000, msg[18]),
-                     new TypedValue(1000, msg[19]),
-                     new TypedValue(1000, msg[20]),
-                     new TypedValue(1000, msg[21]),
-                     new TypedValue(1000, msg[22]),
-                     new TypedValue(1000, msg[23]),
-                     new TypedValue(1000, msg[24]),
-                     new TypedValue(1000, msg[25]),
-                     new TypedValue(1000, msg[26]),
-                     new TypedValue(1000, msg[27]),
-                     new TypedValue(1000, msg[28]),
-                     new TypedValue(1000, msg[29]),
-                     new TypedValue(1000, msg[30])
+                     new TypedValue((int)DxfCode.ExtendedDataRegAppName, "XData"),
+                     new TypedValue((int)DxfCode.ExtendedDataAsciiString, msg[0]),
+                     new TypedValue((int)DxfCode.ExtendedDataAsciiString, msg[1]),
+                     new TypedValue((int)DxfCode.ExtendedDataAsciiString, msg[2]),
+                     new TypedValue((int)DxfCode.ExtendedDataAsciiString, msg[3]),
+                     new TypedValue((int)DxfCode.ExtendedDataAsciiString, msg[4]),
+                     new TypedValue((int)DxfCode.ExtendedDataAsciiString, msg[5]),
+                     new TypedValue((int)DxfCode.ExtendedDataAsciiString, msg[6]),
+                     new TypedValue((int)DxfCode.ExtendedDataAsciiString, msg[7]),
+                     new TypedValue((int)DxfCode.ExtendedDataAsciiString, msg[8]),
+                     new TypedValue((int)DxfCode.ExtendedDataAsciiString, msg[9]),
+                     new TypedValue((int)DxfCode.ExtendedDataAsciiString, msg[10]),
+                     new TypedValue((int)DxfCode.ExtendedDataAsciiString, msg[11]),
+                     new TypedValue((int)DxfCode.ExtendedDataAsciiString, msg[12]),
+                     new TypedValue((int)DxfCode.ExtendedDataAsciiString, msg[13]),
+                     new TypedValue((int)DxfCode.ExtendedDataAsciiString, msg[14]),
+                     new TypedValue((int)DxfCode.ExtendedDataAsciiString, msg[15]),
+                     new TypedValue((int)DxfCode.ExtendedDataAsciiString, msg[16]),
+                     new TypedValue((int)DxfCode.ExtendedDataAsciiString, msg[17]),
+                     new TypedValue((int)DxfCode.ExtendedDataAsciiString, msg[18]),
+                     new TypedValue((int)DxfCode.ExtendedDataAsciiString, msg[19]),
+                     new TypedValue((int)DxfCode.ExtendedDataAsciiString, msg[20]),
+                     new TypedValue((int)DxfCode.ExtendedDataAsciiString, msg[21]),
+                     new TypedValue((int)DxfCode.ExtendedDataAsciiString, msg[22]),
+                     new TypedValue((int)DxfCode.ExtendedDataAsciiString, msg[23]),
+                     new TypedValue((int)DxfCode.ExtendedDataAsciiString, msg[24]),
+                     new TypedValue((int)DxfCode.ExtendedDataAsciiString, msg[25]),
+                     new TypedValue((int)DxfCode.ExtendedDataAsciiString, msg[26]),
+                     new TypedValue((int)DxfCode.ExtendedDataAsciiString, msg[27]),
+                     new TypedValue((int)DxfCode.ExtendedDataAsciiString, msg[28]),
+                     new TypedValue((int)DxfCode.ExtendedDataAsciiString, msg[29]),
+                     new TypedValue((int)DxfCode.ExtendedDataAsciiString, msg[30])
                      );
                     br.XData = rb;
                     rb.Dispose();
