@@ -690,8 +690,8 @@ namespace prideRa
                                         // English command name even if it was redefined or
                                         // localised. It generates the preview icon for the new
                                         // definition.
-                                        args.Add(new TypedValue(5005, "._BLOCKICON"));
-                                        args.Add(new TypedValue(5005, blockD.BlockName));
+                                        args.Add(new TypedValue((int)LispDataType.Text, "._BLOCKICON"));
+                                        args.Add(new TypedValue((int)LispDataType.Text, blockD.BlockName));
                                         aCommon.Methods.acedCmd(args.UnmanagedObject);
                                     }
                                     // Once the reference is appended, the database owns it; the
@@ -798,8 +798,8 @@ namespace prideRa
                                     }
                                     using (ResultBuffer args = new ResultBuffer())
                                     {
-                                        args.Add(new TypedValue(5005, "._BLOCKICON"));
-                                        args.Add(new TypedValue(5005, blockD.BlockName));
+                                        args.Add(new TypedValue((int)LispDataType.Text, "._BLOCKICON"));
+                                        args.Add(new TypedValue((int)LispDataType.Text, blockD.BlockName));
                                         aCommon.Methods.acedCmd(args.UnmanagedObject);
                                     }
                                     using (BlockReference brr = new BlockReference(blockD.InsertionPoint, blkTbl3d[blockD.BlockName]))
@@ -1223,8 +1223,8 @@ namespace prideRa
                                 }
                                 using (ResultBuffer args = new ResultBuffer())
                                 {
-                                    args.Add(new TypedValue(5005, "._BLOCKICON"));
-                                    args.Add(new TypedValue(5005, blockD.BlockName));
+                                    args.Add(new TypedValue((int)LispDataType.Text, "._BLOCKICON"));
+                                    args.Add(new TypedValue((int)LispDataType.Text, blockD.BlockName));
                                     aCommon.Methods.acedCmd(args.UnmanagedObject);
                                 }
                                 using (BlockReference br = new BlockReference(blockD.InsertionPoint, blkTbl[blockD.BlockName]))
@@ -1311,8 +1311,8 @@ namespace prideRa
                                 }
                                 using (ResultBuffer args = new ResultBuffer())
                                 {
-                                    args.Add(new TypedValue(5005, "._BLOCKICON"));
-                                    args.Add(new TypedValue(5005, blockD.BlockName));
+                                    args.Add(new TypedValue((int)LispDataType.Text, "._BLOCKICON"));
+                                    args.Add(new TypedValue((int)LispDataType.Text, blockD.BlockName));
                                     aCommon.Methods.acedCmd(args.UnmanagedObject);
                                 }
                                 using (BlockReference brr = new BlockReference(blockD.InsertionPoint, blkTbl3d[blockD.BlockName]))

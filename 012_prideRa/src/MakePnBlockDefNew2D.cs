@@ -89,11 +89,11 @@ namespace prideRa
 
                         using (ResultBuffer rb = new ResultBuffer())
                         {
-                            // 5005 is the string type code that acedCmd expects for command
+                            // LispDataType.Text is the string type code that acedCmd expects for command
                             // tokens. The leading "._" calls the command by its English,
                             // undefined-proof name.
-                            rb.Add(new TypedValue(5005, "._BLOCKICON")); // runBlockIcon
-                            rb.Add(new TypedValue(5005, symbol2d)); 
+                            rb.Add(new TypedValue((int)LispDataType.Text, "._BLOCKICON")); // runBlockIcon
+                            rb.Add(new TypedValue((int)LispDataType.Text, symbol2d)); 
 
                             if (aCommon.Methods.isAutoCAD()) { aCommon.Methods.acedCmd(rb.UnmanagedObject); }
                         }
@@ -124,8 +124,8 @@ namespace prideRa
 
                         using (ResultBuffer rb = new ResultBuffer())
                         {
-                            rb.Add(new TypedValue(5005, "._BLOCKICON")); // runBlockIcon
-                            rb.Add(new TypedValue(5005, uniqueSpSymbol3D)); 
+                            rb.Add(new TypedValue((int)LispDataType.Text, "._BLOCKICON")); // runBlockIcon
+                            rb.Add(new TypedValue((int)LispDataType.Text, uniqueSpSymbol3D)); 
                             aCommon.Methods.acedCmd(rb.UnmanagedObject);
                         }
                     }
