@@ -1882,8 +1882,6 @@ namespace prideRa
 
             #endregion Variables
 
-            int counter = 0;
-
             // Every path through the body either returns or reaches continue. Only continue can go
             // round again, and only while repeat is true.
             do

@@ -592,8 +592,6 @@ namespace prideRa
             // mgBlocksData3D must be filled before the insert loop below, which walks it.
             BlockDataFill();
 
-            Vector3d vec0;
-
             BlockDownloader blockDownloader = new BlockDownloader();
             blockDownloader.OpenBlockFinished += new BlockDownloader.OpenBlockFinishedEventHandler(CatalogPaletteControl.OpenBlockFinished);
             blockDownloader.OpenBlockError += new BlockDownloader.OpenBlockErrorEventHandler(CatalogPaletteControl.OpenBlockError);
@@ -663,7 +661,6 @@ namespace prideRa
                                 Vector3d vec00 = new Vector3d(x, y, z);
                                 nVectors = blockTools.Methods.getBlockReferenceNodeVectors(btr, tr, vec00);
                                 first = true;
-                                var nmeString = insert.BlockName;
                                                                  
                             }
                         }
@@ -676,9 +673,6 @@ namespace prideRa
                     }
                     tr.Commit();
                 }
-                
-                ObjectIdCollection objectIds2 = new ObjectIdCollection();
-                ObjectIdCollection objectIds3 = new ObjectIdCollection();
                 
                 // The combined name is enterprise_catalog_part_options_-3. It is only built for
                 // "3D", and this file calls the method only with "3D".
@@ -897,7 +891,6 @@ namespace prideRa
 
                     Vector3d[] nVectors = null;
                     double x, y, z;
-                    Vector3d vec0;
                     BlockTableRecord btr;
                     if (isPsPlacementOption2D(psPlacementOptionsValue))
                     {

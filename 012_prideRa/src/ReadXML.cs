@@ -155,8 +155,6 @@ namespace prideRa
             folderPath += @"\ProjectMatrix\CatalogReader\ManufacturerExport_AutoCAD.xml";
             string filePath = folderPath;
 
-            List<string> ouStr = new List<string>();
-
             if (File.Exists(filePath))
             {
                 // Load throws on malformed XML, and this method does not catch that.

@@ -542,7 +542,6 @@ namespace prideRa.Numinc
                             {
 
                                 char[] charArray = value.ToCharArray();
-                                string front = "";
                                 List<String> alphaArray = new List<String>();
                                 List<String> numbArray = new List<String>();
                                 for (int n = 0; n < charArray.Length; n++)
