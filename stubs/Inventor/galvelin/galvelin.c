@@ -11,7 +11,7 @@
 #include <string.h>
 #include <unistd.h>
 
-/* GalveLin's eEngineType and eEngineStatus (001_InventorServerChecker/src/GalveLin/Enums.cs) */
+/* GalveLin's eEngineType and eEngineStatus (InventorServerChecker/GalveLin/Enums.cs) */
 #define ENGINE_TYPE_INVENTORSERVER 1
 #define ENGINE_STATUS_NOTINSTALLED 0
 #define ENGINE_STATUS_INSTALLED 1
