@@ -145,8 +145,11 @@ Public Class cPBTLE
 
         ' This overload leaves pbCADVersion as it was.
         strVersion = VersionNumber()
-        ' ShowDialog blocks until the builder window closes.
-        Call New frmPanelBuilder().ShowDialog()
+        ' ShowDialog blocks until the builder window closes, or until a print preview hides it: the
+        ' builder then comes back without the dialog and is released when it closes.
+        Dim winform As New frmPanelBuilder()
+        winform.ShowDialog()
+        If PanelBuilderClosed Then winform.Dispose()
 
     End Sub
     Public Sub LaunchPanelBuilder(Optional ProjectSpec As Boolean = False, Optional PBCADVersionNumber As String = "")
