@@ -13,6 +13,7 @@ Partial Public Class TLEPAD
     Public Sub New()
         ' This call is required by the Windows Form Designer.
         InitializeComponent()
+        Tile_IntCommImage = picIntComm.Image
 
         ' Add any initialization after the InitializeComponent() call.
         Me.Tile_Height = TileHeights.TH_15
@@ -252,6 +253,7 @@ Partial Public Class TLEPAD
     Private Tile_pLocaction As PanelLocations
     Private Tile_Locaction As PanelLocations
     Private Tile_WhiteBoardOption As WhiteBoardOptions
+    Private Tile_IntCommImage As System.Drawing.Image
 
     Public PriceLine As SelreBex.v8.cPriceLineInfoStructure.PriceLine
     Public Specials As JalmeVo.v8.cSelriliaSpecials.BeltaraSpecials
@@ -410,6 +412,7 @@ Partial Public Class TLEPAD
                 Select Case Tile_InternationalPowerConfigurations
                     Case InternationalPowerConfigurations.PowerCutOut_4_1Comm
                         picIntComm.Visible = True
+                        picIntComm.Image = Tile_IntCommImage
                         picIntPower.Visible = True
                         picIntComm.Left = 25
                         picIntPower.Left = 50
@@ -426,10 +429,11 @@ Partial Public Class TLEPAD
                         picIntComm.Left = 25
                         picIntPower.Left = 50
                         picIntPower.Image = My.Resources.Int2Power
-                    ' This case does not assign picIntComm.Image, so the icon shows whatever image
-                    ' it last held: the designer image, or a CALA image from an earlier setting.
+                    ' This case restores the designer image of picIntComm, replacing any CALA
+                    ' image from an earlier setting.
                     Case InternationalPowerConfigurations.Comm_1_CutOut
                         picIntComm.Visible = True
+                        picIntComm.Image = Tile_IntCommImage
                         picIntPower.Visible = False
                         picIntComm.Left = 25
                         picIntPower.Left = 50
