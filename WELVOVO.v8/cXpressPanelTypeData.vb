@@ -20,7 +20,8 @@ Public Class cXpressPanelTypeData
         mDataPath = sDatapath
 
         DataModule = Me
-        ' The connection is built once per instance and shared by every query method below.
+        ' The connection is built here and shared by the query methods below; each one rebuilds it
+        ' after closing it.
         conn = GetConnection()
     End Sub
     'used by all DataModule Functions
@@ -69,6 +70,7 @@ Public Class cXpressPanelTypeData
             ' Runs even when Fill throws; the exception still reaches the caller.
             conn.Close()
             conn.Dispose()
+            conn = GetConnection()
         End Try
     End Function
     'Retrieve all panel frame options
@@ -100,6 +102,7 @@ Public Class cXpressPanelTypeData
 
             conn.Close()
             conn.Dispose()
+            conn = GetConnection()
         End Try
     End Function
     'Retrieve all add-on panels
@@ -143,6 +146,7 @@ Public Class cXpressPanelTypeData
 
             conn.Close()
             conn.Dispose()
+            conn = GetConnection()
         End Try
     End Function
     'Retrieve all add-on panel options
@@ -185,6 +189,7 @@ Public Class cXpressPanelTypeData
 
             conn.Close()
             conn.Dispose()
+            conn = GetConnection()
         End Try
     End Function
     'Retrieve the top trims
@@ -216,6 +221,7 @@ Public Class cXpressPanelTypeData
 
             conn.Close()
             conn.Dispose()
+            conn = GetConnection()
         End Try
     End Function
     'Retrieve the top trim options
@@ -247,6 +253,7 @@ Public Class cXpressPanelTypeData
 
             conn.Close()
             conn.Dispose()
+            conn = GetConnection()
         End Try
     End Function
     'Retrieve the type elements
@@ -285,6 +292,7 @@ Public Class cXpressPanelTypeData
 
             conn.Close()
             conn.Dispose()
+            conn = GetConnection()
         End Try
     End Function
     'Retrieve the type element options
@@ -328,6 +336,7 @@ Public Class cXpressPanelTypeData
 
             conn.Close()
             conn.Dispose()
+            conn = GetConnection()
         End Try
     End Function
 End Class
