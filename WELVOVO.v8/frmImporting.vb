@@ -5,8 +5,8 @@
 Public Class frmImporting
 
     ''' <summary>
-    ''' Polled by tmChecker to enable Import. Recomputed only on a selection change and by the Check
-    ''' All and Clear All menu items.
+    ''' Polled by tmChecker to enable Import. Recomputed on a selection change, on each item check
+    ''' change, and by the Check All and Clear All menu items.
     ''' </summary>
     Private Checked As Boolean
 
@@ -269,6 +269,20 @@ Public Class frmImporting
         Checked = False
         For cnt = 0 To chklstPanelType.Items.Count - 1
             If chklstPanelType.GetItemChecked(cnt) Then
+                Checked = True
+                Exit For
+            End If
+        Next
+
+    End Sub
+
+    Private Sub chklstPanelType_ItemCheck(ByVal sender As Object, ByVal e As ItemCheckEventArgs) Handles chklstPanelType.ItemCheck
+        Dim cnt As Integer
+
+        ' The item being changed still holds its old state here, so use the new value for it.
+        Checked = (e.NewValue = CheckState.Checked)
+        For cnt = 0 To chklstPanelType.Items.Count - 1
+            If cnt <> e.Index AndAlso chklstPanelType.GetItemChecked(cnt) Then
                 Checked = True
                 Exit For
             End If
