@@ -119,7 +119,7 @@ Partial Public Class frmPanelBuilder
             i = 2
         End If
 
-        For intLevel = i To 2
+        For intLevel = i To 3
             If Outsidepanel(intLevel).Visible = True Then
                 ' Add-ons use panel location 2 and drop the last two characters of their part
                 ' number. A part number shorter than two characters throws here.
@@ -350,7 +350,7 @@ Partial Public Class frmPanelBuilder
     Private Function Save_TYP(filePath As String) As Boolean
         'this will save the information 
         'that's on dimensions and Project page
-        Dim sAns As Boolean
+        Dim sAns, bFailed As Boolean
         Dim FullPathNameFile As String = ""
         Dim bFW, fileNumber As Integer
         fileNumber = FreeFile()
@@ -372,6 +372,7 @@ Partial Public Class frmPanelBuilder
                     If WidthOK(bFW) Then
                         FullPathNameFile = filePath & "\" & CStr(bFW) & strPanelTypeName & ".typ"
                         sAns = Save_TYP_Parts(fileNumber, FullPathNameFile, bFW, CatalogCode)
+                        If Not sAns Then bFailed = True
                     End If
                     FileClose(fileNumber)
                 Next
@@ -381,9 +382,9 @@ Partial Public Class frmPanelBuilder
             MsgBox(ex.Message & vbCr & ex.ToString, MsgBoxStyle.Information, "Save TYP File")
             Return False
         End Try
-        ' sAns holds only the result of the last width handed to Save_TYP_Parts. If no width
-        ' passes WidthOK it stays False.
-        Return sAns
+        ' sAns holds the result of the last width handed to Save_TYP_Parts, and any earlier
+        ' failed width also makes the result False. If no width passes WidthOK it stays False.
+        Return sAns And Not bFailed
 
     End Function
 
