@@ -92,6 +92,7 @@ Partial Public Class frmPanelBuilder
             frm.Text = "Panel Options"
         End If
         frm.ShowDialog()
+        frm.Dispose()
         frm = Nothing
         If boolAlwaysOnTop = True Then
             Me.TopMost = True
@@ -347,7 +348,7 @@ Partial Public Class frmPanelBuilder
                     Case TileTypes.Laminate_PowerComm, TileTypes.Laminate_PowerComm_FloorFlush, TileTypes.Monolithic_Laminate_Power
                         cTile(Index).Picture = My.Resources.Laminate
                     Case TileTypes.Laminate_PowerComm_CW, TileTypes.Laminate_PowerComm_FloorFlush_CW, TileTypes.Monolithic_Laminate_Power_CW
-                        cTile(Index).Picture = My.Resources.Laminate
+                        cTile(Index).Picture = My.Resources.Laminate_2
                     ' Tile types not listed above have their picture cleared.
                     Case Else
                         cTile(Index).Picture = Nothing
