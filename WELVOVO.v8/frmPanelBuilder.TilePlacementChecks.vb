@@ -114,19 +114,19 @@ Partial Public Class frmPanelBuilder
                     If (PlaceTileTop >= tiletopcheck) And (PlaceTileTop <= TileBottomCheck - 3) Then
                         If (PlaceTileLeft >= TileleftCheck) And (PlaceTileLeft <= TilerightCheck) Then
                             Return True
-                        ElseIf (PlaceTileRight <= TilerightCheck) And (PlaceTileRight >= TileleftCheck) Then
+                        ElseIf ((PlaceTileRight <= TilerightCheck) And (PlaceTileRight >= TileleftCheck)) Or ((PlaceTileLeft <= TileleftCheck) And (PlaceTileRight >= TilerightCheck)) Then
                             Return True
                         End If
                     ElseIf (PlaceTileBottom >= tiletopcheck + 3) And (PlaceTileBottom <= TileBottomCheck) Then
                         If (PlaceTileLeft >= TileleftCheck) And (PlaceTileLeft <= TilerightCheck) Then
                             Return True
-                        ElseIf (PlaceTileRight <= TilerightCheck) And (PlaceTileRight >= TileleftCheck) Then
+                        ElseIf ((PlaceTileRight <= TilerightCheck) And (PlaceTileRight >= TileleftCheck)) Or ((PlaceTileLeft <= TileleftCheck) And (PlaceTileRight >= TilerightCheck)) Then
                             Return True
                         End If
                     ElseIf (PlaceTileTop <= tiletopcheck) And (PlaceTileBottom >= TileBottomCheck) Then
                         If (PlaceTileLeft >= TileleftCheck) And (PlaceTileLeft <= TilerightCheck) Then
                             Return True
-                        ElseIf (PlaceTileRight <= TilerightCheck) And (PlaceTileRight >= TileleftCheck) Then
+                        ElseIf ((PlaceTileRight <= TilerightCheck) And (PlaceTileRight >= TileleftCheck)) Or ((PlaceTileLeft <= TileleftCheck) And (PlaceTileRight >= TilerightCheck)) Then
                             Return True
                         End If
                     End If
@@ -142,7 +142,7 @@ Partial Public Class frmPanelBuilder
         Dim AdjacentTileIndex As Integer = mTileInfo.FindTile_OppositeSide_Index(Index)
 
         Select Case cTile(Index).Type
-            Case TLEPAD.TileTypes.Glazed, TLEPAD.TileTypes.Glazed_Corridor, TLEPAD.TileTypes.Double_Architectural_Glazed, TLEPAD.TileTypes.Double_Architectural_Glazed_Corridor, TLEPAD.TileTypes.Double_Glaze_Corridor_Back, TLEPAD.TileTypes.Double_Glazed, TLEPAD.TileTypes.Architectural_Glazed, TLEPAD.TileTypes.Architectural_Glazed_Corridor
+            Case TLEPAD.TileTypes.Glazed, TLEPAD.TileTypes.Glazed_Corridor, TLEPAD.TileTypes.Double_Architectural_Glazed, TLEPAD.TileTypes.Double_Architectural_Glazed_Corridor, TLEPAD.TileTypes.Double_Glazed_Corridor, TLEPAD.TileTypes.Double_Glazed, TLEPAD.TileTypes.Architectural_Glazed, TLEPAD.TileTypes.Architectural_Glazed_Corridor
                 ' A glazed tile is rejected when its right edge passes the right edge of outside
                 ' frame 0, shifted by panelLeft, by more than 3. For example, with frame Left 10,
                 ' Width 200 and panelLeft 5 the limit is 218, so a tile at Left 150 with Width 70
