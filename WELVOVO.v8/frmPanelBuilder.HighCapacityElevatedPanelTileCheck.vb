@@ -261,7 +261,7 @@ Partial Public Class frmPanelBuilder
                                         End If
                                     ElseIf cTile(index).Type = TileTypes.International_PowerComm Or cTile(index).Type = TileTypes.Metal_PowerComm Or cTile(index).Type = TileTypes.Acoustic_PowerComm _
                                     Or cTile(index).Type = TileTypes.Wood_PowerComm Or cTile(index).Type = TileTypes.Laminate_PowerComm Or cTile(index).Type = TileTypes.Metal_PowerComm_CW _
-                                    Or cTile(index).Type = TileTypes.Acoustic_PowerComm_CW Or cTile(index).Type = TileTypes.Laminate_PowerComm_CW Then
+                                    Or cTile(index).Type = TileTypes.Acoustic_PowerComm_CW Or cTile(index).Type = TileTypes.Laminate_PowerComm_CW Or cTile(index).Type = TileTypes.Fabric_PowerComm Then
                                         ' Power tiles and whiteboards split at Tile_Level1 - 3.
                                         ' Power needs Top strictly greater than that value, while
                                         ' whiteboards are refused at that value or greater. A Top
