@@ -196,7 +196,7 @@ Partial Public Class frmPanelBuilder
 
                                 Case Else
 
-                                    If cTile(index).Top >= Tile_Level3 And cTile(index).Top < Tile_Level2 - 18 Then
+                                    If cTile(index).Top >= Tile_Level3 And cTile(index).Top < Tile_Level2 - 3 Then
                                         Return True
                                     Else
                                         If cTile(index).Top >= Tile_Level4 And cTile(index).Top < Tile_Level2 - 18 Then
