@@ -262,7 +262,9 @@ Partial Public Class frmPanelBuilder
                     ' Only new tiles of these types get the modal options dialog. It closes before
                     ' the part number below is built.
                     If TileEvent = False Then
-                        Call New frmTileOptions().ShowDialog()
+                        Using tileOptions As New frmTileOptions()
+                            tileOptions.ShowDialog()
+                        End Using
                     End If
                 End If
 
@@ -390,7 +392,7 @@ Partial Public Class frmPanelBuilder
         ' listed, so TileMouseUp can remove the old back tile.
         GlazedBackIndex = 100
         If (mDeclare.cTile(Index).Type = TLEPAD.TileTypes.Glazed Or mDeclare.cTile(Index).Type = TLEPAD.TileTypes.Glazed_Corridor Or mDeclare.cTile(Index).Type = TLEPAD.TileTypes.Double_Architectural_Glazed Or mDeclare.cTile(Index).Type = TLEPAD.TileTypes.Double_Architectural_Glazed_Corridor) Or
-            (mDeclare.cTile(Index).Type = TLEPAD.TileTypes.Double_Glaze_Corridor_Back Or mDeclare.cTile(Index).Type = TLEPAD.TileTypes.Double_Glazed Or mDeclare.cTile(Index).Type = TLEPAD.TileTypes.Architectural_Glazed Or mDeclare.cTile(Index).Type = TLEPAD.TileTypes.Architectural_Glazed_Corridor) Then
+            (mDeclare.cTile(Index).Type = TLEPAD.TileTypes.Double_Glazed_Corridor Or mDeclare.cTile(Index).Type = TLEPAD.TileTypes.Double_Glazed Or mDeclare.cTile(Index).Type = TLEPAD.TileTypes.Architectural_Glazed Or mDeclare.cTile(Index).Type = TLEPAD.TileTypes.Architectural_Glazed_Corridor) Then
             GlazedBackIndex = mTileInfo.FindTile_OppositeSide_Index(Index)
         End If
         Dragging = True
