@@ -305,7 +305,9 @@ Partial Public Class frmPanelBuilder
     End Sub
 
     Private Sub Ex_Wood_FloorFlush_C7_MouseDown(sender As Object, e As MouseEventArgs) Handles Ex_Wood_FloorFlush_C7.MouseDown, Ex_Wood_FloorFlush_C14.MouseDown, Ex_Wood_FloorFlush_C11.MouseDown, Ex_Wood_FloorFlush_C4.MouseDown, Ex_Wood_FloorFlush_C9.MouseDown
-        newTile_MouseDown(cmm.ConvertStrToInt(CType(sender, PictureBox).Tag.ToString), e, TLEPAD.TileTypes.Wood_FloorFlush_CW)
+        If e.Button = MouseButtons.Left And RunCatalog = False Then
+            newTile_MouseDown(cmm.ConvertStrToInt(CType(sender, PictureBox).Tag.ToString), e, TLEPAD.TileTypes.Wood_FloorFlush_CW)
+        End If
     End Sub
 
     Private Sub Ex_Acoustic_PowerCW5_MouseDown(sender As Object, e As MouseEventArgs) Handles Ex_Acoustic_PowerCW1.MouseDown, Ex_Acoustic_PowerCW2.MouseDown, Ex_Acoustic_PowerCW3.MouseDown, Ex_Acoustic_PowerCW5.MouseDown, Ex_Acoustic_PowerCW6.MouseDown, Ex_Acoustic_PowerCW8.MouseDown, Ex_Acoustic_PowerCW10.MouseDown
