@@ -328,8 +328,8 @@ Partial Public Class frmPanelBuilder
             Outsidepanel(lCount).Visible = False
             Insidepanel(lCount).Visible = False
             pnlLabel(lCount).Visible = False
-            cPanel(0).Type = cTLEPanel.PanelTypes.PT_None
-            cPanel(0).pHeightTotal = cTLEPanel.PanelHeights.PH_0
+            cPanel(lCount).Type = cTLEPanel.PanelTypes.PT_None
+            cPanel(lCount).pHeightTotal = cTLEPanel.PanelHeights.PH_0
         Next lCount
         lblTotalHeight.Text = "000"
         lblBaseHeight.Text = "00"
