@@ -175,7 +175,7 @@ Partial Public Class frmPanelBuilder
                 file = Path.GetFileName(files(i))
                 ' Only names ending in lowercase ".pty" count; the name is stored without its
                 ' extension.
-                If file.Substring(file.Length - 4, 4) = ".pty" Then
+                If file.Length >= 4 AndAlso file.Substring(file.Length - 4, 4) = ".pty" Then
                     c = c + 1
                     ReDim Preserve PanelTypeName(c)
                     PanelTypeName(c) = file.Substring(0, file.Length - 4)
@@ -279,10 +279,10 @@ Partial Public Class frmPanelBuilder
 
                             Call ImportingPanelFrameOptions(i)
 
-                            ' For an add-on type the height comes from column 3 of the first frame
-                            ' row.
+                            ' For an add-on type the height comes from column 3 of this type's
+                            ' frame row.
                             If cPanel(0).Type = cTLEPanel.PanelTypes.AddOn Then
-                                ImportingAddOnFrame(0, cPanel(1).PartNumber, PanelFrameData(3, 0).Trim())
+                                ImportingAddOnFrame(0, cPanel(1).PartNumber, PanelFrameData(3, i).Trim())
                                 ' A counter of 0 means no frame option was imported for that
                                 ' panel.
                                 If cPanel(1).FrameON_Counter = 0 Then
@@ -307,13 +307,15 @@ Partial Public Class frmPanelBuilder
                                 SetPanelOptionLabel()
                             End If
                             If d > 0 Then
+                                Dim k As Integer = 0
                                 For j = 0 To d - 1
                                     If ImportPanelTypeName(i) = PanelAddOnData(0, j) Then
-                                        ImportingAddOnFrame(j - 1, PanelAddOnData(1, j), PanelAddOnData(2, j))
+                                        k = k + 1
+                                        ImportingAddOnFrame(k, PanelAddOnData(1, j), PanelAddOnData(2, j))
                                         Call ImportingAddOnPanelOptions(i, j)
 
-                                        If cPanel(j).FrameON_Counter = 0 Then
-                                            IncompleteOptions(True, j)
+                                        If cPanel(k).FrameON_Counter = 0 Then
+                                            IncompleteOptions(True, k)
                                         End If
                                     End If
                                 Next
