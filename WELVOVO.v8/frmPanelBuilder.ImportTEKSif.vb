@@ -22,6 +22,7 @@ Partial Public Class frmPanelBuilder
             Dim G_Level(frameGTableCount) As Integer
             Dim filePartnumber As String = ""
             Dim sif As New IO.StreamReader(fileName)
+            Try
             Dim fileLine, fileLineName, fileLineValue As String
             Dim sifCatalogCode As String = ""
             Dim sifTFR As String = ""
@@ -32,6 +33,9 @@ Partial Public Class frmPanelBuilder
             ' Find start where .tek-sif file contains the base panel importing data
             Do Until importFound = True
                 fileLine = sif.ReadLine
+                If fileLine Is Nothing Then
+                    Exit Do
+                End If
                 index = InStr(fileLine, "=")
                 ' InStr is 1-based, so the name keeps the "=" and the value is the rest. For
                 ' example "TPN=ABC" gives index 4, name "TPN=", value "ABC".
@@ -247,7 +251,9 @@ Partial Public Class frmPanelBuilder
 
 
             Loop
-            sif.Close()
+            Finally
+                sif.Close()
+            End Try
         End If
     End Sub
 
@@ -292,6 +298,9 @@ Partial Public Class frmPanelBuilder
             With cPanel(0)
                 Do Until importEnd = True
                     fileLine = sif.ReadLine
+                    If fileLine Is Nothing Then
+                        Exit Do
+                    End If
                     index = InStr(fileLine, "=")
                     fileLineName = fileLine.Substring(0, index)
                     fileLineValue = fileLine.Substring(index, fileLine.Length - index)
