@@ -37,11 +37,12 @@ Partial Public Class frmPanelBuilder
         Dim positionIndex As Integer
 
         ItemFound = False
-        ' There is no end-of-stream test. ReadLine returns Nothing at the end and Substring then
-        ' throws, so the file must first reach IT=ITEM, END=IT in the chosen add-on, or a later
-        ' add-on.
+        ' The scan stops at IT=ITEM, END=IT in the chosen add-on, a later add-on, or the end of
+        ' the file.
+        Try
         Do Until (ItemFound = True)
             line = tekSifFile.ReadLine
+            If line Is Nothing Then Exit Do
             ' InStr is 1-based, so LineType keeps the "=": for "TPN=ABC", LineType is "TPN=" and
             ' Text is "ABC". A line without "=" gives an empty LineType and the whole line as
             ' Text.
@@ -73,7 +74,7 @@ Partial Public Class frmPanelBuilder
                     If LineType = "IT=" AndAlso UCase(Text) = "ITEM" Then
                         'End of gtable
                         InsideAddOn = False
-                        ItemFound = True
+                        If IT_COUNTER >= Index Then ItemFound = True
                     End If
                 End If
 
@@ -108,7 +109,9 @@ Partial Public Class frmPanelBuilder
 
             End If
         Loop
-        tekSifFile.Close()
+        Finally
+            tekSifFile.Close()
+        End Try
 
 
         With cPanel(Index)
@@ -155,10 +158,11 @@ Partial Public Class frmPanelBuilder
             Dim positionIndex As Integer
 
             ItemFound = False
-            ' Same reading rules as GetAddonOptionsFromTekSif: no end-of-stream test, and the scan
-            ' stops on a height of 4 or END=GR.
+            ' The scan stops on a height of 4, END=GR or the end of the file.
+            Try
             Do Until (ItemFound = True)
                 line = tekSifFile.ReadLine
+                If line Is Nothing Then Exit Do
                 positionIndex = InStr(line, "=")
                 LineType = line.Substring(0, positionIndex)
                 Text = line.Substring(positionIndex, line.Length - positionIndex)
@@ -227,7 +231,9 @@ Partial Public Class frmPanelBuilder
                     End If
                 End If
             Loop
-            tekSifFile.Close()
+            Finally
+                tekSifFile.Close()
+            End Try
 
             ' Each call reopens and rescans the whole file for one add-on, so the file is read
             ' once more per add-on.
@@ -312,9 +318,8 @@ Partial Public Class frmPanelBuilder
                     ' TP=TYPE would index -1 and throw.
                     Dim TypesCounter As Integer = -1
                     tekSifFile = New StreamReader(result)
-                    ' Stops only at END=GR, with no end-of-stream test, so the file must contain
-                    ' that marker.
-                    While Not fin
+                    ' Stops at END=GR or at the end of the file.
+                    While Not fin AndAlso Not tekSifFile.EndOfStream
                         line = tekSifFile.ReadLine
                         positionIndex = InStr(line, "=")
                         LineType = line.Substring(0, positionIndex)
