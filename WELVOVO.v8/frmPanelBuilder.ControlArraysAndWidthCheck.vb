@@ -192,7 +192,7 @@ Partial Public Class frmPanelBuilder
         Pages(1) = TabG_1
         Pages(2) = TabG_2
         Pages(3) = TabG_3
-        Pages(4) = TabG_16
+        Pages(4) = TabG_4
         Pages(5) = TabG_5
         Pages(6) = TabG_6
         Pages(7) = TabG_7
@@ -353,6 +353,7 @@ Partial Public Class frmPanelBuilder
         'door width
         If cPanel(0).Type = cTLEPanel.PanelTypes.Door Then
             If TheWidth <> 36 Then Return False
+            bOK = True
         Else 'raceway
             If cPanel(0).panelFrameStyle = cTLEPanel.PanelFrameStyles.U Or cPanel(0).panelFrameStyle = cTLEPanel.PanelFrameStyles.W Then
                 bOK = True
@@ -401,10 +402,10 @@ Partial Public Class frmPanelBuilder
                                 End Select
                             Case TLEPAD.TileTypes.Metal_FloorFlush, TLEPAD.TileTypes.Metal_FloorFlush_Corridor, TLEPAD.TileTypes.Metal_PowerComm_FloorFlush, TLEPAD.TileTypes.Metal_PowerComm_FloorFlush_CW
                                 Dim h As Integer : h = tile.TileHeight
-                                ' Metal floor-flush tiles shorter than 150 return True straight
-                                ' away. Tiles after this one are then not checked.
+                                ' Metal floor-flush tiles shorter than 150 fit any width.
+                                ' Tiles after this one are still checked.
                                 If h < 150 Then
-                                    Return True
+                                    bOK = True
                                 Else
                                     Select Case TheWidth
                                         Case 24, 30, 36, 42
