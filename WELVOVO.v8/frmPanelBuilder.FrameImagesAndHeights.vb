@@ -537,6 +537,7 @@ Partial Public Class frmPanelBuilder
 				CheckPtyFile = False
 				Exit Function
 			End If
+			CheckPtyFile = True
 		End If
 
 	End Function
