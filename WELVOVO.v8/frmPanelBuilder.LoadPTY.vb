@@ -228,7 +228,7 @@ Partial Public Class frmPanelBuilder
                         .PowerLocation = cmm.ConvertStrToInt(cmm.INI_Read("Tiles", "Tile_" & k & "_tPowerLocation", FilePath, ""))
 
                         .GlazingFinish = cmm.ConvertStrToInt(cmm.INI_Read("Tiles", "Tile_" & k & "_tGlazingFinish", FilePath, ""))
-                        .WhiteBoardOption = CInt(cmm.INI_Read("Tiles", "Tile_" & k & "_tWhiteBoardOptions", FilePath, ""))
+                        .WhiteBoardOption = cmm.ConvertStrToInt(cmm.INI_Read("Tiles", "Tile_" & k & "_tWhiteBoardOptions", FilePath, ""))
 
                         .TileON_Counter = cmm.ConvertStrToInt(cmm.INI_Read("Tiles", "Tile_" & k & "_tONCounter", FilePath, ""))
                         .GTable_Counter = cmm.ConvertStrToInt(cmm.INI_Read("Tiles", "Tile_" & k & "_tGtableCounter", FilePath, ""))
@@ -287,6 +287,8 @@ Partial Public Class frmPanelBuilder
             MsgBox(exp.Message & vbCr & exp.ToString, MsgBoxStyle.ApplicationModal)
             Cursor = Cursors.Default
             Return False
+        Finally
+            If ShowWindow Then ShowOptionWindow = True
         End Try
         Return True
     End Function
