@@ -203,7 +203,11 @@ Partial Public Class frmPanelBuilder
                         StackOn_Text = "Place this Add-On to the 30 inches Panel."
                         CheckOkToPlaceAddOn = False
                     Case 0, 1, 2, 3, 4, 5, 10, 11
-                        If bool12inchadded Or bool21inchadded Then Exit Function
+                        If bool12inchadded Or bool21inchadded Then
+                            CheckOkToPlaceAddOn = False
+                            StackOn_Text = "Cannot Stack to 12'' or 21'' add-on panel frame."
+                            Exit Function
+                        End If
                         If cPanel(0).StackOnCount >= 2 Then
                             CheckOkToPlaceAddOn = False
                             StackOn_Text = "Cannot place more than two Add-ons on this panel."
@@ -358,9 +362,8 @@ Partial Public Class frmPanelBuilder
 
             Dim i As Integer = cmm.ConvertStrToInt(DirectCast(sender, PictureBox).Tag.ToString)
 
-            ' Placement relies on Stack_Ok from the most recent hover check over a frame. The
-            ' click does not re-run the rules, so the result is only as current as the last
-            ' MouseMove.
+            ' Placement relies on Stack_Ok from the most recent check over a frame, which runs on
+            ' each MouseMove and again after each placement below.
             If Stack_Ok = False Then Exit Sub
 
             Select Case i
@@ -415,6 +418,7 @@ Partial Public Class frmPanelBuilder
                 AddOn_Remove()
                 Cancel = False
             End If
+            CheckOkPlaceAddOn(sender, i)
 
         Catch ex As Exception
             MsgBox(ex.ToString, vbInformation, "error")
