@@ -314,11 +314,11 @@ Public Class frmTileOptions
         ElseIf cTile(IntcurrentTile).PowerConfiguration = TLEPAD.PowerConfigurations.CALA_4Outlet Then
             optCALA4Outlet.Checked = True
         End If
-        ' Checking a disabled Above or Under here is not undone by the EnabledChanged handler,
-        ' which fires only when Enabled changes.
-        If cTile(IntcurrentTile).PowerLocation = TLEPAD.PowerLocations.A Then
+        ' Above and Under are checked only while enabled, because the EnabledChanged handler
+        ' fires only when Enabled changes and would not undo the check.
+        If cTile(IntcurrentTile).PowerLocation = TLEPAD.PowerLocations.A And optAboverWKS.Enabled Then
             optAboverWKS.Checked = True
-        ElseIf cTile(IntcurrentTile).PowerLocation = TLEPAD.PowerLocations.U Then
+        ElseIf cTile(IntcurrentTile).PowerLocation = TLEPAD.PowerLocations.U And OptUnderWKS.Enabled Then
             OptUnderWKS.Checked = True
         ElseIf cTile(IntcurrentTile).PowerLocation = TLEPAD.PowerLocations.B Then
             optBottom.Checked = True
