@@ -21,6 +21,7 @@ Module mImportTEKSIF
             strLine = tr.ReadLine
             If strLine = "GR=TYPES" Then
                 TypeExist = True
+                tr.Close()
                 Exit Function
             End If
         Loop
@@ -28,8 +29,7 @@ Module mImportTEKSIF
     End Function
     ''' <summary>
     ''' Returns True when, after the TPN= line for typename, an ITP= line holds KTRXX or KTRDXX in
-    ''' any case. Reaching END=TP first returns False. The loop has no end-of-file exit, so one of
-    ''' these markers must follow the type.
+    ''' any case. Reaching END=TP or the end of the file first returns False.
     ''' </summary>
     Public Function ToptrimExist(ByVal filename As String, ByVal typename As String) As Boolean
         Dim tr As System.IO.StreamReader
@@ -42,7 +42,7 @@ Module mImportTEKSIF
 
         tr = New System.IO.StreamReader(filename)
         ' NotEOF is a stop flag: True ends the loop.
-        Do Until NotEOF
+        Do Until NotEOF Or tr.EndOfStream
             strLine = tr.ReadLine
             pos = InStr(strLine, "=")
             strField = strLine.Substring(0, pos)
@@ -87,7 +87,7 @@ Module mImportTEKSIF
         AddOnExist = False
         'Open the TEKSIF file related to the PanelType
         tr = New System.IO.StreamReader(filename)
-        While Not NotEOF
+        While Not NotEOF And Not tr.EndOfStream
             strLine = tr.ReadLine
             pos = InStr(strLine, "=")
             strField = strLine.Substring(0, pos)
@@ -114,6 +114,7 @@ Module mImportTEKSIF
                 End Select
             End If
         End While
+        tr.Close()
         Dim ic As New SelreBex.v8.cComm
         If AddOnToptrimThickness <> PanelToptrimThickness And ic.ConvertStrToInt(AddOnToptrimThickness) > ic.ConvertStrToInt(PanelToptrimThickness) Then
             AddOnExist = True
@@ -158,13 +159,14 @@ Module mImportTEKSIF
                             bAddOn = True
                             ItemCount += 1
                         End If
-                    ' Reaching IT=ITEM while inside an add-on ends the whole scan.
+                    ' Reaching IT=ITEM while inside an add-on ends that add-on, and ends the whole
+                    ' scan once the requested add-on has been reached.
                     Case "IT="
                         If bAddOn Then
                             Select Case UCase(strTemp)
                                 Case "ITEM"
                                     bAddOn = False
-                                    end2 = True
+                                    If ItemCount >= Index Then end2 = True
                             End Select
                         End If
                 End Select
@@ -225,7 +227,7 @@ Module mImportTEKSIF
                             Select Case UCase(strTemp)
                                 Case "ITEM"
                                     bAddOn = False
-                                    end2 = True
+                                    If ItemCount >= index Then end2 = True
                             End Select
                         End If
                 End Select
@@ -418,7 +420,7 @@ Module mImportTEKSIF
 
         tr = New System.IO.StreamReader(fileName)
         ItemCount = -1
-        While end1 = False
+        While end1 = False And Not tr.EndOfStream
             strLine = tr.ReadLine
             pos = InStr(strLine, "=")
             strField = strLine.Substring(0, pos)
