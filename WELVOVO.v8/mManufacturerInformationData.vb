@@ -19,8 +19,9 @@ Module mManufacturerInformationData
         Dim FrameNodes As XmlNodeList
         Dim i As Integer = 0
 
-        Dim fs As New System.IO.FileStream(fileName, IO.FileMode.Open, System.IO.FileAccess.Read)
-        document.Load(fs)
+        Using fs As New System.IO.FileStream(fileName, IO.FileMode.Open, System.IO.FileAccess.Read)
+            document.Load(fs)
+        End Using
         FrameNodes = document.GetElementsByTagName("Part")
         If FrameNodes.Count <= 0 Then
             Exit Function
