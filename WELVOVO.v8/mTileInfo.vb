@@ -295,7 +295,7 @@ Module mTileInfo
             Case TilePatterns.SquareSolo
                 TilePatternDescription = "Square Solo, " & extention
             Case TilePatterns.Louvered
-                TilePatternDescription = "Louvered, "
+                TilePatternDescription = "Louvered, " & extention
         End Select
 
         Select Case cTile(index).GlazingFinish
