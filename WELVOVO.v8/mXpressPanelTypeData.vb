@@ -877,7 +877,7 @@ Module mXpressPanelTypeData
                     .Type = TLEPAD.TileTypes.Double_Architectural_Glazed
                     .TileFrameStyle = TLEPAD.TileFrameStyles.S
                     .Patterns = TLEPAD.TilePatterns.SquareSolo
-                Case "KEGSD401"
+                Case "KEGDS401", "KEGSD401"
                     .Type = TLEPAD.TileTypes.Double_Architectural_Glazed
                     .TileFrameStyle = TLEPAD.TileFrameStyles.S
                     .Patterns = TLEPAD.TilePatterns.DotSolo
