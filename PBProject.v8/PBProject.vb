@@ -127,9 +127,11 @@ Public Class PBProject
             m_PBComm.INI_Write(IniFileName, "SIF Path", SIFFiles_Dir, INIPath)
         End Try
 
-        the3DSym_Dir = ProjectPath + "\3DSYM"
-        Drawings_Dir = ProjectPath + "\DRAWINGS"
-        SIFFiles_Dir = ProjectPath + "\SIFFILES"
+        If ProjectPath <> "" Then
+            the3DSym_Dir = ProjectPath + "\3DSYM"
+            Drawings_Dir = ProjectPath + "\DRAWINGS"
+            SIFFiles_Dir = ProjectPath + "\SIFFILES"
+        End If
 
     End Sub
 
@@ -144,7 +146,7 @@ Public Class PBProject
         With lstTypesBuilt
             .Items.Clear()
             .Refresh()
-            strNewItem = Dir(the3DSym_Dir + "\*.msb")
+            strNewItem = If(String.IsNullOrEmpty(the3DSym_Dir), "", Dir(the3DSym_Dir + "\*.msb"))
             ' Dir() with no argument continues the previous search and returns "" when no files
             ' remain, which compares equal to Nothing and ends the loop.
             Do While Not (strNewItem = Nothing)
@@ -385,7 +387,7 @@ Public Class PBProject
 
             ' Folders ending in .PRJ are themselves projects and are refused as a place to create
             ' one.
-            If InStr(UCase(strProjectPath), ".PRJ") > 0 Then
+            If UCase(strProjectPath).EndsWith(".PRJ") Then
                 If UCase(Mid(strProjectPath, Len(strProjectPath) - 3, 4)) = ".PRJ" Then
                     MsgBox("Invalid folder was selected to locate the new project in." & vbCr & vbCr, MsgBoxStyle.Exclamation, "  Invalid Folder Selected")
                     Exit Sub
@@ -663,11 +665,11 @@ Public Class PBProject
             ' File number 1 is closed first in case an earlier read left it open. FileOpen would
             ' fail on a number that is still in use.
             FileClose(1)
+            Me.lstTypeWidths.BeginUpdate()
             Try
                 FileOpen(1, strPathFile, OpenMode.Input)
                 With Me.lstTypeWidths
                     .Items.Clear()
-                    .BeginUpdate()
 
                     While Not EOF(1) ' Check for end of file.
                         strEntry = LineInput(1) ' Read line of to control array.
@@ -675,7 +677,7 @@ Public Class PBProject
                             ' Only lines starting with "PW=" carry widths. For example, "PW= 36 "
                             ' adds "36". Duplicates are skipped, so the list keeps the order of
                             ' first appearance.
-                            If strEntry.Substring(0, 3) = "PW=" Then
+                            If strEntry.StartsWith("PW=", StringComparison.Ordinal) Then
                                 strWidth = Trim(strEntry.Substring(3))
                                 If strWidth <> "" Then
                                     If OnList(strWidth) = False Then .Items.Add(strWidth)
@@ -684,13 +686,15 @@ Public Class PBProject
                         End If
                     End While
 
-                    .EndUpdate()
                 End With
                 Application.DoEvents()
                 FileClose(1)
             Catch ex As Exception
                 MsgBox(ex.Message + vbCr + ex.ToString, MsgBoxStyle.Critical, "ProjectPanel - Error")
                 Exit Sub
+            Finally
+                Me.lstTypeWidths.EndUpdate()
+                FileClose(1)
             End Try
         End If
 
