@@ -314,7 +314,11 @@ Public Class TDIPAD
                                 picCALAPower.Top = Me.TileHeight - 5 - picCALAPower.Height
                             End If
                             picCALAPower2.Top = picCALAPower.Top
-                            picCALAPower2.Left = Me.Width - 5 - picCALAPower2.Width
+                            If Me.PowerCommOrientationFD = PowerCommOrientationsFD.CL And (Me.Type = TileTypes.TackablePowerInt_UAELIF Or Me.Type = TileTypes.SolidPowerInt_UAEIL Or Me.Type = TileTypes.MetalPowerInt_UAELIM) Then
+                                picCALAPower2.Left = Me.Width - 20 - picCALAPower2.Width
+                            Else
+                                picCALAPower2.Left = Me.Width - 5 - picCALAPower2.Width
+                            End If
                             picCALAPower2.Visible = True
                         Else
                             Call ShowCALAPower(False)
@@ -567,6 +571,7 @@ Public Class TDIPAD
                         End Select
                     End If
                     Call drawPowerRect(g, blackPen, PowerRectX2, PowerRectY, PowerRectH, PowerRectX1, PowerRectX3)
+                    blackPen.Dispose()
                 End If
             End If
         End If
