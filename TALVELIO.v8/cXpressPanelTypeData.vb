@@ -50,6 +50,7 @@ Public Class cXpressPanelTypeData
         Finally
             conn.Close()
             conn.Dispose()
+            conn = GetConnection()
         End Try
     End Function
 
@@ -71,6 +72,7 @@ Public Class cXpressPanelTypeData
         Finally
             conn.Close()
             conn.Dispose()
+            conn = GetConnection()
         End Try
     End Function
 
@@ -91,6 +93,7 @@ Public Class cXpressPanelTypeData
         Finally
             conn.Close()
             conn.Dispose()
+            conn = GetConnection()
         End Try
     End Function
 
@@ -110,6 +113,7 @@ Public Class cXpressPanelTypeData
         Finally
             conn.Close()
             conn.Dispose()
+            conn = GetConnection()
         End Try
     End Function
 
@@ -129,6 +133,7 @@ Public Class cXpressPanelTypeData
         Finally
             conn.Close()
             conn.Dispose()
+            conn = GetConnection()
         End Try
     End Function
 
@@ -149,6 +154,7 @@ Public Class cXpressPanelTypeData
         Finally
             conn.Close()
             conn.Dispose()
+            conn = GetConnection()
         End Try
     End Function
 
@@ -182,6 +188,7 @@ Public Class cXpressPanelTypeData
         Finally
             conn.Close()
             conn.Dispose()
+            conn = GetConnection()
         End Try
     End Function
 
@@ -217,6 +224,7 @@ Public Class cXpressPanelTypeData
         Finally
             conn.Close()
             conn.Dispose()
+            conn = GetConnection()
         End Try
     End Function
 
