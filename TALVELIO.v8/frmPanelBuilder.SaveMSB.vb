@@ -206,9 +206,10 @@ Partial Public Class frmPanelBuilder
                     ' The width advances only after the 3D symbol, the second of its pair. A
                     ' special panel keeps its single width, and 96 is the last width.
                     If Not MakeSpecial() Then
-                        If PW_final < 96 Then
+                        Do While PW_final < 96
                             PW_final = PW_final + 6
-                        End If
+                            If WidthOK(PW_final) Then Exit Do
+                        Loop
                     End If
 
 
@@ -250,13 +251,16 @@ Partial Public Class frmPanelBuilder
         Dim Frame As String = "38"
         Dim Insertpoint_Dir As String = "0"
 
-        ' The count starts at 1 for the HB component, then adds visible panels, placed tiles and
-        ' the top trim. The same number is written as both NumComp and NumAttr.
+        ' The count starts at 1 for the HB component, then adds the frame, placed tiles and
+        ' the top trim. NumAttr has the frame and type labels, so it is one more with no frame.
         Dim intcounts As Integer = 1
+        Dim hasFrame As Boolean = False
 
-        For i = 0 To 1
-            If cPanel(i).Visible Then intcounts += 1
-        Next
+        Select Case cPanel(0).Type
+            Case cTDIPanel.PanelTypes.Elevated_Panel_Wall, cTDIPanel.PanelTypes.Elevated_Panel_GlassInset, cTDIPanel.PanelTypes.Flush_Panel_Wall, cTDIPanel.PanelTypes.Flush_Panel_GlassInset, cTDIPanel.PanelTypes.Convertible_Panel_Wall, cTDIPanel.PanelTypes.Convertible_Panel_GlassInset
+                hasFrame = True
+        End Select
+        If hasFrame Then intcounts += 1
         For x = 0 To 11
             If cTile(x).Placed Then intcounts += 1
         Next
@@ -265,7 +269,7 @@ Partial Public Class frmPanelBuilder
 
         PrintLine(1, "[Sym_" & CStr(theSymbol) & "]")
         PrintLine(1, "NumComp=" & intcounts)
-        PrintLine(1, "NumAttr=" & CStr(intcounts))
+        PrintLine(1, "NumAttr=" & CStr(intcounts + If(hasFrame, 0, 1)))
         PrintLine(1, "ST=ELE")
         PrintLine(1, "PW=")
         PrintLine(1, "PD=" & CStr(Depth))
@@ -281,10 +285,10 @@ Partial Public Class frmPanelBuilder
         NumberOfComp = 1
         WriteSymbol(NumberOfComp, theSymbol, Component, "HB", Symbol, IP0, RT0)
 
-        NumberOfComp += 1
+        If hasFrame Then NumberOfComp += 1
 
         Component = "Frame"
-        ' Add-on types write no frame, but NumberOfComp has already been advanced for it.
+        ' Add-on types write no frame, so NumberOfComp is advanced only when a frame is written.
         Select Case cPanel(0).Type
             Case cTDIPanel.PanelTypes.Elevated_Panel_Wall, cTDIPanel.PanelTypes.Elevated_Panel_GlassInset
                 WriteSymbol(NumberOfComp, theSymbol, Component, SymbolName_ELE(cPanel(0).pHeightSTR, "FE"), Symbol, IP0, RT0)
