@@ -62,7 +62,7 @@ Partial Public Class frmPanelBuilder
         Dim OriginalText As String
         Dim NameOK As Boolean
 
-        OriginalText = lblTotalHeight.Text
+        OriginalText = cboTypes.Text
 
         NameOK = True
         'Before saving file...check if it needs to have a name first....
