@@ -66,9 +66,8 @@ Partial Public Class frmPanelBuilder
 
                         Else
 
-                            ' Declining the overwrite clears typeChanged, so the print and preview
-                            ' checks treat the type as unchanged.
-                            typeChanged = False
+                            ' Declining the overwrite leaves typeChanged as it was, because nothing
+                            ' was saved.
 
                             Me.Cursor = Cursors.Default
 
@@ -271,14 +270,14 @@ Partial Public Class frmPanelBuilder
 
         cmm.ConvertStrToInt(lblTotalHeight.Text) 'Rounds off number
 
-        Dim currentHeight As Integer
+        Dim currentHeight As Double
 
         If maxHeight <> 0 Then
             For i = 0 To 11
                 If cTile(i).Placed Then
                     ' Each placed tile adds its converted height divided by 8. The / is floating
-                    ' division, and the running total is rounded to even on every assignment, so
-                    ' 16 adds 2 while 12 gives 1.5, which rounds to 2.
+                    ' division, and the running total keeps the fraction, so 16 adds 2 while 12
+                    ' adds 1.5.
                     currentHeight = currentHeight + (CInt(mTileInfo.ConvertTileHeight_TH_STR(CType(cTile(i).Height, TDIPAD.TileHeights))) / 8)
                 End If
             Next i
@@ -421,7 +420,7 @@ Err_Handler:
         For t = 0 To 1
             If (cPanel(t).Visible) Then
                 If (cPanel(t).FrameON_Counter > 0) Then
-                    If (cPanel(0).TopTrim) <> 0 Then j = j + 1
+                    j = j + 1
 
                     ReDim Preserve mPanelBuilder.PanelOptionPreview(m)
                     ReDim Preserve mPanelBuilder.PanelOptionPreview(m).PN(j)
