@@ -231,6 +231,7 @@ Partial Public Class frmPanelBuilder
             ' boolAlwaysOnTop rather than from the value it had before.
             Me.TopMost = False
             FrmPnlOptions.ShowDialog()
+            FrmPnlOptions.Dispose()
             If boolAlwaysOnTop Then
                 Me.TopMost = True
             Else
