@@ -177,6 +177,7 @@ Partial Public Class frmPanelBuilder
 
                 Case TDIPAD.TileHeights.TH_27
                     'no restrictions
+                    Return True
                 Case TDIPAD.TileHeights.TH_6
                     'Check for base feed fascia
                     Select Case cTile(I).Type
