@@ -277,7 +277,7 @@ Partial Public Class frmPanelBuilder
         ' Reserves a free tile slot. On 100 nothing is prepared and IntcurrentTile stays 100.
         IntcurrentTile = FindAvailableTileIndex()
         If IntcurrentTile = 100 Then
-            MsgBox("Error - Ran out of Fascias to place.", MsgBoxStyle.Information Or MsgBoxStyle.Question, "  ProjectPanel - Error")
+            MsgBox("Error - Ran out of Fascias to place.", MsgBoxStyle.Information, "  ProjectPanel - Error")
             Exit Sub
         End If
         ' Set before TileMouseDown, since TileMouseUp reads StretchSide to decide whether the
