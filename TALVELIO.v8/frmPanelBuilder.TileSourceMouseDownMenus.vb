@@ -654,9 +654,8 @@ Partial Public Class frmPanelBuilder
 #Region "Menu: Project Path"
     Private Sub mnuPath_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuPath.Click
         cmm.ShowProjectPath(strTheProjectPath)
-        ' The form stops being topmost after the path dialog, while boolAlwaysOnTop keeps its
-        ' value.
-        Me.TopMost = False
+        ' After the path dialog the form's topmost state follows boolAlwaysOnTop again.
+        Me.TopMost = boolAlwaysOnTop
     End Sub
 
 #End Region
