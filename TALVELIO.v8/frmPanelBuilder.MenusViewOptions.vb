@@ -119,10 +119,10 @@ Partial Public Class frmPanelBuilder
     End Sub
 
     Private Sub MnuToolBar_ItemClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.ToolStripItemClickedEventArgs) Handles MnuToolBar.ItemClicked
-        ' Any runtime error raised while handling the clicked item is ignored, and execution
-        ' resumes at the next statement.
-        On Error Resume Next
-        Select Case e.ClickedItem.Tag.ToString
+        ' Any runtime error raised while handling the clicked item is reported to the user in a
+        ' message box.
+        On Error GoTo ToolBarError
+        Select Case CStr(e.ClickedItem.Tag)
             Case "New" : Menu_Click("New")
             Case "Open" : Menu_Click("Open")
             Case "Save" : SaveFiles(False)
@@ -143,6 +143,9 @@ Partial Public Class frmPanelBuilder
             Case "Catalog" : btCatalogView.Checked = Not btCatalogView.Checked : boolCatalogView = btCatalogView.Checked : My.Settings.CatalogView = boolCatalogView : My.Settings.Save()
             Case "Elevations" : Menu_Click("Elevations")
         End Select
+        Exit Sub
+ToolBarError:
+        MsgBox(Err.Description, MsgBoxStyle.Critical, "  Error")
     End Sub
 
     Private Sub mnuPanelOptions_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuPanelOptions.Click
@@ -378,6 +381,7 @@ Partial Public Class frmPanelBuilder
     Private Sub ShowPowerOptionForm()
         Dim Frm As New frmPowerOptions
         Frm.ShowDialog()
+        Frm.Dispose()
     End Sub
 
     Private Sub ShowStretchOptionForm()
