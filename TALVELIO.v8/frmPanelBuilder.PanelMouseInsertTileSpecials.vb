@@ -59,9 +59,9 @@ Partial Public Class frmPanelBuilder
 
                 Status_Text_Icon(CStr(Insert_Level), Nothing)
 
-                ' The inside face accepts a tile bottom equal to Panel_Bottom, while the outside
-                ' face requires it to be strictly less.
-                If Tile_Top > Panel_Top And Tile_Bottom <= Panel_Bottom Then
+                ' The inside face, like the outside face, requires the tile bottom to be strictly
+                ' less than Panel_Bottom.
+                If Tile_Top > Panel_Top And Tile_Bottom < Panel_Bottom Then
 
                     StatusBar.Items(2).Text = CStr(Insert_Level)
 
