@@ -125,6 +125,7 @@ Partial Public Class frmPanelBuilder
         '--------------------------------------------------------------------
         While fileDone = False
             textLine = streamReader.ReadLine 'Open A line of Text from the SIF
+            If textLine Is Nothing Then Exit While
             fSeperator = InStr(textLine, "=")
             ' Lines without "=" get empty keys, so they match no case below.
             If fSeperator > 0 Then
@@ -187,6 +188,9 @@ Partial Public Class frmPanelBuilder
                                 ' ReDim without Preserve drops any earlier levels held for this
                                 ' frame.
                                 ReDim .FrameON_Level(gCount)
+                                For GI As Integer = 1 To gCount
+                                    .FrameON_Level(GI) = gONLevel(GI)
+                                Next
                                 If .FrameON_Counter > 0 Then
                                     If .Complete = True Then
                                         outsidePic(fon).Image = My.Resources.Complete
@@ -237,6 +241,7 @@ Partial Public Class frmPanelBuilder
             '--------------------------------------------------------------------
             While toptrimInformationComplete = False 'Loop to end of file
                 textLine = sw.ReadLine 'Open A line of Text from the SIF
+                If textLine Is Nothing Then Exit While
                 fSeperator = InStr(textLine, "=") 'Locate the Equals sign
                 iVariable = textLine.Substring(0, fSeperator) 'Variable is From Start to Equals sign
                 iValue = textLine.Substring(fSeperator, textLine.Length - fSeperator) 'Value is from Equals to End
