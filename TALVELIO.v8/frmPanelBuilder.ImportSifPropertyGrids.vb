@@ -55,8 +55,9 @@ Partial Public Class frmPanelBuilder
 
                 If Found Then
                     PTY = New StreamReader(strName)
-                    ' The second pass stops at the END=GR line, not at end of file.
-                    While Done = False
+                    Try
+                    ' The second pass stops at the END=GR line, or at end of file if that line is missing.
+                    While Done = False AndAlso PTY.EndOfStream = False
 
                         line = PTY.ReadLine()
                         Index = InStr(line, "=")
@@ -87,7 +88,9 @@ Partial Public Class frmPanelBuilder
 
                     End While
 
-                    PTY.Close()
+                    Finally
+                        PTY.Close()
+                    End Try
                     mDeclare.importFileName = strName
 
 
