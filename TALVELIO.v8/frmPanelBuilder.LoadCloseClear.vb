@@ -104,10 +104,10 @@ Partial Public Class frmPanelBuilder
             If Not isFrame Then
                 .TopTrimON_Counter = 1
                 ' In a single-line If, every colon-separated statement before Else belongs to the
-                ' Then branch. So a special top trim marks the whole panel Complete and shows the
+                ' Then branch. So a special top trim marks the top trim option Complete and shows the
                 ' Complete image.
                 If Not .SpecialTopTrim.special Then .TopTrimOptionComplete = False : picTopTrimOption.Image = My.Resources.Incomplete _
-                    Else .Complete = True : picTopTrimOption.Image = My.Resources.Complete
+                    Else .TopTrimOptionComplete = True : picTopTrimOption.Image = My.Resources.Complete
             Else
                 ' The frame path always marks the panel incomplete, whatever options it had.
                 .FrameON_Counter = 1 : .Complete = False : outsidePic(Index).Image = My.Resources.Incomplete
