@@ -166,6 +166,7 @@ Partial Public Class frmPanelBuilder
 
     Private Function Save_SIF(FilePath As String) As Boolean
         Dim SIF As String
+        Dim anyFailed As Boolean = False
         Dim fileNumber As Integer = FileSystem.FreeFile
         Try
             SIF = KillExistingFile(FilePath, ".sif")
@@ -185,10 +186,12 @@ Partial Public Class frmPanelBuilder
 
                         Status_Text_Icon("Saving " & CStr(idx) & strPanelTypeName & ".sif", My.Resources.Button_Green)
 
-                        ' Save_SIF is overwritten on each accepted width, so the result reflects
-                        ' only the last file written. If no width passes WidthOK, it keeps its
-                        ' default of False.
-                        Save_SIF = Save_SIF_Parts(fileNumber, SIF, CDbl(idx), CatalogCode)
+                        ' Save_SIF is False if any accepted width's file failed to write. If no
+                        ' width passes WidthOK, it keeps its default of False.
+                        If Not Save_SIF_Parts(fileNumber, SIF, CDbl(idx), CatalogCode) Then
+                            anyFailed = True
+                        End If
+                        Save_SIF = Not anyFailed
                     End If
                     ' Closed on every pass, whether or not a file was written, so the shared file
                     ' number is released before the next width opens it.
