@@ -27,8 +27,10 @@ FinishUp:
         Dim TheData As String
         Dim finish As Boolean
 
+        Try
         Do While Not finish
             line = inputstream.ReadLine
+            If line Is Nothing Then Exit Do
             equalsitionoftheline = InStr(line, "=")
             ' InStr is 1-based and returns 0 when there is no "=", so the key keeps its "=" and
             ' the data is the rest. "TPN=ABC" gives "TPN=" and "ABC". A line without "=" gives an
@@ -53,7 +55,9 @@ FinishUp:
             End If
 
         Loop
-        inputstream.Close()
+        Finally
+            inputstream.Close()
+        End Try
     End Function
 
     Public Function AddOnExist(ByVal filename As String, ByVal typename As String) As Boolean
@@ -70,6 +74,7 @@ FinishUp:
 
         Do While Not finish
             line = inputstream.ReadLine
+            If line Is Nothing Then Exit Do
             equalsitionoftheline = InStr(line, "=")
             TheCharacters = line.Substring(0, equalsitionoftheline)
             TheData = line.Substring(equalsitionoftheline, line.Length - equalsitionoftheline)
@@ -123,6 +128,7 @@ finishasap:
         While Not finish
             'loop through the file looking for the GR=TYPES section
             line = reader.ReadLine
+            If line Is Nothing Then Exit While
             equalsitionoftheline = InStr(line, "=")
             TheCharacters = line.Substring(0, equalsitionoftheline)
             TheData = line.Substring(equalsitionoftheline, line.Length - equalsitionoftheline)
@@ -375,6 +381,7 @@ start:
 
         While Not finish
             line = reader.ReadLine
+            If line Is Nothing Then Exit While
             equalsitionoftheline = InStr(line, "=")
             TheCharacters = line.Substring(0, equalsitionoftheline)
             TheData = line.Substring(equalsitionoftheline, line.Length - equalsitionoftheline)
