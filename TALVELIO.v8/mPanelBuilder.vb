@@ -16,7 +16,7 @@ Module mPanelBuilder
             ' Tiles are numbered from 1. Labels for tiles 1 to pnlIndex are joined with ";" in
             ' tile order, and a pnlIndex of 0 leaves both strings empty.
             For i = 1 To pnlIndex
-                If strLabels = "" Then
+                If i = 1 Then
                     strLabels = TileColorTextLabel(i)
                     strLabelsTop = TileColorTextLabelTop(i)
                 Else
