@@ -50,7 +50,7 @@ Module mPanelInfo
     Public Sub ConverteTFRtoPaneltypeFrameStyles(TFR As String, index As Integer)
         With cPanel(index)
 
-            Select Case .TFR
+            Select Case TFR
                 Case "66"
                     .Type = cTDIPanel.PanelTypes.Elevated_Panel_Wall
                 Case "67"
