@@ -23,9 +23,9 @@ Friend Module mTileInfo
                         .Caption = .PartNumber
                     End If
                 Else
-                    ' With part numbers hidden the caption is the type label; the height is left
-                    ' at TH_0, so None_PT shows "0'' H".
-                    .Caption = ConvertTileType_TT_STR(.Type)
+                    ' With part numbers hidden the caption is the type label; the tile's height is
+                    ' passed, so None_PT shows that height.
+                    .Caption = ConvertTileType_TT_STR(.Type, .TileHeight)
                 End If
                 .Refresh()
             End If
@@ -94,8 +94,10 @@ Friend Module mTileInfo
                 Return "21"
             Case TDIPAD.TileHeights.TH_27
                 Return "27"
+            Case TDIPAD.TileHeights.TH_42
+                Return "42"
             Case Else
-                ' Any height without a case here, TH_42 among them, returns Nothing.
+                ' Any height without a case here returns Nothing.
                 Return Nothing
         End Select
     End Function
@@ -109,7 +111,7 @@ Friend Module mTileInfo
                 Return TDIPAD.TileHeights.TH_6
             Case "7", "07"
                 Return TDIPAD.TileHeights.TH_7
-            Case "9"
+            Case "9", "09"
                 Return TDIPAD.TileHeights.TH_9
             Case "13"
                 Return TDIPAD.TileHeights.TH_13
