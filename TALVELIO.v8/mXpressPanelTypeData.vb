@@ -201,7 +201,8 @@ Module mXpressPanelTypeData
         For t = 1 To panel.GTable_Counter
             For g = 1 To panel.FrameON_Level(t)
                 For i = counter To columns - 1
-                    If ImportPanelTypeName(pr) = PanelAddOnOPtionData(0, i) Then
+                    If ImportPanelTypeName(pr) = PanelAddOnOPtionData(0, i) AndAlso _
+                        PanelAddOnData(3, ar) = PanelAddOnOPtionData(8, i) Then
                         opLevel(t, g) = PanelAddOnOPtionData(3, i)
                         opDescrp(t, g) = PanelAddOnOPtionData(4, i)
                         opPrice(t, g) = PanelAddOnOPtionData(6, i)
