@@ -54,6 +54,7 @@ Public Class cSelriliaSpecials
         beltaraSPForm.txtListPrice.Text = IIf(slist = "", "0.00", slist)
         ' Modal, so this call returns only after the form closes.
         beltaraSPForm.ShowDialog()
+        beltaraSPForm.Dispose()
 	End Sub
 	Public Sub New()
 
