@@ -239,4 +239,15 @@ Public Class Part016_TALVELIOTests
                                   End Sub))
         Assert.Contains("UNEUTR22xx", rows)
     End Sub
+
+    <Fact>
+    Public Sub Drag_PlacesA27InchFascia()
+        Dim placed As Boolean = False
+        InProject(Sub(prj) Launch(Sub(f)
+                                      Drag(f, "Ex_TackL27", "InsidePanel_0")
+                                      placed = CType(Declared("cTile"), TALVELIO.v8.TDIPAD()).Any(Function(t) t.Placed AndAlso t.TileHeight = TALVELIO.v8.TDIPAD.TileHeights.TH_27)
+                                      f.Close()
+                                  End Sub, Function(d) Upon(d.Text = "Save Changes", Sub() Press(d, "No"))))
+        Assert.True(placed)
+    End Sub
 End Class
