@@ -250,4 +250,15 @@ Public Class Part016_TALVELIOTests
                                   End Sub, Function(d) Upon(d.Text = "Save Changes", Sub() Press(d, "No"))))
         Assert.True(placed)
     End Sub
+
+    <Fact>
+    Public Sub SaveWithTooLongAName_KeepsTheNameTyped()
+        Dim name As String = Nothing
+        InProject(Sub(prj) Launch(Sub(f)
+                                      Answer(Sub() SaveAs(f, "T12345678901234567890"), Function(d) Upon(d.Text.Trim() = "Invalid Panel Type Name", Sub() Press(d, "OK")))
+                                      name = Field(f, "cboTypes").Text
+                                      f.Close()
+                                  End Sub))
+        Assert.Equal("T12345678901234567890", name)
+    End Sub
 End Class
