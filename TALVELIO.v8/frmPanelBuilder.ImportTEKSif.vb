@@ -41,6 +41,7 @@ Partial Public Class frmPanelBuilder
         '--------------------------------------------------------------------
         While fileDone = False 'Loop to end of file
             textLine = streamReader.ReadLine 'Open A line of Text from the SIF
+            If textLine Is Nothing Then Exit While
             fSeperator = InStr(textLine, "=") 'Locate the Equals sign
             ' InStr is 1-based, so the key keeps its "=" and the value starts right after it. For
             ' example, "TPN=A1" gives fSeperator 4, iVariable "TPN=" and iValue "A1".
@@ -343,6 +344,7 @@ Partial Public Class frmPanelBuilder
         '--------------------------------------------------------------------
         While ITSw = False 'Loop to end of file
             textLine = sw.ReadLine 'Open A line of Text from the SIF
+            If textLine Is Nothing Then Exit While
             fSeperator = InStr(textLine, "=")
             If fSeperator > 0 Then
                 iVariable = textLine.Substring(0, fSeperator) 'Variable is From Start to Equals sign
