@@ -192,6 +192,7 @@ start:
         While Not finish
             'loop through the file looking for the GR=TYPES section
             line = reader.ReadLine
+            If line Is Nothing Then Exit While
             equalsitionoftheline = InStr(line, "=")
             TheCharacters = line.Substring(0, equalsitionoftheline)
             TheData = line.Substring(equalsitionoftheline, line.Length - equalsitionoftheline)
@@ -314,6 +315,7 @@ start:
         Dim ElementCounter As Integer = -1
         Do While Not finish
             line = inputstream.ReadLine
+            If line Is Nothing Then Exit Do
 
             equalsitionoftheline = InStr(line, "=")
             TheCharacters = line.Substring(0, equalsitionoftheline)
@@ -423,6 +425,7 @@ start:
 
         While Not finish
             line = reader.ReadLine
+            If line Is Nothing Then Exit While
             equalsitionoftheline = InStr(line, "=")
             TheCharacters = line.Substring(0, equalsitionoftheline)
             TheData = line.Substring(equalsitionoftheline, line.Length - equalsitionoftheline)
@@ -466,6 +469,7 @@ start:
 
             'loop through the file looking for the GR=TYPES section
             line = reader.ReadLine
+            If line Is Nothing Then Exit While
             equalsitionoftheline = InStr(line, "=")
             TheCharacters = line.Substring(0, equalsitionoftheline)
             TheData = line.Substring(equalsitionoftheline, line.Length - equalsitionoftheline)
@@ -517,6 +521,7 @@ start:
 
             'loop through the file looking for the GR=TYPES section
             line = reader.ReadLine
+            If line Is Nothing Then Exit While
             equalsitionoftheline = InStr(line, "=")
             TheCharacters = line.Substring(0, equalsitionoftheline)
             TheData = line.Substring(equalsitionoftheline, line.Length - equalsitionoftheline)
