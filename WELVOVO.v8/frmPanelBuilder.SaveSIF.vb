@@ -217,7 +217,7 @@ Partial Public Class frmPanelBuilder
     ''' status bar.
     ''' </summary>
     Private Function Save_SIF(ByVal FilePath As String) As Boolean
-        Dim ReturnVal As Boolean
+        Dim ReturnVal, bFailed As Boolean
         Dim standardWidth As Integer
         Dim FileToSave As String
         Dim fileNumber As Integer = FreeFile()
@@ -239,6 +239,7 @@ Partial Public Class frmPanelBuilder
                         FileToSave = FilePath & "\" & standardWidth.ToString & strPanelTypeName & ".sif"
                         Status_Text_Icon(StatusBar, "Saving " & IO.Path.GetFileName(FileToSave), My.Resources.Button_Green, 0)
                         ReturnVal = Save_SIF_Parts(fileNumber, FileToSave, standardWidth, CatalogCode)
+                        If Not ReturnVal Then bFailed = True
                     End If
                     ' Runs for every width step, including ones WidthOK rejects, so the shared
                     ' file number is closed before the next width.
@@ -252,9 +253,9 @@ Partial Public Class frmPanelBuilder
             Return False
         End Try
 
-        ' Each width overwrites ReturnVal, so this reflects only the last width written, and stays
-        ' False if no width passes WidthOK.
-        Return ReturnVal
+        ' ReturnVal holds the last width written, and any earlier failed width also makes the
+        ' result False. It stays False if no width passes WidthOK.
+        Return ReturnVal And Not bFailed
     End Function
 
 #Region "UI"
