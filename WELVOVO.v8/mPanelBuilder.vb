@@ -7,9 +7,9 @@ Module mPanelBuilder
 
         With cPanel(index)
 
-            ' Only the panel's own TFR field picks the mapping. Codes not listed here leave Type
-            ' and frame style unchanged.
-            Select Case .TFR
+            ' The TFR passed in picks the mapping. Codes not listed here leave Type and frame
+            ' style unchanged.
+            Select Case TFR
                 Case "2"
                     .Type = cTLEPanel.PanelTypes.Standard
                     .panelFrameStyle = cTLEPanel.PanelFrameStyles.U
