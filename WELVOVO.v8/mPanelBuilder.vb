@@ -79,7 +79,7 @@ Module mPanelBuilder
             ' The tile labels 1 to pnlIndex are joined with ";", for example "A;B;C". A pnlIndex
             ' below 1 leaves both strings empty.
             For ctr2 = 1 To ctr
-                If ColorLabel = "" Then
+                If ctr2 = 1 Then
                     ColorLabel = TileColorTextLabel(ctr2)
                     ColorLabelTop = TileColorTextLabelTop(ctr2)
                 Else
