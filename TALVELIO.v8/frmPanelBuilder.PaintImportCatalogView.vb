@@ -252,7 +252,7 @@ Partial Public Class frmPanelBuilder
                                     If ImportPanelTypeName(p) = PanelAddOnData(0, l) Then
                                         ImportingAddOnFrame(l)
                                         ImportingAddOnPanelOptions(p, l)
-                                        If cPanel(l).FrameON_Counter = 0 Then IncompleteOptions(True, l)
+                                        If cPanel(cPanel(0).StackOnCount).FrameON_Counter = 0 Then IncompleteOptions(True, cPanel(0).StackOnCount)
                                     End If
                                 Next
                             End If
@@ -333,7 +333,7 @@ Partial Public Class frmPanelBuilder
             tmpFileName = Path.GetFileName(files(f))
             ' This compares the last four characters exactly, so only a lowercase ".pty" extension
             ' is listed.
-            If tmpFileName.Substring(tmpFileName.Length - 4, 4) = ".pty" Then
+            If tmpFileName.Length >= 4 AndAlso tmpFileName.Substring(tmpFileName.Length - 4, 4) = ".pty" Then
                 c = c + 1
                 ' The array grows by one for each match, and c ends as the highest index. c stays
                 ' -1 when nothing matches.
