@@ -241,4 +241,52 @@ Public Class Part003_WELVOVOTests
                      End Sub)
         Assert.Equal({open}, checkedTypes)
     End Sub
+
+    <Fact>
+    Public Sub AddOn_ASecondClickOnTheFrameIsCheckedAgain()
+        Dim stacked As Integer
+        BuildAndSave(Sub(f)
+                         ' the 12" frame goes once on the 30" base; a second click without moving may not stack another
+                         Raise(Member(f, "Ex_AddFrame_6"), "OnMouseMove", New MouseEventArgs(MouseButtons.None, 0, 5, 5, 0))
+                         For n As Integer = 1 To 2
+                             Raise(Member(f, "Ex_AddFrame_6"), "OnMouseDown", New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0))
+                         Next
+                         stacked = CType(Modul("mDeclare").GetField("cPanel").GetValue(Nothing), Object())(0).StackOnCount
+                         Field(f, "cboTypes").Text = "T2"
+                         CType(Member(f, "mnuSave"), ToolStripItem).PerformClick()
+                     End Sub)
+        Assert.Equal(1, stacked)
+    End Sub
+
+    <Fact>
+    Public Sub OpenType_LoadsAFileSavedWithoutTheWhiteboardOption()
+        Dim reopened As String = ""
+        BuildAndSave(Sub(f)
+                         Dim pty As String = Path.Combine(CStr(Modul("mDeclare").GetField("strTheProjectPath").GetValue(Nothing)), "T1.pty")
+                         File.WriteAllLines(pty, File.ReadAllLines(pty).Where(Function(l) Not l.Contains("_tWhiteBoardOptions=")).ToArray())
+                         CType(Member(f, "mnuNew"), ToolStripItem).PerformClick()
+                         Dim list As ListBox = CType(Field(f, "lstTypesList"), ListBox)
+                         list.SelectedItem = "T1.pty"
+                         Raise(list, "OnDoubleClick", EventArgs.Empty)
+                         reopened = Field(f, "lblTotalHeight").Text & " " & CType(Modul("mDeclare").GetField("cTile").GetValue(Nothing), Object())(0).PartNumber
+                     End Sub)
+        Assert.Equal("30 KESS24xx", reopened)
+    End Sub
+
+    <Fact>
+    Public Sub ImportProject_ListsTheTypesBesideAShortFileName()
+        Dim listed As String() = Nothing
+        Dim project As String = BuildAndSave(Sub(f)
+                                                 Dim folder As String = CStr(Modul("mDeclare").GetField("strTheProjectPath").GetValue(Nothing))
+                                                 File.WriteAllText(Path.Combine(folder, "log"), "")
+                                                 Answer(Sub() CType(Member(f, "mnuImport_Project"), ToolStripItem).PerformClick(),
+                                                        Function(d) Upon(IsFileDialog(d), Sub() ChooseFile(d, folder)),
+                                                        Function(d) Upon(TypeOf d Is frmImporting, Sub()
+                                                                                                        listed = CType(Field(d, "chklstPanelType"), CheckedListBox).Items.Cast(Of Object)().Select(Function(o) o.ToString()).ToArray()
+                                                                                                        Press(d, "Cancel")
+                                                                                                    End Sub))
+                                                 Modul("mDeclare").GetField("Cancel").SetValue(Nothing, False)
+                                             End Sub)
+        Assert.Equal({"T1"}, listed)
+    End Sub
 End Class
