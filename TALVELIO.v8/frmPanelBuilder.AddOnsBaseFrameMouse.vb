@@ -412,8 +412,8 @@ Partial Public Class frmPanelBuilder
 
     Private Sub Ex_AddOnWinSgl_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Ex_AddOnWinSgl_0.MouseMove, Ex_AddOnWinSgl_1.MouseMove, Ex_AddOnWinSgl_2.MouseMove, Ex_AddOnWinSgl_3.MouseMove, Ex_AddOnWinSgl_4.MouseMove, Ex_AddOnWinSgl_5.MouseMove, Ex_AddOnWinDbl_0.MouseMove, Ex_AddOnWinDbl_1.MouseMove, Ex_AddOnWinDbl_2.MouseMove, Ex_AddOnWinDbl_3.MouseMove, Ex_AddOnWinDbl_4.MouseMove, Ex_AddOnWinDbl_5.MouseMove
 
-        ' Stack_Ok is set only here and read by both add-on Click handlers. A click acts on the
-        ' result of the last mouse move over the thumbnail.
+        ' Stack_Ok is set here and read by both add-on Click handlers, which clear it, so each
+        ' click needs a new check from a mouse move over the thumbnail.
         If Wait Then
             Exit Sub
         ElseIf Outsidepanel(0).Visible = False Then
@@ -449,6 +449,7 @@ Partial Public Class frmPanelBuilder
         If Stack_Ok = False Then
             Exit Sub
         End If
+        Stack_Ok = False
 
         ' Tag gives the size slot. Slots 0 to 5 map to the heights below in the same order as the
         ' thumbnail arrays.
@@ -509,6 +510,7 @@ Partial Public Class frmPanelBuilder
         If Stack_Ok = False Then
             Exit Sub
         End If
+        Stack_Ok = False
 
         ' Tag gives the size slot. Slots 0 to 5 map to the heights below in the same order as the
         ' thumbnail arrays.
