@@ -337,7 +337,7 @@ Module mImportTEKSIF
             tr = New System.IO.StreamReader(filename)
             ItemCount = -1
 
-            While end2 = False
+            While end2 = False And Not tr.EndOfStream
                 strLine = tr.ReadLine
                 pos = InStr(strLine, "=")
                 strField = strLine.Substring(0, pos)
@@ -466,7 +466,7 @@ Module mImportTEKSIF
 
         tr = New System.IO.StreamReader(fileName)
         ItemCount = -1
-        While end1 = False
+        While end1 = False And Not tr.EndOfStream
             strLine = tr.ReadLine
             pos = InStr(strLine, "=")
             strField = strLine.Substring(0, pos)
