@@ -524,7 +524,7 @@ Public Class PBProject
 
                     Dim strNewItem As String
 
-                    strNewItem = Dir(the3DSym_Dir + "\*.msb")
+                    strNewItem = If(String.IsNullOrEmpty(the3DSym_Dir), "", Dir(the3DSym_Dir + "\*.msb"))
                     Do While Not (strNewItem = Nothing)
                         .Items.Add(strNewItem)
                         strNewItem = Dir()
