@@ -289,4 +289,36 @@ Public Class Part003_WELVOVOTests
                                              End Sub)
         Assert.Equal({"T1"}, listed)
     End Sub
+
+    ''' <summary>
+    ''' A TEKSIF type T1 with two add-ons, then a last type T2 without items.
+    ''' </summary>
+    Private Shared Function TwoAddOnsTekSif() As String
+        Dim file As String = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString() & ".sif")
+        IO.File.WriteAllLines(file, {"GR=TYPES", "TPN=T1", "IT=ITEM", "ITP=KPOW24", "ISL=0", "ION=A", "END=IT",
+                                     "IT=ITEM", "ITP=KPOF15", "ISL=0", "ION=B", "ION=C", "END=IT", "END=TP", "TPN=T2", "END=TP"})
+        Return file
+    End Function
+
+    <Fact>
+    Public Sub TekSif_CountsTheSecondAddOnAndStopsAtTheEndOfTheFile()
+        Dim file As String = TwoAddOnsTekSif()
+        Dim count = Function(name As String, args As Object()) CInt(Modul("mImportTEKSIF").GetMethod(name).Invoke(Nothing, args))
+        Assert.Equal({2, 1}, {count("GetAddOnOptionCountFromTekSif", {file, 2, "T1"}), count("GetAddOnOptionGTableCountFromTekSif", {file, 2, "T1"})})
+        Assert.Equal({0, 0}, {count("GetElementOptionCountFromTekSif", {file, 0, "T2"}), count("GetElementOptionGTableCountFromTekSif", {file, 0, "T2"})})
+    End Sub
+
+    <Fact>
+    Public Sub ImportedDoubleArchitecturalGlazedDotTile_GetsItsType()
+        Dim tiles As FieldInfo = Modul("mDeclare").GetField("cTile")
+        Dim saved As Object = tiles.GetValue(Nothing)
+        Try
+            tiles.SetValue(Nothing, New TLEPAD() {New TLEPAD})
+            Modul("mXpressPanelTypeData").GetMethod("SetupElementFromImport").Invoke(Nothing, {"KEGDS401", 0})
+            Dim tile As TLEPAD = CType(tiles.GetValue(Nothing), TLEPAD())(0)
+            Assert.Equal(TLEPAD.TileTypes.Double_Architectural_Glazed & " " & TLEPAD.TilePatterns.DotSolo, tile.Type & " " & tile.Patterns)
+        Finally
+            tiles.SetValue(Nothing, saved)
+        End Try
+    End Sub
 End Class
