@@ -31,4 +31,19 @@ Public Class Part008_PBProjectTests
             Assert.Equal("MyProject.prj", project.ProjectName)
         End Using
     End Sub
+
+    <Fact>
+    Public Sub TypeWidths_SkipsAShortLineInTheTypeFile()
+        Dim folder As String = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString())
+        Directory.CreateDirectory(folder)
+        File.WriteAllText(Path.Combine(folder, "P1.msb"), "PW=36" & vbCrLf & "X" & vbCrLf & "PW=42" & vbCrLf)
+        Using host As New Form, project As New PBProject.v8.PBProject
+            host.Controls.Add(project)
+            host.Show()
+            project.the3DSym_Dir = folder
+            project.UpdateTypeList()
+            Answer(Sub() CType(Field(project, "lstTypesBuilt"), ListBox).SelectedIndex = 0)
+            Assert.Equal({"36", "42"}, CType(Field(project, "lstTypeWidths"), ListBox).Items.Cast(Of String)())
+        End Using
+    End Sub
 End Class
