@@ -165,7 +165,9 @@ Public Class cPBTLE
         strVersion = VersionNumber()
         pbCADVersion = PBCADVersionNumber + "." + strVersion
 
-        Call New frmPanelBuilder().ShowDialog()
+        Dim winform As New frmPanelBuilder()
+        winform.ShowDialog()
+        If PanelBuilderClosed Then winform.Dispose()
 
     End Sub
     Public Function VersionNumber() As String
