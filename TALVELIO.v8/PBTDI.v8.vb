@@ -122,7 +122,11 @@ Public Class cPBTDI
         strVersion = VersionNumber()
         If PBCADVersionNumber IsNot Nothing Then pbCADVersion = PBCADVersionNumber + "." + strVersion
         PanelBuilderClosed = False
-        Call New frmPanelBuilder().ShowDialog()
+        ' A print preview hides the builder and ends ShowDialog; the builder then comes back
+        ' without the dialog and is released when it closes.
+        Dim winform As New frmPanelBuilder()
+        winform.ShowDialog()
+        If PanelBuilderClosed Then winform.Dispose()
     End Sub
     Public Function VersionNumber() As String
         Return System.Reflection.Assembly.GetExecutingAssembly().GetName().Version.ToString
