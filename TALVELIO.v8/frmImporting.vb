@@ -279,6 +279,20 @@ Public Class frmImporting
         End With
     End Sub
 
+    Private Sub chklstPanelType_ItemCheck(ByVal sender As Object, ByVal e As ItemCheckEventArgs) Handles chklstPanelType.ItemCheck
+        Dim i As Integer
+        ' The item being changed still holds its old state here, so its new value is used.
+        Checked = (e.NewValue = CheckState.Checked)
+        With chklstPanelType
+            For i = 0 To .Items.Count - 1
+                If i <> e.Index AndAlso .GetItemChecked(i) Then
+                    Checked = True
+                    Exit For
+                End If
+            Next
+        End With
+    End Sub
+
     ''' <summary>
     ''' The timer polls the flag to enable Import. It starts enabled from the designer at the
     ''' default 100 ms interval.
