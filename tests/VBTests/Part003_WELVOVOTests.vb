@@ -321,4 +321,25 @@ Public Class Part003_WELVOVOTests
             tiles.SetValue(Nothing, saved)
         End Try
     End Sub
+
+    ''' <summary>
+    ''' Import, Project on a folder holding T9.pty: the type is selected in the list, then checked with the space key.
+    ''' </summary>
+    <Fact>
+    Public Sub ImportProject_TakesATypeCheckedWithTheSpaceKey()
+        Dim other As String = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString())
+        Directory.CreateDirectory(other)
+        Dim project As String = BuildAndSave(Sub(f)
+                                                 File.WriteAllText(Path.Combine(other, "T9.pty"), File.ReadAllText(Path.Combine(CStr(Modul("mDeclare").GetField("strTheProjectPath").GetValue(Nothing)), "T1.pty")).Replace("Panel Type=T1", "Panel Type=T9"))
+                                                 Answer(Sub() CType(Member(f, "mnuImport_Project"), ToolStripItem).PerformClick(),
+                                                        Function(d) Upon(IsFileDialog(d), Sub() ChooseFile(d, other)),
+                                                        Function(d) Upon(TypeOf d Is frmImporting, Sub()
+                                                                                                        Dim list As Control = Field(d, "chklstPanelType")
+                                                                                                        CType(list, CheckedListBox).SelectedIndex = 0
+                                                                                                        Raise(list, "OnKeyPress", New KeyPressEventArgs(" "c))
+                                                                                                    End Sub),
+                                                        Function(d) Upon(TypeOf d Is frmImporting AndAlso Field(d, "btnImport").Enabled, Sub() Press(d, "Import")))
+                                             End Sub)
+        Assert.True(File.Exists(Path.Combine(project, "T9.pty")))
+    End Sub
 End Class
