@@ -420,7 +420,7 @@ Partial Public Class frmPanelBuilder
     End Function
 
     Private Function Save_TYP(ByVal filePath As String) As Boolean
-        Dim WidthCount As Integer, stPath As String
+        Dim WidthCount As Integer, stPath As String, bFailed As Boolean
 
         'SAVE TYP FILES
         Dim nFile As Integer
@@ -446,10 +446,13 @@ Partial Public Class frmPanelBuilder
                         stPath = filePath & "\" & WidthCount & strPanelTypeName & ".typ"
                         'This is the save path.
                         Save_TYP = Save_TYP_Parts(nFile, stPath, WidthCount, CatalogCode)
+                        If Not Save_TYP Then bFailed = True
                     End If
                     FileClose(nFile)
 
                 Next
+                ' An earlier failed width makes the result False, whatever the last width gave.
+                If bFailed Then Save_TYP = False
 
             Else
                 ' stPath here is the value KillExistingFile returned. With a special width that is
