@@ -353,8 +353,8 @@ Partial Public Class frmPanelBuilder
 
     Private Sub mnuPath_Click(sender As Object, e As EventArgs) Handles mnuPath.Click
         cmm.ShowProjectPath(strTheProjectPath)
-        ' The form is left not topmost after showing the path. It is not restored here.
-        Me.TopMost = False
+        ' After the path dialog the form's topmost state follows boolAlwaysOnTop again.
+        Me.TopMost = boolAlwaysOnTop
     End Sub
 
     Private Sub mnuOnTop_Click(sender As Object, e As EventArgs) Handles mnuOnTop.Click
