@@ -10,7 +10,7 @@ Partial Public Class frmPanelBuilder
         ' 100 is the value treated as no free slot. The check has to come before any write to
         ' cTile.
         If intcurrentTile = 100 Then
-            MsgBox("Error - Ran out of Tiles to place.", MsgBoxStyle.Question Or MsgBoxStyle.Information, "  ProjectPanel - Error")
+            MsgBox("Error - Ran out of Tiles to place.", MsgBoxStyle.Information, "  ProjectPanel - Error")
             Exit Sub
         End If
 
