@@ -342,4 +342,65 @@ Public Class Part003_WELVOVOTests
                                              End Sub)
         Assert.True(File.Exists(Path.Combine(project, "T9.pty")))
     End Sub
+
+    ''' <summary>
+    ''' Clears the panel and picks the frame named frame, its options dialog answered OK.
+    ''' </summary>
+    Private Shared Sub ReframeW2(ByVal f As Form, ByVal frame As String)
+        CType(Member(f, "mnuCClearAllElements"), ToolStripItem).PerformClick()
+        Answer(Sub() Raise(Member(f, frame), "OnMouseDown", New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0)),
+               Function(d) Upon(d.GetType().Name = "frmOptionsPanel", Sub() Press(d, "OK")))
+    End Sub
+
+    ''' <summary>
+    ''' Drop, with OK pressed in the tile options dialog if a placed tile asks for one.
+    ''' </summary>
+    Private Shared Sub DropAnsweringW2(ByVal f As Form, ByVal tile As String, ByVal face As String)
+        Using t As New Timer With {.Interval = 150}
+            AddHandler t.Tick, Sub()
+                                   For Each d As Form In Application.OpenForms.OfType(Of frmTileOptions)().Where(Function(o) o.Visible).ToList()
+                                       Press(d, "OK")
+                                   Next
+                               End Sub
+            t.Start()
+            Drop(f, tile, face, 0)
+        End Using
+    End Sub
+
+    Private Shared Function PlacedW2() As String
+        Return String.Join(", ", CType(Modul("mDeclare").GetField("cTile").GetValue(Nothing), TLEPAD()).Where(Function(t) t.Placed).Select(Function(t) t.Type.ToString() & " " & t.PanelLocation.ToString()))
+    End Function
+
+    <Fact>
+    Public Sub DoubleGlazedCorridorTile_IsRefusedOnTheInsideFrame()
+        Dim placed As String = Nothing
+        BuildAndSave(Sub(f)
+                         ReframeW2(f, "Ex_Standard0")
+                         DropAnsweringW2(f, "Ex_DoubleGlazedCorridor30", "Insidepanel")
+                         placed = PlacedW2()
+                         Field(f, "cboTypes").Text = "T2"
+                         CType(Member(f, "mnuSave"), ToolStripItem).PerformClick()
+                     End Sub)
+        Assert.Equal("", placed)
+    End Sub
+
+    <Fact>
+    Public Sub DoubleGlazedCorridorTile_MovedKeepsOneBackTile()
+        Dim placed As String = Nothing
+        BuildAndSave(Sub(f)
+                         ReframeW2(f, "Ex_Standard0")
+                         DropAnsweringW2(f, "Ex_DoubleGlazedCorridor30", "Outsidepanel")
+                         ' picked up and dropped again where it lies
+                         Dim tile As Control = CurrentTile()
+                         Dim at As Point = tile.Location
+                         Raise(tile, "OnMouseDown", New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0))
+                         tile.Location = at
+                         Raise(tile, "OnMouseMove", New MouseEventArgs(MouseButtons.Left, 0, 5, 5, 0))
+                         Raise(tile, "OnMouseUp", New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0))
+                         placed = PlacedW2()
+                         Field(f, "cboTypes").Text = "T2"
+                         CType(Member(f, "mnuSave"), ToolStripItem).PerformClick()
+                     End Sub)
+        Assert.Equal("Double_Glazed_Corridor PanelOutside, Double_Glaze_Corridor_Back PanelInside", placed)
+    End Sub
 End Class
