@@ -346,7 +346,7 @@ Public Class Part003_WELVOVOTests
     ''' <summary>
     ''' Clears the panel and picks the frame named frame, its options dialog answered OK.
     ''' </summary>
-    Private Shared Sub ReframeW2(ByVal f As Form, ByVal frame As String)
+    Private Shared Sub Reframe(ByVal f As Form, ByVal frame As String)
         CType(Member(f, "mnuCClearAllElements"), ToolStripItem).PerformClick()
         Answer(Sub() Raise(Member(f, frame), "OnMouseDown", New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0)),
                Function(d) Upon(d.GetType().Name = "frmOptionsPanel", Sub() Press(d, "OK")))
@@ -355,7 +355,7 @@ Public Class Part003_WELVOVOTests
     ''' <summary>
     ''' Drop, with OK pressed in the tile options dialog if a placed tile asks for one.
     ''' </summary>
-    Private Shared Sub DropAnsweringW2(ByVal f As Form, ByVal tile As String, ByVal face As String)
+    Private Shared Sub DropAnsweringOptions(ByVal f As Form, ByVal tile As String, ByVal face As String)
         Using t As New Timer With {.Interval = 150}
             AddHandler t.Tick, Sub()
                                    For Each d As Form In Application.OpenForms.OfType(Of frmTileOptions)().Where(Function(o) o.Visible).ToList()
@@ -367,7 +367,7 @@ Public Class Part003_WELVOVOTests
         End Using
     End Sub
 
-    Private Shared Function PlacedW2() As String
+    Private Shared Function PlacedTiles() As String
         Return String.Join(", ", CType(Modul("mDeclare").GetField("cTile").GetValue(Nothing), TLEPAD()).Where(Function(t) t.Placed).Select(Function(t) t.Type.ToString() & " " & t.PanelLocation.ToString()))
     End Function
 
@@ -375,9 +375,9 @@ Public Class Part003_WELVOVOTests
     Public Sub DoubleGlazedCorridorTile_IsRefusedOnTheInsideFrame()
         Dim placed As String = Nothing
         BuildAndSave(Sub(f)
-                         ReframeW2(f, "Ex_Standard0")
-                         DropAnsweringW2(f, "Ex_DoubleGlazedCorridor30", "Insidepanel")
-                         placed = PlacedW2()
+                         Reframe(f, "Ex_Standard0")
+                         DropAnsweringOptions(f, "Ex_DoubleGlazedCorridor30", "Insidepanel")
+                         placed = PlacedTiles()
                          Field(f, "cboTypes").Text = "T2"
                          CType(Member(f, "mnuSave"), ToolStripItem).PerformClick()
                      End Sub)
@@ -388,8 +388,8 @@ Public Class Part003_WELVOVOTests
     Public Sub DoubleGlazedCorridorTile_MovedKeepsOneBackTile()
         Dim placed As String = Nothing
         BuildAndSave(Sub(f)
-                         ReframeW2(f, "Ex_Standard0")
-                         DropAnsweringW2(f, "Ex_DoubleGlazedCorridor30", "Outsidepanel")
+                         Reframe(f, "Ex_Standard0")
+                         DropAnsweringOptions(f, "Ex_DoubleGlazedCorridor30", "Outsidepanel")
                          ' picked up and dropped again where it lies
                          Dim tile As Control = CurrentTile()
                          Dim at As Point = tile.Location
@@ -397,7 +397,7 @@ Public Class Part003_WELVOVOTests
                          tile.Location = at
                          Raise(tile, "OnMouseMove", New MouseEventArgs(MouseButtons.Left, 0, 5, 5, 0))
                          Raise(tile, "OnMouseUp", New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0))
-                         placed = PlacedW2()
+                         placed = PlacedTiles()
                          Field(f, "cboTypes").Text = "T2"
                          CType(Member(f, "mnuSave"), ToolStripItem).PerformClick()
                      End Sub)
