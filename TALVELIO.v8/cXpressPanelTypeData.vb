@@ -49,8 +49,6 @@ Public Class cXpressPanelTypeData
             Return ds
         Finally
             conn.Close()
-            conn.Dispose()
-            conn = GetConnection()
         End Try
     End Function
 
@@ -71,8 +69,6 @@ Public Class cXpressPanelTypeData
             Return ds
         Finally
             conn.Close()
-            conn.Dispose()
-            conn = GetConnection()
         End Try
     End Function
 
@@ -92,8 +88,6 @@ Public Class cXpressPanelTypeData
             Return ds
         Finally
             conn.Close()
-            conn.Dispose()
-            conn = GetConnection()
         End Try
     End Function
 
@@ -112,8 +106,6 @@ Public Class cXpressPanelTypeData
             Return ds
         Finally
             conn.Close()
-            conn.Dispose()
-            conn = GetConnection()
         End Try
     End Function
 
@@ -132,8 +124,6 @@ Public Class cXpressPanelTypeData
             Return ds
         Finally
             conn.Close()
-            conn.Dispose()
-            conn = GetConnection()
         End Try
     End Function
 
@@ -153,8 +143,6 @@ Public Class cXpressPanelTypeData
             Return ds
         Finally
             conn.Close()
-            conn.Dispose()
-            conn = GetConnection()
         End Try
     End Function
 
@@ -187,8 +175,6 @@ Public Class cXpressPanelTypeData
             Return ds
         Finally
             conn.Close()
-            conn.Dispose()
-            conn = GetConnection()
         End Try
     End Function
 
@@ -223,8 +209,6 @@ Public Class cXpressPanelTypeData
             Return ds
         Finally
             conn.Close()
-            conn.Dispose()
-            conn = GetConnection()
         End Try
     End Function
 

@@ -20,8 +20,8 @@ Public Class cXpressPanelTypeData
         mDataPath = sDatapath
 
         DataModule = Me
-        ' The connection is built here and shared by the query methods below; each one rebuilds it
-        ' after closing it.
+        ' The connection is built once per instance and shared by every query method below, which
+        ' close it after each query; a closed connection opens again on the next Fill.
         conn = GetConnection()
     End Sub
     'used by all DataModule Functions
@@ -69,8 +69,6 @@ Public Class cXpressPanelTypeData
 
             ' Runs even when Fill throws; the exception still reaches the caller.
             conn.Close()
-            conn.Dispose()
-            conn = GetConnection()
         End Try
     End Function
     'Retrieve all panel frame options
@@ -101,8 +99,6 @@ Public Class cXpressPanelTypeData
         Finally
 
             conn.Close()
-            conn.Dispose()
-            conn = GetConnection()
         End Try
     End Function
     'Retrieve all add-on panels
@@ -145,8 +141,6 @@ Public Class cXpressPanelTypeData
         Finally
 
             conn.Close()
-            conn.Dispose()
-            conn = GetConnection()
         End Try
     End Function
     'Retrieve all add-on panel options
@@ -188,8 +182,6 @@ Public Class cXpressPanelTypeData
         Finally
 
             conn.Close()
-            conn.Dispose()
-            conn = GetConnection()
         End Try
     End Function
     'Retrieve the top trims
@@ -220,8 +212,6 @@ Public Class cXpressPanelTypeData
         Finally
 
             conn.Close()
-            conn.Dispose()
-            conn = GetConnection()
         End Try
     End Function
     'Retrieve the top trim options
@@ -252,8 +242,6 @@ Public Class cXpressPanelTypeData
         Finally
 
             conn.Close()
-            conn.Dispose()
-            conn = GetConnection()
         End Try
     End Function
     'Retrieve the type elements
@@ -291,8 +279,6 @@ Public Class cXpressPanelTypeData
         Finally
 
             conn.Close()
-            conn.Dispose()
-            conn = GetConnection()
         End Try
     End Function
     'Retrieve the type element options
@@ -335,8 +321,6 @@ Public Class cXpressPanelTypeData
         Finally
 
             conn.Close()
-            conn.Dispose()
-            conn = GetConnection()
         End Try
     End Function
 End Class
