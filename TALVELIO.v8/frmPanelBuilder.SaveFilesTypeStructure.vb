@@ -420,7 +420,7 @@ Partial Public Class frmPanelBuilder
     End Function
 
     Private Function Save_TYP(ByVal filePath As String) As Boolean
-        Dim WidthCount As Integer, stPath As String, bFailed As Boolean
+        Dim WidthCount As Integer, stPath As String, anyFailed As Boolean
 
         'SAVE TYP FILES
         Dim nFile As Integer
@@ -445,14 +445,13 @@ Partial Public Class frmPanelBuilder
                     If WidthOK(WidthCount) Then
                         stPath = filePath & "\" & WidthCount & strPanelTypeName & ".typ"
                         'This is the save path.
-                        Save_TYP = Save_TYP_Parts(nFile, stPath, WidthCount, CatalogCode)
-                        If Not Save_TYP Then bFailed = True
+                        ' Save_TYP is False if any accepted width's file failed to write.
+                        If Not Save_TYP_Parts(nFile, stPath, WidthCount, CatalogCode) Then anyFailed = True
+                        Save_TYP = Not anyFailed
                     End If
                     FileClose(nFile)
 
                 Next
-                ' An earlier failed width makes the result False, whatever the last width gave.
-                If bFailed Then Save_TYP = False
 
             Else
                 ' stPath here is the value KillExistingFile returned. With a special width that is
