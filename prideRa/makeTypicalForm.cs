@@ -373,6 +373,10 @@ public class makeTypicalForm : Form
         {
             btnApply.Enabled = true;
         }
+        else
+        {
+            btnApply.Enabled = false;
+        }
     }
 
     /// <summary>
