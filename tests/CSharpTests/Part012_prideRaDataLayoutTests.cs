@@ -509,6 +509,18 @@ namespace CSharpTests
         }
 
         [Fact]
+        public void TypicalSelectionCancelledAgainLeavesApplyDisabled()
+        {
+            Run(AcadTools.Script(desks, new[] { "psMakeTypical" }));
+            ViewAroundTheDesks();
+            // a whole selection and point, then Select objects again cancelled
+            string output = Click(prideRa.makeTypical.psPalette, "btnMakeTypical", "dlg:txtbxNewTypicalName=Pod", "dlg:click btnSelect", "10,10", "", "dlg:click btnInsertionPoint", "10,10",
+                "dlg:click btnSelect", "^C", "dlg:click btnApply");
+            Assert.DoesNotContain("; error:", output);
+            Assert.False(File.Exists(Path.Combine(prideRa.makeTypical.diProjectSymbolsTypicals.FullName, "Pod.dwg")));
+        }
+
+        [Fact]
         public void TypicalsMenuAfterARightClickOnEmptySpaceDoesNothing()
         {
             Run("psMakeTypical");
