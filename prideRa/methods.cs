@@ -1147,10 +1147,10 @@ public class Methods
     }
 
     /// <summary>
-    /// Looks up the typed part number. An index of -1 from the form means all active manufacturers
-    /// are tried in turn until one gives valid values at indexes 0, 1 and 4. If none does, the user
-    /// may retry with "*" appended as a wildcard. Returns null when the user declines or nothing is
-    /// found.
+    /// Looks up the typed part number in the part fields filled by ReadXmlFile. An index of -1
+    /// from the form means all active manufacturers are tried in turn until one gives valid values
+    /// at indexes 0, 1 and 4. If none does, the user may retry with "*" appended as a wildcard.
+    /// Returns null when the user declines or nothing is found.
     /// </summary>
     public static string[] runPartNumber(ComboBox cmboxPartNumber)
     {
@@ -1166,6 +1166,7 @@ public class Methods
             var totalActiveManufactures = Enumerable.Count(autoEnterpriseCodes);
             var windows64Bit = Window.Is64BitOperatingSystem;
             string enterpriseCode = "";
+            crossRefValues = XMLFileToCrossRef(crossRefValues);
             if (selectedEnterpriseCodeIndex == -1)
             {
 
