@@ -289,6 +289,27 @@ namespace CSharpTests
         }
 
         [Fact]
+        public void OemPnDialogFindsThePartInAllActiveManufacturers()
+        {
+            string ini = psCommon.Methods.psSymbolsActivePathFilename, old = File.Exists(ini) ? File.ReadAllText(ini) : null;
+            File.WriteAllText(ini, "[Active Enterprises]\r\n1=TEK-Tek\r\nNumEntries=1\r\n");
+            try
+            {
+                Run();
+                prideRa.insertPn.fPartNum = prideRa.insertPn.fCatalogCode = null;
+                // the dialog opens on ALL ACTIVE MANUFACTURES; the part typed and placed
+                var input = (Queue<string>)typeof(Autodesk.AutoCAD.ApplicationServices.Document).Assembly.GetType("Autodesk.AutoCAD.ApplicationServices.Session").GetField("Input", BindingFlags.Static | BindingFlags.NonPublic).GetValue(null);
+                input.Enqueue("dlg:cmboxPartNumber=NSAMF1FP");
+                input.Enqueue("dlg:click btnPlace");
+                Autodesk.AutoCAD.ApplicationServices.Application.ShowModalDialog(new prideRa.oemPnForm());
+                Assert.Equal(-1, prideRa.oemPnForm.indexActiveManuf);
+                Assert.Equal("NSAMF1FP", prideRa.insertPn.fPartNum);
+                Assert.Equal("TST", prideRa.insertPn.fCatalogCode);
+            }
+            finally { if (old == null) File.Delete(ini); else File.WriteAllText(ini, old); }
+        }
+
+        [Fact]
         public void OptionViewAppliesTheNewRotation()
         {
             string output = Run(AcadTools.Script(placed, new[] { "optionView", "L", "dlg:cmbbxRotate=90", "dlg:click grphbtnApply" }));
