@@ -254,6 +254,7 @@ namespace Autodesk.AutoCAD.DatabaseServices
         public void Erase(bool erasing)
         {
             if (Db == null) throw new AcEx(ErrorStatus.NotInDatabase);
+            if (erased && erasing) throw new AcEx(ErrorStatus.WasErased);
             if (erased == erasing) return;
             Db.TransactionManager.Opened(this, OpenMode.ForWrite);
             erased = erasing;
