@@ -495,9 +495,9 @@ namespace dordeLin
                                                     // The jig was not accepted.
                                                     if (resJig != PromptStatus.OK)
                                                     {
-                                                        // A non-OK result erases the reference here. A
-                                                        // Cancel is then also erased below, so for Cancel
-                                                        // the object gets Erase called twice.
+                                                        // A non-OK result (Cancel, or Enter with no point)
+                                                        // erases the reference here, and only an accepted
+                                                        // jig goes on to cut the wall below.
                                                         acBlkRefBase.Erase();
                                                     }
 
@@ -514,8 +514,8 @@ namespace dordeLin
 
 
                                                     // CUT LINES & CREATE NEW WALLS - ALIGNED AT 90 degrees.................
-                                                    // If NOT a PromptStatus.Cancel from user input "Keyword"
-                                                    if (resJig != PromptStatus.Cancel)
+                                                    // Only when the jig was accepted (PromptStatus.OK)
+                                                    if (resJig == PromptStatus.OK)
                                                     {
 
                                                         // USE THIS TO ADD A FIRST AND SECOND NEW SEGMENTED WALL AFTER THE OPENING HAS BEEN INSERTED.
@@ -745,7 +745,7 @@ namespace dordeLin
                                                         }
                                                     }
 
-                                                    else
+                                                    else if (!acBlkRefBase.IsErased)
                                                     {
                                                         acBlkRefBase.Erase();
                                                     }
