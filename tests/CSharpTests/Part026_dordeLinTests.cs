@@ -78,6 +78,18 @@ namespace CSharpTests
             Assert.Matches(@"\(1000 Door(LL|LR|UL|UR)\)", output);
         }
 
+        [Theory]
+        [InlineData("^C")]
+        [InlineData("")]
+        public void DoorDragCancelledOrEndedWithEnterDrawsNoDoorAndLeavesTheWall(string answer)
+        {
+            string output = Run(AcadTools.Script(wall, door.Take(9).ToArray(), new[] { answer }));
+            Assert.DoesNotContain("; error", output);
+            Assert.Equal(2, AcadTools.Entities(output).Length);
+            HasSegment(output, "0,0", "240,0");
+            HasSegment(output, "0,6", "240,6");
+        }
+
         [Fact]
         public void WindowCutsTheWallAndDrawsGlassSillsAndJambs()
         {
