@@ -12,7 +12,6 @@ Public Class frmSpecials
     End Sub
 
     Private Sub btnOk_Click(sender As Object, e As System.EventArgs) Handles btnOk.Click
-        Ok = True
         Dim WidthAlert As Boolean
         If txtWidth.Text.Length = 0 Then
             WidthAlert = True
@@ -39,13 +38,15 @@ Public Class frmSpecials
             Else
                 ' Closing here raises FormClosing, which copies the entries into
                 ' cSelriliaSpecials. On a failed check the form stays open for correction.
+                Ok = True
                 Me.Close()
             End If
         End If
     End Sub
     Private Sub frmSpecials_FormClosing(sender As Object, e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         ' FormClosing runs on every close path: OK, Cancel, Escape and the title-bar close. Only
-        ' the OK click sets Ok to True, so any other path leaves Cancel set and stores nothing.
+        ' an OK click that passes the checks sets Ok to True, so any other path leaves Cancel set
+        ' and stores nothing.
         cSelriliaSpecials.Cancel = Not Ok
         If cSelriliaSpecials.Cancel Then Exit Sub
         If cSelriliaSpecials.specialWidth <> "" And cSelriliaSpecials.specialWidth <> txtWidth.Text Then
