@@ -34,6 +34,16 @@ Public Class Part023_JalmeVoTests
         Assert.Equal({"True", "60", "0.00", "", "", "", "7"}, Specials())
     End Sub
 
+    <Fact>
+    Public Sub SpecialsDialog_ClosedAfterARefusedOkStoresNothing()
+        Answer(Sub() cSelriliaSpecials.ShowSpecialDialog(False, "", "12.50", "Desc", "Sif", "Report", "123"),
+               Function(f) Upon(TypeOf f Is frmSpecials, Sub() WidthAndOk(f, "")),
+               Function(f) Upon(Not TypeOf f Is frmSpecials, Sub() Press(f, "OK")),
+               Function(f) Upon(TypeOf f Is frmSpecials, Sub() f.Close()))
+        Assert.True(cSelriliaSpecials.Cancel)
+        Assert.Equal({"False", "", "12.50", "Desc", "Sif", "Report", "123"}, Specials())
+    End Sub
+
     Private Shared Sub WidthAndOk(f As Form, width As String)
         Field(f, "txtWidth").Text = width
         Press(f, "OK")
