@@ -411,7 +411,7 @@ Partial Public Class frmPanelBuilder
 
 #Region "Monolithic Power Wood"
 
-    Private Sub EX_Monolithic_W10_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles EX_Monolithic_W_CW12.MouseDown, EX_Monolithic_W_CW10.MouseDown, EX_Monolithic_W10.MouseDown, EX_Monolithic_W12.MouseDown
+    Private Sub EX_Monolithic_W10_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles EX_Monolithic_W10.MouseDown, EX_Monolithic_W12.MouseDown
         If e.Button = MouseButtons.Left And Not mPanelBuilder.RunCatalog Then
             newTile_MouseDown(cmm.ConvertStrToInt((CType(sender, PictureBox).Tag.ToString)), e, TileTypes.Monolithic_Wood_Power, TilePatterns.None, TileFrameStyles.N, GlazingFinishStyles.None, PowerConfigurations.Power_Comm, InternationalPowerConfigurations.None, TileFinishStyles.None, WhiteBoardOptions.None, PowerLocations.T)
         End If
