@@ -385,6 +385,20 @@ Public Class Part003_WELVOVOTests
     End Sub
 
     <Fact>
+    Public Sub MonolithicWoodCorridorPicture_StartsOneCorridorTile()
+        Dim started As String = Nothing
+        BuildAndSave(Sub(f)
+                         Raise(Member(f, "EX_Monolithic_W_CW10"), "OnMouseDown", New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0))
+                         started = String.Join(", ", CType(Modul("mDeclare").GetField("cTile").GetValue(Nothing), TLEPAD()).
+                             Where(Function(t) t.Visible AndAlso Not t.Placed).Select(Function(t) t.Type.ToString() & " " & t.PowerConfiguration.ToString()))
+                         Raise(Member(f, "EX_Monolithic_W_CW10"), "OnMouseUp", New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0))
+                         Field(f, "cboTypes").Text = "T2"
+                         CType(Member(f, "mnuSave"), ToolStripItem).PerformClick()
+                     End Sub)
+        Assert.Equal("Monolithic_Wood_Power_CW Power", started)
+    End Sub
+
+    <Fact>
     Public Sub DoubleGlazedCorridorTile_MovedKeepsOneBackTile()
         Dim placed As String = Nothing
         BuildAndSave(Sub(f)
