@@ -309,10 +309,8 @@ Partial Public Class frmPanelBuilder
                                                 Else
                                                     CheckTilePlacedOnUnversal = True
                                                 End If
-                                            ' This list differs from the power/comm group used
-                                            ' elsewhere; only the types named here need levels 1
-                                            ' or 2.
-                                            Case TileTypes.Acoustic_PowerComm, TileTypes.Wood_PowerComm, TileTypes.International_PowerComm,
+                                            ' Power/comm tiles need levels 1 or 2.
+                                            Case TileTypes.Acoustic_PowerComm, TileTypes.Fabric_PowerComm, TileTypes.Wood_PowerComm, TileTypes.International_PowerComm,
                                                 TileTypes.Metal_PowerComm, TileTypes.Acoustic_PowerComm_CW, TileTypes.Laminate_PowerComm, TileTypes.Laminate_PowerComm_CW, TileTypes.Metal_PowerComm_CW
                                                 If cTile(index).Top < (Tile_Level2 - 3) Then
                                                     CheckTilePlacedOnUnversal = False
