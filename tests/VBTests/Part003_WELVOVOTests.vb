@@ -44,7 +44,14 @@ Public Class Part003_WELVOVOTests
 
     Private Shared Sub DropTileAndSave(ByVal f As Form)
         Drop(f, "Ex_Acoustic6", "Outsidepanel", 0)
-        Field(f, "cboTypes").Text = "T1"
+        Save(f, "T1")
+    End Sub
+
+    ''' <summary>
+    ''' Saves the builder's type under name through the File menu's Save.
+    ''' </summary>
+    Private Shared Sub Save(ByVal f As Form, ByVal name As String)
+        Field(f, "cboTypes").Text = name
         CType(Member(f, "mnuSave"), ToolStripItem).PerformClick()
     End Sub
 
@@ -169,8 +176,7 @@ Public Class Part003_WELVOVOTests
                                                  Modul("mTileInfo").GetField("IntcurrentTile").SetValue(Nothing, CShort(Array.FindIndex(tiles, Function(t) t.Placed)))
                                                  MakeSpecial(f, "mnuMakeSpecials")
                                                  CType(Member(f, "munRemoveSpecials"), ToolStripItem).PerformClick()
-                                                 Field(f, "cboTypes").Text = "T2"
-                                                 CType(Member(f, "mnuSave"), ToolStripItem).PerformClick()
+                                                 Save(f, "T2")
                                              End Sub)
         Assert.Contains("PN=KESS2424", File.ReadAllLines(Path.Combine(project, "24T2.sif")))
     End Sub
@@ -188,8 +194,7 @@ Public Class Part003_WELVOVOTests
                                                      MakeSpecial(f, "mnuCSpecial")
                                                      CType(Member(f, "mnuCRemoveSpecial"), ToolStripItem).PerformClick()
                                                  Next
-                                                 Field(f, "cboTypes").Text = "T2"
-                                                 CType(Member(f, "mnuSave"), ToolStripItem).PerformClick()
+                                                 Save(f, "T2")
                                              End Sub)
         Assert.Contains("PN=KPOBW1224", File.ReadAllLines(Path.Combine(project, "24T2.sif")))
         Assert.Contains("AV=KTRxx", File.ReadAllLines(Path.Combine(project, "T2.msb")))
@@ -206,8 +211,7 @@ Public Class Part003_WELVOVOTests
                              outside.Add(String.Join(", ", CType(Modul("mDeclare").GetField("cTile").GetValue(Nothing), TLEPAD()).
                                  Where(Function(t) t.Placed AndAlso t.PanelLocation = TLEPAD.PanelLocations.PanelOutside).Select(Function(t) t.Type.ToString() & " " & t.PowerLocation.ToString())))
                          Next
-                         Field(f, "cboTypes").Text = "T2"
-                         CType(Member(f, "mnuSave"), ToolStripItem).PerformClick()
+                         Save(f, "T2")
                      End Sub)
         Assert.Equal({"Acoustic_PowerComm T", "Glazed N"}, outside)
     End Sub
@@ -216,8 +220,7 @@ Public Class Part003_WELVOVOTests
     Public Sub Print_PreparesEveryTypeChosen()
         Dim prepared As Integer
         BuildAndSave(Sub(f)
-                         Field(f, "cboTypes").Text = "T2"
-                         CType(Member(f, "mnuSave"), ToolStripItem).PerformClick()
+                         Save(f, "T2")
                          Answer(Sub() CType(Member(f, "mnuPrint"), ToolStripItem).PerformClick(),
                                 Function(d) Upon(IsPrintSelection(d), Sub() CheckAllAndOk(d)))
                          prepared = CType(Modul("mPanelBuilder").GetField("PanelOptionPreview").GetValue(Nothing), Array).Length
@@ -230,8 +233,7 @@ Public Class Part003_WELVOVOTests
     Public Sub PrintSelection_ChecksTheOpenType()
         Dim checkedTypes As String() = Nothing, open As String = Nothing
         BuildAndSave(Sub(f)
-                         Field(f, "cboTypes").Text = "T2"
-                         CType(Member(f, "mnuSave"), ToolStripItem).PerformClick()
+                         Save(f, "T2")
                          open = OtherThanFirstListed(CStr(Modul("mDeclare").GetField("strTheProjectPath").GetValue(Nothing)))
                          If open = "T1.pty" Then
                              CType(Field(f, "lstTypesList"), ListBox).SelectedItem = open
@@ -252,8 +254,7 @@ Public Class Part003_WELVOVOTests
                              Raise(Member(f, "Ex_AddFrame_6"), "OnMouseDown", New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0))
                          Next
                          stacked = CType(Modul("mDeclare").GetField("cPanel").GetValue(Nothing), Object())(0).StackOnCount
-                         Field(f, "cboTypes").Text = "T2"
-                         CType(Member(f, "mnuSave"), ToolStripItem).PerformClick()
+                         Save(f, "T2")
                      End Sub)
         Assert.Equal(1, stacked)
     End Sub
@@ -378,8 +379,7 @@ Public Class Part003_WELVOVOTests
                          Reframe(f, "Ex_Standard0")
                          DropAnsweringOptions(f, "Ex_DoubleGlazedCorridor30", "Insidepanel")
                          placed = PlacedTiles()
-                         Field(f, "cboTypes").Text = "T2"
-                         CType(Member(f, "mnuSave"), ToolStripItem).PerformClick()
+                         Save(f, "T2")
                      End Sub)
         Assert.Equal("", placed)
     End Sub
@@ -392,8 +392,7 @@ Public Class Part003_WELVOVOTests
                          started = String.Join(", ", CType(Modul("mDeclare").GetField("cTile").GetValue(Nothing), TLEPAD()).
                              Where(Function(t) t.Visible AndAlso Not t.Placed).Select(Function(t) t.Type.ToString() & " " & t.PowerConfiguration.ToString()))
                          Raise(Member(f, "EX_Monolithic_W_CW10"), "OnMouseUp", New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0))
-                         Field(f, "cboTypes").Text = "T2"
-                         CType(Member(f, "mnuSave"), ToolStripItem).PerformClick()
+                         Save(f, "T2")
                      End Sub)
         Assert.Equal("Monolithic_Wood_Power_CW Power", started)
     End Sub
@@ -412,8 +411,7 @@ Public Class Part003_WELVOVOTests
                          Raise(tile, "OnMouseMove", New MouseEventArgs(MouseButtons.Left, 0, 5, 5, 0))
                          Raise(tile, "OnMouseUp", New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0))
                          placed = PlacedTiles()
-                         Field(f, "cboTypes").Text = "T2"
-                         CType(Member(f, "mnuSave"), ToolStripItem).PerformClick()
+                         Save(f, "T2")
                      End Sub)
         Assert.Equal("Double_Glazed_Corridor PanelOutside, Double_Glaze_Corridor_Back PanelInside", placed)
     End Sub
