@@ -248,9 +248,9 @@ namespace Fenvalor
             List<CatalogData> filteredCatalogData = GetCatalogList(showRestrictedCatalog, showFutureCatalog);
             if (filteredCatalogData != null && filteredCatalogData.Count > 0)
             {
-                // Reading and then rewriting the same file means calling this with
-                // showRestrictedCatalog false permanently drops restricted entries from the file.
-                return GenerateCatalogListXml(filteredCatalogData);
+                // Only read: the list file keeps the restricted, Future and other-region entries
+                // that the flags filter out here.
+                return filteredCatalogData;
             }
             return null;
         }

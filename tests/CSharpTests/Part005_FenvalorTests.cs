@@ -55,16 +55,17 @@ namespace CSharpTests
         }
 
         [Fact]
-        public void ActiveCatalogListIsFilteredAndRewrittenWithItsVendorCode()
+        public void ActiveCatalogListIsFilteredAndLeavesTheListFileWhole()
         {
             try
             {
                 WriteList(Catalog("AA"), Catalog("EU", region: "EMEA"), Catalog("FU", status: "Future"), Catalog("RS", restricted: "true"), Catalog("BB"));
                 var active = CatalogList.GetActiveCatalogList();
                 Assert.Equal(new[] { "AA", "BB" }, active.Select(c => c.Code));
-                // the rewritten file reads back with the vendor codes
-                var reread = CatalogList.GetCatalogList();
-                Assert.Equal(new[] { "VAA", "VBB" }, reread.Select(c => c.VendorCode));
+                Assert.Equal(new[] { "VAA", "VBB" }, active.Select(c => c.VendorCode));
+                // the Future, restricted and other-region catalogs stay in the file
+                Assert.Equal(new[] { "AA", "FU", "RS", "BB" }, CatalogList.GetCatalogList(true, true).Select(c => c.Code));
+                Assert.Contains("<Code>EU</Code>", File.ReadAllText(ListFile));
                 Assert.Equal("BB", CatalogList.GetCatalogByVersion("BB1").Single().Code);
             }
             finally
@@ -84,8 +85,9 @@ namespace CSharpTests
                 Assert.Equal(new[] { "AA", "RF" }, CatalogList.GetCatalogList().Select(c => c.Code));
                 Assert.Equal(new[] { "AA", "FU", "RS", "RF" }, CatalogList.GetCatalogList(true, true).Select(c => c.Code));
                 // with nothing passing the filter, the list is written unfiltered rather than emptied
-                Assert.Single(CatalogList.GenerateCatalogListXml(new List<CatalogData> { new CatalogData { Code = "XX", FenvalorRegion = "EMEA" } }));
+                Assert.Single(CatalogList.GenerateCatalogListXml(new List<CatalogData> { new CatalogData { Code = "XX", VendorCode = "VXX", FenvalorRegion = "EMEA" } }));
                 Assert.Contains("<Code>XX</Code>", File.ReadAllText(ListFile));
+                Assert.Contains("<VendorCode>VXX</VendorCode>", File.ReadAllText(ListFile));
             }
             finally
             {
