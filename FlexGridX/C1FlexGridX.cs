@@ -298,15 +298,16 @@ namespace FlexGridX
             string colName = Cols[e.Col].Name;
             int index = Cols["RECORD_LOCKED"].Index;
             // An edit to the column the grid is sorted by stores the row, column, old text, editor
-            // text, LINE_NUMBER and ID in the statics. It then returns without copying the row.
+            // text (the clipboard's text when no editor is active, as below), LINE_NUMBER and ID in
+            // the statics; an empty cell gives "". It then returns without copying the row.
             if (Cols.Grid.SortColumn != null && Cols.Grid.SortColumn.Name == colName)
             {
-                string ID = this.GetData(e.Row, "ID").ToString();
-                string lineNumber = this.GetData(e.Row, "LINE_NUMBER").ToString();
-                Sort_OldVal = this.GetData(e.Row, e.Col).ToString();
+                string ID = Convert.ToString(this.GetData(e.Row, "ID"));
+                string lineNumber = Convert.ToString(this.GetData(e.Row, "LINE_NUMBER"));
+                Sort_OldVal = Convert.ToString(this.GetData(e.Row, e.Col));
                 Sort_Row = e.Row.ToString();
                 Sort_Col = e.Col.ToString();
-                Sort_NewVal = this.Editor.Text;
+                Sort_NewVal = this.Editor != null ? this.Editor.Text : Clipboard.GetText(TextDataFormat.Text);
                 Sort_LineNumber = lineNumber;
                 Sort_ID = ID;
                 bSortSameCol = true;
@@ -343,7 +344,7 @@ namespace FlexGridX
                     // copy is taken.
                     if (Value == this.GetData(e.Row, e.Col).ToString()) { return; }
                     // The copy keeps the value the cell has before this edit.
-                    GetCopyOfSelectedRow(this.GetData(e.Row, "ID").ToString(), (this.GetData(e.Row, e.Col)), colName);
+                    GetCopyOfSelectedRow(Convert.ToString(this.GetData(e.Row, "ID")), (this.GetData(e.Row, e.Col)), colName);
 
                 }
             }

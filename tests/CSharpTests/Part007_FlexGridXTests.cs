@@ -26,6 +26,9 @@ namespace CSharpTests
             public string Names => string.Join(",", Cols.Cast<Column>().Skip(1).Select(c => c.Name ?? "-"));
 
             public string FirstColumn => string.Join(",", Rows.Cast<Row>().Skip(1).Select(r => r[Cols[1].Name]));
+
+            /// <summary>An edit of the cell about to be committed with no editor active, as a paste.</summary>
+            public void Validate(int row, int col) => OnValidateEdit(new ValidateEditEventArgs(row, col));
         }
 
         static Grid NewGrid()
@@ -134,6 +137,27 @@ namespace CSharpTests
             grid.UndoRedoManager.Redo(oldest.ID);
             Assert.Equal(7, grid.Cols.Count);
             Assert.Throws<ArgumentException>(() => grid.UndoRedoManager.Undo("no such id"));
+        }
+
+        [Fact]
+        public void PasteIntoARowWithAnEmptyIdIsValidated()
+        {
+            var table = new DataTable();
+            foreach (var name in new[] { "ID", "LINE_NUMBER", "NAME", "RECORD_LOCKED" }) table.Columns.Add(name);
+            table.Rows.Add("7", "1", "Desk", "0");
+            var grid = new Grid { DataSource = table };
+            grid.Rows.Add();
+            grid[2, 3] = "Chair";
+            grid.AllowUndoRedo = true;
+            C1FlexGridX.beforeTxtChange = null;
+            Clipboard.SetText("Table");
+            // a new row whose ID and LINE_NUMBER are still empty
+            grid.Validate(2, 3);
+            Assert.Null(C1FlexGridX.beforeTxtChange);
+            // the same paste into the sort column stashes the clipboard text
+            grid.SortColumn = grid.Cols["NAME"];
+            grid.Validate(2, 3);
+            Assert.Equal(new[] { "", "", "Chair", "Table" }, new[] { C1FlexGridX.Sort_ID, C1FlexGridX.Sort_LineNumber, C1FlexGridX.Sort_OldVal, C1FlexGridX.Sort_NewVal });
         }
 
         [Fact]

@@ -1,7 +1,8 @@
 // Stand-in for ComponentOne's C1FlexGrid control, which no registry serves: a small WinForms grid
 // with the members that 007_FlexGridX calls (rows and columns, cell data, the DataSource table,
 // header drags, the drag/sort/filter/edit hooks and GridChanged). It has no in-cell editor, sorting
-// or filter editor, so Editor and SortColumn stay null and those hooks are left to derived grids.
+// or filter editor, so Editor stays null, SortColumn is null until a caller sets it, and those hooks
+// are left to derived grids.
 using System;
 using System.Data;
 using System.Drawing;
@@ -29,7 +30,7 @@ namespace C1.Win.C1FlexGrid
 
         public ColumnCollection Cols { get; }
 
-        public Column SortColumn => null;
+        public Column SortColumn { get; set; }
 
         public Control Editor => null;
 
