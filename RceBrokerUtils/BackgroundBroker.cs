@@ -107,7 +107,7 @@ namespace RceBrokerUtils
             // text before the percentage or the whole line.
             Progress = e.UserState.ToString();
 #if WPF
-            if (RceBroker.ProgressBarExists && System.Windows.Application.Current.Dispatcher != null)
+            if (RceBroker.ProgressBarExists && System.Windows.Application.Current?.Dispatcher != null)
             {
                 // The label update is marshalled to the UI thread; it reads Progress at that
                 // moment, which may already hold a newer value.

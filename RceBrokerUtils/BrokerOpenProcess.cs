@@ -124,7 +124,7 @@ namespace RceBrokerUtils
                 return BrokerResult.Empty;
             }
 
-            if (System.Windows.Application.Current.Dispatcher != null)
+            if (System.Windows.Application.Current?.Dispatcher != null)
             {
                 System.Windows.Application.Current.Dispatcher.BeginInvoke(new Action(() =>
                    {

@@ -367,7 +367,8 @@ namespace RceBrokerUtils
         /// <summary>
         /// A show request while no job exists is turned into a hide. On the UI thread, ShowDialog
         /// does not return until the window closes. From any other thread, the show or hide is
-        /// queued on the application dispatcher, and the window is fetched again there.
+        /// queued on the application dispatcher, if the host has a WPF application, and the window
+        /// is fetched again there.
         /// </summary>
         public static void DisplayProgressBar(bool bVisible)
         {
@@ -388,7 +389,7 @@ namespace RceBrokerUtils
                             RCEProgressBar.ShowDialog();
                         else
                         {
-                            if (System.Windows.Application.Current.Dispatcher != null)
+                            if (System.Windows.Application.Current?.Dispatcher != null)
                             {
                                 System.Windows.Application.Current.Dispatcher.BeginInvoke(new Action(() =>
                                 {
@@ -413,7 +414,7 @@ namespace RceBrokerUtils
                         RCEProgressBar.Hide();
                     else
                     {
-                        if (System.Windows.Application.Current.Dispatcher != null)
+                        if (System.Windows.Application.Current?.Dispatcher != null)
                         {
                             System.Windows.Application.Current.Dispatcher.BeginInvoke(new Action(() =>
                             {
@@ -448,7 +449,7 @@ namespace RceBrokerUtils
             listBroker.Add(new BrokerTranslateProcess(fileName, atfFile, viewId));
 
 #if WPF
-            if (System.Windows.Application.Current.Dispatcher != null)
+            if (System.Windows.Application.Current?.Dispatcher != null)
             {
                 System.Windows.Application.Current.Dispatcher.BeginInvoke(new Action(() =>
                 {
@@ -481,7 +482,7 @@ namespace RceBrokerUtils
             listBroker.Add(new BrokerUpdateProcess(fileName, atfFile, snapshotFile, viewId));
 
 #if WPF
-            if (System.Windows.Application.Current.Dispatcher != null)
+            if (System.Windows.Application.Current?.Dispatcher != null)
             {
                 System.Windows.Application.Current.Dispatcher.BeginInvoke(new Action(() =>
                 {
