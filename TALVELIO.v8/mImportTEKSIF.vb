@@ -362,8 +362,8 @@ start:
             If .PartNumber <> "^" And .PartNumber <> "" Then
                 .TileON_Counter = optioncount
                 .GTable_Counter = gtablecount
-                ' TileON_Level gets gtablecount + 1 slots, indexed by group from 1.
-                .TileON_Level = New Integer(gtablecount) {}
+                ' TileON_Level takes the level of each group read above, indexed by group from 1.
+                .TileON_Level = GTableLevel
             Else
                 ClearTile(index)
             End If

@@ -261,4 +261,22 @@ Public Class Part016_TALVELIOTests
                                   End Sub))
         Assert.Equal("T12345678901234567890", name)
     End Sub
+
+    <Fact>
+    Public Sub ImportedSifElement_KeepsTheLevelsOfItsOptionGroups()
+        Dim sif As String = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString() & ".sif")
+        File.WriteAllLines(sif, {"GR=TYPES", "TP=TYPE", "TPN=S1", "TMC=BELROLIO", "TFR=67", "THT=29", "TTH=29",
+                                 "IT=ITEM", "ITP=UNEUTR22", "IOR=1", "ISD=0", "IHT=22",
+                                 "ISL=0", "ION=FAB1", "ISL=1", "ION=FAB2", "ISL=0", "ION=TRIM1", "END=IT", "END=TP", "END=GR"})
+        Dim levels As Integer() = Nothing
+        InProject(Sub(prj) Launch(Sub(f)
+                                      For Each job As String In {"ClearAll", "ImportBasePanelFrameFromTEKSif", "ImportElementFromTEKSif"}
+                                          Dim m As MethodInfo = f.GetType().GetMethod(job, Flags)
+                                          m.Invoke(f, If(m.GetParameters().Length = 0, Nothing, New Object() {sif, "S1"}))
+                                      Next
+                                      levels = CType(Declared("cTile"), TALVELIO.v8.TDIPAD())(0).TileON_Level
+                                      f.Close()
+                                  End Sub))
+        Assert.Equal({0, 2, 1}, levels)
+    End Sub
 End Class
