@@ -226,7 +226,7 @@ Partial Public Class frmPanelBuilder
                             ClearAll()
                             If Not ImportingPanelFrame(p) Then
                                 ClearAll()
-                                Exit Sub
+                                Exit Try
                             End If
                             ImportingPanelFrameOptions(p)
                             ' A frame or top trim with no options switched on is flagged
