@@ -359,7 +359,8 @@ namespace Autodesk.AutoCAD.DatabaseServices
         {
             if (done) return;
             done = true;
-            foreach (var o in Snapshots.Keys) { o.WriteOpen = false; if (commit) o.OnModified(); }
+            // an object stays open for write while an outer transaction still holds it
+            foreach (var o in Snapshots.Keys) { o.WriteOpen = Manager.HeldOutside(this, o, commit); if (commit) o.OnModified(); }
             if (commit && (Snapshots.Count > 0 || Created.Count > 0)) ApplicationServices.SysVars.Modified();
             Manager.Ended(this, commit);
         }
@@ -393,6 +394,11 @@ namespace Autodesk.AutoCAD.DatabaseServices
         public void EnableGraphicsFlush(bool enable) { }
         internal void Opened(DBObject o, OpenMode mode) { if (mode == OpenMode.ForWrite) { if (TopTransaction != null) TopTransaction.Touch(o); else o.WriteOpen = true; } }
         internal void Created(DBObject o) { TopTransaction?.AddNewlyCreatedDBObject(o, true); }
+        internal bool HeldOutside(Transaction t, DBObject o, bool commit)
+        {
+            int i = stack.IndexOf(t);
+            return i > 0 && (commit || stack[i - 1].Snapshots.ContainsKey(o) || stack[i - 1].Created.Contains(o));
+        }
         internal void Ended(Transaction t, bool commit)
         {
             int i = stack.IndexOf(t);

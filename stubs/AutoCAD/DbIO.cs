@@ -113,7 +113,7 @@ namespace Autodesk.AutoCAD.DatabaseServices
             var bt = Get<BlockTable>(BlockTableH);
             if (bt.Has(destinationBlockName)) { var old = Get<BlockTableRecord>(bt[destinationBlockName].H); foreach (var h in old.Entities.ToList()) Objects[h].Erase(); old.Entities.Clear(); }
             var btr = bt.Has(destinationBlockName) ? Get<BlockTableRecord>(bt[destinationBlockName].H) : null;
-            if (btr == null) { btr = new BlockTableRecord { Name = destinationBlockName }; bt.Add(btr); }
+            if (btr == null) { btr = new BlockTableRecord { Name = destinationBlockName }; bt.AddRecord(btr); }
             btr.Origin = source.Insbase;
             var map = new IdMapping();
             var ms = source.Get<BlockTableRecord>(source.Get<BlockTable>(source.BlockTableH)[BlockTableRecord.ModelSpace].H);

@@ -65,7 +65,7 @@ namespace Autodesk.AutoCAD.DatabaseServices
                     rec.NumDashes = dashes.Count; rec.PatternLength = dashes.Sum(Math.Abs);
                     for (int k = 0; k < dashes.Count && k < 12; k++) rec.SetDashLengthAt(k, dashes[k]);
                 }
-                table.Add(rec);
+                table.AddRecord(rec);
             }
             if (!found) throw new AcEx(ErrorStatus.KeyNotFound, "eUndefinedLineType");
         }
@@ -101,15 +101,15 @@ namespace Autodesk.AutoCAD.DatabaseServices
                     var name = Get1(2); if (name == null || Get<LayerTable>(LayerTableH).Has(name)) continue;
                     int color = int.Parse(Get1(62, "7"), CultureInfo.InvariantCulture);
                     var rec = new LayerTableRecord { Name = name, Color = Color.FromColorIndex(ColorMethod.ByAci, (short)Math.Abs(color)), IsOff = color < 0, IsFrozen = (int.Parse(Get1(70, "0")) & 1) != 0 };
-                    Get<LayerTable>(LayerTableH).Add(rec); continue;
+                    Get<LayerTable>(LayerTableH).AddRecord(rec); continue;
                 }
-                if (section == "TABLES" && type == "LTYPE") { var name = Get1(2); if (name != null && !Get<LinetypeTable>(LinetypeTableH).Has(name)) Get<LinetypeTable>(LinetypeTableH).Add(new LinetypeTableRecord { Name = name, AsciiDescription = Get1(3, "") }); continue; }
+                if (section == "TABLES" && type == "LTYPE") { var name = Get1(2); if (name != null && !Get<LinetypeTable>(LinetypeTableH).Has(name)) Get<LinetypeTable>(LinetypeTableH).AddRecord(new LinetypeTableRecord { Name = name, AsciiDescription = Get1(3, "") }); continue; }
                 if (section == "BLOCKS" && type == "BLOCK")
                 {
                     var name = Get1(2);
                     if (name.StartsWith("*Model_Space", StringComparison.OrdinalIgnoreCase) || name.StartsWith("*Paper_Space", StringComparison.OrdinalIgnoreCase)) { block = null; continue; }
                     block = bt.Has(name) ? Get<BlockTableRecord>(bt[name].H) : null;
-                    if (block == null) { block = new BlockTableRecord { Name = name }; bt.Add(block); }
+                    if (block == null) { block = new BlockTableRecord { Name = name }; bt.AddRecord(block); }
                     block.Origin = new Point3d(D(Get1(10, "0")), D(Get1(20, "0")), D(Get1(30, "0"))); continue;
                 }
                 if (section == "BLOCKS" && type == "ENDBLK") { block = null; continue; }
@@ -127,8 +127,8 @@ namespace Autodesk.AutoCAD.DatabaseServices
                 if (e == null) continue;
                 Fill(e, group);
                 foreach (var app in e.XDataItems.Where(t => t.TypeCode == 1001).Select(t => Convert.ToString(t.Value)).ToList())
-                    if (!Get<RegAppTable>(RegAppTableH).Has(app)) Get<RegAppTable>(RegAppTableH).Add(new RegAppTableRecord { Name = app });
-                if (!Get<LayerTable>(LayerTableH).Has(e.Layer)) Get<LayerTable>(LayerTableH).Add(new LayerTableRecord { Name = e.Layer });
+                    if (!Get<RegAppTable>(RegAppTableH).Has(app)) Get<RegAppTable>(RegAppTableH).AddRecord(new RegAppTableRecord { Name = app });
+                if (!Get<LayerTable>(LayerTableH).Has(e.Layer)) Get<LayerTable>(LayerTableH).AddRecord(new LayerTableRecord { Name = e.Layer });
                 owner.AppendEntity(e);
                 if (e is BlockReference r) pendingInserts.Add(new KeyValuePair<BlockReference, string>(r, Get1(2)));
             }

@@ -33,17 +33,17 @@ namespace Autodesk.AutoCAD.DatabaseServices
             ViewportTableH = AddObject(new ViewportTable(), 0).H;
             var bt = (BlockTable)Objects[BlockTableH];
             var ms = new BlockTableRecord { Name = BlockTableRecord.ModelSpace };
-            bt.Add(ms); CurrentSpaceH = ms.H;
+            bt.AddRecord(ms); CurrentSpaceH = ms.H;
             var ps = new BlockTableRecord { Name = BlockTableRecord.PaperSpace };
-            bt.Add(ps);
-            ClayerH = ((LayerTable)Objects[LayerTableH]).Add(new LayerTableRecord { Name = "0" }).H();
+            bt.AddRecord(ps);
+            ClayerH = ((LayerTable)Objects[LayerTableH]).AddRecord(new LayerTableRecord { Name = "0" }).H();
             var lt = (LinetypeTable)Objects[LinetypeTableH];
-            lt.Add(new LinetypeTableRecord { Name = "ByBlock" }); CeltypeH = lt.Add(new LinetypeTableRecord { Name = "ByLayer" }).H();
-            ((LayerTableRecord)Objects[ClayerH]).LinetypeH = lt.Add(new LinetypeTableRecord { Name = "Continuous", AsciiDescription = "Solid line" }).H();
-            TextstyleH = ((TextStyleTable)Objects[TextStyleTableH]).Add(new TextStyleTableRecord { Name = "Standard", FileName = "txt" }).H();
-            DimstyleH = ((DimStyleTable)Objects[DimStyleTableH]).Add(new DimStyleTableRecord { Name = "Standard" }).H();
-            ((RegAppTable)Objects[RegAppTableH]).Add(new RegAppTableRecord { Name = "ACAD" });
-            var active = new ViewportTableRecord { Name = "*Active" }; ((ViewportTable)Objects[ViewportTableH]).Add(active);
+            lt.AddRecord(new LinetypeTableRecord { Name = "ByBlock" }); CeltypeH = lt.AddRecord(new LinetypeTableRecord { Name = "ByLayer" }).H();
+            ((LayerTableRecord)Objects[ClayerH]).LinetypeH = lt.AddRecord(new LinetypeTableRecord { Name = "Continuous", AsciiDescription = "Solid line" }).H();
+            TextstyleH = ((TextStyleTable)Objects[TextStyleTableH]).AddRecord(new TextStyleTableRecord { Name = "Standard", FileName = "txt" }).H();
+            DimstyleH = ((DimStyleTable)Objects[DimStyleTableH]).AddRecord(new DimStyleTableRecord { Name = "Standard" }).H();
+            ((RegAppTable)Objects[RegAppTableH]).AddRecord(new RegAppTableRecord { Name = "ACAD" });
+            var active = new ViewportTableRecord { Name = "*Active" }; ((ViewportTable)Objects[ViewportTableH]).AddRecord(active);
             var nod = (DBDictionary)Objects[NodH];
             nod.SetAt("ACAD_GROUP", new DBDictionary());
             var layouts = new DBDictionary(); nod.SetAt("ACAD_LAYOUT", layouts);
@@ -208,7 +208,13 @@ namespace Autodesk.AutoCAD.DatabaseServices
         public bool Has(string name) => name != null && Db != null && Find(name) != null;
         public bool Has(ObjectId id) => id.Db == Db && Records.Contains(id.H) && !Db.Objects[id.H].IsErased;
         public ObjectId this[string name] => Find(name)?.ObjectId ?? throw new AcEx(ErrorStatus.KeyNotFound);
+        /// <summary>As in AutoCAD, the table must be open for write (the stand-in's own filling uses AddRecord).</summary>
         public ObjectId Add(SymbolTableRecord record)
+        {
+            if (Db != null && !WriteOpen) throw new AcEx(ErrorStatus.NotOpenForWrite);
+            return AddRecord(record);
+        }
+        internal ObjectId AddRecord(SymbolTableRecord record)
         {
             if (Db == null) throw new AcEx(ErrorStatus.NotInDatabase);
             if (Has(record.Name)) throw new AcEx(ErrorStatus.DuplicateRecordName);
@@ -518,7 +524,7 @@ namespace Autodesk.AutoCAD.DatabaseServices
         public ObjectId CreateLayout(string name)
         {
             var btr = new BlockTableRecord { Name = BlockTableRecord.PaperSpace + Layouts.Count };
-            Db.Get<BlockTable>(Db.BlockTableH).Add(btr);
+            Db.Get<BlockTable>(Db.BlockTableH).AddRecord(btr);
             var l = new Layout { LayoutName = name, TabOrder = Layouts.Count, BlockTableRecordH = btr.H };
             Layouts.SetAt(name, l); btr.LayoutH = l.H;
             return l.ObjectId;
