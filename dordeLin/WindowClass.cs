@@ -164,8 +164,8 @@ namespace dordeLin
             // Start a transaction
             using (var acTrans = acCurDb.TransactionManager.StartTransaction())
             {
-                // Open the Block table for read
-                var acBlkTbl = acTrans.GetObject(acCurDb.BlockTableId, OpenMode.ForRead) as BlockTable;
+                // Open the Block table for write
+                var acBlkTbl = acTrans.GetObject(acCurDb.BlockTableId, OpenMode.ForWrite) as BlockTable;
 
                 // Create our new block table record...
                 var acBlkTblRec = new BlockTableRecord();
