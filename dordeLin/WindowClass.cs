@@ -58,6 +58,14 @@ namespace dordeLin
             jambDepth = 6; // May not be used if the wall is thinner than the window.
             wallJustification = InsideWallJustification.Center;
             wallWidth = 12;
+            // A window made before any layers were handed in is drawn on the current layer, the
+            // layer psDrawWindow also falls back to.
+            LayerTableRecord currentLayer = layerTools.Methods.getLayer(SysVarsGet.getCLayer());
+            windowLayer = windowLayer ?? currentLayer;
+            windowJambLayer = windowJambLayer ?? currentLayer;
+            windowGlassLayer = windowGlassLayer ?? currentLayer;
+            windowSillLayer = windowSillLayer ?? currentLayer;
+            wallLayer = wallLayer ?? currentLayer;
             // The angle constants used by Polar calls in makeWindow2d are set here, so setDefaults
             // must run before any window geometry is built.
             Methods.setAngles(); // Sets the angles we'll need for geometry calcs.
@@ -120,7 +128,8 @@ namespace dordeLin
             windowHeight = _windowHeight;
             openingWidth = _openingWidth;
             // This overload assigns no layers, so the layer records keep whatever a previous
-            // window set; with jambs off only the glass, sill and wall layers are read.
+            // window set (the current layer for the first window); with jambs off only the glass,
+            // sill and wall layers are read.
             panes = 1;
             jambsOnOff = false;
             jambWidth = 0;
