@@ -1,7 +1,9 @@
 using System;
 using System.IO;
 using System.Linq;
+using System.Reflection;
 using System.Text.RegularExpressions;
+using Autodesk.AutoCAD.DatabaseServices;
 using Xunit;
 
 namespace CSharpTests
@@ -220,6 +222,25 @@ namespace CSharpTests
         {
             string output = Run(AcadTools.Script(wall, window, new[] { "isWindowJamb", "150.5,3" }));
             Assert.Contains("Yes, the line selected is a Window Jamb.", output);
+        }
+
+        [Fact]
+        public void FirstWindowOfASessionBuiltWithoutLayersIsDrawnOnTheCurrentLayer()
+        {
+            Run("-LAYER", "Make", "Glazing", "");
+            // as in a new session, no window has handed in layers yet
+            foreach (string layer in new[] { "windowLayer", "windowJambLayer", "windowGlassLayer", "windowSillLayer", "wallLayer" })
+                typeof(dordeLin.WindowClass).GetProperty(layer, BindingFlags.NonPublic | BindingFlags.Static).SetValue(null, null);
+
+            var window = new dordeLin.WindowClass();
+
+            using (var tr = AcadTools.Db.TransactionManager.StartTransaction())
+            {
+                var bt = (BlockTable)tr.GetObject(AcadTools.Db.BlockTableId, OpenMode.ForRead);
+                var layers = ((BlockTableRecord)tr.GetObject(bt[window.getBlockName2d()], OpenMode.ForRead)).Cast<ObjectId>().Select(id => ((Entity)tr.GetObject(id, OpenMode.ForRead)).Layer).ToArray();
+                Assert.NotEmpty(layers);
+                Assert.All(layers, l => Assert.Equal("Glazing", l));
+            }
         }
 
         [Fact]
