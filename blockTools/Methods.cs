@@ -15,11 +15,19 @@ namespace blockTools
         /// </summary>
         public static string[] allBlocks(bool sorted)
         {
-            BlockTableRecord[] allTableRecords = Methods.allBlockTableRecords();
+            string[] results;
 
-            string[] results = new string[allTableRecords.Length];
+            // The records stay open only while this transaction holds them.
+            using (Transaction Transaction = Application.DocumentManager.MdiActiveDocument.Database.TransactionManager.StartTransaction())
+            {
+                BlockTableRecord[] allTableRecords = Methods.allBlockTableRecords();
 
-            for (int i = 0; i < allTableRecords.Length; i++) results[i] = allTableRecords[i].Name;
+                results = new string[allTableRecords.Length];
+
+                for (int i = 0; i < allTableRecords.Length; i++) results[i] = allTableRecords[i].Name;
+
+                Transaction.Commit();
+            }
 
             if (sorted) Array.Sort(results);
 
@@ -33,21 +41,27 @@ namespace blockTools
             Database Database;
             if (db != null) { Database = db; } else { Database = Application.DocumentManager.MdiActiveDocument.Database; }
 
-            BlockTableRecord[] allTableRecords = allBlockTableRecords(Database);
-
             string[] results = new string[0];
 
-            for (int i = 0; i < allTableRecords.Length; i++)
+            // The records stay open only while this transaction holds them.
+            using (Transaction Transaction = Database.TransactionManager.StartTransaction())
             {
-                // Layout records (model and paper space) and any record named exactly
-                // "*ModelSpace*" are left out, so only user block definitions remain.
-                if (allTableRecords[i].IsLayout == false && allTableRecords[i].Name != "*ModelSpace*")
+                BlockTableRecord[] allTableRecords = allBlockTableRecords(Database);
+
+                for (int i = 0; i < allTableRecords.Length; i++)
                 {
-                    // The array grows by one slot per match, so entries keep block table order
-                    // until the optional sort.
-                    results = (string[])Common.Methods.ResizeArray(results, results.Length + 1);
-                    results[results.Length - 1] = allTableRecords[i].Name;
+                    // Layout records (model and paper space) and any record named exactly
+                    // "*ModelSpace*" are left out, so only user block definitions remain.
+                    if (allTableRecords[i].IsLayout == false && allTableRecords[i].Name != "*ModelSpace*")
+                    {
+                        // The array grows by one slot per match, so entries keep block table order
+                        // until the optional sort.
+                        results = (string[])Common.Methods.ResizeArray(results, results.Length + 1);
+                        results[results.Length - 1] = allTableRecords[i].Name;
+                    }
                 }
+
+                Transaction.Commit();
             }
 
             if (sorted) Array.Sort(results);
@@ -62,7 +76,8 @@ namespace blockTools
 
         /// <summary>
         /// A null db means the active document's database. Each record is opened for read inside a
-        /// transaction that is committed before the array is returned.
+        /// transaction that is committed before the array is returned, so the records stay open
+        /// only while a transaction the caller started around the call is open.
         /// </summary>
         public static BlockTableRecord[] allBlockTableRecords(Database db)
         {
@@ -238,20 +253,26 @@ namespace blockTools
         {
             int entityCount = 0;
 
-            // get all Blocks in a BlockTableRecords
-            BlockTableRecord[] allBtr = allBlockTableRecords(Application.DocumentManager.MdiActiveDocument.Database);
-
-            for (int i = 0; i < allBtr.Length; i++)
+            // The records stay open only while this transaction holds them.
+            using (Transaction Transaction = Application.DocumentManager.MdiActiveDocument.Database.TransactionManager.StartTransaction())
             {
-                // Layouts are skipped even when their name matches.
-                if (allBtr[i].IsLayout == false && allBtr[i].Name == blockName)
+                // get all Blocks in a BlockTableRecords
+                BlockTableRecord[] allBtr = allBlockTableRecords(Application.DocumentManager.MdiActiveDocument.Database);
+
+                for (int i = 0; i < allBtr.Length; i++)
                 {
-                    // Every entity in the definition is counted, attribute definitions included.
-                    foreach (ObjectId entId in allBtr[i])
+                    // Layouts are skipped even when their name matches.
+                    if (allBtr[i].IsLayout == false && allBtr[i].Name == blockName)
                     {
-                        entityCount += 1;
+                        // Every entity in the definition is counted, attribute definitions included.
+                        foreach (ObjectId entId in allBtr[i])
+                        {
+                            entityCount += 1;
+                        }
                     }
                 }
+
+                Transaction.Commit();
             }
 
             return entityCount;
