@@ -72,6 +72,7 @@ namespace blockTools {
                   db.WblockCloneObjects(ids, btr.ObjectId, mapping, DuplicateRecordCloning.Replace, false);
 
                   t.Commit();
+                  System.IO.Directory.CreateDirectory(System.IO.Path.GetDirectoryName(fileDest));
                   // AC1015 is the AutoCAD 2000 drawing format.
                   destDb.SaveAs(fileDest, DwgVersion.AC1015);
 

@@ -1448,6 +1448,7 @@ namespace layerTools
                                         // name in the new database.
                                         db.WblockCloneObjects(acObjIdColl, btr.ObjectId, iMap, DuplicateRecordCloning.Replace, false);
                                         trans.Commit();
+                                        System.IO.Directory.CreateDirectory(System.IO.Path.GetDirectoryName(blockPath));
                                         newDb.SaveAs(blockPath, DwgVersion.AC1015);
                                         newDb.Dispose();
                                     }
