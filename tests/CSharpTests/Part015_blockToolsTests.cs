@@ -58,8 +58,8 @@ namespace CSharpTests
         public void WblockAllBlocksWritesEachInsertedBlockToItsOwnDrawing()
         {
             string folder = Path.Combine(Path.GetTempPath(), "wblock-" + Guid.NewGuid().ToString("N"));
+            // the command makes its fixed output folder, which does not exist yet
             string dwgs = Path.Combine(folder, "C:", "Users", "cadUser", "Documents", "My Dwgs");
-            Directory.CreateDirectory(dwgs);
             try
             {
                 AcadTools.RunInFolder(folder, AcadTools.Script(AcadTools.Callout, new[] { "wblockAllBlocks" }));

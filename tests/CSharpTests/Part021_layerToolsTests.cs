@@ -76,8 +76,8 @@ namespace CSharpTests
         public void BlockAllLayersWritesTheEntitiesOfEachLayerToItsOwnDrawing()
         {
             string folder = Path.Combine(Path.GetTempPath(), "layers-" + Guid.NewGuid().ToString("N"));
+            // the command makes its fixed output folder, which does not exist yet
             string dwgs = Path.Combine(folder, "C:", "Users", "lorderio", "Documents", "My Dwgs");
-            Directory.CreateDirectory(dwgs);
             try
             {
                 AcadTools.RunInFolder(folder, AcadTools.Script(walls, new[] { "testBlockAllLayers" }));
