@@ -503,8 +503,8 @@ namespace aCommon
 						vertices.Add(vtxObj);
 					}
 				}
-				//transcation dispose
-				transaction.Dispose();
+				// Committed, not aborted, so the vertices stay open in the caller's transaction.
+				transaction.Commit();
 			}
 
 
