@@ -499,7 +499,8 @@ Module mImportTEKSIF
         tr.Close()
     End Function
     ''' <summary>
-    ''' Counts ISL=0 lines from the first KTR or KTRD item after typename up to END=TP.
+    ''' Counts ISL=0 lines from the first KTR or KTRD item after typename up to END=TP or the end of
+    ''' the file.
     ''' </summary>
     Public Function GetTopTrimOptionGTableCountFromTekSif(ByVal fileName As String, ByVal typeName As String) As Integer
         Dim tr As System.IO.StreamReader
@@ -512,7 +513,7 @@ Module mImportTEKSIF
         Dim end2 As Boolean
 
         tr = New System.IO.StreamReader(fileName)
-        While end2 = False
+        While end2 = False And Not tr.EndOfStream
             strLine = tr.ReadLine
             pos = InStr(strLine, "=")
             strField = strLine.Substring(0, pos)
@@ -544,8 +545,8 @@ Module mImportTEKSIF
         tr.Close()
     End Function
     ''' <summary>
-    ''' Counts ION= lines from the first KTRXX or KTRDXX item after typename up to END=TP. bTopTrim
-    ''' is never reset, so options of any later items before END=TP are counted too.
+    ''' Counts ION= lines from the first KTRXX or KTRDXX item after typename up to END=TP or the end of
+    ''' the file. bTopTrim is never reset, so options of any later items before END=TP are counted too.
     ''' </summary>
     Public Function GetToptrimOptionCountFromTekSif(ByVal fileName As String, ByVal typeName As String) As Integer
         Dim tr As System.IO.StreamReader
@@ -558,7 +559,7 @@ Module mImportTEKSIF
         Dim end2 As Boolean
 
         tr = New System.IO.StreamReader(fileName)
-        While end2 = False
+        While end2 = False And Not tr.EndOfStream
             strLine = tr.ReadLine
             pos = InStr(strLine, "=")
             strField = strLine.Substring(0, pos)
