@@ -228,9 +228,9 @@ Partial Public Class frmPanelBuilder
                                 With cPanel(panelIndex)
                                     .FrameON_Counter = frameOptionCount
                                     .GTable_Counter = frameGTableCount
-                                    ' The upper bound is frameGTableCount, so this makes a new
-                                    ' zeroed array of G+1 entries.
-                                    .FrameON_Level = New Integer((frameGTableCount)) {}
+                                    ' The levels read per gable group, indexes 1 to
+                                    ' frameGTableCount.
+                                    .FrameON_Level = G_Level
                                     ' A panel with no frame options is always marked incomplete.
                                     If .FrameON_Counter > 0 Then
                                         If .Complete = True Then
@@ -381,7 +381,7 @@ Partial Public Class frmPanelBuilder
                     cPanel(0).TopTrimPartNumber = FindPartNumber_TopTrim(cPanel(0).TopTrim, "xx")
                     cPanel(0).TopTrimON_Counter = TopTrimONCount
                     cPanel(0).TopTrim_Gtable_Counter = TopTrimGCount
-                    cPanel(0).TopTrimON_Level = New Integer((TopTrimGCount)) {}
+                    cPanel(0).TopTrimON_Level = TopTrimG_Level
 
 
                     If cPanel(0).TopTrimOptionComplete Then

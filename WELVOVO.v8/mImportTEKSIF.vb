@@ -391,8 +391,8 @@ Module mImportTEKSIF
                 If .PartNumber <> "^" And .PartNumber <> "" Then
                     .TileON_Counter = count
                     .GTable_Counter = optionCountPanTop
-                    ' ReDim without Preserve, so earlier TileON_Level values are discarded.
-                    ReDim .TileON_Level(optionCountPanTop)
+                    ' The levels read per group replace any earlier TileON_Level values.
+                    .TileON_Level = arrONL
                 Else
                     ClearTile(index)
                 End If
