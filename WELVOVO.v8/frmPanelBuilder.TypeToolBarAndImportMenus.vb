@@ -78,7 +78,7 @@ Partial Public Class frmPanelBuilder
                 End If
             Else
                 .FrameON_Counter = 1
-                If Not .SpecialTopTrim.special Then
+                If Not .Special.special Then
                     .Complete = False
                     outsidePic(Index).Image = My.Resources.Incomplete
                 Else
