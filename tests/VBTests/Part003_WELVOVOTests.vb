@@ -415,4 +415,50 @@ Public Class Part003_WELVOVOTests
                      End Sub)
         Assert.Equal("Double_Glazed_Corridor PanelOutside, Double_Glaze_Corridor_Back PanelInside", placed)
     End Sub
+
+    ''' <summary>
+    ''' Import, SIF on a TEKSIF file holding lines: its first type is checked and imported.
+    ''' </summary>
+    Private Shared Sub ImportTekSif(ByVal f As Form, ByVal lines As String())
+        Dim sif As String = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString() & ".sif")
+        File.WriteAllLines(sif, lines)
+        Answer(Sub() CType(Member(f, "mnuImport_SIF"), ToolStripItem).PerformClick(),
+               Function(d) Upon(IsFileDialog(d), Sub() ChooseFile(d, sif)),
+               Function(d) Upon(TypeOf d Is frmImporting, Sub() CType(Field(d, "chklstPanelType"), CheckedListBox).SetItemChecked(0, True)),
+               Function(d) Upon(TypeOf d Is frmImporting AndAlso Field(d, "btnImport").Enabled, Sub() Press(d, "Import")))
+    End Sub
+
+    <Fact>
+    Public Sub ImportSif_KeepsTheOptionLevelsOfTheFrameAndTheTiles()
+        Dim project As String = BuildAndSave(Sub(f) ImportTekSif(f, {"GR=TYPES", "TP=TYPE", "TPN=T3", "TMC=TLE", "TFR=2", "THT=30", "TTH=30",
+                                                                     "IT=ITEM", "ITP=KES24", "IOR=0", "ISD=0", "IHT=24", "ISL=0", "IOG=G1", "ION=A", "ISL=1", "IOG=G1", "ION=B", "END=IT", "END=TP", "END=GR",
+                                                                     "PN=KPUT3024", "OSL=0", "OG=G1", "ON=A", "OSL=1", "OG=G1", "ON=B", "OSL=0", "OG=G2", "ON=C", "TK=1"}))
+        Dim pty As String() = File.ReadAllLines(Path.Combine(project, "T3.pty"))
+        Assert.Equal({"0_1_pONGtableCounter=2", "0_2_pONGtableCounter=1", "Tile_0_1_tONGtableCounter=2"}, pty.Where(Function(l) l.Contains("ONGtableCounter=")).ToArray())
+    End Sub
+
+    ''' <summary>
+    ''' A type whose section runs to the end of the file: its top trim is read to there.
+    ''' </summary>
+    <Fact>
+    Public Sub ImportSif_ReadsTheTopTrimOfATypeWithoutEndToTheEndOfTheFile()
+        Dim project As String = BuildAndSave(Sub(f) ImportTekSif(f, {"GR=TYPES", "TP=TYPE", "TPN=T3", "TMC=TLE", "TFR=2", "THT=30", "TTH=30",
+                                                                     "IT=ITEM", "ITP=KTRXX", "ISL=0", "IOG=G1", "ION=A", "ISD=2", "END=IT"}))
+        Assert.Contains("0_1_trON_G_Counter=1", File.ReadAllLines(Path.Combine(project, "T3.pty")))
+    End Sub
+
+    <Fact>
+    Public Sub CancelledPanelOptions_LeaveTheFrameIncompleteBesideASpecialTopTrim()
+        Dim complete As Boolean = True
+        BuildAndSave(Sub(f)
+                         Raise(Member(f, "lblTopTrim"), "OnMouseMove", New MouseEventArgs(MouseButtons.None, 0, 5, 5, 0))
+                         Raise(Member(f, "lblTopTrim"), "OnMouseDown", New MouseEventArgs(MouseButtons.Right, 1, 5, 5, 0))
+                         MakeSpecial(f, "mnuCSpecial")
+                         Answer(Sub() Raise(Member(f, "Paneloptions0"), "OnClick", EventArgs.Empty),
+                                Function(d) Upon(d.GetType().Name = "frmOptionsPanel", Sub() Press(d, "Cancel")))
+                         complete = CType(Modul("mDeclare").GetField("cPanel").GetValue(Nothing), Object())(0).Complete
+                         Save(f, "T2")
+                     End Sub)
+        Assert.False(complete)
+    End Sub
 End Class
