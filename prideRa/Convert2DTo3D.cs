@@ -96,6 +96,10 @@ namespace prideRa
                 catch (System.Exception ex)
                 {
                     ed.WriteMessage("Error: " + ex.Message);
+                    // The copy was not made, so nothing is converted and the selected originals
+                    // stay as they are.
+                    newobjectIds.Clear();
+                    return;
                 }
                 
             }
