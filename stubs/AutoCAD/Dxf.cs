@@ -74,6 +74,7 @@ namespace Autodesk.AutoCAD.DatabaseServices
         /// <summary>Replaces the drawing with the contents of an ASCII DXF file (layers, linetypes, blocks, entities).</summary>
         public void DxfIn(string fileName, string logFileName)
         {
+            if (!File.Exists(fileName)) throw new AcEx(ErrorStatus.FileNotFound);
             var pairs = new List<KeyValuePair<int, string>>();
             using (var r = new StreamReader(fileName))
                 while (true)
