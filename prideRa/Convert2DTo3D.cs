@@ -671,6 +671,10 @@ namespace prideRa
                         catch (Autodesk.AutoCAD.Runtime.Exception ex)
                         {
                             ed.WriteMessage(ex.Message);
+                            // Without this piece the combined block would be incomplete, so none
+                            // is placed, the pieces already inserted are rolled back and the 2D
+                            // block stays.
+                            return ObjectId.Null;
                         }
 
 
