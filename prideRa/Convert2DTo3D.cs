@@ -693,8 +693,8 @@ namespace prideRa
 
                         ObjectId blkId2 = ObjectId.Null;
                         BlockTableRecord btrMG = new BlockTableRecord();
-                        // When a definition with this name already exists, the pieces are cloned
-                        // into it as well, adding to its contents.
+                        // When a definition with this name already exists, it is placed as it is;
+                        // the pieces are cloned only into a new one.
                         if (!blkTable.Has(mgBlockName))
                         {
                             btrMG.Name = mgBlockName;
@@ -710,9 +710,10 @@ namespace prideRa
                         // And clone them to the ObjectIdCollection - passing
                         // in the Id of the BlockTableRecord to clone them into
                         IdMapping iMap = new IdMapping();
-                        // The loose piece references are cloned into the combined definition and
+                        // The loose piece references are cloned into a new combined definition and
                         // then erased, so only the single combined block is placed.
-                        db.DeepCloneObjects(adjObjIds, blkId2, iMap, false);
+                        if (!btrMG.ObjectId.IsNull)
+                            db.DeepCloneObjects(adjObjIds, blkId2, iMap, false);
 
                         foreach (ObjectId objectIds in objectsArr)
                         {
