@@ -363,6 +363,9 @@ namespace prideRa
 
                 if (CatalogPaletteControl.mgSymbol3D[0].ToString() != "")
                 {
+                    // A multi-graphic block carries no symbol attributes, so its scale for the 3D
+                    // block is taken here.
+                    scale3D = br.ScaleFactors;
                     insertPn.brPnId = insertOutPnGutsMG("3D", positionBlock, rotationBlock);
                     isXDATA = true;
 
