@@ -78,6 +78,50 @@ namespace CSharpTests
             Assert.DoesNotContain("InsBlk", output);
         }
 
+        /// <summary>Runs the script with each InsBlk placing, in 2D, what the palette reads from a multi-graphic part's export
+        /// (TEK TST MG1, options X, the 2D symbol CHR200-2D) whose 3D symbols are the given ones.</summary>
+        string WithMultiGraphicPart(string[] symbols3D, string[] answers, params string[] script)
+        {
+            var palette = typeof(prideRa.CatalogPaletteControl);
+            string[] names = { "psPlacementOptionsValue", "mgSymbol2D", "mgSymbol3D", "mgBlockPath2D", "EnterpriseCode", "CatalogCode", "PartNumber", "optionsMG" };
+            object[] before = names.Select(n => palette.GetField(n).GetValue(null)).ToArray();
+            object[] part = { "2D", new[] { "CHR200-2D" }, symbols3D, home, "TEK", "TST", "MG1", "X" };
+            var doc = Autodesk.AutoCAD.ApplicationServices.Core.Application.DocumentManager.MdiActiveDocument;
+            Autodesk.AutoCAD.ApplicationServices.CommandEventHandler pick = (s, e) =>
+            {
+                if (!e.GlobalCommandName.Equals("InsBlk", StringComparison.OrdinalIgnoreCase)) return;
+                for (int i = 0; i < names.Length; i++)
+                    palette.GetField(names[i]).SetValue(null, part[i]);
+                prideRa.CatalogPaletteControl.mgBlocksData2D.Add(new prideRa.CatalogPaletteControl.BlockData { BlockName = "CHR200-2D.dxf" });
+                foreach (string symbol in symbols3D)
+                    prideRa.CatalogPaletteControl.mgBlocksData3D.Add(new prideRa.CatalogPaletteControl.BlockData { BlockName = symbol + ".dxf" });
+            };
+            doc.CommandWillStart += pick;
+            try { return WithMessageBoxAnswers(answers, script); }
+            finally
+            {
+                doc.CommandWillStart -= pick;
+                for (int i = 0; i < names.Length; i++)
+                    palette.GetField(names[i]).SetValue(null, before[i]);
+            }
+        }
+
+        [Fact]
+        public void TwoDTo3DOfAMultiGraphicPartPlacesItsCombinedBlockOnceWhole()
+        {
+            // two of the part converted in place ("Make a copy?" No, "Continue?" Yes): the second finds the combined block made
+            string[] twoPlaced = { "InsBlk", "100,100", "0", "", "InsBlk", "200,200", "0", "" };
+            string output = WithMultiGraphicPart(new[] { "CHR200-3D" }, new[] { "No", "Yes" }, AcadTools.Script(twoPlaced, new[] { "2DTO3D", "ALL", "", "dlg:wait", "dlg:wait" }));
+            // each at its 2D block's scale, the combined block holding the one piece once
+            Assert.Equal(2, Inserts(output, "TEK_TST_MG1_X_-3").Count(l => l.Contains("scale=1,1,1")));
+            Assert.Contains("BLOCK TEK_TST_MG1_X_-3 (1 entities)", output);
+
+            // a 3D symbol without a file (its download error answered OK): the 2D block stays and no combined block is placed
+            output = WithMultiGraphicPart(new[] { "CHR200-3D", "GONE-3D" }, new[] { "No", "Yes", "OK" }, AcadTools.Script(twoPlaced.Take(4).ToArray(), new[] { "2DTO3D", "ALL", "", "dlg:wait", "dlg:wait", "dlg:wait" }));
+            Assert.Single(Inserts(output, "TEK_TST_MG1_X"));
+            Assert.Empty(Inserts(output, "TEK_TST_MG1_X_-3"));
+        }
+
         [Fact]
         public void ThreeDTo2DConvertsEverySymbolWithItsOwnTagsAndOptions()
         {
