@@ -572,11 +572,14 @@ namespace prideRa
             OptionView.newRotation = Autodesk.AutoCAD.Runtime.Converter.StringToAngle(this.cmbbxRotate.Text);
 
 
-            if (txtbxScale.Text != OptionView.varies)
+            // Scale text that is no number, or none, changes the scale no more than the varies
+            // marker does.
+            double typedScale;
+            if (txtbxScale.Text != OptionView.varies && double.TryParse(txtbxScale.Text, out typedScale))
             {
-                if (OptionView.ps.scale.X != System.Convert.ToDouble(txtbxScale.Text))
+                if (OptionView.ps.scale.X != typedScale)
                 {
-                    OptionView.newScale = System.Convert.ToDouble(txtbxScale.Text);
+                    OptionView.newScale = typedScale;
                 }
                 else
                 {
