@@ -309,11 +309,15 @@ namespace CSharpTests
             finally { if (old == null) File.Delete(ini); else File.WriteAllText(ini, old); }
         }
 
-        [Fact]
-        public void OptionViewAppliesTheNewRotation()
+        [Theory]
+        [InlineData("1")]
+        [InlineData("")]
+        public void OptionViewAppliesTheNewRotation(string scale)
         {
-            string output = Run(AcadTools.Script(placed, new[] { "optionView", "L", "dlg:cmbbxRotate=90", "dlg:click grphbtnApply" }));
-            Assert.Contains("at=(10,10,0) rot=90", Assert.Single(Inserts(output, "NSAMF1FP-2D")));
+            // an empty scale changes no scale, and Apply still closes and applies the rotation
+            string output = Run(AcadTools.Script(placed, new[] { "optionView", "L", "dlg:cmbbxRotate=90", "dlg:txtbxScale=" + scale, "dlg:click grphbtnApply" }));
+            Assert.DoesNotContain("error", output);
+            Assert.Contains("at=(10,10,0) rot=90 scale=1,1,1", Assert.Single(Inserts(output, "NSAMF1FP-2D")));
         }
 
         [Fact]
