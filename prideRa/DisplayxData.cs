@@ -123,6 +123,12 @@ namespace prideRa
 
         private void btnSave_Click(object sender, EventArgs e)
         {
+            // A cancelled selection loads no table, so there is nothing to save.
+            if (ds == null)
+            {
+                Close();
+                return;
+            }
             // The builder derives UPDATE, INSERT and DELETE commands from the adapter's SELECT. It
             // relies on the ID primary key, so the adapter must still be the one created at load
             // time.
