@@ -201,6 +201,13 @@ namespace CSharpTests
         }
 
         [Fact]
+        public void DxdWithTheSelectionCancelledClosesOnSave()
+        {
+            string output = Run("DXD", "^C", "dlg:click btnSave");
+            Assert.DoesNotContain("error", output);
+        }
+
+        [Fact]
         public void DispIdShowsTheHandleOfTheSelectedBlock()
         {
             string output = RunCatchingMessages(out List<string> messages, () => Run(AcadTools.Script(desks, new[] { "DispID", "10,10", "" })));
