@@ -222,21 +222,25 @@ namespace FlexGridX
         /// <param name="e"></param>
         protected virtual void OnColRemoved(GridChangedEventArgs e)
         {
-            // Only the single column at c1 is replayed, whatever c2 is.
+            // The columns c1..c2 are replayed as blank ones; their names and cells are not kept.
             if (AllowUndoRedo && !UndoRedoManager.Performing && e.c1 >= 0 && e.c2 > 0)
             {
                 // Rebuilds each row's UserData and currentRowOrder before the removal is recorded.
                 UpdateColSort();
-                // The second element picks the direction: true re-inserts a column at c1 and false
-                // removes the column at c1.
-                object[] oldValue = { e.c1, false };
-                object[] newValue = { e.c1, true };
+                // The third element picks the direction: true re-inserts columns at c1..c2 and
+                // false removes the columns at c1..c2.
+                object[] oldValue = { e.c1, e.c2, false };
+                object[] newValue = { e.c1, e.c2, true };
                 Action<object[]> command = (values) =>
                 {
-                    int index = Convert.ToInt32(values[0]);
-                    bool isAdding = Convert.ToBoolean(values[1]);
-                    if (isAdding) { Cols.Insert(index); }
-                    else { Cols.Remove(index); }
+                    int start = Convert.ToInt32(values[0]);
+                    int end = Convert.ToInt32(values[1]);
+                    bool isAdding = Convert.ToBoolean(values[2]);
+                    for (int index = start; index <= end; index++)
+                    {
+                        if (isAdding) { Cols.Insert(index); }
+                        else { Cols.Remove(start); }
+                    }
                 };
                 ReversibleCommand column = ReversibleCommand.CreateCommand(command, command, oldValue, newValue, ReversibleCommandTypeEnum.Layout,
                     "Remove Column", "Add Column", "Operation Performed"
