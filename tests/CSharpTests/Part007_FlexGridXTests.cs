@@ -27,6 +27,15 @@ namespace CSharpTests
 
             public string FirstColumn => string.Join(",", Rows.Cast<Row>().Skip(1).Select(r => r[Cols[1].Name]));
 
+            /// <summary>Removes count columns at index, reported as one change from index to index + count - 1.</summary>
+            public void RemoveCols(int index, int count)
+            {
+                holdBackgroundEvents = true;
+                for (int i = 0; i < count; i++) Cols.Remove(index);
+                holdBackgroundEvents = false;
+                OnGridChanged(this, new GridChangedEventArgs(GridChangedTypeEnum.ColRemoved, -1, index, -1, index + count - 1));
+            }
+
             /// <summary>An edit of the cell about to be committed with no editor active, as a paste.</summary>
             public void Validate(int row, int col) => OnValidateEdit(new ValidateEditEventArgs(row, col));
         }
@@ -106,6 +115,18 @@ namespace CSharpTests
             Assert.Equal("A,-,C,D", grid.Names);
             grid.PerformRedo();
             Assert.Equal("A,C,D", grid.Names);
+        }
+
+        [Fact]
+        public void SeveralColumnsRemovedAtOnceAreUndoneAsAsManyBlankColumns()
+        {
+            var grid = NewGrid();
+            grid.RemoveCols(2, 2);
+            Assert.Equal("A,D", grid.Names);
+            grid.PerformUndo();
+            Assert.Equal("A,-,-,D", grid.Names);
+            grid.PerformRedo();
+            Assert.Equal("A,D", grid.Names);
         }
 
         [Fact]
