@@ -25,7 +25,7 @@ namespace prideRa
     {
         /// <summary>
         /// Tags and option carry values from outPnMethod into insertOutPnGuts. The seven-argument
-        /// overload does not reset them, so values from an earlier call still apply.
+        /// overload clears them, so values from an earlier call do not apply.
         /// </summary>
         static public string tag1 = "";
         static public string tag2 = "";
@@ -60,6 +60,7 @@ namespace prideRa
 
         public static void outPnMethod(string sMFG, string sPN, string sCat, double x, double y, double z, double angle)
         {
+            tag1 = tag2 = tag3 = tag4 = tag5 = opt = "";
             if (!string.IsNullOrEmpty(sPN) && !string.IsNullOrEmpty(sCat))
             {
                 Point3d point = new Point3d(x, y, z);
