@@ -118,6 +118,7 @@ public class makeTypicalForm : Form
             string[,] uniqueCatalogItems = new string[0, 1];
             newMakeObjectIds = selectionPSR.Value.GetObjectIds();
             txtbxSelectObjects.Text = newMakeObjectIds.Count().ToString();
+            txtbxEnterprise.Text = txtbxcatalogName.Text = txtbxQuantities.Text = "";
             psSymbol symbolInfo = new psSymbol();
             foreach (ObjectId id in newMakeObjectIds)
             {
