@@ -462,7 +462,9 @@ namespace Autodesk.AutoCAD.DatabaseServices
     public class Xrecord : DBObject
     {
         internal List<TypedValue> DataItems = new List<TypedValue>();
-        public ResultBuffer Data { get => DataItems.Count == 0 ? null : new ResultBuffer(DataItems.ToArray()); set => DataItems = value == null ? new List<TypedValue>() : value.Items.ToList(); }
+        /// <summary>A value under a 16-bit group code (60-79, 170-179, 270-289, 370-389, 400-409) is kept as an Int16, as AutoCAD keeps it: one out of its range throws.</summary>
+        public ResultBuffer Data { get => DataItems.Count == 0 ? null : new ResultBuffer(DataItems.ToArray()); set => DataItems = value == null ? new List<TypedValue>() : value.Items.Select(t => Is16Bit(t.TypeCode) ? new TypedValue(t.TypeCode, Convert.ToInt16(t.Value)) : t).ToList(); }
+        static bool Is16Bit(int c) => (c >= 60 && c <= 79) || (c >= 170 && c <= 179) || (c >= 270 && c <= 289) || (c >= 370 && c <= 389) || (c >= 400 && c <= 409);
         public bool XlateReferences { get; set; } = true;
         public Xrecord() { }
     }
