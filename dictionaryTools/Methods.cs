@@ -412,9 +412,8 @@ namespace dictionaryTools
                     }
                     ResultBuffer rb = new ResultBuffer();
                     Xrecord testXrecord2 = new Xrecord();
-                    // Int16 holds a 16-bit value, so only integers between -32768 and 32767 fit; a
-                    // larger int fails or is rejected when the record is stored.
-                    rb.Add(new TypedValue((int)DxfCode.Int16, value));
+                    // Int32 holds the whole int, so a value above 32767 is stored as well.
+                    rb.Add(new TypedValue((int)DxfCode.Int32, value));
                     
                     testXrecord2.Data = rb;
 
