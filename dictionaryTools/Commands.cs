@@ -195,7 +195,7 @@ namespace dictionaryTools
                         }
                         ResultBuffer data = new ResultBuffer();
                         Xrecord newXrecord = new Xrecord();
-                        data.Add(new TypedValue((int)DxfCode.Int16 , xrecValue));
+                        data.Add(new TypedValue((int)DxfCode.Int32 , xrecValue));
                         newXrecord.Data = data;
                         nod.SetAt(xrecName, newXrecord);
                         currTrans.AddNewlyCreatedDBObject(newXrecord, true);
