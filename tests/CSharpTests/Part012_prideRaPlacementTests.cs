@@ -36,6 +36,18 @@ namespace CSharpTests
                 AcadTools.Entities(output).Select(l => l.Split(new[] { "block=" }, StringSplitOptions.None)[1].Split(new[] { " scale" }, StringSplitOptions.None)[0]));
         }
 
+        [Fact]
+        public void OutPnWithNoTagsAfterATaggedOneLeavesTheNewPartsTagsEmpty()
+        {
+            Run("testTGinsert", "30,40");
+            // the seven-argument call places the part as OUT does, after testTGinsert's tags TG1..TG5
+            prideRa.PartPlaceForm.runPN = true;
+            try { prideRa.outPN.outPnMethod("TEK", "NSAMF1FP", "TST", 60, 40, 0, 0); }
+            finally { prideRa.PartPlaceForm.runPN = false; }
+            var db = Autodesk.AutoCAD.ApplicationServices.Core.Application.DocumentManager.MdiActiveDocument.Database;
+            Assert.Contains("PST1=\"\" PST2=\"\" PST3=\"\" PST4=\"\" PST5=\"\"", Assert.Single(Inserts(AcadHost.Host.Listing(db), "NSAMF1FP-2D"), l => l.Contains("at=(60,40,0)")));
+        }
+
         [Theory]
         [InlineData("2D")]
         [InlineData("2D3D")]
@@ -167,6 +179,23 @@ namespace CSharpTests
             Assert.Single(entities, l => l.StartsWith("INSERT") && l.Contains("block=NSAMF1FP-2D "));
             Assert.Single(entities, l => l.StartsWith("INSERT") && l.Contains("block=SHELF-2D "));
             Assert.Single(entities, l => l.StartsWith("TEXT") && l.Contains("text=\"1\""));
+        }
+
+        [Fact]
+        public void TypicalOfATextSelectedAfterSymbolsKeepsNoEnterpriseCatalogOrQuantities()
+        {
+            Run(AcadTools.Script(placed, new[] { "NumInc", "dlg:click btnOK", "150,40", "", "psMakeTypical" }));
+            Part012_prideRaDataLayoutTests.ViewAroundTheDesks();
+            Part012_prideRaDataLayoutTests.Pick(((System.Windows.Forms.TreeView)prideRa.makeTypical.psPalette.Controls.Find("trVwTypicals", true)[0]).Nodes[0]);
+            // the symbol first, then Select objects again takes the text alone
+            Part012_prideRaDataLayoutTests.Click(prideRa.makeTypical.psPalette, "btnMakeTypical", "dlg:txtbxNewTypicalName=Label", "dlg:click btnSelect", "10,10", "",
+                "dlg:click btnSelect", "150,40", "", "dlg:click btnInsertionPoint", "150,40", "dlg:click btnApply");
+            var db = new Autodesk.AutoCAD.DatabaseServices.Database(false, true);
+            db.ReadDwgFile(Path.Combine(prideRa.makeTypical.diProjectSymbolsTypicals.FullName, "Label.dwg"), FileShare.Read, true, null);
+            var info = db.SummaryInfo.CustomProperties;
+            var props = new System.Collections.Generic.Dictionary<string, string>();
+            while (info.MoveNext()) props[(string)info.Key] = (string)info.Value;
+            Assert.Equal(new[] { "", "", "" }, new[] { "Enterprise", "Catalog Name", "Quantities" }.Select(k => props[k]));
         }
 
         [Fact]
