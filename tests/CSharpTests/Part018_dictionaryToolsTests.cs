@@ -27,7 +27,24 @@ namespace CSharpTests
             string output = AcadTools.Run("setXrecordIntegerTest", "42", "getXrecordIntegerTest");
 
             Assert.Contains("Command: getXrecordIntegerTest\n42", output);
-            Assert.Contains("test=(70 42)", output);
+            Assert.Contains("test=(90 42)", output);
+        }
+
+        [Fact]
+        public void IntegerXrecordAbove32767IsStoredAndReadBack()
+        {
+            string output = AcadTools.Run("setXrecordIntegerTest", "40000", "getXrecordIntegerTest");
+            Assert.Contains("Command: getXrecordIntegerTest\n40000", output);
+
+            // the library's setter, on the drawing the run left open
+            dictionaryTools.Methods.setDrawingXrecordInteger("big", 70000);
+            var db = Application.DocumentManager.MdiActiveDocument.Database;
+            using (var tr = db.TransactionManager.StartTransaction())
+            {
+                var nod = (Autodesk.AutoCAD.DatabaseServices.DBDictionary)tr.GetObject(db.NamedObjectsDictionaryId, Autodesk.AutoCAD.DatabaseServices.OpenMode.ForRead);
+                Assert.True(nod.Contains("big"));
+                Assert.Equal(70000, ((Autodesk.AutoCAD.DatabaseServices.Xrecord)tr.GetObject(nod.GetAt("big"), Autodesk.AutoCAD.DatabaseServices.OpenMode.ForRead)).Data.AsArray()[0].Value);
+            }
         }
 
         [Fact]
