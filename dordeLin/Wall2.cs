@@ -354,10 +354,9 @@ namespace dordeLin
                                     {   //remove from value cursorPoints
                                         bUndo = wallJig.bUndo;
                                         bDoLoop = true;
-                                        // Remove by value removes the first equal point, which is
-                                        // not the last one when the path revisits an earlier
-                                        // point.
-                                        cursorPoints.Remove(cursorPoints[cursorPoints.Count - 1]);
+                                        // The last point is removed by its index, so a path that
+                                        // revisits an earlier point keeps that earlier one.
+                                        cursorPoints.RemoveAt(cursorPoints.Count - 1);
                                         // With one point left only the start remains, so there are
                                         // no lines to erase.
                                         if (cursorPoints.Count > 0)
