@@ -177,7 +177,7 @@ namespace dordeLin
                             // If only the start point was picked, no lines exist and just the
                             // point is removed. An empty ptCol then causes a new start prompt on
                             // the next pass.
-                            ptCol.Remove(ptCol[ptCol.Count - 1]);
+                            ptCol.RemoveAt(ptCol.Count - 1);
 
                             using (Transaction myT = doc.TransactionManager.StartTransaction())
                             {
