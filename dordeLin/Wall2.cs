@@ -554,9 +554,12 @@ namespace dordeLin
                                 Line selectedWallLine;
                                 using (Transaction tr = acActiveDoc.TransactionManager.StartTransaction())
                                 {
-                                    selectedWallLine = (Line)tr.GetObject(idsStartCursor[i], OpenMode.ForRead);
+                                    selectedWallLine = tr.GetObject(idsStartCursor[i], OpenMode.ForRead) as Line;
                                     tr.Commit();
                                 }
+                                // Only lines are split; a block or any other entity at the start
+                                // point is passed over.
+                                if (selectedWallLine == null) continue;
 
                                 // The final false passes a flag to inters on both calls, which
                                 // trims the new wall's first left and right lines to the existing
