@@ -392,9 +392,12 @@ namespace dordeLin
 
                                 using (Transaction myT = doc.TransactionManager.StartTransaction())
                                 {
-                                    processLine = (Line)myT.GetObject(idsStartCursor[i], OpenMode.ForRead);
+                                    processLine = myT.GetObject(idsStartCursor[i], OpenMode.ForRead) as Line;
                                     myT.Commit();
                                 }
+                                // Only lines are split; a block or any other entity at the start
+                                // point is passed over.
+                                if (processLine == null) continue;
 
                                 // Intersections are computed on the infinite extensions (false) of
                                 // the new wall lines. This lets a start point inside the old
