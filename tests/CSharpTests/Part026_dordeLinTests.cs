@@ -28,6 +28,15 @@ namespace CSharpTests
         /// <summary>A 36 wide one-pane window with 1 wide jambs: the wall picked at 120,0, the opening from 150,0.</summary>
         static readonly string[] window = { "psDrawWindow", "dlg:cmbbxHeader=80", "dlg:cmbbxWidth=36", "dlg:cmbbxHeight=48", "dlg:chkbxOnePane=1", "dlg:chkbxDrawJambs=1", "dlg:cmbbxJambWidth=1", "dlg:click btnApply", "120,0", "150,0" };
 
+        /// <summary>The older copy, Wall.WallMethod, 6 wide and centred, as a command of this assembly (no command of 026 runs it).</summary>
+        public static class OldWall
+        {
+            [Autodesk.AutoCAD.Runtime.CommandMethod("testOldWall")]
+            public static void Draw() { dordeLin.Wall.wallWidth = 6; dordeLin.Wall2.wallJustification = 1; dordeLin.Wall.WallMethod(); }
+        }
+
+        static string RunOldWall(params string[][] script) => AcadHost.Host.Run(new[] { typeof(dordeLin.Commands).Assembly, typeof(OldWall).Assembly }, AcadTools.Script(script));
+
         static string[] Segments(string output) => output.Split('\n').Where(l => l.StartsWith("  LINE") && l.Contains("(1000 wallSegment)")).ToArray();
 
         static void HasSegment(string output, string from, string to) => Assert.Contains(Segments(output), l => l.Contains("from=(" + from + ",0) to=(" + to + ",0)"));
@@ -55,6 +64,16 @@ namespace CSharpTests
             string output = Run(AcadTools.Script(settings, new[] { "0,0", "240,0", "240,0", "240,120", "U", "U", "100,100", "" }));
             Assert.Equal(2, Segments(output).Length);
             HasSegment(output, "0,0", "100,100");
+        }
+
+        [Fact]
+        public void UndoAfterThePathReturnsToAnEarlierPointStepsBackFromTheLastPoint()
+        {
+            // 100,0 picked again; the undos drop it and 200,0, so the wall goes on from 200,100 (the older
+            // copy draws centred walls, whose lines miss the picked points, so 100,0 does not end it)
+            string[] path = { "0,0", "100,0", "100,100", "200,100", "200,0", "100,0", "U", "U", "300,100", "" };
+            HasSegment(Run(AcadTools.Script(settings, path)), "200,100", "300,100");
+            Assert.Contains("from=(200,97,0) to=(300,97,0)", RunOldWall(new[] { "testOldWall" }, path));
         }
 
         [Fact]
