@@ -37,6 +37,14 @@ namespace CSharpTests
 
         static string RunOldWall(params string[][] script) => AcadHost.Host.Run(new[] { typeof(dordeLin.Commands).Assembly, typeof(OldWall).Assembly }, AcadTools.Script(script));
 
+        /// <summary>A column block (a circle of radius 3) inserted at 120,3, across the wall's line at y=6.</summary>
+        static string[] Column()
+        {
+            string dxf = Path.Combine(Path.GetTempPath(), "COLUMN-" + Guid.NewGuid().ToString("N") + ".dxf");
+            File.WriteAllText(dxf, "0\nSECTION\n2\nENTITIES\n0\nCIRCLE\n8\n0\n10\n0\n20\n0\n30\n0\n40\n3\n0\nENDSEC\n0\nEOF\n");
+            return new[] { "INSERT", "COLUMN=" + dxf, "120,3", "1", "1", "0" };
+        }
+
         static string[] Segments(string output) => output.Split('\n').Where(l => l.StartsWith("  LINE") && l.Contains("(1000 wallSegment)")).ToArray();
 
         static void HasSegment(string output, string from, string to) => Assert.Contains(Segments(output), l => l.Contains("from=(" + from + ",0) to=(" + to + ",0)"));
@@ -177,6 +185,19 @@ namespace CSharpTests
             HasSegment(output, "0,0", "100,0");
             HasSegment(output, "94,100", "94,-3");
             HasSegment(output, "100,3", "100,-100");
+        }
+
+        [Fact]
+        public void WallStartedWhereAWallAndABlockMeetSplitsTheWallAndCapsItsEnd()
+        {
+            string[] split = settings.Select(a => a == "dlg:chkbxBreak=0" ? "dlg:chkbxBreak=1" : a == "dlg:rdBtnEndCapNone=1" ? "dlg:rdBtnEndCapEnd=1" : a).ToArray();
+            string output = Run(AcadTools.Script(wall, Column(), split, new[] { "120,6", "120,100", "" }));
+            Assert.DoesNotContain("Debug - WallMethod", output);
+            Assert.Contains("from=(120,100,0) to=(114,100,0) xdata=(1001 psDrawWalls)(1000 endCap)", output);
+
+            output = RunOldWall(wall, Column(), new[] { "testOldWall", "120,6", "120,100", "" });
+            Assert.DoesNotContain("; error", output);
+            HasSegment(output, "0,6", "117,6");
         }
 
         [Fact]
