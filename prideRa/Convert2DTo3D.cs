@@ -210,9 +210,9 @@ namespace prideRa
                                         string mgBlockName = make2d3dBlockName(ps.enterpriseCode, ps.catalogCode, mfcInfo.PartInformation.Drawing2D, mfcInfo.PartInformation.Drawing3D);
                                         if (mgBlockName == null)
                                         { mgBlockName = ps.partNumber.Replace(".SIF", "-3"); }
-                                        // For SIF parts a block is only placed when a definition
-                                        // with that name already exists in the drawing.
-                                        if (mgBlockName != null && bt.Has(mgBlockName))
+                                        // For SIF parts a block is only placed when the part was found
+                                        // and a definition with that name exists in the drawing.
+                                        if (mfrInfo != null && mgBlockName != null && bt.Has(mgBlockName))
                                         {
                                             CatalogPaletteControl.ReadXMLFile();
                                             CatalogPaletteControl.blockData = CatalogPaletteControl.XMLFileToCrossRef(CatalogPaletteControl.blockData);
