@@ -122,6 +122,24 @@ namespace CSharpTests
             Assert.Empty(Inserts(output, "TEK_TST_MG1_X_-3"));
         }
 
+        /// <summary>-INSERT of the block defined from the test's copy of the file, at the point and scale, then its attributes.</summary>
+        string[] InsertFrom(string block, string file, string at, string scale, params string[] attributes) =>
+            new[] { "-INSERT", block + "=" + Path.Combine(home, file), at, scale, "", "0" }.Concat(attributes).Concat(Enumerable.Repeat("", 14 - attributes.Length)).ToArray();
+
+        [Fact]
+        public void TwoDTo3DPassesOverASifPartTheCatalogLacksAndConvertsTheSymbolsAfterIt()
+        {
+            // a 2D symbol of SIF1.SIF, which no catalog holds, whose 3D block SIF1-3 the drawing defines; then two chairs
+            string output = WithMessageBoxAnswers(new[] { "No", "Yes" }, AcadTools.Script(ZxfLoad("TEK,CHR200,TST,200,0,0,0,A1", "TEK,CHR200,TST,300,0,0,0,A2"),
+                new[] { "-INSERT", "SIF1-3=" + Path.Combine(home, "CHR200-3D.dxf"), "^C" }, InsertFrom("SIF1-2D", "CHR200-2D.dxf", "100,0", "1", "SIF1.SIF", "TEK", "TST"),
+                new[] { "2DTO3D", "100,0", "200,0", "300,0", "", "dlg:wait", "dlg:wait" }));
+
+            Assert.DoesNotContain("Error", output);
+            Assert.Single(Inserts(output, "SIF1-2D"));
+            Assert.Contains("PST1=\"A2\"", At(Inserts(output, "CHR200-3D-3"), "300,0,0"));
+            Assert.Empty(Inserts(output, "CHR200-2D"));
+        }
+
         [Fact]
         public void ThreeDTo2DConvertsEverySymbolWithItsOwnTagsAndOptions()
         {
