@@ -169,6 +169,8 @@ namespace prideRa
                             // Anything selected without "xData" (other blocks and entities) is
                             // left as it is.
                             if (acEnt.GetXDataForApplication("xData") == null) continue;
+                            try
+                            {
                             BlockReference blkRef = (BlockReference)tr.GetObject(objectId, OpenMode.ForRead);
                             // xData under "xData" is read by position: [1] enterprise code, [2]
                             // part number, [5] catalogue code, [8] symbol origin, [9] rotation.
@@ -184,8 +186,6 @@ namespace prideRa
                             string[] symbolOrigin = values1[8].Value.ToString().Trim(new char[] { '(', ')' }).Split(',');
                             CatalogPaletteControl.point3D = new Point3d(double.Parse(symbolOrigin[0]), double.Parse(symbolOrigin[1]), double.Parse(symbolOrigin[2]));
                             CatalogPaletteControl.insertingDegrees = Convert.ToDouble(values1[9].Value.ToString());
-                            try
-                            {
                                 // Only project symbols pass their scale on. Other references leave
                                 // scale3D as it was from an earlier item.
                                 if (acEnt != null && attDefs.isThisAProjectSymbol(acEnt.Id) == true)
