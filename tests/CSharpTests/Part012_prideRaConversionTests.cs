@@ -160,6 +160,18 @@ namespace CSharpTests
         }
 
         [Fact]
+        public void ThreeDTo2DInPlaceConvertsItsSymbolsPastA2DSymbolWithTheFullXDataRecord()
+        {
+            // the chair at 300,0 in 3D; the one at 200,0 stays 2D and takes SXD's full record, which holds no origin at [8]
+            string output = WithMessageBoxAnswers(new[] { "No", "Yes", "No", "Yes" }, AcadTools.Script(ZxfLoad("TEK,CHR200,TST,200,0,0,0,A1", "TEK,CHR200,TST,300,0,0,0,A2"),
+                new[] { "2DTO3D", "300,0", "", "dlg:wait", "dlg:wait", "SXD", "200,0", "3DTO2D", "ALL", "", "dlg:wait", "dlg:wait" }));
+
+            Assert.Empty(Inserts(output, "CHR200-3D-3"));
+            Assert.Contains("PST1=\"A2\"", At(Inserts(output, "CHR200-2D"), "300,0,0"));
+            Assert.Contains("(1000 CHR200-2D)(1000 CHR200)", At(Inserts(output, "CHR200-2D"), "200,0,0"));
+        }
+
+        [Fact]
         public void PsUpgradeDwgReplacesEachSymbolOnceAndLeavesPartsTheCatalogNoLongerHolds()
         {
             // the work surfaces (200,0 400,0 500,0) are upgraded; the chair between them has left the catalog
