@@ -186,11 +186,10 @@ namespace prideRa
                             string[] symbolOrigin = values1[8].Value.ToString().Trim(new char[] { '(', ')' }).Split(',');
                             CatalogPaletteControl.point3D = new Point3d(double.Parse(symbolOrigin[0]), double.Parse(symbolOrigin[1]), double.Parse(symbolOrigin[2]));
                             CatalogPaletteControl.insertingDegrees = Convert.ToDouble(values1[9].Value.ToString());
-                                // Only project symbols pass their scale on. Other references leave
-                                // scale3D as it was from an earlier item.
+                                // Every reference passes its own scale on, as in ConvertTo2D.
+                                scale3D = blkRef.ScaleFactors;
                                 if (acEnt != null && attDefs.isThisAProjectSymbol(acEnt.Id) == true)
                                 {
-                                    scale3D = blkRef.ScaleFactors;
                                     blnPassed = false;
                                 }
                                 // Reuses a catalogue result already gathered in this run for the
