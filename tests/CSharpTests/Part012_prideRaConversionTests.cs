@@ -172,6 +172,19 @@ namespace CSharpTests
         }
 
         [Fact]
+        public void ThreeDTo2DInPlaceGivesA3DSymbolWithoutAttributesItsOwnScale()
+        {
+            // the work surface's 3D symbol file holds no attribute definitions; its 2D symbol is placed at scale 2, after a chair at 1
+            File.WriteAllText(Path.Combine(home, "WKS6030-3D.dxf"), "0\nSECTION\n2\nENTITIES\n0\nLINE\n8\n0\n10\n0\n20\n0\n11\n60\n21\n30\n0\nENDSEC\n0\nEOF\n");
+            string output = WithMessageBoxAnswers(new[] { "No", "Yes", "No", "Yes" }, AcadTools.Script(ZxfLoad("TEK,CHR200,TST,200,0,0,0,A1"),
+                InsertFrom("WKS6030-2D", "WKS6030-2D.dxf", "400,0", "2", "WKS6030", "TEK", "TST"),
+                new[] { "2DTO3D", "200,0", "400,0", "", "dlg:wait", "dlg:wait", "3DTO2D", "ALL", "", "dlg:wait", "dlg:wait" }));
+
+            Assert.Empty(Inserts(output, "WKS6030-3D-3"));
+            Assert.Contains("scale=2,2,2", At(Inserts(output, "WKS6030-2D"), "400,0,0"));
+        }
+
+        [Fact]
         public void PsUpgradeDwgReplacesEachSymbolOnceAndLeavesPartsTheCatalogNoLongerHolds()
         {
             // the work surfaces (200,0 400,0 500,0) are upgraded; the chair between them has left the catalog
